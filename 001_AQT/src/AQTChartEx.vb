@@ -1,0 +1,47 @@
+Option Strict Off
+Option Explicit On
+Friend Class AQTChartEx
+	Public ExcludeCol As String
+	Public ExcludeColno As Short
+	Public ExcludeVal As String
+	Public ExcludeOp As String
+	
+	Public Sub New()
+		ExcludeCol = ""
+		ExcludeColno = 0
+		ExcludeVal = ""
+		ExcludeOp = ""
+	End Sub
+	
+    ''' <summary>
+    ''' Writes col, op and val as unquoted comma-separated key=value pairs. ExcludeColno is neither
+    ''' written nor read, so it keeps its constructor value of 0 after a round trip.
+    ''' </summary>
+    Friend Function ToScript() As String
+        ToScript = "col=" & ExcludeCol & _
+                    ",op=" & ExcludeOp & _
+                    ",val=" & ExcludeVal
+    End Function
+
+    Friend Sub FromScript(ByVal inline As String)
+        Dim aaa As String
+        Dim bbb As String
+        Dim clist As Collection
+        Dim item As String
+        aaa = ""
+        bbb = ""
+        clist = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
+        For Each item In clist
+            split_two(item, "=", aaa, bbb, True)
+            ' Unknown keys are skipped, and a key that is absent leaves its field unchanged.
+            Select Case aaa
+                Case "col"
+                    ExcludeCol = bbb
+                Case "op"
+                    ExcludeOp = bbb
+                Case "val"
+                    ExcludeVal = bbb
+            End Select
+        Next
+    End Sub
+End Class

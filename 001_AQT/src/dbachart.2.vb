@@ -1,0 +1,4 @@
+Partial Class dbachart
+    Inherits System.Windows.Forms.Form
+
+End Class

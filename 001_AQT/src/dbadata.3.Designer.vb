@@ -1,0 +1,57 @@
+Partial Class dbadata
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sc As System.Windows.Forms.SplitContainer
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ts As System.Windows.Forms.ToolStrip
+    Friend WithEvents conselmult As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents conrowopt As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cone As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents ConColOpt As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Concolsel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConColcopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConColsum As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConColf As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConColH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConColHUndoLast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConColHUndoAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConTS As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Customize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConRel As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents menrelshow As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menrelnew As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents conXgRelAll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents conXgRelRow As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents conXgRelCell As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrelprint As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents conXgRelCol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conselMultRel As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menrelref As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencontot As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents stattran As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents conrow As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menselrow2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menhiderow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menunhiderow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+End Class

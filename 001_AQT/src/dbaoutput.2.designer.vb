@@ -1,0 +1,59 @@
+Friend Partial Class dbaoutput
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents txthstyle As System.Windows.Forms.TextBox
+    Public WithEvents comhstyle As System.Windows.Forms.Button
+    Public WithEvents FramePlus10 As System.Windows.Forms.GroupBox
+    Public WithEvents cmbhalign As System.Windows.Forms.ComboBox
+    Public WithEvents txthexample As System.Windows.Forms.TextBox
+    Public WithEvents _comhcolor_1 As System.Windows.Forms.Button
+    Public WithEvents _txthcolor_1 As System.Windows.Forms.TextBox
+    Public WithEvents _comhcolor_0 As System.Windows.Forms.Button
+    Public WithEvents _txthcolor_0 As System.Windows.Forms.TextBox
+    Public WithEvents chkhital As System.Windows.Forms.CheckBox
+    Public WithEvents txthfont As System.Windows.Forms.TextBox
+    Public WithEvents txthsize As System.Windows.Forms.TextBox
+    Public WithEvents comsyntf As System.Windows.Forms.Button
+    Public WithEvents chkhbold As System.Windows.Forms.CheckBox
+    Public WithEvents lsthstyle As System.Windows.Forms.ListBox
+    Public WithEvents comdef As System.Windows.Forms.Button
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Public WithEvents frmhstyle As System.Windows.Forms.GroupBox
+    Public WithEvents txthborder As System.Windows.Forms.TextBox
+    Public WithEvents txthpadding As System.Windows.Forms.TextBox
+    Public WithEvents txthspacing As System.Windows.Forms.TextBox
+    Public WithEvents txttitle As System.Windows.Forms.TextBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents FramePlus9 As System.Windows.Forms.GroupBox
+    Public WithEvents _ss_TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents ss As System.Windows.Forms.TabControl
+    Public WithEvents comclose As System.Windows.Forms.Button
+    Public WithEvents comhelp As System.Windows.Forms.Button
+    Public WithEvents comrun As System.Windows.Forms.Button
+    Public WithEvents tvopt As System.Windows.Forms.TreeView
+    Public WithEvents chkrem As Microsoft.VisualBasic.Compatibility.VB6.CheckBoxArray
+    Public WithEvents comhcolor As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+    Public WithEvents frmopt As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents opt_nul As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
+    Public WithEvents optdelim As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
+    Public WithEvents optstyle As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
+    Public WithEvents txthcolor As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+    Public WithEvents menclose As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menopen As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mensave As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents meng As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents x1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents menfast As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents x As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ment As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menhelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menhelpt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+#End Region
+End Class

@@ -1,0 +1,67 @@
+Partial Friend Class dbaoutput
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents txtlimit As System.Windows.Forms.TextBox
+	Public WithEvents comhcol As System.Windows.Forms.Button
+	Public WithEvents _opt_nul_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _opt_nul_1 As System.Windows.Forms.RadioButton
+	Public WithEvents _opt_nul_0 As System.Windows.Forms.RadioButton
+	Public WithEvents FramePlus2 As System.Windows.Forms.GroupBox
+	Public WithEvents Label6 As System.Windows.Forms.Label
+	Public WithEvents Label1 As System.Windows.Forms.Label
+	Public WithEvents Label9 As System.Windows.Forms.Label
+	Public WithEvents frmgen As System.Windows.Forms.GroupBox
+	Public WithEvents _chkrem_1 As System.Windows.Forms.CheckBox
+	Public WithEvents _chkrem_0 As System.Windows.Forms.CheckBox
+	Public WithEvents txtstring As System.Windows.Forms.TextBox
+	Public WithEvents chkdelim As System.Windows.Forms.CheckBox
+	Public WithEvents _optdelim_0 As System.Windows.Forms.RadioButton
+	Public WithEvents _optdelim_1 As System.Windows.Forms.RadioButton
+	Public WithEvents _optdelim_2 As System.Windows.Forms.RadioButton
+	Public WithEvents txtdelim As System.Windows.Forms.TextBox
+	Public WithEvents FramePlus7 As System.Windows.Forms.GroupBox
+	Public WithEvents _frmopt_0 As System.Windows.Forms.GroupBox
+	Public WithEvents comcol As System.Windows.Forms.Button
+	Public WithEvents comabort As System.Windows.Forms.Button
+	Public WithEvents chkcol As System.Windows.Forms.CheckBox
+	Public WithEvents txttname As System.Windows.Forms.ComboBox
+	Public WithEvents chktdate As System.Windows.Forms.CheckBox
+	Public WithEvents txtmaxlen As System.Windows.Forms.TextBox
+	Public WithEvents cmbinsertdelim As System.Windows.Forms.ComboBox
+	Public WithEvents Label8 As System.Windows.Forms.Label
+	Public WithEvents Label7 As System.Windows.Forms.Label
+	Public WithEvents Label22 As System.Windows.Forms.Label
+	Public WithEvents _frmopt_3 As System.Windows.Forms.GroupBox
+	Public WithEvents chkxgendtd As System.Windows.Forms.CheckBox
+	Public WithEvents txtxdtd As System.Windows.Forms.TextBox
+	Public WithEvents cmbxmlf As System.Windows.Forms.ComboBox
+	Public WithEvents Label17 As System.Windows.Forms.Label
+	Public WithEvents Label18 As System.Windows.Forms.Label
+	Public WithEvents _frmopt_1 As System.Windows.Forms.GroupBox
+	Public WithEvents chkcontrol As System.Windows.Forms.CheckBox
+	Public WithEvents chkfdelim As System.Windows.Forms.CheckBox
+	Public WithEvents comctl As System.Windows.Forms.Button
+	Public WithEvents txtctl As System.Windows.Forms.TextBox
+	Public WithEvents _frmopt_2 As System.Windows.Forms.GroupBox
+	Public WithEvents txtstartcol As System.Windows.Forms.TextBox
+	Public WithEvents txtstartrow As System.Windows.Forms.TextBox
+	Public WithEvents txtsheet As System.Windows.Forms.TextBox
+	Public WithEvents chkxstart As System.Windows.Forms.CheckBox
+	Public WithEvents chkfastmode As System.Windows.Forms.CheckBox
+	Public WithEvents Label2 As System.Windows.Forms.Label
+	Public WithEvents Label23 As System.Windows.Forms.Label
+	Public WithEvents _frmopt_4 As System.Windows.Forms.GroupBox
+	Public WithEvents _ss_TabPage0 As System.Windows.Forms.TabPage
+	Public WithEvents txtbefore As System.Windows.Forms.TextBox
+	Public WithEvents txtafter As System.Windows.Forms.TextBox
+	Public WithEvents Label4 As System.Windows.Forms.Label
+	Public WithEvents Label5 As System.Windows.Forms.Label
+	Public WithEvents Label3 As System.Windows.Forms.Label
+	Public WithEvents frmtext As System.Windows.Forms.GroupBox
+	Public WithEvents chkdate As System.Windows.Forms.CheckBox
+	Public WithEvents _ss_TabPage1 As System.Windows.Forms.TabPage
+	Public WithEvents _optstyle_0 As System.Windows.Forms.RadioButton
+	Public WithEvents _optstyle_1 As System.Windows.Forms.RadioButton
+	Public WithEvents _optstyle_2 As System.Windows.Forms.RadioButton
+#End Region
+End Class

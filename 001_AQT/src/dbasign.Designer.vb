@@ -1,0 +1,67 @@
+Partial Friend Class dbasign
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents txtdbs As System.Windows.Forms.TextBox
+    Public WithEvents chkdbs As System.Windows.Forms.CheckBox
+    Public WithEvents chkpass As System.Windows.Forms.CheckBox
+    Public WithEvents lblrecent As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents fpmore As System.Windows.Forms.GroupBox
+    Public WithEvents chkconn As System.Windows.Forms.CheckBox
+    Public WithEvents compurge As System.Windows.Forms.Button
+    Public WithEvents comdesc As System.Windows.Forms.Button
+    Public WithEvents _comman_1 As System.Windows.Forms.Button
+    Public WithEvents _comconfig_3 As System.Windows.Forms.Button
+    Public WithEvents _comconfig_2 As System.Windows.Forms.Button
+    Public WithEvents fprec2 As System.Windows.Forms.Panel
+    Public WithEvents _lvrecent_ColumnHeader_1 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvrecent_ColumnHeader_2 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvrecent_ColumnHeader_3 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvrecent_ColumnHeader_4 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvrecent_ColumnHeader_5 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvrecent_ColumnHeader_6 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvrecent_ColumnHeader_7 As System.Windows.Forms.ColumnHeader
+    Public WithEvents lvrecent As System.Windows.Forms.ListView
+    Public WithEvents fprec As System.Windows.Forms.GroupBox
+    Public WithEvents txtfilter As System.Windows.Forms.TextBox
+    Public WithEvents cmbtype As System.Windows.Forms.ComboBox
+    Public WithEvents _comman_0 As System.Windows.Forms.Button
+    Public WithEvents _comref_2 As System.Windows.Forms.Button
+    Public WithEvents _comconfig_1 As System.Windows.Forms.Button
+    Public WithEvents _comconfig_0 As System.Windows.Forms.Button
+    Public WithEvents comnew As System.Windows.Forms.Button
+    Public WithEvents _lvdbs_ColumnHeader_1 As System.Windows.Forms.ColumnHeader
+    Public WithEvents _lvdbs_ColumnHeader_2 As System.Windows.Forms.ColumnHeader
+    Public WithEvents lvdbs As System.Windows.Forms.ListView
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents fpdb As System.Windows.Forms.GroupBox
+    Public WithEvents txtname As System.Windows.Forms.TextBox
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Text2 As System.Windows.Forms.TextBox
+    Public WithEvents comsel As System.Windows.Forms.Button
+    Public WithEvents txtfname As System.Windows.Forms.TextBox
+    Public WithEvents txtconn As System.Windows.Forms.TextBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents lstdriver As System.Windows.Forms.ListBox
+    Public WithEvents fpconn As System.Windows.Forms.GroupBox
+    Public WithEvents lbltsys As System.Windows.Forms.Label
+    Public WithEvents lblmore As System.Windows.Forms.Label
+    Public WithEvents lblsign As System.Windows.Forms.Label
+    Public WithEvents comconfig As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+    Public WithEvents comman As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+    Public WithEvents comref As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+    Public WithEvents optstype As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
+    Public WithEvents menexit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mensamp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mennewt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menopt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menhelpq As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menwnew As System.Windows.Forms.ToolStripMenuItem
+#End Region
+End Class

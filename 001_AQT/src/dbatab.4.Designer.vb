@@ -1,0 +1,65 @@
+Partial Class dbatab
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents menexitaqt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensessO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensessS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensessD As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents scdata As System.Windows.Forms.SplitContainer
+    Friend WithEvents sctab As System.Windows.Forms.SplitContainer
+    Friend WithEvents conchart As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menchartref As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartopen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartsave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartprint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartex As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchartsaveas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensumm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menfilt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RefreshRightGridToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conAdmin As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencache As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pnlsearch As System.Windows.Forms.Panel
+    Friend WithEvents menobjsearch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtsearch As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents chkobjs As System.Windows.Forms.CheckedListBox
+    Friend WithEvents btnsearch As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbsearch As System.Windows.Forms.ComboBox
+    Friend WithEvents lblxgtab As System.Windows.Forms.Label
+    Friend WithEvents menNewRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menshortcut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnnone As System.Windows.Forms.Button
+    Friend WithEvents btnall As System.Windows.Forms.Button
+    Friend WithEvents chkfindcase As System.Windows.Forms.CheckBox
+    Friend WithEvents menchdata As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmselall As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmcopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmfind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmfindn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmwrap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmprint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmsave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencmformat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menxml As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menfavaddschema As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menchartrefdb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menviewxml As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menopenfav As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents menfindtext As System.Windows.Forms.ToolStripMenuItem
+
+End Class
