@@ -9,72 +9,72 @@ Option Explicit On
 Module ODBC
 
     Public MAXCOLS As Short
-    Public Declare Function SQLAllocStmt Lib "odbc32.dll" (ByVal hdbc As Integer, ByRef phstmt As Integer) As Short
+    Public Declare Function SQLAllocStmt Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByRef phstmt As IntPtr) As Short
     ''' <summary>
     ''' htype selects an environment, connection or statement handle. The input handle is 0 for an
     ''' environment, the environment for a connection, and the connection for a statement.
     ''' </summary>
-    Public Declare Function SQLAllocHandle Lib "odbc32.dll" (ByVal htype As Short, ByVal hdbc As Integer, ByRef phstmt As Integer) As Short
-    Public Declare Function SQLPrepare Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal szSqlStr As String, ByVal cbSqlStr As Integer) As Short
+    Public Declare Function SQLAllocHandle Lib "odbc32.dll" (ByVal htype As Short, ByVal hdbc As IntPtr, ByRef phstmt As IntPtr) As Short
+    Public Declare Function SQLPrepare Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal szSqlStr As String, ByVal cbSqlStr As Integer) As Short
     ''' <summary>
     ''' This ANSI form takes a pointer to 8-bit text, and cbSqlStr counts bytes or is SQL_NTS.
     ''' </summary>
-    Public Declare Function SQLPrepareP Lib "odbc32.dll" Alias "SQLPrepare" (ByVal hstmt As Integer, ByVal hValPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
+    Public Declare Function SQLPrepareP Lib "odbc32.dll" Alias "SQLPrepare" (ByVal hstmt As IntPtr, ByVal hValPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
     ''' <summary>
     ''' The wide forms take an IntPtr to UTF-16 text, for example from Marshal.StringToHGlobalUni.
     ''' cbSqlStr counts characters or is SQL_NTS.
     ''' </summary>
-    Public Declare Function SQLPrepareWP Lib "odbc32.dll" Alias "SQLPrepareW" (ByVal hstmt As Integer, ByVal hValPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
-    Public Declare Function SQLExecute Lib "odbc32.dll" (ByVal hstmt As Integer) As Short
-    Public Declare Function SQLAllocConnect Lib "odbc32.dll" (ByVal henv As Integer, ByRef phdbc As Integer) As Short
+    Public Declare Function SQLPrepareWP Lib "odbc32.dll" Alias "SQLPrepareW" (ByVal hstmt As IntPtr, ByVal hValPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
+    Public Declare Function SQLExecute Lib "odbc32.dll" (ByVal hstmt As IntPtr) As Short
+    Public Declare Function SQLAllocConnect Lib "odbc32.dll" (ByVal henv As IntPtr, ByRef phdbc As IntPtr) As Short
     ''' <summary>
     ''' Handles are allocated in the order environment, connection, statement, and freed in reverse.
     ''' </summary>
-    Public Declare Function SQLAllocEnv Lib "odbc32.dll" (ByRef phenv As Integer) As Short
+    Public Declare Function SQLAllocEnv Lib "odbc32.dll" (ByRef phenv As IntPtr) As Short
     ''' <summary>
     ''' The driver writes into rgbValue and pcbValue on every later SQLFetch, not during this call.
     ''' Both must therefore point at unmanaged or pinned memory that stays in place until the column
     ''' is unbound with SQL_UNBIND or the statement is freed. A ByRef variable would only be pinned
     ''' for the length of this call.
     ''' </summary>
-    Public Declare Function SQLBindColP Lib "odbc32.dll" Alias "SQLBindCol" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Integer, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindColP Lib "odbc32.dll" Alias "SQLBindCol" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Integer, ByVal pcbValue As IntPtr) As Short
     ''' <summary>
     ''' This is the same export as SQLBindColP, but cbValueMax is Int64 to fill the 8-byte SQLLEN a
     ''' 64-bit process passes. Use this form only when running 64-bit.
     ''' </summary>
-    Public Declare Function SQLBindColP64 Lib "odbc32.dll" Alias "SQLBindCol" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindColP64 Lib "odbc32.dll" Alias "SQLBindCol" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
     ''' <summary>
     ''' This can be called from another thread while a statement runs, to ask the driver to stop it.
     ''' On a statement waiting for data-at-exec values, it ends that sequence.
     ''' </summary>
-    Public Declare Function SQLCancel Lib "odbc32.dll" (ByVal hstmt As Integer) As Short
-    Public Declare Function SQLConnect Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal szDSN As String, ByVal cbDSN As Short, ByVal szUID As String, ByVal cbUID As Short, ByVal szAuthStr As String, ByVal cbAuthStr As Short) As Short
+    Public Declare Function SQLCancel Lib "odbc32.dll" (ByVal hstmt As IntPtr) As Short
+    Public Declare Function SQLConnect Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal szDSN As String, ByVal cbDSN As Short, ByVal szUID As String, ByVal cbUID As Short, ByVal szAuthStr As String, ByVal cbAuthStr As Short) As Short
     ''' <summary>
     ''' The caller supplies the name buffer, and cbColNameMax is its size in bytes. pcbColName
     ''' returns the full name length, which can exceed the buffer when the name was cut short.
     ''' pcbColDef is pointer-sized to receive SQLULEN.
     ''' </summary>
-    Public Declare Function SQLDescribeColP Lib "odbc32.dll" Alias "SQLDescribeCol" (ByVal hstmt As Integer, ByVal icol As Short, ByVal szColNamePtr As IntPtr, ByVal cbColNameMax As Short, ByRef pcbColName As Short, ByRef pfSqlType As Short, ByRef pcbColDef As IntPtr, ByRef pibScale As Short, ByRef pfNullable As Short) As Short
+    Public Declare Function SQLDescribeColP Lib "odbc32.dll" Alias "SQLDescribeCol" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal szColNamePtr As IntPtr, ByVal cbColNameMax As Short, ByRef pcbColName As Short, ByRef pfSqlType As Short, ByRef pcbColDef As IntPtr, ByRef pibScale As Short, ByRef pfNullable As Short) As Short
     ''' <summary>
     ''' In the wide form the name arrives as UTF-16, and cbColNameMax and pcbColName count
     ''' characters, so the buffer needs 2 bytes per character.
     ''' </summary>
-    Public Declare Function SQLDescribeColWP Lib "odbc32.dll" Alias "SQLDescribeColW" (ByVal hstmt As Integer, ByVal icol As Short, ByVal szColNamePtr As IntPtr, ByVal cbColNameMax As Short, ByRef pcbColName As Short, ByRef pfSqlType As Short, ByRef pcbColDef As IntPtr, ByRef pibScale As Short, ByRef pfNullable As Short) As Short
+    Public Declare Function SQLDescribeColWP Lib "odbc32.dll" Alias "SQLDescribeColW" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal szColNamePtr As IntPtr, ByVal cbColNameMax As Short, ByRef pcbColName As Short, ByRef pfSqlType As Short, ByRef pcbColDef As IntPtr, ByRef pibScale As Short, ByRef pfNullable As Short) As Short
     ''' <summary>
     ''' The first argument is the statement whose result set is described, and ColumnNumber starts
     ''' at 1. Text attributes go to CharacterAttributePtr and numeric ones to NumericAttributePtr.
     ''' </summary>
-    Public Declare Function SQLColAttribute Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal ColumnNumber As Short, ByVal FieldIdentifier As Short, ByVal CharacterAttributePtr As IntPtr, ByVal BufferLength As Short, ByRef StringLengthPtr As IntPtr, ByRef NumericAttributePtr As Integer) As Short
-    Public Declare Function SQLDisconnect Lib "odbc32.dll" (ByVal hdbc As Integer) As Short
-    Public Declare Function SQLExecDirectP Lib "odbc32.dll" Alias "SQLExecDirect" (ByVal hstmt As Integer, ByVal szSqlPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
-    Public Declare Function SQLExecDirectWP Lib "odbc32.dll" Alias "SQLExecDirectW" (ByVal hstmt As Integer, ByVal szSqlPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
+    Public Declare Function SQLColAttribute Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal ColumnNumber As Short, ByVal FieldIdentifier As Short, ByVal CharacterAttributePtr As IntPtr, ByVal BufferLength As Short, ByRef StringLengthPtr As IntPtr, ByRef NumericAttributePtr As IntPtr) As Short
+    Public Declare Function SQLDisconnect Lib "odbc32.dll" (ByVal hdbc As IntPtr) As Short
+    Public Declare Function SQLExecDirectP Lib "odbc32.dll" Alias "SQLExecDirect" (ByVal hstmt As IntPtr, ByVal szSqlPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
+    Public Declare Function SQLExecDirectWP Lib "odbc32.dll" Alias "SQLExecDirectW" (ByVal hstmt As IntPtr, ByVal szSqlPtr As IntPtr, ByVal cbSqlStr As Integer) As Short
     ''' <summary>
     ''' Bound columns are filled on each successful call. After the last row, this returns
     ''' SQL_NO_DATA_FOUND.
     ''' </summary>
-    Public Declare Function SQLFetch Lib "odbc32.dll" (ByVal hstmt As Integer) As Short
-    Public Declare Function SQLFreeConnect Lib "odbc32.dll" (ByVal hdbc As Integer) As Short
-    Public Declare Function SQLFreeEnv Lib "odbc32.dll" (ByVal henv As Integer) As Short
+    Public Declare Function SQLFetch Lib "odbc32.dll" (ByVal hstmt As IntPtr) As Short
+    Public Declare Function SQLFreeConnect Lib "odbc32.dll" (ByVal hdbc As IntPtr) As Short
+    Public Declare Function SQLFreeEnv Lib "odbc32.dll" (ByVal henv As IntPtr) As Short
     ''' <summary>
     ''' lpszAttributes holds keyword=value pairs separated by null characters and ended by two
     ''' nulls. fRequest is one of the ODBC_ADD_DSN to ODBC_REMOVE_SYS_DSN values.
@@ -84,182 +84,182 @@ Module ODBC
     ''' <summary>
     ''' szCursor must be allocated to cbCursorMax before the call.
     ''' </summary>
-    Public Declare Function SQLGetCursorName Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal szCursor As String, ByVal cbCursorMax As Short, ByRef pcbCursor As Short) As Short
-    Public Declare Function SQLNumResultCols Lib "odbc32.dll" (ByVal hstmt As Integer, ByRef pccol As Short) As Short
+    Public Declare Function SQLGetCursorName Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal szCursor As String, ByVal cbCursorMax As Short, ByRef pcbCursor As Short) As Short
+    Public Declare Function SQLNumResultCols Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByRef pccol As Short) As Short
     ''' <summary>
     ''' pcrow is pointer-sized to match SQLLEN. After UPDATE, INSERT or DELETE it holds the affected
     ''' row count, and -1 when the count is not available.
     ''' </summary>
-    Public Declare Function SQLRowCount Lib "odbc32.dll" (ByVal hstmt As Integer, ByRef pcrow As IntPtr) As Short
-    Public Declare Function SQLSetCursorName Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal szCursor As String, ByVal cbCursor As Short) As Short
+    Public Declare Function SQLRowCount Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByRef pcrow As IntPtr) As Short
+    Public Declare Function SQLSetCursorName Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal szCursor As String, ByVal cbCursor As Short) As Short
     ''' <summary>
     ''' The same SQLTables export is declared several times so that each name argument can be passed
     ''' either as a String or as Integer 0. The driver receives 0 as a null pointer, meaning that
     ''' argument does not restrict the result. In this form only the table type is a String; pass 0
     ''' with length 0 for the others.
     ''' </summary>
-    Public Declare Function SQLTablesT Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As Integer, ByVal cbTblName As Short, ByVal szTblType As String, ByVal cbTblType As Short) As Short
+    Public Declare Function SQLTablesT Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As IntPtr, ByVal cbTblName As Short, ByVal szTblType As String, ByVal cbTblType As Short) As Short
     ''' <summary>
     ''' Every argument is an Integer, so passing 0 for all of them lists every table.
     ''' </summary>
-    Public Declare Function SQLTablesN Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As Integer, ByVal cbTblName As Short, ByVal szTblType As Integer, ByVal cbTblType As Short) As Short
+    Public Declare Function SQLTablesN Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As IntPtr, ByVal cbTblName As Short, ByVal szTblType As IntPtr, ByVal cbTblType As Short) As Short
     ''' <summary>
     ''' The owner and the table type are Strings here; pass 0 for the qualifier and the name.
     ''' </summary>
-    Public Declare Function SQLTablesTS Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As Integer, ByVal cbTblName As Short, ByVal szTblType As String, ByVal cbTblType As Short) As Short
+    Public Declare Function SQLTablesTS Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As IntPtr, ByVal cbTblName As Short, ByVal szTblType As String, ByVal cbTblType As Short) As Short
     ''' <summary>
     ''' The SQLColumns forms differ only in which arguments are Strings. Here the qualifier, owner
     ''' and table are text, and the column pattern is Integer 0 so that all columns are returned.
     ''' </summary>
-    Public Declare Function SQLColumnsDCT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As Integer, ByVal szCatQualifier As String, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As Integer, ByVal cbColumns As Short) As Short
-    Public Declare Function SQLColumnsCT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As Integer, ByVal szCatQualifier As Integer, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As Integer, ByVal cbColumns As Short) As Short
-    Public Declare Function SQLColumnsT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As Integer, ByVal szCatQualifier As Integer, ByVal cbCatQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As Integer, ByVal cbColumns As Short) As Short
-    Public Declare Function SQLTablePrivileges Lib "odbc32.dll" (ByVal hstmt As Integer, ByRef szCatQualifier As Integer, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
-    Public Declare Function SQLTablePrivilegesT Lib "odbc32.dll" Alias "SQLTablePrivileges" (ByVal hstmt As Integer, ByVal szCatQualifier As Integer, ByVal cbCatQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
+    Public Declare Function SQLColumnsDCT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As IntPtr, ByVal szCatQualifier As String, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As IntPtr, ByVal cbColumns As Short) As Short
+    Public Declare Function SQLColumnsCT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As IntPtr, ByVal szCatQualifier As IntPtr, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As IntPtr, ByVal cbColumns As Short) As Short
+    Public Declare Function SQLColumnsT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As IntPtr, ByVal szCatQualifier As IntPtr, ByVal cbCatQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As IntPtr, ByVal cbColumns As Short) As Short
+    Public Declare Function SQLTablePrivileges Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal szCatQualifier As IntPtr, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
+    Public Declare Function SQLTablePrivilegesT Lib "odbc32.dll" Alias "SQLTablePrivileges" (ByVal hstmt As IntPtr, ByVal szCatQualifier As IntPtr, ByVal cbCatQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
     ''' <summary>
     ''' This form passes the primary-key owner and table as Strings and leaves the foreign-key side
     ''' as 0. The result lists the foreign keys that refer to that table.
     ''' </summary>
-    Public Declare Function SQLForeignKeysP1 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As Integer, ByVal PTQual As Integer, ByVal p2 As Short, ByVal PTOwnr As String, ByVal p4 As Short, ByVal PTName As String, ByVal p6 As Short, ByVal FTQual As Integer, ByVal FTQf As Short, ByVal FTOwnr As Integer, ByVal p10 As Short, ByVal FTName As Integer, ByVal p12 As Short) As Short
-    Public Declare Function SQLForeignKeysP2 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As Integer, ByVal PTQual As Integer, ByVal p2 As Short, ByVal PTOwnr As Integer, ByVal p4 As Short, ByVal PTName As String, ByVal p6 As Short, ByVal FTQual As Integer, ByVal FTQf As Short, ByVal FTOwnr As Integer, ByVal p10 As Short, ByVal FTName As Integer, ByVal p12 As Short) As Short
+    Public Declare Function SQLForeignKeysP1 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As IntPtr, ByVal PTQual As IntPtr, ByVal p2 As Short, ByVal PTOwnr As String, ByVal p4 As Short, ByVal PTName As String, ByVal p6 As Short, ByVal FTQual As IntPtr, ByVal FTQf As Short, ByVal FTOwnr As IntPtr, ByVal p10 As Short, ByVal FTName As IntPtr, ByVal p12 As Short) As Short
+    Public Declare Function SQLForeignKeysP2 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As IntPtr, ByVal PTQual As IntPtr, ByVal p2 As Short, ByVal PTOwnr As IntPtr, ByVal p4 As Short, ByVal PTName As String, ByVal p6 As Short, ByVal FTQual As IntPtr, ByVal FTQf As Short, ByVal FTOwnr As IntPtr, ByVal p10 As Short, ByVal FTName As IntPtr, ByVal p12 As Short) As Short
     ''' <summary>
     ''' This form passes the foreign-key owner and table as Strings with the primary-key side 0,
     ''' listing the keys that table holds.
     ''' </summary>
-    Public Declare Function SQLForeignKeysF1 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As Integer, ByVal PTQual As Integer, ByVal p2 As Short, ByVal PTOwnr As Integer, ByVal p4 As Short, ByVal PTName As Integer, ByVal p6 As Short, ByVal FTQual As Integer, ByVal FTQf As Short, ByVal FTOwnr As String, ByVal p10 As Short, ByVal FTName As String, ByVal p12 As Short) As Short
-    Public Declare Function SQLForeignKeysF2 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As Integer, ByVal PTQual As Integer, ByVal p2 As Short, ByVal PTOwnr As Integer, ByVal p4 As Short, ByVal PTName As Integer, ByVal p6 As Short, ByVal FTQual As Integer, ByVal FTQf As Short, ByVal FTOwnr As Integer, ByVal p10 As Short, ByVal FTName As String, ByVal p12 As Short) As Short
+    Public Declare Function SQLForeignKeysF1 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As IntPtr, ByVal PTQual As IntPtr, ByVal p2 As Short, ByVal PTOwnr As IntPtr, ByVal p4 As Short, ByVal PTName As IntPtr, ByVal p6 As Short, ByVal FTQual As IntPtr, ByVal FTQf As Short, ByVal FTOwnr As String, ByVal p10 As Short, ByVal FTName As String, ByVal p12 As Short) As Short
+    Public Declare Function SQLForeignKeysF2 Lib "odbc32.dll" Alias "SQLForeignKeys" (ByVal hstmt As IntPtr, ByVal PTQual As IntPtr, ByVal p2 As Short, ByVal PTOwnr As IntPtr, ByVal p4 As Short, ByVal PTName As IntPtr, ByVal p6 As Short, ByVal FTQual As IntPtr, ByVal FTQf As Short, ByVal FTOwnr As IntPtr, ByVal p10 As Short, ByVal FTName As String, ByVal p12 As Short) As Short
     ''' <summary>
     ''' With a connection handle and henv 0, only that connection commits or rolls back. With hdbc
     ''' 0, every connection on the environment does. This has an effect only once SQL_AUTOCOMMIT is
     ''' set to SQL_AUTOCOMMIT_OFF (0).
     ''' </summary>
-    Public Declare Function SQLTransact Lib "odbc32.dll" (ByVal henv As Integer, ByVal hdbc As Integer, ByVal fType As Short) As Short
+    Public Declare Function SQLTransact Lib "odbc32.dll" (ByVal henv As IntPtr, ByVal hdbc As IntPtr, ByVal fType As Short) As Short
     ''' <summary>
     ''' The value and indicator buffers are read when SQLExecute or SQLExecDirect runs, not here.
     ''' Like a column binding, they must stay valid and unmoved until the parameters are reset with
     ''' SQL_RESET_PARAMS or the statement is freed.
     ''' </summary>
-    Public Declare Function SQLBindParameterP Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As Integer, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Integer, ByVal ibScale As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Integer, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindParameterP Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Integer, ByVal ibScale As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Integer, ByVal pcbValue As IntPtr) As Short
     ''' <summary>
     ''' cbColDef and cbValueMax as IntPtr take the pointer width of the running process, so this
     ''' form fits both 32-bit and 64-bit builds.
     ''' </summary>
-    Public Declare Function SQLBindParameterIP Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As Integer, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As IntPtr, ByVal ibScale As Short, ByVal rgbValuePtr As IntPtr, ByVal cbValueMax As IntPtr, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindParameterIP Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As IntPtr, ByVal ibScale As Short, ByVal rgbValuePtr As IntPtr, ByVal cbValueMax As IntPtr, ByVal pcbValue As IntPtr) As Short
     ''' <summary>
     ''' The Int64 column size and buffer length match the 8-byte SQLULEN and SQLLEN of a 64-bit
     ''' process. SQLBindParameterP passes 4-byte values instead.
     ''' </summary>
-    Public Declare Function SQLBindParameterP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As Integer, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
-    Public Declare Function SQLBindParameterIP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As Integer, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByRef rgbValue As Short, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindParameterP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindParameterIP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByRef rgbValue As Short, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
     ''' <summary>
     ''' szCSOut must be allocated to cbCSMax before the call. The completed connection string comes
     ''' back there, with its length in cbCSOut. SQL_DRIVER_NOPROMPT never shows a dialog; the
     ''' prompting modes need a real window handle in hwnd.
     ''' </summary>
-    Public Declare Function SQLDriverConnect Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal hwnd As Integer, ByVal szCSIn As String, ByVal cbCSIn As Short, ByVal szCSOut As String, ByVal cbCSMax As Short, ByRef cbCSOut As Short, ByVal fDrvrComp As Short) As Short
-    Public Declare Function SQLGetConnectAttr Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal fOption As Short, ByVal pvParam As String, ByVal cbInfoMax As Integer, ByRef cbInfoOut As Integer) As Short
-    Public Declare Function SQLGetConnectAttrL Lib "odbc32.dll" Alias "SQLGetConnectAttr" (ByVal hdbc As Integer, ByVal fOption As Short, ByRef pvParam As Integer, ByVal cbInfoMax As Integer, ByRef cbInfoOut As Integer) As Short
+    Public Declare Function SQLDriverConnect Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal hwnd As IntPtr, ByVal szCSIn As String, ByVal cbCSIn As Short, ByVal szCSOut As String, ByVal cbCSMax As Short, ByRef cbCSOut As Short, ByVal fDrvrComp As Short) As Short
+    Public Declare Function SQLGetConnectAttr Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal fOption As Short, ByVal pvParam As String, ByVal cbInfoMax As Integer, ByRef cbInfoOut As Integer) As Short
+    Public Declare Function SQLGetConnectAttrL Lib "odbc32.dll" Alias "SQLGetConnectAttr" (ByVal hdbc As IntPtr, ByVal fOption As Short, ByRef pvParam As Integer, ByVal cbInfoMax As Integer, ByRef cbInfoOut As Integer) As Short
     ''' <summary>
     ''' With fFunction SQL_API_ALL_FUNCTIONS (0), the driver manager writes 100 Short flags starting
     ''' at pfExists. Pass the first element of a Short array of at least 100 entries; the index
     ''' equals the SQL_API_ id, for example element 72 for SQLBindParameter. With a single function
     ''' id, only one flag is written.
     ''' </summary>
-    Public Declare Function SQLGetFunctions Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal fFunction As Short, ByRef pfExists As Short) As Short
+    Public Declare Function SQLGetFunctions Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal fFunction As Short, ByRef pfExists As Short) As Short
     ''' <summary>
     ''' This String form is for info types that return text, such as SQL_DBMS_NAME. cbInfoMax is the
     ''' buffer size in bytes. Numeric info and bitmasks go through SQLGetInfoL, because the driver
     ''' writes a binary number for them instead of text.
     ''' </summary>
-    Public Declare Function SQLGetInfo Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal fInfoType As Short, ByVal rgbInfoValue As String, ByVal cbInfoMax As Short, ByRef cbInfoOut As Short) As Short
+    Public Declare Function SQLGetInfo Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal fInfoType As Short, ByVal rgbInfoValue As String, ByVal cbInfoMax As Short, ByRef cbInfoOut As Short) As Short
     ''' <summary>
     ''' The driver writes 2 bytes for 16-bit info types and 4 bytes for 32-bit ones. A 16-bit result
     ''' lands in the low half of the Integer, so set it to 0 before the call.
     ''' </summary>
-    Public Declare Function SQLGetInfoL Lib "odbc32.dll" Alias "SQLGetInfo" (ByVal hdbc As Integer, ByVal fInfoType As Short, ByRef rgbInfoValue As Integer, ByVal cbInfoMax As Short, ByRef cbInfoOut As Short) As Short
-    Public Declare Function SQLGetTypeInfo Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fSqlType As Short) As Short
-    Public Declare Function SQLParamData Lib "odbc32.dll" (ByVal hstmt As Integer, ByRef prgbValue As Short) As Short
+    Public Declare Function SQLGetInfoL Lib "odbc32.dll" Alias "SQLGetInfo" (ByVal hdbc As IntPtr, ByVal fInfoType As Short, ByRef rgbInfoValue As Integer, ByVal cbInfoMax As Short, ByRef cbInfoOut As Short) As Short
+    Public Declare Function SQLGetTypeInfo Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fSqlType As Short) As Short
+    Public Declare Function SQLParamData Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByRef prgbValue As IntPtr) As Short
     ''' <summary>
     ''' prgbValue returns the rgbValue pointer given to SQLBindParameter for the parameter that
     ''' needs data next, which tells the caller which value to send.
     ''' </summary>
-    Public Declare Function SQLParamDataP Lib "odbc32.dll" Alias "SQLParamData" (ByVal hstmt As Integer, ByRef prgbValue As IntPtr) As Short
+    Public Declare Function SQLParamDataP Lib "odbc32.dll" Alias "SQLParamData" (ByVal hstmt As IntPtr, ByRef prgbValue As IntPtr) As Short
     ''' <summary>
     ''' ByRef Byte passes the address of the element given, so pass the first element of the byte
     ''' array and the chunk length in cbValue. Repeated calls for the same parameter append.
     ''' </summary>
-    Public Declare Function SQLPutData Lib "odbc32.dll" (ByVal hstmt As Integer, ByRef rgbValue As Byte, ByVal cbValue As IntPtr) As Short
-    Public Declare Function SQLPutDataP Lib "odbc32.dll" Alias "SQLPutData" (ByVal hstmt As Integer, ByVal rgbValuePtr As IntPtr, ByVal cbValue As IntPtr) As Short
+    Public Declare Function SQLPutData Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByRef rgbValue As Byte, ByVal cbValue As IntPtr) As Short
+    Public Declare Function SQLPutDataP Lib "odbc32.dll" Alias "SQLPutData" (ByVal hstmt As IntPtr, ByVal rgbValuePtr As IntPtr, ByVal cbValue As IntPtr) As Short
     ''' <summary>
     ''' fUnique is SQL_INDEX_UNIQUE (0) or SQL_INDEX_ALL (1). fAccuracy is SQL_QUICK (0) or
     ''' SQL_ENSURE (1).
     ''' </summary>
-    Public Declare Function SQLStatisticsCT Lib "odbc32.dll" Alias "SQLStatistics" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fUnique As Short, ByVal fAccuracy As Short) As Short
-    Public Declare Function SQLStatisticsT Lib "odbc32.dll" Alias "SQLStatistics" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fUnique As Short, ByVal fAccuracy As Short) As Short
+    Public Declare Function SQLStatisticsCT Lib "odbc32.dll" Alias "SQLStatistics" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fUnique As Short, ByVal fAccuracy As Short) As Short
+    Public Declare Function SQLStatisticsT Lib "odbc32.dll" Alias "SQLStatistics" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fUnique As Short, ByVal fAccuracy As Short) As Short
     ''' <summary>
     ''' Use fDirection SQL_FETCH_FIRST (2) on the first call and SQL_FETCH_NEXT (1) after it; the
     ''' list ends with SQL_NO_DATA_FOUND. Both String buffers must be allocated to their maximum
     ''' lengths before each call.
     ''' </summary>
-    Public Declare Function SQLDrivers Lib "odbc32.dll" (ByVal henv As Integer, ByVal fDirection As Short, ByVal szDriverDesc As String, ByVal cbDriverDescMax As Short, ByRef pcbDriverDesc As Short, ByVal szDriverAttr As String, ByVal cbDrvrAttrMax As Short, ByRef pcbDrvrAttr As Short) As Short
+    Public Declare Function SQLDrivers Lib "odbc32.dll" (ByVal henv As IntPtr, ByVal fDirection As Short, ByVal szDriverDesc As String, ByVal cbDriverDescMax As Short, ByRef pcbDriverDesc As Short, ByVal szDriverAttr As String, ByVal cbDrvrAttrMax As Short, ByRef pcbDrvrAttr As Short) As Short
     ''' <summary>
     ''' The fetch order is the same as for SQLDrivers. The DSN buffer needs SQL_MAX_DSN_LENGTH + 1 =
     ''' 33 bytes.
     ''' </summary>
-    Public Declare Function SQLDataSources Lib "odbc32.dll" (ByVal henv As Integer, ByVal fDirection As Short, ByVal szDSN As String, ByVal cbDSNMax As Short, ByRef pcbDSN As Short, ByVal szDescription As String, ByVal cbDescriptionMax As Short, ByRef pcbDescription As Short) As Short
-    Public Declare Function SQLDescribeParam Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal ipar As Short, ByRef pfSqlType As Short, ByRef pcbColDef As IntPtr, ByRef pibScale As Short, ByRef pfNullable As Short) As Short
+    Public Declare Function SQLDataSources Lib "odbc32.dll" (ByVal henv As IntPtr, ByVal fDirection As Short, ByVal szDSN As String, ByVal cbDSNMax As Short, ByRef pcbDSN As Short, ByVal szDescription As String, ByVal cbDescriptionMax As Short, ByRef pcbDescription As Short) As Short
+    Public Declare Function SQLDescribeParam Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByRef pfSqlType As Short, ByRef pcbColDef As IntPtr, ByRef pibScale As Short, ByRef pfNullable As Short) As Short
     ''' <summary>
     ''' rgfRowStatus receives one SQL_ROW_* Short per row of the rowset. Pass the first element of
     ''' an array at least SQL_ROWSET_SIZE long; pcrow returns how many rows were fetched.
     ''' </summary>
-    Public Declare Function SQLExtendedFetch Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fFetchType As Short, ByVal irow As Integer, ByRef pcrow As Integer, ByRef rgfRowStatus As Short) As Short
-    Public Declare Function SQLForeignKeys Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal PTQual As Integer, ByVal p2 As Short, ByVal PTOwnr As Integer, ByVal p4 As Short, ByVal PTName As Integer, ByVal p6 As Short, ByVal FTQual As Integer, ByVal FTQf As Short, ByVal FTOwnr As Integer, ByVal p10 As Short, ByVal FTName As Integer, ByVal p12 As Short) As Short
+    Public Declare Function SQLExtendedFetch Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fFetchType As Short, ByVal irow As IntPtr, ByRef pcrow As IntPtr, ByRef rgfRowStatus As Short) As Short
+    Public Declare Function SQLForeignKeys Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal PTQual As IntPtr, ByVal p2 As Short, ByVal PTOwnr As IntPtr, ByVal p4 As Short, ByVal PTName As IntPtr, ByVal p6 As Short, ByVal FTQual As IntPtr, ByVal FTQf As Short, ByVal FTOwnr As IntPtr, ByVal p10 As Short, ByVal FTName As IntPtr, ByVal p12 As Short) As Short
     ''' <summary>
     ''' Once the current result set has been read, this moves to the next one and returns
     ''' SQL_NO_DATA_FOUND when none remain.
     ''' </summary>
-    Public Declare Function SQLMoreResults Lib "odbc32.dll" (ByVal hstmt As Integer) As Short
+    Public Declare Function SQLMoreResults Lib "odbc32.dll" (ByVal hstmt As IntPtr) As Short
     ''' <summary>
     ''' szSqlStr must be allocated to cbSqlStrMax bytes, and pcbSqlStr returns the full translated
     ''' length.
     ''' </summary>
-    Public Declare Function SQLNativeSql Lib "odbc32.dll" (ByVal hdbc As Integer, ByVal szSqlStrIn As String, ByVal cbSqlStrIn As Integer, ByVal szSqlStr As String, ByVal cbSqlStrMax As Integer, ByRef pcbSqlStr As Integer) As Short
-    Public Declare Function SQLNumParams Lib "odbc32.dll" (ByVal hstmt As Integer, ByRef pcpar As Short) As Short
-    Public Declare Function SQLParamOptions Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal crow As Short, ByRef pirow As Integer) As Short
-    Public Declare Function SQLPrimaryKeysDCT Lib "odbc32.dll" Alias "SQLPrimaryKeys" (ByVal hstmt As Integer, ByVal szTblQualifier As String, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
-    Public Declare Function SQLPrimaryKeysCT Lib "odbc32.dll" Alias "SQLPrimaryKeys" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
-    Public Declare Function SQLPrimaryKeysT Lib "odbc32.dll" Alias "SQLPrimaryKeys" (ByVal hstmt As Integer, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
+    Public Declare Function SQLNativeSql Lib "odbc32.dll" (ByVal hdbc As IntPtr, ByVal szSqlStrIn As String, ByVal cbSqlStrIn As Integer, ByVal szSqlStr As String, ByVal cbSqlStrMax As Integer, ByRef pcbSqlStr As Integer) As Short
+    Public Declare Function SQLNumParams Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByRef pcpar As Short) As Short
+    Public Declare Function SQLParamOptions Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal crow As IntPtr, ByRef pirow As IntPtr) As Short
+    Public Declare Function SQLPrimaryKeysDCT Lib "odbc32.dll" Alias "SQLPrimaryKeys" (ByVal hstmt As IntPtr, ByVal szTblQualifier As String, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
+    Public Declare Function SQLPrimaryKeysCT Lib "odbc32.dll" Alias "SQLPrimaryKeys" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
+    Public Declare Function SQLPrimaryKeysT Lib "odbc32.dll" Alias "SQLPrimaryKeys" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short) As Short
     ''' <summary>
     ''' fColType is SQL_BEST_ROWID (1) or SQL_ROWVER (2). fScope takes a SQL_SCOPE_* value, and
     ''' fNullable takes SQL_NO_NULLS or SQL_NULLABLE.
     ''' </summary>
-    Public Declare Function SQLSpecialColumns Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fColType As Short, ByVal szTblQualifier As String, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fScope As Short, ByVal fNullable As Short) As Short
-    Public Declare Function SQLSpecialColumns1 Lib "odbc32.dll" Alias "SQLSpecialColumns" (ByVal hstmt As Integer, ByVal fColType As Short, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fScope As Short, ByVal fNullable As Short) As Short
-    Public Declare Function SQLSpecialColumns2 Lib "odbc32.dll" Alias "SQLSpecialColumns" (ByVal hstmt As Integer, ByVal fColType As Short, ByVal szTblQualifier As Integer, ByVal cbTblQualifier As Short, ByVal szTblOwner As Integer, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fScope As Short, ByVal fNullable As Short) As Short
-    Public Declare Function SQLProcedureColumnsDCT Lib "odbc32.dll" Alias "SQLProcedureColumns" (ByVal hstmt As Integer, ByVal szProcQualifier As String, ByVal cbProcQualifier As Short, ByVal szProcOwner As String, ByVal cbProcOwner As Short, ByVal szProcName As String, ByVal cbProcName As Short, ByVal szColName As String, ByVal cbColName As Short) As Short
-    Public Declare Function SQLProcedureColumnsCT Lib "odbc32.dll" Alias "SQLProcedureColumns" (ByVal hstmt As Integer, ByVal szProcQualifier As Integer, ByVal cbProcQualifier As Short, ByVal szProcOwner As String, ByVal cbProcOwner As Short, ByVal szProcName As String, ByVal cbProcName As Short, ByVal szColName As Integer, ByVal cbColName As Short) As Short
-    Public Declare Function SQLProcedureColumnsT Lib "odbc32.dll" Alias "SQLProcedureColumns" (ByVal hstmt As Integer, ByVal szProcQualifier As Integer, ByVal cbProcQualifier As Short, ByVal szProcOwner As Integer, ByVal cbProcOwner As Short, ByVal szProcName As String, ByVal cbProcName As Short, ByVal szColName As String, ByVal cbColName As Short) As Short
+    Public Declare Function SQLSpecialColumns Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fColType As Short, ByVal szTblQualifier As String, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fScope As Short, ByVal fNullable As Short) As Short
+    Public Declare Function SQLSpecialColumns1 Lib "odbc32.dll" Alias "SQLSpecialColumns" (ByVal hstmt As IntPtr, ByVal fColType As Short, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fScope As Short, ByVal fNullable As Short) As Short
+    Public Declare Function SQLSpecialColumns2 Lib "odbc32.dll" Alias "SQLSpecialColumns" (ByVal hstmt As IntPtr, ByVal fColType As Short, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal fScope As Short, ByVal fNullable As Short) As Short
+    Public Declare Function SQLProcedureColumnsDCT Lib "odbc32.dll" Alias "SQLProcedureColumns" (ByVal hstmt As IntPtr, ByVal szProcQualifier As String, ByVal cbProcQualifier As Short, ByVal szProcOwner As String, ByVal cbProcOwner As Short, ByVal szProcName As String, ByVal cbProcName As Short, ByVal szColName As String, ByVal cbColName As Short) As Short
+    Public Declare Function SQLProcedureColumnsCT Lib "odbc32.dll" Alias "SQLProcedureColumns" (ByVal hstmt As IntPtr, ByVal szProcQualifier As IntPtr, ByVal cbProcQualifier As Short, ByVal szProcOwner As String, ByVal cbProcOwner As Short, ByVal szProcName As String, ByVal cbProcName As Short, ByVal szColName As IntPtr, ByVal cbColName As Short) As Short
+    Public Declare Function SQLProcedureColumnsT Lib "odbc32.dll" Alias "SQLProcedureColumns" (ByVal hstmt As IntPtr, ByVal szProcQualifier As IntPtr, ByVal cbProcQualifier As Short, ByVal szProcOwner As IntPtr, ByVal cbProcOwner As Short, ByVal szProcName As String, ByVal cbProcName As Short, ByVal szColName As String, ByVal cbColName As Short) As Short
     ''' <summary>
     ''' irow is 1-based within the rowset, and 0 (SQL_ENTIRE_ROWSET) applies fOption to every row.
     ''' </summary>
-    Public Declare Function SQLSetPos Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal irow As Short, ByVal fOption As Short, ByVal fLock As Short) As Short
+    Public Declare Function SQLSetPos Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal irow As IntPtr, ByVal fOption As Short, ByVal fLock As Short) As Short
     ''' <summary>
     ''' For crowKeyset, 0, -1, -2 and -3 choose forward-only, keyset-driven, dynamic and static
     ''' scrolling; a positive number instead gives the keyset size.
     ''' </summary>
-    Public Declare Function SQLSetScrollOptions Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fConcurrency As Short, ByVal crowKeyset As Integer, ByVal crowRowset As Short) As Short
+    Public Declare Function SQLSetScrollOptions Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fConcurrency As Short, ByVal crowKeyset As IntPtr, ByVal crowRowset As Short) As Short
     ''' <summary>
     ''' As with connections, integer statement attributes are passed by value in vParam.
     ''' </summary>
-    Public Declare Function SQLSetStmtAttr Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fAttr As Short, ByVal vParam As Integer, ByVal vLen As Short) As Short
-    Public Declare Function SQLGetStmtAttr Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal Attr As Short, ByRef ValuePtr As Integer, ByVal BufferLen As Short, ByRef BufferLenPtr As Integer) As Short
-    Public Declare Function SQLSetConnectAttr Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fAttr As Short, ByVal vParam As String, ByVal vLen As Short) As Short
+    Public Declare Function SQLSetStmtAttr Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fAttr As Short, ByVal vParam As IntPtr, ByVal vLen As Short) As Short
+    Public Declare Function SQLGetStmtAttr Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal Attr As Short, ByRef ValuePtr As IntPtr, ByVal BufferLen As Short, ByRef BufferLenPtr As Integer) As Short
+    Public Declare Function SQLSetConnectAttr Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fAttr As Short, ByVal vParam As String, ByVal vLen As Short) As Short
     ''' <summary>
     ''' Integer attributes such as SQL_AUTOCOMMIT travel in vParam itself, not through a pointer,
     ''' and vLen is ignored for them. The String form is for text attributes, with vLen the byte
     ''' count or SQL_NTS.
     ''' </summary>
-    Public Declare Function SQLSetConnectAttrL Lib "odbc32.dll" Alias "SQLSetConnectAttr" (ByVal hstmt As Integer, ByVal fAttr As Short, ByVal vParam As Integer, ByVal vLen As Short) As Short
+    Public Declare Function SQLSetConnectAttrL Lib "odbc32.dll" Alias "SQLSetConnectAttr" (ByVal hstmt As IntPtr, ByVal fAttr As Short, ByVal vParam As IntPtr, ByVal vLen As Short) As Short
 
     ''' <summary>
     ''' For character or binary data the caller owns the buffer at rgbValue, and cbValueMax is its
@@ -268,37 +268,37 @@ Module ODBC
     ''' on the same column return the rest until SQL_NO_DATA_FOUND. For example, a 300-byte text
     ''' read through a 256-byte buffer arrives as 255 bytes and then 45 bytes.
     ''' </summary>
-    Public Declare Function SQLGetDataP Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Integer, ByRef pcbValue As Integer) As Short
+    Public Declare Function SQLGetDataP Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Integer, ByRef pcbValue As IntPtr) As Short
     ''' <summary>
     ''' In the typed SQLGetData forms the driver writes a fixed-size C value into the ByRef variable
     ''' and ignores cbValueMax. fCType must therefore match the width of the variable: SQL_C_SSHORT
     ''' (-15) for this Short, SQL_C_SLONG (-16) for SQLGetDataL, SQL_C_DOUBLE (8) for SQLGetDataD. A
     ''' wider C type would write past the variable.
     ''' </summary>
-    Public Declare Function SQLGetDataI Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As Short, ByVal cbValueMax As IntPtr, ByRef pcbValue As Integer) As Short
-    Public Declare Function SQLGetDataL Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As Integer, ByVal cbValueMax As IntPtr, ByRef pcbValue As Integer) As Short
-    Public Declare Function SQLGetDataD Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As Double, ByVal cbValueMax As IntPtr, ByRef pcbValue As Integer) As Short
+    Public Declare Function SQLGetDataI Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As Short, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
+    Public Declare Function SQLGetDataL Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As Integer, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
+    Public Declare Function SQLGetDataD Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As Double, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
     ''' <summary>
     ''' The driver writes the value straight into the ByRef structure, so fCType must be
     ''' SQL_C_TIMESTAMP (11) and timestamp_type must keep its field order and widths. When pcbValue
     ''' comes back as SQL_NULL_DATA (-1), the column was null and the structure holds no value, so
     ''' check pcbValue before reading it.
     ''' </summary>
-    Public Declare Function SQLGetDataTS Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As timestamp_type, ByVal cbValueMax As IntPtr, ByRef pcbValue As Integer) As Short
-    Public Declare Function SQLGetDataDATE Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As date_type, ByVal cbValueMax As IntPtr, ByRef pcbValue As Integer) As Short
-    Public Declare Function SQLGetDataTIME Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As Integer, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As time_type, ByVal cbValueMax As IntPtr, ByRef pcbValue As Integer) As Short
+    Public Declare Function SQLGetDataTS Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As timestamp_type, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
+    Public Declare Function SQLGetDataDATE Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As date_type, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
+    Public Declare Function SQLGetDataTIME Lib "odbc32.dll" Alias "SQLGetData" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByRef rgbValue As time_type, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
 
     ''' <summary>
     ''' fOption values: SQL_CLOSE (0) closes the cursor but keeps the statement for reuse. SQL_DROP
     ''' (1) frees the handle. SQL_UNBIND (2) releases column bindings. SQL_RESET_PARAMS (3) releases
     ''' parameter bindings. An open cursor must be closed before the statement executes again.
     ''' </summary>
-    Public Declare Function SQLFreeStmt Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal fOption As Short) As Short
+    Public Declare Function SQLFreeStmt Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal fOption As Short) As Short
     ''' <summary>
     ''' The handle type comes first and the handle second, the reverse of SQLFreeStmt. Free
     ''' statements first, then disconnect and free the connection, then free the environment.
     ''' </summary>
-    Public Declare Function SQLFreeHandle Lib "odbc32.dll" (ByVal fOption As Short, ByVal hstmt As Integer) As Short
+    Public Declare Function SQLFreeHandle Lib "odbc32.dll" (ByVal fOption As Short, ByVal hstmt As IntPtr) As Short
 
     ''' <summary>
     ''' SQLError takes the environment, connection and statement handles together. It reports on the
@@ -306,7 +306,7 @@ Module ODBC
     ''' environment; pass 0 for the handles not wanted. Each call returns the next record, and
     ''' SQL_NO_DATA_FOUND once none remain. The buffers are sized as for SQLGetDiagRec.
     ''' </summary>
-    Public Declare Function SQLError Lib "odbc32.dll" (ByVal henv As Integer, ByVal hdbc As Integer, ByVal hstmt As Integer, ByVal szSqlState As String, ByRef pfNativeError As Integer, ByVal szErrorMsg As String, ByVal cbErrorMsgMax As Short, ByRef pcbErrorMsg As Short) As Short
+    Public Declare Function SQLError Lib "odbc32.dll" (ByVal henv As IntPtr, ByVal hdbc As IntPtr, ByVal hstmt As IntPtr, ByVal szSqlState As String, ByRef pfNativeError As Integer, ByVal szErrorMsg As String, ByVal cbErrorMsgMax As Short, ByRef pcbErrorMsg As Short) As Short
     ''' <summary>
     ''' Diagnostic records are numbered from 1, so call with recno 1, 2 and so on until
     ''' SQL_NO_DATA_FOUND. szSqlState must hold at least SQL_SQLSTATE_SIZE + 1 = 6 characters.
@@ -314,9 +314,9 @@ Module ODBC
     ''' be allocated to that length, for example with Space(n), before the call, because the driver
     ''' writes into them.
     ''' </summary>
-    Public Declare Function SQLGetDiagRec Lib "odbc32.dll" (ByVal htype As Short, ByVal handle As Integer, ByVal recno As Short, ByVal szSqlState As String, ByRef pfNativeError As Integer, ByVal szErrorMsg As String, ByVal cbErrorMsgMax As Short, ByRef pcbErrorMsg As Short) As Short
-    Public Declare Function SQLSetDescField Lib "odbc32.dll" (ByVal hstmt As Integer, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal Value As Integer, ByVal BufferLength As Integer) As Short
-    Public Declare Function SQLSetDescFieldP Lib "odbc32.dll" Alias "SQLSetDescField" (ByVal hstmt As Integer, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal ValuePtr As IntPtr, ByRef BufferLength As Integer) As Short
+    Public Declare Function SQLGetDiagRec Lib "odbc32.dll" (ByVal htype As Short, ByVal handle As IntPtr, ByVal recno As Short, ByVal szSqlState As String, ByRef pfNativeError As Integer, ByVal szErrorMsg As String, ByVal cbErrorMsgMax As Short, ByRef pcbErrorMsg As Short) As Short
+    Public Declare Function SQLSetDescField Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal Value As IntPtr, ByVal BufferLength As Integer) As Short
+    Public Declare Function SQLSetDescFieldP Lib "odbc32.dll" Alias "SQLSetDescField" (ByVal hstmt As IntPtr, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal ValuePtr As IntPtr, ByRef BufferLength As Integer) As Short
     ''' <summary>
     ''' As a length argument, this tells the driver the string is null-terminated and it should find
     ''' the length itself.

@@ -1,7 +1,7 @@
 <System.Runtime.InteropServices.ProgId("aqtdbenv_NET.aqtdbenv")> Public Class aqtdbenv
     Inherits System.MarshalByRefObject
 
-    Private mvarEnvHandle As Integer 'local copy
+    Private mvarEnvHandle As IntPtr 'local copy
     Private registered As Boolean
     Private errmsg As String
 
@@ -32,7 +32,7 @@
         End Set
     End Property
 
-    Public ReadOnly Property EnvHandle() As Integer
+    Public ReadOnly Property EnvHandle() As IntPtr
         Get
             EnvHandle = mvarEnvHandle
         End Get
