@@ -15,7 +15,6 @@ Imports System.ComponentModel
 
 Partial Module Module1
 
-   Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
     'Constants to make manipulation of various system tables easier.
 
 #Region " Global variables etc"

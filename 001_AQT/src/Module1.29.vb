@@ -1,6 +1,5 @@
 Partial Module Module1
 
-    Declare Function getusername Lib "advapi32.dll" Alias "GetUserNameA" (ByVal lpBuffer As String, ByRef nSize As Integer) As Integer
 
 
 

@@ -249,7 +249,6 @@ L0:
 
     End Function
 
-    Private Const CALG_MD5 As Integer = &H8003
 
     Function encrypt(ByVal instring As String, ByRef startkey As String, ByRef emsg As String, ByRef doencrypt As Boolean) As String
         'Note, most error checking is done heavily to facilite later changes so any mistakes can be caught

@@ -6,67 +6,6 @@ Imports Xceed.Grid
 Partial Class admcompare
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mendiff As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
-    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
-    Friend WithEvents fprpt As System.Windows.Forms.CheckBox
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents mensave As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents menopen As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents menclose As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents chkschema As System.Windows.Forms.CheckBox
-    Friend WithEvents menbatch As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbresync As System.Windows.Forms.TabPage
-    Friend WithEvents gb As System.Windows.Forms.GroupBox
-
-    '======================== Legend Row Template 4 ========================
-
-    Private WithEvents xglegend As Xceed.Grid.GridControl
-
-    Private WithEvents dataRowTemplate4 As Xceed.Grid.DataRow
-    Private WithEvents ColumnManagerRow4 As Xceed.Grid.ColumnManagerRow
-
-    '=============================== Summary Row Template 3 ======================================
-
-    Private WithEvents xgresults As Xceed.Grid.GridControl
-    Private WithEvents dataRowTemplate3 As Xceed.Grid.DataRow
-    Private WithEvents ColumnManagerRow3 As Xceed.Grid.ColumnManagerRow
-
-    '=============================== Sub-Object (Child) Row Template 2 ======================================
-
-    Private WithEvents xgsub As Xceed.Grid.GridControl
-
-    Private WithEvents dataRowTemplate1 As Xceed.Grid.DataRow
-    Private WithEvents ColumnManagerRow1 As Xceed.Grid.ColumnManagerRow
-
-    '=============================== Detail Row Template 1 ======================================
-
-    Private WithEvents xgdetail As Xceed.Grid.GridControl
-    Private WithEvents dataRowTemplate2 As Xceed.Grid.DataRow
-    Private WithEvents ColumnManagerRow2 As Xceed.Grid.ColumnManagerRow
-    Friend WithEvents btnviewresync As System.Windows.Forms.Button
-    Friend WithEvents btnselresync As System.Windows.Forms.Button
-    Friend WithEvents txtresync As System.Windows.Forms.TextBox
-    Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents optresync3 As System.Windows.Forms.RadioButton
-    Friend WithEvents optresync2 As System.Windows.Forms.RadioButton
-    Friend WithEvents optresync1 As System.Windows.Forms.RadioButton
-    Public WithEvents btnrscript As System.Windows.Forms.Button
-    Public WithEvents btnvscript As System.Windows.Forms.Button
-    Friend WithEvents gp2 As System.Windows.Forms.GroupBox
-    Friend WithEvents chkresyncD As System.Windows.Forms.CheckBox
-    Friend WithEvents chkresyncC As System.Windows.Forms.CheckBox
-    Friend WithEvents btnnone As System.Windows.Forms.Button
-    Friend WithEvents btnall As System.Windows.Forms.Button
-    Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents cmbresync As System.Windows.Forms.ComboBox
-    Friend WithEvents lblchg As System.Windows.Forms.Label
-    Public WithEvents btnpause As System.Windows.Forms.Button
-    Friend WithEvents btngoto As System.Windows.Forms.Button
-    Friend WithEvents btngotoR As System.Windows.Forms.Button
-
     '****************************************
     '* Batch processing subs and functions 
     '****************************************

@@ -157,22 +157,6 @@ Partial Friend Class admtab
 errhand:
         err_msg_simple(ADM_TAB & "set_enabled", Err.Description, "")
     End Sub
-	Private Sub set_entry_case(ByRef adm As admobj, ByRef Set_Case As Short)
-
-		Dim Admp As admparm
-		
-		For	Each Admp In adm.Parameters
-            If Admp.control IsNot Nothing Then
-                Select Case Admp.ParmType
-                    ' Only "c" and "d" parameters are cast to TextBox, so their control must be
-                    ' one or the cast throws to the caller. Set_Case becomes the CharacterCasing
-                    ' value directly and must be 0, 1 or 2.
-                    Case "c", "d"
-                        CType(Admp.control, System.Windows.Forms.TextBox).CharacterCasing = Set_Case
-                End Select
-            End If
-		Next Admp
-	End Sub
     Private Sub Form_Initialize_Renamed()
         Try
             Mode = ""

@@ -541,13 +541,4 @@ Partial Friend Class dbachart
         End Try
     End Sub
 
-    Private Sub dbachart_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-    End Sub
-
-    Private Sub dbachart_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LocationChanged
-    End Sub
-
-    Private Sub dbachart_MaximizedBoundsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MaximizedBoundsChanged
-    End Sub
-
 End Class

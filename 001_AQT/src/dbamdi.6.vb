@@ -326,7 +326,6 @@ show_result:
         Next
     End Sub
 
-    Private Delegate Sub dlgCloseForm(ByVal f As Form)
 
     Private Sub Signon_Size(ByVal f As Form)
         Try

@@ -4,49 +4,6 @@ Imports aqtdbinterface
 Partial Friend Class dbarownew
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents ts As System.Windows.Forms.ToolStrip
-    Friend WithEvents pictbut As System.Windows.Forms.Panel
-    Public WithEvents statmsg As System.Windows.Forms.StatusStrip
-    Friend WithEvents statupd As System.Windows.Forms.ToolStripStatusLabel
-    Public WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents tsslType As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents tssName As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents tssl3 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents lblmsg As System.Windows.Forms.Label
-    Friend WithEvents cmsEdit As System.Windows.Forms.ContextMenuStrip
-    Public WithEvents cm_mencut As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_mencopy As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menpaste As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menselall As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Public WithEvents cm_menextend As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menent As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menresize As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Public WithEvents cm__menvals_0 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm__menvals_1 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm__menvals_2 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_mendate As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menfile As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
-    Public WithEvents cm_menquotes As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menstype As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_menpk As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm_mensetkey As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Public WithEvents cm__meninc_0 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents cm__meninc_1 As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
-    Public WithEvents cm_menrun As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents stattran As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents mensort As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
-
-    Private WithEvents xg As Xceed.Grid.GridControl
-    Private WithEvents dataRowTemplate1 As Xceed.Grid.DataRow
-    ' Xceed Grid ColumnManagerRow defined in grid
-    Private WithEvents ColumnManagerRow1 As Xceed.Grid.ColumnManagerRow
-
     ''' <summary>
     ''' Returns False only when the user answers No; no pending changes, Yes, or an error all return
     ''' True.

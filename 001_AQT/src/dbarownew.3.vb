@@ -13,22 +13,6 @@ Imports Xceed.Grid
 
 Partial Friend Class dbarownew
     Inherits System.Windows.Forms.Form
-    Private display_mode As Boolean
-    Public db As AQTDatabase
-    Private dbarow_tabname_quoted As String
-    Private dbarow_dbname, dbarow_caption As String
-    Public upmode As String
-    Private aqt_type As String
-    Private rowno As Integer
-
-    Private has_auto_fields As Boolean
-
-    Public has_made_changes As Boolean
-    Private acceptsReturn As Boolean
-    Private xgdata As Xceed.Grid.GridControl
-
-    Public WithEvents chktdate As System.Windows.Forms.CheckBox
-
 
     ''' <summary>
     ''' Copies the values of server-generated columns from line rowno of xgdata into cells 4 and 7

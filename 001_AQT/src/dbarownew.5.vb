@@ -8,21 +8,10 @@ Imports aqtdbinterface
 Partial Friend Class dbarownew
 	Inherits System.Windows.Forms.Form
 	
-	Dim lstvaltype As String ' in Update mode, determines how ListVals is shown: (V)alue, e(X)tended, or (C)onstants.
+	' lstvaltype: in Update mode, determines how ListVals is shown: (V)alue, e(X)tended, or (C)onstants.
 	
-	Dim qb As aqtQB ' used for foreign key lookup
-	Dim tab As QTab
+	' qb: used for foreign key lookup
 	
-	Dim ComboBox As Xceed.Editors.WinComboBox
-	Dim Gridloading As Boolean
-	Public dosql As String
-	Public dosql_parms As String
-
-	Public WithEvents comabort As System.Windows.Forms.Button
-	Public WithEvents comupd As System.Windows.Forms.Button
-	Public WithEvents comex As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
-	Public WithEvents menvals As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
-
 	Private Sub setup_display_mode()
 		
 		' finishes setting up the display mode

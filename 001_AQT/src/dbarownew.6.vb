@@ -10,15 +10,6 @@ Imports Xceed.Utils.Collections
 Partial Friend Class dbarownew
     Inherits System.Windows.Forms.Form
 
-    Public dlgOpen As System.Windows.Forms.OpenFileDialog
-    Private dbarow_f As System.Windows.Forms.Form
-    Private slotno As Short
-
-    Dim gridsel As GridSelection
-
-	Public WithEvents picted As System.Windows.Forms.Panel
-	Public WithEvents meninc As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
-
     '********************************************************************
     'Private sub - required resize routine for this form
     '********************************************************************
