@@ -1,0 +1,180 @@
+' Stand-in for the Xceed Chart enumerations (namespaces Xceed.Chart.Core, Xceed.Chart.GraphicsCore,
+' Xceed.Chart.Utilities and Xceed.Chart), written from the names the program uses.
+Namespace Xceed.Chart.GraphicsCore
+    Public Enum VertAlign
+        Top
+        Center
+        Bottom
+    End Enum
+    Public Enum HorzAlign
+        Left
+        Center
+        Right
+    End Enum
+End Namespace
+
+Namespace Xceed.Chart.Utilities
+    Public Enum ValueFormat
+        Normal
+        [Date]
+        Time
+        DateShortMonthAndMeridian
+        DateDayOfWeekAndMeridian
+        TimeDayOfWeekAndMeridian
+        Custom
+    End Enum
+End Namespace
+
+Namespace Xceed.Chart
+    ''' <summary>The buttons a ChartToolbarControl offers (the program sets them by number).</summary>
+    Public Enum ChartToolbarButtons
+        None = 0
+    End Enum
+End Namespace
+
+Namespace Xceed.Chart.Core
+    ''' <summary>Index of the axis in Chart.Axes: 0 left Y, 1 right Y, 2 X (categories), 3 top X, 4 depth.</summary>
+    Public Enum StandardAxis
+        PrimaryY = 0
+        SecondaryY = 1
+        PrimaryX = 2
+        SecondaryX = 3
+        Depth = 4
+    End Enum
+    Public Enum SeriesType
+        Bar
+        Line
+        Area
+        Pie
+        Point
+    End Enum
+    Public Enum AxisScaleMode
+        Category
+        Dimension = Category
+        Linear
+        Numeric = Linear
+        Time
+        DateTime = Time
+    End Enum
+    Public Enum AxisPredefinedPosition
+        Left
+        Right
+        Bottom
+        Top
+        Depth
+    End Enum
+    Public Enum PredefinedTextLayout
+        Normal
+        LetterStaggered1
+        LetterStaggered2
+        Angled45
+        Rotate90
+        Angled315
+    End Enum
+    Public Enum PredefinedChartStyle
+        Vertical
+        HorizontalLeft
+        Line2D_Horizontal = HorizontalLeft
+    End Enum
+    Public Enum PredefinedLegendStyle
+        LegendStyle0
+        LegendStyle1
+        LegendStyle2
+        LegendStyle3
+        LegendStyle4
+        LegendStyle5
+    End Enum
+    Public Enum LegendMode
+        Automatic
+        Disabled
+        SeriesLegend = Automatic
+        PieLegend = Automatic
+    End Enum
+    Public Enum SeriesLegendMode
+        Series
+        DataPoints
+        None
+    End Enum
+    Public Enum LegendExpandMode
+        None
+        RowsOnly
+        ColsOnly
+        RowsFixed
+        ColsFixed
+    End Enum
+    Public Enum DataLabelsMode
+        None
+        Every
+        LabelsNever = None
+        LabelsEvery = Every
+    End Enum
+    Public Enum PieLabelMode
+        PieLabelArc
+        Center = PieLabelArc
+        Rim
+        Spider
+    End Enum
+    Public Enum BarStyle
+        BarStyleNormal
+        Bar = BarStyleNormal
+        Cylinder
+        Cone
+    End Enum
+    Public Enum PieStyle
+        PieStyleNormal
+    End Enum
+    Public Enum LineSeriesStyle
+        LineSeriesStyleNormal
+        Line = LineSeriesStyleNormal
+        Tape
+        Tube
+    End Enum
+    Public Enum PointStyle
+        PointStyleEllipse
+        Ellipse = PointStyleEllipse
+        Bar
+        Triangle
+        Diamond
+    End Enum
+    Public Enum MultiBarMode
+        None
+        Clustered
+        Stacked
+        Stacked100
+    End Enum
+    Public Enum MultiAreaMode
+        None
+        Stacked
+        Stacked100
+    End Enum
+    Public Enum ShadowType
+        None
+        Solid
+        Decorative_1
+    End Enum
+    Public Enum AppearanceFillMode
+        Series
+        Cycle
+    End Enum
+    Public Enum RenderDevice
+        GDI
+        OpenGL
+    End Enum
+    Public Enum ChartWallType
+        Left
+        Right
+        Top
+        Floor
+        Back
+    End Enum
+    Public Enum MajorTickModeNumeric
+        NormalNumberOfTicks
+        CustomStep
+        ExactValueSpacing = CustomStep
+    End Enum
+    Public Enum MajorTickModeDateTime
+        NormalNumberOfTicks
+        Month
+        MonthInterval = Month
+    End Enum
+End Namespace
