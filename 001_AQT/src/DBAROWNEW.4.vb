@@ -177,17 +177,17 @@ ErrorHandler:
                     coltypename = col_type(db.db_group, coltype, False)
                     Select Case coltype
 
-                        Case ODBCCode.SQL_DECIMAL, ODBCCode.SQL_NUMERIC, ODBCCode.SQL_SMALLINT, ODBCCode.SQL_INTEGER, ODBCCode.SQL_REAL, ODBCCode.SQL_DOUBLE, ODBCCode.SQL_FLOAT
+                        Case ODBC.SQL_DECIMAL, ODBC.SQL_NUMERIC, ODBC.SQL_SMALLINT, ODBC.SQL_INTEGER, ODBC.SQL_REAL, ODBC.SQL_DOUBLE, ODBC.SQL_FLOAT
                             litcolvalue = "0"
 
                             'date - set to today date
-                        Case ODBCCode.SQL_DATE
+                        Case ODBC.SQL_DATE
                             litcolvalue = CStr(Format(Now, db.dformat))
-                        Case ODBCCode.SQL_TIME
+                        Case ODBC.SQL_TIME
                             litcolvalue = CStr(Format(Now, db.tformat))
 
                             'timestamp
-                        Case ODBCCode.SQL_TIMESTAMP
+                        Case ODBC.SQL_TIMESTAMP
                             Dim tstamp As Database.timestamp_type
                             tstamp = New Database.timestamp_type
                             tstamp.yy = CShort(Year(Now))
@@ -197,11 +197,11 @@ ErrorHandler:
                             tstamp.nn = CShort(Minute(Now))
                             tstamp.ss = CShort(Second(Now))
                             litcolvalue = format_timestamp(tstamp, True, 0, 0, 0, db, False)
-                            If quotestrings = True And chktdate.Visible = True And chktdate.CheckState = System.Windows.Forms.CheckState.Checked And coltype = ODBCCode.SQL_TIMESTAMP Then
+                            If quotestrings = True And chktdate.Visible = True And chktdate.CheckState = System.Windows.Forms.CheckState.Checked And coltype = ODBC.SQL_TIMESTAMP Then
                                 litcolvalue = format_date_todate(CStr(CType(datarow, CellRow).Cells(3).Value), db, litcolvalue, True)
                             End If
                             'boolean
-                        Case ODBCCode.SQL_BIT
+                        Case ODBC.SQL_BIT
                             litcolvalue = "FALSE"
 
                         Case Else

@@ -106,7 +106,7 @@ Partial Friend Class dbachart
     ''' WithEvents, so events on db, sbutt or xg can only be handled through AddHandler. A handler
     ''' added that way stays attached until RemoveHandler runs.
     ''' </summary>
-    Public db As AqtDbInterface.AQTDatabase
+    Public db As AQTDatabase
     Public sbutt As System.Windows.Forms.ToolStripButton
     Public xg As Xceed.Grid.GridControl
     ''' <summary>

@@ -113,7 +113,7 @@ Friend Class dbatabexp
 		' If no table was chosen, the current table and database are kept.
 		If seltabsnum = 0 Then Exit Sub
 		' Only the first selected table is used.
-		txttable.Text = seltabs.Item(1).tabname_quoted
+		txttable.Text = seltabs(1).tabname_quoted
         cmbdbs.Text = dbanewtab_db.Name
         Exit Sub
 

@@ -289,7 +289,7 @@ ERROR_LOAD_INFO:
 
     'only run this when a listbox is not allowed for this parameter from a multi parameter type
     'Not sure that we want to ever use the limit_to_list code
-    Sub adm_setup_grid_mult_xg(ByRef db As aqtdbinterface.AQTDatabase, ByRef xg As Xceed.Grid.GridControl, ByRef adm As admobj, ByRef modeindex As Short, ByRef stat As System.Windows.Forms.ToolStripStatusLabel, ByRef ca As System.Windows.Forms.Button, Optional ByRef limit_to_list As Boolean = True, Optional ByRef oneval As Boolean = False, Optional ByVal abortbutton As System.Windows.Forms.ToolStripButton = Nothing, Optional ByVal SetTagToAdmparm As Boolean = False, Optional ByVal use_large_numeric_columns As Boolean = False)
+    Sub adm_setup_grid_mult_xg(ByRef db As AQTDatabase, ByRef xg As Xceed.Grid.GridControl, ByRef adm As admobj, ByRef modeindex As Short, ByRef stat As System.Windows.Forms.ToolStripStatusLabel, ByRef ca As System.Windows.Forms.Button, Optional ByRef limit_to_list As Boolean = True, Optional ByRef oneval As Boolean = False, Optional ByVal abortbutton As System.Windows.Forms.ToolStripButton = Nothing, Optional ByVal SetTagToAdmparm As Boolean = False, Optional ByVal use_large_numeric_columns As Boolean = False)
          dim p As Short
 
         Dim curd As admparm
@@ -460,7 +460,7 @@ ERROR_SET_UP_GRID_MULT:
 
 
     '********* populate user lists
-    Sub adm_populate_users_xg(ByRef db As aqtdbinterface.AQTDatabase, ByRef xg As Xceed.Grid.GridControl, ByRef sql As String, ByRef adm As admobj, ByRef stat As System.Windows.Forms.ToolStripStatusLabel, ByRef ca As _
+    Sub adm_populate_users_xg(ByRef db As AQTDatabase, ByRef xg As Xceed.Grid.GridControl, ByRef sql As String, ByRef adm As admobj, ByRef stat As System.Windows.Forms.ToolStripStatusLabel, ByRef ca As _
         System.Windows.Forms.Button, Optional ByRef set_readonly As Boolean = False, Optional ByRef filter_Renamed As String = "", Optional ByRef colspec As String = "")
         Dim scale, prectot As Short
         Dim lenout As Integer
@@ -526,7 +526,7 @@ LocalError:
     End Sub
 
     '********* populate table lists
-    Sub adm_populate_tables_xg(ByRef db As aqtdbinterface.AQTDatabase, ByRef xg As Xceed.Grid.GridControl, ByRef Schema As String, ByRef tablelist As String, ByRef adm As admobj, ByRef stat As System.Windows.Forms.ToolStripStatusLabel, ByRef ca As System.Windows.Forms.Button, Optional ByRef set_readonly As Boolean = False, Optional ByRef filter_Renamed As String = "")
+    Sub adm_populate_tables_xg(ByRef db As AQTDatabase, ByRef xg As Xceed.Grid.GridControl, ByRef Schema As String, ByRef tablelist As String, ByRef adm As admobj, ByRef stat As System.Windows.Forms.ToolStripStatusLabel, ByRef ca As System.Windows.Forms.Button, Optional ByRef set_readonly As Boolean = False, Optional ByRef filter_Renamed As String = "")
         Dim scale, prectot, lenout As Short
 
         Dim curd As admparm
