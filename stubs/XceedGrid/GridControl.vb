@@ -797,13 +797,13 @@ Namespace Xceed.Grid
             MyBase.OnPaint(e)
         End Sub
 
-        Private Sub PaintRow(ByVal g As Graphics, ByVal row As Row, ByVal bounds As Rectangle, ByVal cols As List(Of Column), ByVal lefts As Integer(), ByVal fixedRight As Integer)
+        Private Sub PaintRow(ByVal g As Graphics, ByVal row As Row, ByVal bounds As Rectangle, ByVal cols As List(Of Column), ByVal lefts As Integer(), ByVal fixedRight As Integer, Optional ByVal printing As Boolean = False)
             Dim cr = TryCast(row, CellRow)
             If cr Is Nothing Then
                 row.PaintFullRow(g, bounds)
                 Return
             End If
-            Dim sw = SelectorWidth
+            Dim sw = If(printing, 0, SelectorWidth)
             If sw > 0 Then
                 Dim sb = New Rectangle(bounds.Left, bounds.Top, sw, bounds.Height)
                 If row.RowSelector IsNot Nothing Then
@@ -814,7 +814,7 @@ Namespace Xceed.Grid
                     End Using
                 End If
             End If
-            Dim selected = m_selected.Contains(row)
+            Dim selected = Not printing AndAlso m_selected.Contains(row)
             Dim state = g.Save()
             ' Scrolling cells first, clipped to the right of the fixed ones; then the fixed cells.
             g.SetClip(Rectangle.FromLTRB(fixedRight, bounds.Top, bounds.Right, bounds.Bottom), Drawing2D.CombineMode.Intersect)
@@ -831,7 +831,7 @@ Namespace Xceed.Grid
                 Dim cell = cr.Cells(cols(i))
                 If cell IsNot Nothing Then PaintCell(g, cell, New Rectangle(lefts(i), bounds.Top, cols(i).Width, bounds.Height), selected)
             Next
-            If m_splitter.Visible AndAlso fixedRight > bounds.Left + sw Then
+            If m_splitter.Visible AndAlso Not printing AndAlso fixedRight > bounds.Left + sw Then
                 Using b As New SolidBrush(m_splitter.BackColor)
                     g.FillRectangle(b, fixedRight - 1, bounds.Top, m_splitter.Width, bounds.Height)
                 End Using
@@ -1293,6 +1293,30 @@ Namespace Xceed.Grid
         End Sub
 
 #End Region
+
+        ''' <summary>The rows a printout shows: fixed header rows, then the scrolling rows, then fixed footer rows.</summary>
+        Friend Function PrintRows(ByRef headers As List(Of Row)) As List(Of Row)
+            headers = New List(Of Row)
+            For Each r In m_fixedHeaders
+                If r.Visible AndAlso TypeOf r Is CellRow Then headers.Add(r)
+            Next
+            Dim l = ScrollingRows()
+            For Each r In m_fixedFooters
+                If r.Visible Then l.Add(r)
+            Next
+            Return l
+        End Function
+
+        ''' <summary>Draws one row for printing at bounds, the columns at the given left edges.</summary>
+        Friend Sub PrintRow(ByVal g As Graphics, ByVal row As Row, ByVal bounds As Rectangle, ByVal cols As List(Of Column), ByVal lefts As Integer())
+            PaintRow(g, row, bounds, cols, lefts, bounds.Left, True)
+        End Sub
+
+        Protected Overrides Sub OnDragDrop(ByVal e As DragEventArgs)
+            Dim h = HitTest(PointToClient(New Point(e.X, e.Y)))
+            If h.Row IsNot Nothing Then h.Row.RaiseDragDrop(e)
+            MyBase.OnDragDrop(e)
+        End Sub
 
         Public Sub ApplyStyleSheet(ByVal styleSheet As StyleSheet)
             If styleSheet IsNot Nothing Then styleSheet.ApplyTo(Me)

@@ -15,6 +15,7 @@ Namespace Xceed.Grid
 
         Public Event HeightChanged As EventHandler
         Public Event KeyDown As KeyEventHandler
+        Public Event DragDrop As DragEventHandler
 
         Protected Sub New()
             m_selector = New RowSelector()
@@ -136,6 +137,10 @@ Namespace Xceed.Grid
             HeightChangedEvent = r.HeightChangedEvent
             KeyDownEvent = r.KeyDownEvent
             If r.m_selector IsNot Nothing Then RowSelector = r.m_selector.CreateInstanceInternal(Me)
+        End Sub
+
+        Friend Sub RaiseDragDrop(ByVal e As DragEventArgs)
+            RaiseEvent DragDrop(Me, e)
         End Sub
 
         Friend Sub RaiseKeyDown(ByVal e As KeyEventArgs)
