@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports System.Threading.Thread
-Imports System.Threading.ThreadStart
 Imports Microsoft.VisualBasic.Compatibility.VB6
 Imports Microsoft.Win32
 Imports System.Globalization.CultureInfo

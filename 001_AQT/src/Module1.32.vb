@@ -1,4 +1,4 @@
-Imports aqt = aqtdbinterface
+Imports aqtdbinterface
 
 
 Partial Module Module1
@@ -37,7 +37,7 @@ Partial Module Module1
       Dim rec As Short
       Dim coltemp As column_type
       Dim col As column_type
-      Dim newcol As aqt.aqtcolinfo
+      Dim newcol As aqtcolinfo
       Dim qno As Short
       Dim results As Collection
       Dim colvals() As String
@@ -53,7 +53,7 @@ Partial Module Module1
       Dim sql_result As String = ""
       Dim routine As String = "get_colinfo"
 
-      Dim rsColumns As aqt.aqtquery = Nothing
+      Dim rsColumns As aqtquery = Nothing
 
 
       ' Stays 0 when db is Nothing or when an error is raised before a slot is chosen.
