@@ -41,6 +41,7 @@ End Enum
     Private mvarParms As New Collection
     Private mvarnumparms As Short
     Private asyncmode As Short
+    Private async_on As Boolean
     Private dbug As Boolean
     Private batchmode As Boolean
     Private commit_on_close As Boolean
@@ -249,13 +250,12 @@ End Enum
         status = "Executing"
         Select Case asyncmode
             Case async_mode.odbcasync
-                SQLSetStmtAttr(hstmt, SQL_ASYNC_ENABLE, New IntPtr(SQL_ASYNC_ENABLE_ON), 0)
+                async_on = (SQLSetStmtAttr(hstmt, SQL_ASYNC_ENABLE, New IntPtr(SQL_ASYNC_ENABLE_ON), 0) = 0)
                 rc = odbccall()
                 Do While rc = SQL_STILL_EXECUTING
                     wait_step(place, started)
                     rc = odbccall()
                 Loop
-                SQLSetStmtAttr(hstmt, SQL_ASYNC_ENABLE, New IntPtr(SQL_ASYNC_ENABLE_OFF), 0)
             Case async_mode.threadasync
                 Dim trc As Short = SQL_ERROR
                 worker = New System.Threading.Thread(Sub() trc = odbccall())
@@ -272,6 +272,12 @@ End Enum
         status = "Fetching"
         run_call = rc
     End Function
+
+    ' switched off after the diagnostics are read, as setting an attribute clears them
+    Private Sub end_async()
+        If async_on Then SQLSetStmtAttr(hstmt, SQL_ASYNC_ENABLE, New IntPtr(SQL_ASYNC_ENABLE_OFF), 0)
+        async_on = False
+    End Sub
 
     Private Sub wait_step(ByVal place As String, ByVal started As Date)
         If Not status_label Is Nothing Then
@@ -303,6 +309,7 @@ End Enum
         End If
         Marshal.FreeHGlobal(p)
         If rc <> 0 Then get_diag(rc, "Prepare")
+        end_async()
         mvarnumparms = 0
         If rc = 0 Or rc = 1 Then SQLNumParams(hstmt, mvarnumparms)
         mod_trace("Prepare", "rc=" & rc, sqltext)
@@ -331,6 +338,7 @@ End Enum
         num_execs = num_execs + 1
         exec_time = qtimer.Elapsed.TotalSeconds
         If rc <> 0 And rc <> 100 Then get_diag(rc, "ExecDirect")
+        end_async()
         after_exec(rc)
         mod_trace("ExecDirect", "rc=" & rc, sqltext)
         ExecDirect = rc
@@ -352,6 +360,7 @@ End Enum
         num_execs = num_execs + 1
         exec_time = qtimer.Elapsed.TotalSeconds
         If rc <> 0 And rc <> 100 Then get_diag(rc, "Execute")
+        end_async()
         after_exec(rc)
         If rc <> 0 And rc <> 1 And rc <> 100 Then
             severe_error = (rc = SQL_INVALID_HANDLE) Or Left(sqlstate, 2) = "08"
@@ -896,6 +905,9 @@ End Enum
         Dim avail, nbytes As Integer
         Dim indp As IntPtr
         Dim term As Integer
+        Dim wdec As System.Text.Decoder = Nothing
+        Dim wchars() As Char
+        Dim wbytes() As Byte
         isnull = False
         col_value = ""
         If colbound(i) Then
@@ -962,7 +974,15 @@ End Enum
                         fname = lob_file_name(lob_path, lob_filetype, lob_prefix)
                         fs = New System.IO.FileStream(fname, System.IO.FileMode.Create)
                     End If
-                    fs.Write(chunk, 0, nbytes)
+                    If fctype = SQL_C_WCHAR Then
+                        ' text goes to the file as UTF-8
+                        If wdec Is Nothing Then wdec = System.Text.Encoding.Unicode.GetDecoder
+                        ReDim wchars(nbytes \ 2 + 1)
+                        wbytes = System.Text.Encoding.UTF8.GetBytes(wchars, 0, wdec.GetChars(chunk, 0, nbytes, wchars, 0))
+                        fs.Write(wbytes, 0, wbytes.Length)
+                    Else
+                        fs.Write(chunk, 0, nbytes)
+                    End If
                 Else
                     ms.Write(chunk, 0, nbytes)
                 End If
