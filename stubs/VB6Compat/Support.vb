@@ -1,6 +1,6 @@
 ' Stand-in for the Support functions and constants of Microsoft.VisualBasic.Compatibility.VB6,
 ' written from the program's calls: Format with Visual Basic 6 rules, twips/pixels conversions,
-' font copies with another size or name, ShowForm, GetItemString and SetDefault.
+' font copies with another size or name, ShowForm, GetItemString, Get/SetItemData and SetDefault.
 Imports System.Drawing
 Imports System.Text
 Imports System.Windows.Forms
@@ -60,8 +60,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return y / TwipsPerPixelY()
         End Function
 
-        Public Function FontChangeSize(currentFont As Font, size As Decimal) As Font
-            Return New Font(currentFont.Name, CSng(size), currentFont.Style, GraphicsUnit.Point, currentFont.GdiCharSet, currentFont.GdiVerticalFont)
+        Public Function FontChangeSize(currentFont As Font, size As Single) As Font
+            Return New Font(currentFont.Name, size, currentFont.Style, GraphicsUnit.Point, currentFont.GdiCharSet, currentFont.GdiVerticalFont)
         End Function
 
         Public Function FontChangeName(currentFont As Font, name As String) As Font
@@ -83,6 +83,43 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Function GetItemString(list As ComboBox, index As Integer) As String
             Return list.GetItemText(list.Items(index))
+        End Function
+
+        ' ItemData: a number kept with each list item (by the item itself, so it follows the item).
+        Private ReadOnly itemData As New Global.System.Runtime.CompilerServices.ConditionalWeakTable(Of Control, Dictionary(Of Object, Integer))
+
+        Private Function DataOf(list As Control) As Dictionary(Of Object, Integer)
+            Return itemData.GetValue(list, Function(c) New Dictionary(Of Object, Integer)(New SameObject))
+        End Function
+
+        Private Class SameObject
+            Implements IEqualityComparer(Of Object)
+            Public Overloads Function Equals(x As Object, y As Object) As Boolean Implements IEqualityComparer(Of Object).Equals
+                Return x Is y
+            End Function
+            Public Overloads Function GetHashCode(o As Object) As Integer Implements IEqualityComparer(Of Object).GetHashCode
+                Return Global.System.Runtime.CompilerServices.RuntimeHelpers.GetHashCode(o)
+            End Function
+        End Class
+
+        Public Sub SetItemData(list As ListBox, index As Integer, data As Integer)
+            DataOf(list)(list.Items(index)) = data
+        End Sub
+
+        Public Sub SetItemData(list As ComboBox, index As Integer, data As Integer)
+            DataOf(list)(list.Items(index)) = data
+        End Sub
+
+        Public Function GetItemData(list As ListBox, index As Integer) As Integer
+            Dim d As Integer
+            DataOf(list).TryGetValue(list.Items(index), d)
+            Return d
+        End Function
+
+        Public Function GetItemData(list As ComboBox, index As Integer) As Integer
+            Dim d As Integer
+            DataOf(list).TryGetValue(list.Items(index), d)
+            Return d
         End Function
 
         ' Makes the button the default (Enter) button of its form, or takes that role from it.
