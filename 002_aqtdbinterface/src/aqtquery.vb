@@ -139,9 +139,8 @@ End Enum
     Private Function set_attr(ByVal attr As Integer, ByVal value As Integer, ByVal place As String) As Short
         Dim rc As Short
         rc = SQLSetStmtAttr(hstmt, attr, New IntPtr(value), 0)
-        If rc <> 0 Then
-            get_diag(rc, place)
-        End If
+        ' a value the driver changed (rc 1) is no warning of the statement itself
+        If rc <> 0 Then get_diag(IIf(rc = SQL_SUCCESS_WITH_INFO, SQL_ERROR, rc), place)
         set_attr = rc
     End Function
 
@@ -203,7 +202,7 @@ End Enum
         If rc = SQL_SUCCESS_WITH_INFO Then
             If retval <> "" Then diaginfo = diaginfo & IIf(diaginfo = "", "", vbCrLf) & retval
         End If
-        errmsg = retval
+        If retval <> "" Or rc <> SQL_SUCCESS_WITH_INFO Then errmsg = retval
         mod_trace(place, "rc=" & rc, retval)
         get_diag = retval
     End Function
@@ -258,7 +257,13 @@ End Enum
                 Loop
             Case async_mode.threadasync
                 Dim trc As Short = SQL_ERROR
-                worker = New System.Threading.Thread(Sub() trc = odbccall())
+                worker = New System.Threading.Thread(Sub()
+                                                         Try
+                                                             trc = odbccall()
+                                                         Catch ex As Exception
+                                                             errmsg = ex.Message
+                                                         End Try
+                                                     End Sub)
                 worker.IsBackground = True
                 worker.Start()
                 Do While Not worker.Join(20)
@@ -542,6 +547,11 @@ End Enum
             parmind(i) = Marshal.AllocHGlobal(8)
             If p.filename <> "" And ptype = SQL_PARAM_INPUT Then
                 ' data at execution: the buffer only marks the parameter for SQLParamData
+                If Not System.IO.File.Exists(p.filename) Then
+                    errmsg = "File not found: " & p.filename
+                    BindParms = SQL_ERROR
+                    Exit Function
+                End If
                 ind = FileLen(p.filename)
                 colsize = CInt(Math.Max(ind, 1))
                 fctype = IIf(is_char_type(sqltype), SQL_C_CHAR, SQL_C_BINARY)
