@@ -1,4 +1,3 @@
-Imports syncfusion = Syncfusion
 Imports System.IO
 Imports AQTConnectPost
 
