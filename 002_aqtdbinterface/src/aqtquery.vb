@@ -926,6 +926,19 @@ End Enum
                 isnull = True
                 Exit Function
             End If
+            If coltofile(i) And lobs And fctype <> SQL_C_DATE And fctype <> SQL_C_TIME And fctype <> SQL_C_TIMESTAMP Then
+                ' a bound column marked by SetColBindToFile: its value goes to a file too
+                term = IIf(fctype = SQL_C_WCHAR, 2, IIf(fctype = SQL_C_CHAR, 1, 0))
+                nbytes = CInt(IIf(ind < 0 Or ind > colbuflen(i) - term, colbuflen(i) - term, ind))
+                ReDim chunk(Math.Max(nbytes - 1, 0))
+                If nbytes > 0 Then Marshal.Copy(colbuf(i), chunk, 0, nbytes)
+                If fctype = SQL_C_WCHAR Then chunk = System.Text.Encoding.UTF8.GetBytes(System.Text.Encoding.Unicode.GetString(chunk, 0, nbytes)) : nbytes = chunk.Length
+                fname = lob_file_name(lob_path, lob_filetype, lob_prefix)
+                fs = New System.IO.FileStream(fname, System.IO.FileMode.Create)
+                fs.Write(chunk, 0, nbytes)
+                fs.Close()
+                Return AQTFILE & fname
+            End If
             Select Case fctype
                 Case SQL_C_DATE, SQL_C_TIME, SQL_C_TIMESTAMP
                     Return format_datetime(colbuf(i), fctype, c, nativedt)
