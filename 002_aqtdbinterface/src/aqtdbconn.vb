@@ -477,9 +477,10 @@ err_routine:
                     ReDim row(ncols)
                     For i = 1 To ncols
                         ind = IntPtr.Zero
-                        rc = SQLGetDataP(hstmt, i, SQL_C_CHAR, buf, bufsize, ind)
+                        ' names are read as UTF-16, whatever the 8-bit code page of the driver
+                        rc = SQLGetDataP(hstmt, i, SQL_WCHAR, buf, bufsize, ind)
                         If (rc = 0 Or rc = 1) And ind.ToInt64 <> SQL_NULL_DATA Then
-                            row(i) = BufferToString(buf, CInt(Math.Min(Math.Max(ind.ToInt64, 0), bufsize - 1)), False)
+                            row(i) = BufferToString(buf, CInt(Math.Min(Math.Max(ind.ToInt64, 0), bufsize - 2)), True)
                         End If
                     Next
                     cat_rows.Add(row)

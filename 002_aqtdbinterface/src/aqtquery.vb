@@ -1035,8 +1035,8 @@ End Enum
         Catch ex As Exception
             errmsg = "Processing error at FetchOne: " & ex.Message
             rc = -1
-            If Not fs Is Nothing Then fs.Close()
         Finally
+            If Not fs Is Nothing Then fs.Close()
             Marshal.FreeHGlobal(buf)
         End Try
     End Function
