@@ -56,6 +56,24 @@ Namespace Xceed.Grid
             End Get
         End Property
 
+        Public Property CanBeCurrent As Boolean = True
+        Public Property BackgroundImage As Image
+        Public Property BackgroundImageAlignment As ContentAlignment = ContentAlignment.MiddleCenter
+
+        ''' <summary>An error text; the grid marks a cell that has one.</summary>
+        Public Property ErrorDescription As String = ""
+
+        Public Sub ResetErrorDescription()
+            ErrorDescription = ""
+        End Sub
+
+        Public ReadOnly Property IsCurrent As Boolean
+            Get
+                Dim g = GridControl
+                Return g IsNot Nothing AndAlso g.CurrentCell Is Me
+            End Get
+        End Property
+
         Public ReadOnly Property FieldName As String
             Get
                 If m_column Is Nothing Then Return ""
@@ -172,7 +190,7 @@ Namespace Xceed.Grid
 
         Friend Function FormatValue(ByVal v As Object) As String
             If v Is Nothing OrElse IsDBNull(v) Then Return NullText
-            Dim fmt = If(m_column Is Nothing, "", m_column.FormatSpecifier)
+            Dim fmt = CellFormat
             If fmt <> "" AndAlso TypeOf v Is IFormattable Then
                 Try
                     Return CType(v, IFormattable).ToString(fmt, If(m_column.FormatProvider, Globalization.CultureInfo.CurrentCulture))
@@ -181,6 +199,12 @@ Namespace Xceed.Grid
             End If
             Return v.ToString
         End Function
+
+        Friend Overridable ReadOnly Property CellFormat As String
+            Get
+                Return If(m_column Is Nothing, "", m_column.FormatSpecifier)
+            End Get
+        End Property
 
         Public ReadOnly Property IsBeingEdited As Boolean
             Get
@@ -255,6 +279,9 @@ Namespace Xceed.Grid
             m_editor = c.m_editor
             m_viewer = c.m_viewer
             m_nullText = c.m_nullText
+            CanBeCurrent = c.CanBeCurrent
+            BackgroundImage = c.BackgroundImage
+            BackgroundImageAlignment = c.BackgroundImageAlignment
             m_value = c.m_value
             ValueChangedEvent = c.ValueChangedEvent
             EnteringEditEvent = c.EnteringEditEvent
@@ -274,6 +301,16 @@ Namespace Xceed.Grid
 
     Public Class InsertionCell
         Inherits Cell
+
+        ''' <summary>The value shown while the insertion row is not being edited and the cell holds none.</summary>
+        Public Property IdleValue As Object
+
+        Public Overrides Function GetDisplayText() As String
+            If (m_value Is Nothing OrElse IsDBNull(m_value)) AndAlso IdleValue IsNot Nothing AndAlso Not (m_row IsNot Nothing AndAlso m_row.IsBeingEdited) Then
+                Return FormatValue(IdleValue)
+            End If
+            Return MyBase.GetDisplayText()
+        End Function
     End Class
 
     ''' <summary>A header cell: it shows its column's title and sort direction.</summary>
@@ -300,6 +337,23 @@ Namespace Xceed.Grid
 
         Public Property StatFunction As StatFunction = StatFunction.None
         Public Property StatFieldName As String = ""
+
+        Private m_format As String
+        Public Property FormatSpecifier As String
+            Get
+                Return If(m_format, MyBase.CellFormat)
+            End Get
+            Set(ByVal value As String)
+                m_format = value
+                Invalidate()
+            End Set
+        End Property
+
+        Friend Overrides ReadOnly Property CellFormat As String
+            Get
+                Return FormatSpecifier
+            End Get
+        End Property
         Public Property ResultDataType As Type
         Public Property TitleFormat As String = "%StatResult%"
         Public Property TitlePosition As Integer

@@ -22,6 +22,7 @@ Namespace Xceed.Grid
         Public Event VisibleIndexChanged As EventHandler
         Public Event SortDirectionChanged As EventHandler
         Public Event WidthChanged As EventHandler
+        Public Event FixedChanged As EventHandler
 
         Public Sub New()
         End Sub
@@ -79,6 +80,10 @@ Namespace Xceed.Grid
         Public Property FormatSpecifier As String = ""
         Public Property FormatProvider As IFormatProvider
         Public Property NullText As String = ""
+
+        Public Sub ResetFormatSpecifier()
+            FormatSpecifier = ""
+        End Sub
         Public Property CanBeSorted As Boolean = True
         Public Property CanBeGrouped As Boolean = True
         Public Property MinWidth As Integer = 4
@@ -104,7 +109,9 @@ Namespace Xceed.Grid
                 Return m_fixed
             End Get
             Set(ByVal value As Boolean)
+                If m_fixed = value Then Return
                 m_fixed = value
+                RaiseEvent FixedChanged(Me, EventArgs.Empty)
                 OnLayoutChanged()
             End Set
         End Property

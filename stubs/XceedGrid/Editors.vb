@@ -131,6 +131,13 @@ Namespace Xceed.Grid.Editors
             End Get
         End Property
 
+        ''' <summary>The items of the editor's combo box.</summary>
+        Public ReadOnly Property Items As ComboBoxItemCollection
+            Get
+                Return TemplateControl.Items
+            End Get
+        End Property
+
         Protected Overrides Sub SetControlValue(ByVal ctl As Control, ByVal cell As Cell)
             Dim cb = CType(ctl, WinComboBox)
             Dim v = cell.Value

@@ -33,6 +33,8 @@ Namespace Xceed.Grid
 
     Public Enum AutoHeightMode
         None
+        Manual
+        AllCells
         MultipleLines
         AllContent
         ResizeColumns
@@ -45,6 +47,13 @@ Namespace Xceed.Grid
         Avg
         Min
         Max
+    End Enum
+
+    Public Enum ScrollDirection
+        Up
+        Down
+        Left
+        Right
     End Enum
 
     Public Enum CreateControlMode

@@ -6,10 +6,15 @@ Imports Xceed.Grid.Collections
 
 Namespace Xceed.Grid
 
-    ''' <summary>The pane of row selectors at the left of the grid.</summary>
-    Public Class RowSelectorPane
+    ''' <summary>A vertical pane at the left of the grid.</summary>
+    Public Class GroupMargin
         Public Property Visible As Boolean = True
         Public Property Width As Integer = 17
+    End Class
+
+    ''' <summary>The pane of row selectors at the left of the grid.</summary>
+    Public Class RowSelectorPane
+        Inherits GroupMargin
         Public Property BackColor As Color = SystemColors.Control
         Public Property ForeColor As Color = SystemColors.ControlText
         Public Property AllowRowResize As Boolean = True
@@ -53,6 +58,7 @@ Namespace Xceed.Grid
         Private m_anchorRow As Row
         Private m_hover As GridElement
         Private m_downCell As Cell
+        Private m_downGroupBy As GroupByRow.GroupByCell
         Private m_downPoint As Point
         Private m_dragging As Boolean
         Private m_resizeColumn As Column
@@ -200,6 +206,12 @@ Namespace Xceed.Grid
         Public Property InactiveSelectionForeColor As Color = SystemColors.ControlText
         Public Property [ReadOnly] As Boolean
         Public Property SingleClickEdit As Boolean
+        ''' <summary>With HideSelection the selected rows show as selected only while the grid has the focus.</summary>
+        Public Property HideSelection As Boolean
+        Public Property UIStyle As Xceed.UI.UIStyle = Xceed.UI.UIStyle.System
+        Public Property OverrideUIStyle As Boolean
+        ''' <summary>The grid's title; printouts and exports are named after it.</summary>
+        Public Property Title As String = ""
         Public Property AllowCellNavigation As Boolean = True
         Public Property Trimming As StringTrimming = StringTrimming.EllipsisCharacter
         Public Property WordWrap As Boolean
@@ -301,7 +313,7 @@ Namespace Xceed.Grid
                     Return
                 End If
                 CurrentRow = value.ParentRow
-                If m_currentRow Is value.ParentRow Then CurrentColumn = value.ParentColumn
+                If m_currentRow Is value.ParentRow AndAlso value.CanBeCurrent Then CurrentColumn = value.ParentColumn
             End Set
         End Property
 
@@ -841,6 +853,7 @@ Namespace Xceed.Grid
         Private Sub PaintCell(ByVal g As Graphics, ByVal cell As Cell, ByVal r As Rectangle, ByVal selected As Boolean)
             Dim header = TypeOf cell Is ColumnManagerCell
             Dim back = cell.BackColor, fore = cell.ForeColor
+            If selected AndAlso HideSelection AndAlso Not (Focused OrElse ContainsFocus) Then selected = False
             If selected AndAlso Not header Then
                 back = If(Focused OrElse ContainsFocus, SelectionBackColor, InactiveSelectionBackColor)
                 fore = If(Focused OrElse ContainsFocus, SelectionForeColor, InactiveSelectionForeColor)
@@ -849,6 +862,12 @@ Namespace Xceed.Grid
                 g.FillRectangle(b, r)
             End Using
             If cell.IsBeingEdited Then Return
+            If cell.BackgroundImage IsNot Nothing Then DrawAligned(g, cell.BackgroundImage, r, cell.BackgroundImageAlignment)
+            If cell.ErrorDescription <> "" Then
+                Using b As New SolidBrush(Color.Red)
+                    g.FillPolygon(b, {New Point(r.Right - 7, r.Top), New Point(r.Right - 1, r.Top), New Point(r.Right - 1, r.Top + 6)})
+                End Using
+            End If
             Dim text = cell.GetDisplayText()
             Dim viewer = cell.CellViewerManager
             Dim value = cell.Value
@@ -881,6 +900,19 @@ Namespace Xceed.Grid
                 End Using
                 If cell Is CurrentCell AndAlso Focused Then ControlPaint.DrawFocusRectangle(g, Rectangle.Inflate(r, -1, -1))
             End If
+        End Sub
+
+        Private Shared Sub DrawAligned(ByVal g As Graphics, ByVal img As Image, ByVal r As Rectangle, ByVal a As ContentAlignment)
+            Dim x = r.Left, y = r.Top
+            Select Case a
+                Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter : x = r.Left + (r.Width - img.Width) \ 2
+                Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight : x = r.Right - img.Width
+            End Select
+            Select Case a
+                Case ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight : y = r.Top + (r.Height - img.Height) \ 2
+                Case ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight : y = r.Bottom - img.Height
+            End Select
+            g.DrawImage(img, x, y, img.Width, img.Height)
         End Sub
 
         Private Shared Function TextFlags(ByVal cell As Cell, ByVal value As Object) As TextFormatFlags
@@ -937,6 +969,24 @@ Namespace Xceed.Grid
             Return h
         End Function
 
+        ''' <summary>The cell (or else the row) at a point of the grid.</summary>
+        Public Function GetVisualGridElementAtPoint(ByVal p As Point) As GridElement
+            Dim h = HitTest(p)
+            Dim c = CellOf(h)
+            If c IsNot Nothing Then Return c
+            If h.OnSelector AndAlso h.Row IsNot Nothing Then Return h.Row.RowSelector
+            Return h.Row
+        End Function
+
+        Public Sub Scroll(ByVal direction As ScrollDirection)
+            Select Case direction
+                Case ScrollDirection.Up : SetTopIndex(m_topIndex - 1)
+                Case ScrollDirection.Down : If m_vbar.Visible AndAlso m_topIndex < m_vbar.Maximum - m_vbar.LargeChange + 1 Then SetTopIndex(m_topIndex + 1)
+                Case ScrollDirection.Left : SetHOffset(m_hOffset - m_hbar.SmallChange)
+                Case ScrollDirection.Right : If m_hbar.Visible Then SetHOffset(Math.Min(m_hOffset + m_hbar.SmallChange, Math.Max(0, m_hbar.Maximum - m_hbar.LargeChange + 1)))
+            End Select
+        End Sub
+
         Private Function ColumnAt(ByVal x As Integer, ByRef cellBounds As Rectangle, ByVal rowBounds As Rectangle) As Column
             Dim cols = m_columns.DisplayOrder
             Dim lefts = ColumnLefts(cols)
@@ -967,6 +1017,7 @@ Namespace Xceed.Grid
             m_downPoint = e.Location
             m_dragging = False
             m_downCell = CellOf(h)
+            m_downGroupBy = If(TypeOf h.Row Is GroupByRow, CType(h.Row, GroupByRow).CellAt(e.Location), Nothing)
             If m_editing IsNot Nothing AndAlso m_editing IsNot m_downCell Then m_editing.LeaveEdit(True)
             If h.Row IsNot Nothing Then
                 If h.OnSelector Then
@@ -989,7 +1040,7 @@ Namespace Xceed.Grid
                     h.Row.RaiseMouseDown(Translate(e, h.Bounds))
                 ElseIf TypeOf h.Row Is CellRow Then
                     If h.Row.CanBeCurrent Then
-                        If m_downCell IsNot Nothing AndAlso AllowCellNavigation Then
+                        If m_downCell IsNot Nothing AndAlso AllowCellNavigation AndAlso m_downCell.CanBeCurrent Then
                             CurrentCell = m_downCell
                         Else
                             CurrentRow = h.Row
@@ -1066,6 +1117,9 @@ Namespace Xceed.Grid
             Dim cell = CellOf(h)
             If m_resizeColumn IsNot Nothing Then
                 m_resizeColumn = Nothing
+            ElseIf m_downGroupBy IsNot Nothing AndAlso Not TypeOf h.Row Is GroupByRow Then
+                ' A grouping box dragged out of the group-by row ends that grouping.
+                m_groupTemplates.Remove(m_downGroupBy.Group)
             ElseIf m_dragging AndAlso TypeOf m_downCell Is ColumnManagerCell Then
                 DropHeader(CType(m_downCell, ColumnManagerCell), h)
             ElseIf cell IsNot Nothing AndAlso cell Is m_downCell Then
@@ -1084,6 +1138,7 @@ Namespace Xceed.Grid
             End If
             m_dragging = False
             m_downCell = Nothing
+            m_downGroupBy = Nothing
             MyBase.OnMouseUp(e)
         End Sub
 

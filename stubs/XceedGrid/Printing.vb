@@ -16,7 +16,7 @@ Namespace Xceed.Grid
 
         Public Sub New(ByVal grid As GridControl)
             m_grid = grid
-            DocumentName = If(grid.FindForm() IsNot Nothing, grid.FindForm().Text, "Grid")
+            DocumentName = If(grid.Title <> "", grid.Title, If(grid.FindForm() IsNot Nothing, grid.FindForm().Text, "Grid"))
         End Sub
 
         Public ReadOnly Property GridControl As GridControl

@@ -58,6 +58,7 @@ Namespace Xceed.Grid
         Public Property CanBeCurrent As Boolean = True
         Public Property CanBeSelected As Boolean = True
         Public Property VisibleWhenCollapsed As Boolean
+        Public Property AccessibleName As String
         Public Property AutoHeightMode As AutoHeightMode = AutoHeightMode.None
         Public Property ShowFixedColumnSplitter As ShowFixedColumnSplitter
 
@@ -106,6 +107,15 @@ Namespace Xceed.Grid
                 Else
                     g.SelectedRows.Remove(Me)
                 End If
+            End Set
+        End Property
+
+        Public Property IsSelected As Boolean
+            Get
+                Return Selected
+            End Get
+            Set(ByVal value As Boolean)
+                Selected = value
             End Set
         End Property
 
@@ -268,6 +278,18 @@ Namespace Xceed.Grid
             RaiseEvent EditCanceled(Me, EventArgs.Empty)
             If m_newRow Then Remove()
         End Sub
+
+        ''' <summary>The height that shows every cell's text (on several lines where the cells wrap).</summary>
+        Public Function GetFittedHeight(ByVal mode As AutoHeightMode) As Integer
+            Dim h = Font.Height + 5
+            For Each c As Cell In m_cells
+                If c.ParentColumn Is Nothing OrElse Not c.ParentColumn.Visible Then Continue For
+                Dim flags = TextFormatFlags.NoPrefix Or If(c.WordWrap OrElse mode <> AutoHeightMode.None, TextFormatFlags.WordBreak, TextFormatFlags.SingleLine)
+                Dim sz = TextRenderer.MeasureText(c.GetDisplayText(), c.Font, New Size(Math.Max(1, c.ParentColumn.Width - 4), Integer.MaxValue), flags)
+                h = Math.Max(h, sz.Height + 5)
+            Next
+            Return h
+        End Function
 
         Friend Sub StartEditInternal()
             m_editing = True
@@ -470,22 +492,72 @@ Namespace Xceed.Grid
             End Get
         End Property
 
-        Friend Overrides Function RowText() As String
+        ''' <summary>One box per grouping level, showing the grouped column's title.</summary>
+        Public Class GroupByCell
+            Friend m_template As Group
+            Friend m_rect As Rectangle
+
+            Public ReadOnly Property Title As String
+                Get
+                    Return m_template.Title
+                End Get
+            End Property
+
+            Public ReadOnly Property Group As Group
+                Get
+                    Return m_template
+                End Get
+            End Property
+
+            ''' <summary>Where the box was last drawn, in the grid's coordinates.</summary>
+            Public ReadOnly Property DisplayRectangle As Rectangle
+                Get
+                    Return m_rect
+                End Get
+            End Property
+        End Class
+
+        Private ReadOnly m_cells As New List(Of GroupByCell)
+
+        Public Function GetCells() As GroupByCell()
             Dim g = GridControl
-            If g Is Nothing OrElse g.GroupTemplates.Count = 0 Then Return "Drag a column header here to group by that column."
-            Dim parts As New List(Of String)
-            For Each t As Group In g.GroupTemplates
-                Dim c = g.Columns(t.GroupBy)
-                parts.Add("[" & If(c Is Nothing, t.GroupBy, c.Title) & "]")
-            Next
-            Return String.Join(" > ", parts)
+            If g IsNot Nothing Then
+                m_cells.RemoveAll(Function(c) Not g.GroupTemplates.Contains(c.m_template))
+                For Each t In g.GroupTemplates
+                    If Not m_cells.Exists(Function(c) c.m_template Is t) Then m_cells.Add(New GroupByCell With {.m_template = t})
+                Next
+                m_cells.Sort(Function(a, b) g.GroupTemplates.IndexOf(a.m_template).CompareTo(g.GroupTemplates.IndexOf(b.m_template)))
+            End If
+            Return m_cells.ToArray()
         End Function
 
-        ''' <summary>A click on a grouped column's name removes that grouping.</summary>
-        Friend Overrides Sub OnRowClick(ByVal e As MouseEventArgs)
-            Dim g = GridControl
-            If g Is Nothing OrElse g.GroupTemplates.Count = 0 OrElse e.Button <> MouseButtons.Right Then Return
-            g.GroupTemplates.RemoveAt(g.GroupTemplates.Count - 1)
+        Friend Function CellAt(ByVal p As Point) As GroupByCell
+            For Each c In m_cells
+                If c.m_rect.Contains(p) Then Return c
+            Next
+            Return Nothing
+        End Function
+
+        Friend Overrides Sub PaintFullRow(ByVal g As Graphics, ByVal bounds As Rectangle)
+            Using b As New SolidBrush(BackColor)
+                g.FillRectangle(b, bounds)
+            End Using
+            Dim cells = GetCells()
+            If cells.Length = 0 Then
+                Dim r = bounds
+                r.Inflate(-6, 0)
+                TextRenderer.DrawText(g, "Drag a column header here to group by that column.", Font, r, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
+                Return
+            End If
+            Dim x = bounds.Left + 6
+            For Each c In cells
+                Dim w = TextRenderer.MeasureText(c.Title, Font).Width + 12
+                c.m_rect = New Rectangle(x, bounds.Top + 4, w, Math.Max(4, bounds.Height - 8))
+                g.FillRectangle(SystemBrushes.Control, c.m_rect)
+                ControlPaint.DrawBorder3D(g, c.m_rect, Border3DStyle.Raised)
+                TextRenderer.DrawText(g, c.Title, Font, c.m_rect, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
+                x += w + 4
+            Next
         End Sub
     End Class
 
