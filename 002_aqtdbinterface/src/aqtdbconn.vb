@@ -199,7 +199,12 @@ err_routine:
         Dim outlen As Short
         On Error GoTo err_routine
         errmsg = ""
-        If mvarConnected Then Disconnect()
+        If mvarConnected Then
+            Disconnect()
+        Else
+            ' a lost connection may still be open in the driver manager
+            SQLDisconnect(hdbc)
+        End If
         If Not form Is Nothing Then hwnd = form.Handle
         outstr = Space(2048)
         rc = SQLDriverConnect(hdbc, hwnd, ConnectString, SQL_NTS, outstr, 2047, outlen, SQL_DRIVER_NOPROMPT)
@@ -249,6 +254,12 @@ err_routine:
         in_trans = False
         Disconnect = rc
     End Function
+
+    ' a query saw the connection fail (SQLSTATE 08xxx)
+    Friend Sub lost_connection()
+        mvarConnected = False
+        mod_trace("Connection lost")
+    End Sub
 
     ' collects the connection's diagnostic records as SQLSTATE(native)text lines
     Friend Function GetErrorMsg() As String

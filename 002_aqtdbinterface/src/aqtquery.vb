@@ -199,6 +199,7 @@ End Enum
         Loop While n < 50
         If rc = SQL_INVALID_HANDLE And retval = "" Then retval = "Invalid handle at " & place
         If firststate <> "" Then sqlstate = firststate
+        If firststate = "08S01" Or firststate = "08003" Then db.lost_connection()
         If rc = SQL_SUCCESS_WITH_INFO Then
             If retval <> "" Then diaginfo = diaginfo & IIf(diaginfo = "", "", vbCrLf) & retval
         End If
