@@ -150,11 +150,6 @@ Option Explicit On
         If dbug And Not dbenv Is Nothing Then dbenv.mod_trace_env("db" & connection_id & " " & p, p1, p2, p3)
     End Sub
 
-    Friend Sub do_msg(ByVal msg As String)
-        If batchmode Or dbenv Is Nothing Then Exit Sub
-        dbenv.do_msg(msg)
-    End Sub
-
     Public Function SetConnectTimeout(ByVal seconds As Integer) As Short
         SetConnectTimeout = SQLSetConnectAttrL(hdbc, SQL_LOGIN_TIMEOUT, New IntPtr(seconds), 0)
     End Function
