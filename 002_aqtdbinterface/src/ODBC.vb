@@ -94,13 +94,13 @@ Module ODBC
     Public Declare Function SQLSetCursorName Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal szCursor As String, ByVal cbCursor As Short) As Short
     ''' <summary>
     ''' The same SQLTables export is declared several times so that each name argument can be passed
-    ''' either as a String or as Integer 0. The driver receives 0 as a null pointer, meaning that
+    ''' either as a String or as IntPtr 0. The driver receives 0 as a null pointer, meaning that
     ''' argument does not restrict the result. In this form only the table type is a String; pass 0
     ''' with length 0 for the others.
     ''' </summary>
     Public Declare Function SQLTablesT Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As IntPtr, ByVal cbTblName As Short, ByVal szTblType As String, ByVal cbTblType As Short) As Short
     ''' <summary>
-    ''' Every argument is an Integer, so passing 0 for all of them lists every table.
+    ''' Every argument is an IntPtr, so passing 0 for all of them lists every table.
     ''' </summary>
     Public Declare Function SQLTablesN Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As IntPtr, ByVal cbTblOwner As Short, ByVal szTblName As IntPtr, ByVal cbTblName As Short, ByVal szTblType As IntPtr, ByVal cbTblType As Short) As Short
     ''' <summary>
@@ -109,7 +109,7 @@ Module ODBC
     Public Declare Function SQLTablesTS Lib "odbc32.dll" Alias "SQLTables" (ByVal hstmt As IntPtr, ByVal szTblQualifier As IntPtr, ByVal cbTblQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As IntPtr, ByVal cbTblName As Short, ByVal szTblType As String, ByVal cbTblType As Short) As Short
     ''' <summary>
     ''' The SQLColumns forms differ only in which arguments are Strings. Here the qualifier, owner
-    ''' and table are text, and the column pattern is Integer 0 so that all columns are returned.
+    ''' and table are text, and the column pattern is IntPtr 0 so that all columns are returned.
     ''' </summary>
     Public Declare Function SQLColumnsDCT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As IntPtr, ByVal szCatQualifier As String, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As IntPtr, ByVal cbColumns As Short) As Short
     Public Declare Function SQLColumnsCT Lib "odbc32.dll" Alias "SQLColumns" (ByVal hstmt As IntPtr, ByVal szCatQualifier As IntPtr, ByVal cbCatQualifier As Short, ByVal szTblOwner As String, ByVal cbTblOwner As Short, ByVal szTblName As String, ByVal cbTblName As Short, ByVal szColumns As IntPtr, ByVal cbColumns As Short) As Short
