@@ -11,7 +11,7 @@ Namespace DAO
         Private ReadOnly ws As New Workspaces
 
         Public Sub New()
-            ws.Add(New Workspace("#Default Workspace#"))
+            ws.Add(New Workspace)
         End Sub
 
         Public ReadOnly Property Workspaces As Workspaces
@@ -28,38 +28,15 @@ Namespace DAO
             list.Add(w)
         End Sub
 
-        Public ReadOnly Property Count As Integer
+        Default Public ReadOnly Property Item(index As Integer) As Workspace
             Get
-                Return list.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Object) As Workspace
-            Get
-                If TypeOf index Is String Then
-                    Dim w = list.Find(Function(x) String.Compare(x.Name, CStr(index), True) = 0)
-                    If w IsNot Nothing Then Return w
-                ElseIf CInt(index) >= 0 AndAlso CInt(index) < list.Count Then
-                    Return list(CInt(index))
-                End If
+                If index >= 0 AndAlso index < list.Count Then Return list(index)
                 Throw New COMException("Item not found in this collection.", &H800A0CC1)
             End Get
         End Property
     End Class
 
     Public Class Workspace
-        Private ReadOnly wsName As String
-
-        Friend Sub New(name As String)
-            wsName = name
-        End Sub
-
-        Public ReadOnly Property Name As String
-            Get
-                Return wsName
-            End Get
-        End Property
-
         Public Function OpenDatabase(Name As String, Optional Options As Object = Nothing, Optional [ReadOnly] As Object = Nothing, Optional Connect As Object = Nothing) As Database
             If Not System.IO.File.Exists(Name) Then Throw New COMException("Could not find file '" & Name & "'.", &H800A0BD0)
             Throw New COMException("Cannot open '" & Name & "': the Microsoft Access database engine (DAO) is not installed on this machine.", &H800A0D0F)
@@ -86,14 +63,10 @@ Namespace DAO
     Public Class QueryDefs
         Private ReadOnly list As New List(Of QueryDef)
 
-        Default Public ReadOnly Property Item(index As Object) As QueryDef
+        Default Public ReadOnly Property Item(name As String) As QueryDef
             Get
-                If TypeOf index Is String Then
-                    Dim q = list.Find(Function(x) String.Compare(x.Name, CStr(index), True) = 0)
-                    If q IsNot Nothing Then Return q
-                ElseIf CInt(index) >= 0 AndAlso CInt(index) < list.Count Then
-                    Return list(CInt(index))
-                End If
+                Dim q = list.Find(Function(x) String.Compare(x.Name, name, True) = 0)
+                If q IsNot Nothing Then Return q
                 Throw New COMException("Item not found in this collection.", &H800A0CC1)
             End Get
         End Property

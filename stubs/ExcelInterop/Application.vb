@@ -25,7 +25,6 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly books As New Workbooks(Me)
 
         Public Property Visible As Boolean
-        Public Property DisplayAlerts As Boolean = True
 
         ' What the last Range.Select chose, and what the last Range.Copy put on the clipboard.
         Public Property Selection As Object
@@ -34,12 +33,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Workbooks As Workbooks
             Get
                 Return books
-            End Get
-        End Property
-
-        Public ReadOnly Property ActiveWorkbook As Workbook
-            Get
-                Return books.Active
             End Get
         End Property
 
@@ -80,26 +73,19 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(index As Object) As Workbook
+        Default Public ReadOnly Property Item(index As Integer) As Workbook
             Get
-                If TypeOf index Is String Then
-                    For Each w In list
-                        If String.Compare(w.Name, CStr(index), True) = 0 Then Return w
-                    Next
-                    Throw New COMException("No workbook named " & CStr(index))
-                End If
-                Return list(CInt(index) - 1)
+                Return list(index - 1)
             End Get
         End Property
 
-        Public Function Add(Optional template As Object = Nothing) As Workbook
+        Public Function Add() As Workbook
             Dim n As Integer = 1
             While list.Exists(Function(w) w.Name = "Book" & n)
                 n += 1
             End While
             Dim wb As New Workbook(app, "Book" & n, "")
             wb.Sheets.Add()
-            wb.Saved = True
             Return Register(wb)
         End Function
 
@@ -109,7 +95,6 @@ Namespace Microsoft.Office.Interop.Excel
             Dim wb As New Workbook(app, System.IO.Path.GetFileName(full), full)
             wb.IsReadOnly = [ReadOnly] IsNot Nothing AndAlso CBool([ReadOnly])
             WorkbookFile.Load(wb, full)
-            wb.Saved = True
             Return Register(wb)
         End Function
 

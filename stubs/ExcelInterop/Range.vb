@@ -18,12 +18,6 @@ Namespace Microsoft.Office.Interop.Excel
             Me.ws = ws : Me.r1 = r1 : Me.c1 = c1 : Me.r2 = r2 : Me.c2 = c2
         End Sub
 
-        Public ReadOnly Property Worksheet As Worksheet
-            Get
-                Return ws
-            End Get
-        End Property
-
         Public ReadOnly Property Row As Integer
             Get
                 Return r1
@@ -48,19 +42,13 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Count As Long
+        Friend ReadOnly Property Count As Long
             Get
                 Return CLng(r2 - r1 + 1) * (c2 - c1 + 1)
             End Get
         End Property
 
         Public ReadOnly Property Columns As Range
-            Get
-                Return Me
-            End Get
-        End Property
-
-        Public ReadOnly Property Rows As Range
             Get
                 Return Me
             End Get
@@ -96,7 +84,6 @@ Namespace Microsoft.Office.Interop.Excel
             Else
                 ws.Values(k) = v
             End If
-            ws.Parent.Saved = False
         End Sub
 
         Private Function CellFormat(r As Integer, c As Integer) As String
@@ -143,15 +130,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
-        Public Property Value2 As Object
-            Get
-                Return Value
-            End Get
-            Set(v As Object)
-                Value = v
-            End Set
-        End Property
-
         ' Text typed into a cell becomes a number or a date where it reads as one.
         Private Shared Function Typed(s As String) As Object
             Dim d As Double, t As Date
@@ -182,7 +160,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         ' The last cell: the lowest used row and the rightmost used column of the sheet.
-        Public Function SpecialCells(Type As XlCellType, Optional Value As Object = Nothing) As Range
+        Public Function SpecialCells(Type As XlCellType) As Range
             Dim mr As Integer = 1, mc As Integer = 1
             For Each k As Long In ws.Values.Keys
                 mr = Math.Max(mr, CInt(k >> 16))
@@ -201,7 +179,6 @@ Namespace Microsoft.Office.Interop.Excel
                 End If
             Next
             ws.Hyperlinks.List.RemoveAll(Function(h) h.Row >= r1 AndAlso h.Row <= r2 AndAlso h.Column >= c1 AndAlso h.Column <= c2)
-            ws.Parent.Saved = False
             Return True
         End Function
 
@@ -211,14 +188,14 @@ Namespace Microsoft.Office.Interop.Excel
             Return True
         End Function
 
-        Public Function Copy(Optional Destination As Object = Nothing) As Object
+        Public Function Copy() As Object
             ws.Parent.Application.CopiedRange = Me
             Return True
         End Function
 
         ' Pastes the copied cells' values over this range; Operation 2 (add) adds them to the
         ' values here, which turns text that reads as a number or a date into one.
-        Public Function PasteSpecial(Optional Paste As Object = Nothing, Optional Operation As Object = Nothing, Optional SkipBlanks As Object = Nothing, Optional Transpose As Object = Nothing) As Object
+        Public Function PasteSpecial(Optional Paste As Object = Nothing, Optional Operation As Object = Nothing) As Object
             Dim src As Range = ws.Parent.Application.CopiedRange
             If src Is Nothing Then Throw New COMException("Nothing has been copied.")
             ws.CheckWritable()
@@ -241,11 +218,10 @@ Namespace Microsoft.Office.Interop.Excel
                 For r As Integer = r1 To r2
                     For c As Integer = c1 To c2
                         Dim s As Object = src.CellValue(src.r1 + (r - r1) Mod h, src.c1 + (c - c1) Mod w)
-                        If s IsNot Nothing OrElse SkipBlanks Is Nothing OrElse Not CBool(SkipBlanks) Then SetCell(r, c, s)
+                        SetCell(r, c, s)
                     Next
                 Next
             End If
-            ws.Parent.Saved = False
             Return True
         End Function
 

@@ -25,7 +25,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Name As String
+        Friend ReadOnly Property Name As String
             Get
                 Return bookName
             End Get
@@ -38,15 +38,7 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Property Saved As Boolean
-
         Public ReadOnly Property Sheets As Sheets
-            Get
-                Return sheetList
-            End Get
-        End Property
-
-        Public ReadOnly Property Worksheets As Sheets
             Get
                 Return sheetList
             End Get
@@ -66,7 +58,6 @@ Namespace Microsoft.Office.Interop.Excel
             If fullPath = "" Then Throw New COMException("The workbook " & bookName & " has no file yet: use SaveAs.")
             If IsReadOnly Then Throw New COMException("'" & bookName & "' is read-only.")
             WorkbookFile.Save(Me, fullPath, Nothing)
-            Saved = True
         End Sub
 
         Public Sub SaveAs(Filename As Object, Optional FileFormat As Object = Nothing)
@@ -75,12 +66,10 @@ Namespace Microsoft.Office.Interop.Excel
             fullPath = full
             bookName = System.IO.Path.GetFileName(full)
             IsReadOnly = False
-            Saved = True
         End Sub
 
-        ' Closes without saving unless SaveChanges is True.
-        Public Sub Close(Optional SaveChanges As Object = Nothing)
-            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then Save()
+        ' Closes without saving.
+        Public Sub Close()
             xlApp.Workbooks.Remove(Me)
         End Sub
     End Class
@@ -115,18 +104,15 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         ' A new sheet goes before the active one (at the end when there is none) and becomes active.
-        Public Function Add(Optional Before As Object = Nothing, Optional After As Object = Nothing) As Object
+        Public Function Add() As Object
             Dim n As Integer = List.Count + 1
             While List.Exists(Function(s) String.Compare(s.Name, "Sheet" & n, True) = 0)
                 n += 1
             End While
             Dim ws As New Worksheet(book, "Sheet" & n)
             Dim at As Integer = If(Active Is Nothing, List.Count, List.IndexOf(Active))
-            If TypeOf Before Is Worksheet Then at = List.IndexOf(CType(Before, Worksheet))
-            If TypeOf After Is Worksheet Then at = List.IndexOf(CType(After, Worksheet)) + 1
             List.Insert(at, ws)
             Active = ws
-            book.Saved = False
             Return ws
         End Function
 

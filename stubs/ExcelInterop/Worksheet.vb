@@ -24,7 +24,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return (CLng(row) << 16) Or col
         End Function
 
-        Public ReadOnly Property Parent As Workbook
+        Friend ReadOnly Property Parent As Workbook
             Get
                 Return book
             End Get
@@ -40,7 +40,6 @@ Namespace Microsoft.Office.Interop.Excel
                     If s IsNot Me AndAlso String.Compare(s.Name, value, True) = 0 Then Throw New COMException("The sheet name '" & value & "' is already taken.")
                 Next
                 sheetName = value
-                book.Saved = False
             End Set
         End Property
 
@@ -96,7 +95,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public Sub Protect(Optional Password As Object = Nothing)
             Me.password = If(Password Is Nothing, "", CStr(Password))
             Protection.AllowDeletingRows = False
-            book.Saved = False
         End Sub
 
         Public Sub Unprotect(Optional Password As Object = Nothing)
@@ -104,7 +102,6 @@ Namespace Microsoft.Office.Interop.Excel
             If If(Password Is Nothing, "", CStr(Password)) <> Me.password Then Throw New COMException("The password you supplied is not correct.")
             Me.password = ""
             Protection.AllowDeletingRows = True
-            book.Saved = False
         End Sub
 
         Friend Sub CheckWritable()
@@ -124,7 +121,6 @@ Namespace Microsoft.Office.Interop.Excel
             Dim list = book.Sheets.List
             list.Remove(Me)
             list.Insert(list.IndexOf(target) + If(TypeOf Before Is Worksheet, 0, 1), Me)
-            book.Saved = False
         End Sub
 
         Public Sub Activate()
@@ -146,7 +142,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Hyperlinks
-        Implements IEnumerable
 
         Private ReadOnly sheet As Worksheet
         Friend ReadOnly List As New List(Of Hyperlink)
@@ -154,12 +149,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(sheet As Worksheet)
             Me.sheet = sheet
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-        End Property
 
         ' Links the anchor's first cell to Address; the cell shows TextToDisplay, else the address.
         Public Function Add(Anchor As Object, Address As String, Optional SubAddress As Object = Nothing, Optional ScreenTip As Object = Nothing, Optional TextToDisplay As Object = Nothing) As Object
@@ -170,10 +159,6 @@ Namespace Microsoft.Office.Interop.Excel
             Dim shown As String = If(h.TextToDisplay <> "", h.TextToDisplay, Address)
             If h.TextToDisplay <> "" OrElse r.CellValue(h.Row, h.Column) Is Nothing Then r.SetCell(h.Row, h.Column, shown)
             Return h
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return List.GetEnumerator()
         End Function
     End Class
 

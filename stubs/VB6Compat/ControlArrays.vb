@@ -36,10 +36,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
 
-        Public Function LBound() As Short
-            Return If(byIndex.Count = 0, 0S, byIndex.Keys(0))
-        End Function
-
         Public Function UBound() As Short
             Return If(byIndex.Count = 0, -1S, byIndex.Keys(byIndex.Count - 1))
         End Function

@@ -106,17 +106,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             DataOf(list)(list.Items(index)) = data
         End Sub
 
-        Public Sub SetItemData(list As ComboBox, index As Integer, data As Integer)
-            DataOf(list)(list.Items(index)) = data
-        End Sub
-
         Public Function GetItemData(list As ListBox, index As Integer) As Integer
-            Dim d As Integer
-            DataOf(list).TryGetValue(list.Items(index), d)
-            Return d
-        End Function
-
-        Public Function GetItemData(list As ComboBox, index As Integer) As Integer
             Dim d As Integer
             DataOf(list).TryGetValue(list.Items(index), d)
             Return d
