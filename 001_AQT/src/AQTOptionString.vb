@@ -13,7 +13,7 @@ Partial Friend Class AQTOptionString
   End Property
   Public ReadOnly Property value(ByVal db As AQTDatabase) As String
     Get
-      Return value(db)
+      Return valueS(db)
     End Get
   End Property
   Public Sub New(ByVal Name As String, ByVal Defaultval As String, ByVal CanBeDbsSpecificOption As Boolean, ByVal Hidden As Boolean)
