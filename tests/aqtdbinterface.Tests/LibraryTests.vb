@@ -186,6 +186,31 @@ Public Class LibraryTests
     End Sub
 
     <Theory, MemberData(NameOf(Dbs))>
+    Public Sub Pause_and_abort_reach_the_query_through_its_key(envvar As String)
+        Dim db = MakeTables(envvar)
+        Dim q = db.CreateQuery(-1)
+        Assert.Equal(0, CInt(q.ExecDirect("SELECT id FROM aqt_child ORDER BY id")))
+        Dim numcols As Integer, more As Boolean
+        q.GetColInfo(numcols)
+        q.BindCols("test", 1000, False, more, False, False)
+        Dim v(numcols) As String
+        ' The Pause and Abort buttons hold GetKey and find the query with dbenv.GetQuery.
+        Assert.Same(q, db.dbenv.GetQuery(q.GetKey()))
+        db.dbenv.GetQuery(q.GetKey()).PauseQuery()
+        Assert.Equal("Paused", q.GetStatus())
+        Assert.Equal(123, CInt(q.FetchOne(v, 1000, Nothing, False, False, True, False, False, True, "", "", "", False, False)))
+        q.UnPauseQuery()
+        Assert.Equal(0, CInt(q.FetchOne(v, 1000, Nothing, False, False, True, False, False, True, "", "", "", False, False)))
+        Assert.Equal("1", v(1))
+        db.dbenv.GetQuery(q.GetKey()).AbortQuery()
+        Assert.True(q.IsAborted())
+        Assert.NotEqual(0, CInt(q.FetchOne(v, 1000, Nothing, False, False, True, False, False, True, "", "", "", False, False)))
+        q.CloseQuery("test", True)
+        Assert.Equal(0, db.Queries.Count)
+        Assert.Null(db.dbenv.GetQuery(q.GetKey()))
+    End Sub
+
+    <Theory, MemberData(NameOf(Dbs))>
     Public Sub Parameter_is_bound_and_used(envvar As String)
         Dim db = MakeTables(envvar)
         Dim q = db.CreateQuery(-1)
