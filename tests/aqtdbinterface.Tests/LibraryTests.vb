@@ -58,7 +58,7 @@ Public Class LibraryTests
         Assert.True(rc = 0 Or rc = 1, sql & ": rc=" & rc & " " & msg)
     End Sub
 
-    ' Runs sql as do_sql_new's mode "P" does and returns its rows (values 1..n, NULL as Nothing).
+    ' Reads the open result set as do_sql_new's mode "P" callers do: its rows (values 1..n, NULL as Nothing).
     Private Shared Function Rows(q As aqtquery) As List(Of String())
         Dim numcols As Integer, more As Boolean
         Assert.Equal(0, CInt(q.GetColInfo(numcols)))
