@@ -138,12 +138,14 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End If
             If TypeOf expression Is Date Then
                 Dim d As Date = CDate(expression)
-                If style = "" Then Return Strings.Format(d)
+                If style = "" OrElse namedFormats.Contains(style.ToLowerInvariant()) Then Return Strings.Format(d, style)
                 If Not HasDatePart(style) Then Return Strings.Format(d.ToOADate(), style)
                 Return d.ToString(NetDatePattern(style))
             End If
             Return Strings.Format(expression, style)
         End Function
+
+        Private ReadOnly namedFormats As String() = {"general date", "long date", "medium date", "short date", "long time", "medium time", "short time"}
 
         Private Function HasDatePart(style As String) As Boolean
             For Each c As Char In style.ToLowerInvariant()
