@@ -245,11 +245,38 @@ Namespace Xceed.Grid.Collections
         End Sub
     End Class
 
+    ''' <summary>Data rows in display (sorted) order.</summary>
+    Public Class ReadOnlyDataRowList
+        Inherits Xceed.Utils.Collections.SortedList
+
+        Friend Sub New()
+        End Sub
+
+        Friend Sub New(ByVal rows As IEnumerable(Of DataRow))
+            MyBase.New(rows)
+        End Sub
+
+        Default Public Shadows ReadOnly Property Item(ByVal index As Integer) As DataRow
+            Get
+                Return CType(InnerList(index), DataRow)
+            End Get
+        End Property
+
+        Public Function Contains(ByVal row As DataRow) As Boolean
+            Return InnerList.Contains(row)
+        End Function
+
+        Friend Function ToList() As List(Of DataRow)
+            Return InnerList.Cast(Of DataRow).ToList()
+        End Function
+    End Class
+
     ''' <summary>The grid's data rows in the order they were added.</summary>
     Public Class DataRowList
-        Inherits Collection(Of DataRow)
+        Inherits ReadOnlyDataRowList
 
         Private ReadOnly m_grid As GridControl
+        Private m_clearing As List(Of DataRow)
 
         Friend Sub New(ByVal grid As GridControl)
             m_grid = grid
@@ -265,50 +292,36 @@ Namespace Xceed.Grid.Collections
         End Function
 
         Friend Sub AddInternal(ByVal r As DataRow)
-            MyBase.InsertItem(Count, r)
+            InnerList.Add(r)
             r.m_grid = m_grid
             r.m_list = Me
+            r.SyncCells(m_grid.Columns)
             m_grid.OnDataRowsChanged()
         End Sub
 
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As DataRow)
-            MyBase.InsertItem(index, item)
-            item.m_grid = m_grid
-            item.m_list = Me
-            item.SyncCells(m_grid.Columns)
-            m_grid.OnDataRowsChanged()
+        Public Sub Remove(ByVal row As DataRow)
+            Dim i = InnerList.IndexOf(row)
+            If i >= 0 Then RemoveAt(i)
         End Sub
 
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            Dim r = Me(index)
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub OnRemoveComplete(ByVal index As Integer, ByVal value As Object)
+            Dim r = CType(value, DataRow)
             m_grid.OnRowRemoved(r)
             r.m_list = Nothing
             m_grid.OnDataRowsChanged()
         End Sub
 
-        Protected Overrides Sub ClearItems()
-            Dim rows = New List(Of DataRow)(Me)
-            MyBase.ClearItems()
-            For Each r In rows
+        Protected Overrides Sub OnClear()
+            m_clearing = ToList()
+        End Sub
+
+        Protected Overrides Sub OnClearComplete()
+            For Each r In m_clearing
                 m_grid.OnRowRemoved(r)
                 r.m_list = Nothing
             Next
+            m_clearing = Nothing
             m_grid.OnDataRowsChanged()
-        End Sub
-
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As DataRow)
-            RemoveItem(index)
-            InsertItem(index, item)
-        End Sub
-    End Class
-
-    ''' <summary>Data rows in display (sorted) order.</summary>
-    Public Class ReadOnlyDataRowList
-        Inherits ReadOnlyCollection(Of DataRow)
-
-        Friend Sub New(ByVal rows As IList(Of DataRow))
-            MyBase.New(rows)
         End Sub
     End Class
 
@@ -355,6 +368,11 @@ Namespace Xceed.Grid.Collections
 
         Friend Sub New(ByVal grid As GridControl)
             m_grid = grid
+        End Sub
+
+        Public Overloads Sub Add(ByVal fieldName As String)
+            Dim c = m_grid.Columns(fieldName)
+            If c IsNot Nothing Then Add(c)
         End Sub
 
         Public Overloads Sub Add(ByVal column As Column, ByVal direction As SortDirection)

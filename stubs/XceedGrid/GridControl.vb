@@ -8,15 +8,43 @@ Namespace Xceed.Grid
 
     ''' <summary>A vertical pane at the left of the grid.</summary>
     Public Class GroupMargin
-        Public Property Visible As Boolean = True
-        Public Property Width As Integer = 17
+        Inherits GridElement
+
+        Friend m_grid As GridControl
+        Private m_width As Integer = 17
+
+        Protected Friend Overrides ReadOnly Property ParentElement As GridElement
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property GridControl As GridControl
+            Get
+                Return m_grid
+            End Get
+        End Property
+
+        Protected Friend Overrides ReadOnly Property DefaultBackColor As Color
+            Get
+                Return SystemColors.Control
+            End Get
+        End Property
+
+        Public Property Width As Integer
+            Get
+                Return m_width
+            End Get
+            Set(ByVal value As Integer)
+                m_width = Math.Max(0, value)
+                OnLayoutChanged()
+            End Set
+        End Property
     End Class
 
     ''' <summary>The pane of row selectors at the left of the grid.</summary>
     Public Class RowSelectorPane
         Inherits GroupMargin
-        Public Property BackColor As Color = SystemColors.Control
-        Public Property ForeColor As Color = SystemColors.ControlText
         Public Property AllowRowResize As Boolean = True
         Public Property OverrideUIStyle As Boolean
         Public Property GradientMap As GradientMap
@@ -93,6 +121,7 @@ Namespace Xceed.Grid
             m_groupTemplates = New GroupList(Sub() RebuildGroups())
             m_sorted = New SortedColumnList(Me)
             m_selected = New SelectedRowList(Me)
+            m_selectorPane.m_grid = Me
             DataRowTemplate = New DataRow()
             BackColor = SystemColors.Window
             ForeColor = SystemColors.WindowText
@@ -327,11 +356,11 @@ Namespace Xceed.Grid
             If recursive AndAlso m_groups.Count > 0 Then
                 Dim l As New List(Of DataRow)
                 For Each g In m_groups
-                    l.AddRange(g.GetSortedDataRows(True))
+                    l.AddRange(g.GetSortedDataRows(True).ToList())
                 Next
                 Return New ReadOnlyDataRowList(l)
             End If
-            Dim rows As New List(Of DataRow)(m_dataRows)
+            Dim rows = m_dataRows.ToList()
             SortRows(rows)
             Return New ReadOnlyDataRowList(rows)
         End Function
@@ -375,7 +404,7 @@ Namespace Xceed.Grid
             m_groups.ClearSilently()
             If m_groupTemplates.Count > 0 Then
                 Dim added As New List(Of Group)
-                BuildLevel(New List(Of DataRow)(m_dataRows), 0, Nothing, m_groups, added)
+                BuildLevel(m_dataRows.ToList(), 0, Nothing, m_groups, added)
                 For Each g In added
                     RaiseEvent GroupAdded(Me, New GroupAddedEventArgs(g))
                 Next
@@ -424,7 +453,7 @@ Namespace Xceed.Grid
 
         Friend Sub OnColumnsChanged()
             m_template.SyncCells(m_columns)
-            For Each r In m_dataRows
+            For Each r As DataRow In m_dataRows
                 r.SyncCells(m_columns)
             Next
             For Each l In {m_fixedHeaders, m_headers, m_footers, m_fixedFooters}
@@ -501,7 +530,7 @@ Namespace Xceed.Grid
                     AddGroupRows(g, l)
                 Next
             Else
-                For Each r In GetSortedDataRows(False)
+                For Each r As DataRow In GetSortedDataRows(False)
                     If r.Visible Then l.Add(r)
                 Next
             End If
@@ -521,7 +550,7 @@ Namespace Xceed.Grid
                         AddGroupRows(sg, l)
                     Next
                 Else
-                    For Each r In g.GetSortedDataRows(False)
+                    For Each r As DataRow In g.GetSortedDataRows(False)
                         If r.Visible Then l.Add(r)
                     Next
                 End If

@@ -111,7 +111,7 @@ Namespace Xceed.Grid
             End If
             If recursive Then
                 For Each sg In m_groups
-                    l.AddRange(sg.GetSortedDataRows(True))
+                    l.AddRange(sg.GetSortedDataRows(True).ToList())
                 Next
             End If
             Return New ReadOnlyDataRowList(l)

@@ -97,6 +97,7 @@ Namespace Xceed.Grid
         Public Property FixedHeader As New VisualGridElementStyle
         Public Property FixedFooter As New VisualGridElementStyle
         Public Property GridHeader As New VisualGridElementStyle
+        Public Property InsertionRow As New VisualGridElementStyle
         ''' <summary>Styles the data rows take in turn (one style, or two for alternating rows).</summary>
         Public ReadOnly Property DataRows As New List(Of VisualGridElementStyle)
 
@@ -108,6 +109,7 @@ Namespace Xceed.Grid
             Yield New KeyValuePair(Of String, VisualGridElementStyle)("FixedHeader", FixedHeader)
             Yield New KeyValuePair(Of String, VisualGridElementStyle)("FixedFooter", FixedFooter)
             Yield New KeyValuePair(Of String, VisualGridElementStyle)("GridHeader", GridHeader)
+            Yield New KeyValuePair(Of String, VisualGridElementStyle)("InsertionRow", InsertionRow)
         End Function
 
         Public Sub Save(ByVal fileName As String, ByVal overwrite As Boolean)
@@ -139,6 +141,7 @@ Namespace Xceed.Grid
                     Case "FixedHeader" : ss.FixedHeader = s
                     Case "FixedFooter" : ss.FixedFooter = s
                     Case "GridHeader" : ss.GridHeader = s
+                    Case "InsertionRow" : ss.InsertionRow = s
                     Case "DataRow" : ss.DataRows.Add(s)
                 End Select
             Next
@@ -152,6 +155,11 @@ Namespace Xceed.Grid
             If Not Grid.GridLineColor.IsEmpty Then g.GridLineColor = Grid.GridLineColor
             If Not RowSelectorPane.EffectiveBackColor.IsEmpty Then g.RowSelectorPane.BackColor = RowSelectorPane.EffectiveBackColor
             If RowSelectorPane.GradientMap IsNot Nothing Then g.RowSelectorPane.GradientMap = RowSelectorPane.GradientMap
+            For Each l In {g.FixedHeaderRows, g.FixedFooterRows, g.HeaderRows, g.FooterRows}
+                For Each r In l
+                    If TypeOf r Is Xceed.Grid.InsertionRow Then InsertionRow.ApplyTo(r)
+                Next
+            Next
             For Each r In g.FixedHeaderRows
                 FixedHeader.ApplyTo(r)
                 If TypeOf r Is Xceed.Grid.ColumnManagerRow Then ColumnManagerRow.ApplyTo(r)
@@ -169,7 +177,7 @@ Namespace Xceed.Grid
             If DataRows.Count > 0 Then
                 DataRows(0).ApplyTo(g.DataRowTemplate)
                 Dim i = 0
-                For Each r In g.GetSortedDataRows(True)
+                For Each r As DataRow In g.GetSortedDataRows(True)
                     DataRows(i Mod DataRows.Count).ApplyTo(r)
                     i += 1
                 Next
