@@ -119,8 +119,10 @@ Option Explicit On
         End Get
     End Property
 
-    ' called by the queries for each updating statement
+    ' called by the queries for each updating statement; with autocommit on, each statement is
+    ' already committed, so only rows changed inside a transaction are counted
     Friend Sub add_updates(ByVal numrows As Integer)
+        If Not in_trans Then Exit Sub
         mvarNumUpdates = mvarNumUpdates + 1
         mvarNumRowsUpdated = mvarNumRowsUpdated + numrows
     End Sub
