@@ -12,7 +12,7 @@ Module Database
     Public Const SQL_SMALLINT As Integer = 5
 
     Declare Function SQLGetFunctions Lib "odbc32.dll" ( _
-            ByVal hdbc As Integer, _
+            ByVal hdbc As IntPtr, _
             ByVal func As Short, _
             ByRef funcsup As Short) As Short
 

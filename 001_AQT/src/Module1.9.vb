@@ -21,7 +21,7 @@ Partial Module Module1
         Dim retstr As String
         Dim is_discard As Boolean
         Dim retval As Short
-        Dim htemp As Integer
+        Dim htemp As IntPtr
         Dim j As Short
         Dim dblist As DB_list_type
         Dim db As AQTDatabase
