@@ -587,10 +587,11 @@ Namespace Syncfusion.Windows.Forms.Edit
             Return doc
         End Function
 
-        ''' <summary>The text between two offsets (all of it by default) as RTF in the editor font.</summary>
-        Public Function GetTextAsRTF(Optional ByVal startOffset As Integer = 0, Optional ByVal endOffset As Integer = -1) As String
+        ''' <summary>The text between two places (all of it by default) as RTF in the editor font.</summary>
+        Public Function GetTextAsRTF(Optional ByVal startPoint As TextPoint = Nothing, Optional ByVal endPoint As TextPoint = Nothing) As String
             Dim t = MyBase.Text
-            If endOffset < 0 OrElse endOffset > t.Length Then endOffset = t.Length
+            Dim startOffset = If(startPoint Is Nothing, 0, Math.Min(startPoint.Offset, t.Length))
+            Dim endOffset = If(endPoint Is Nothing, t.Length, Math.Min(endPoint.Offset, t.Length))
             Dim sb As New System.Text.StringBuilder("{\rtf1\ansi\deff0{\fonttbl{\f0 " & Font.Name & ";}}\f0\fs" & CInt(Font.SizeInPoints * 2) & " ")
             For Each c In t.Substring(startOffset, Math.Max(0, endOffset - startOffset)).Replace(vbCrLf, vbLf)
                 Select Case c
@@ -682,7 +683,16 @@ Namespace Syncfusion.Windows.Forms.Edit
 #End Region
 
 #Region "Keys, mouse and change tracking"
-        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ''' <summary>The open list's keys, the editor's own bindings, Tab as spaces and auto-indent,
+        ''' after the program's KeyDown handlers, so its menus and handlers come first.</summary>
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.Handled OrElse Not HandleKey(e.KeyData) Then Return
+            e.Handled = True
+            e.SuppressKeyPress = True
+        End Sub
+
+        Private Function HandleKey(ByVal keyData As Keys) As Boolean
             If Choice.IsOpen Then
                 Select Case keyData
                     Case Keys.Up : Choice.MoveSelection(-1) : Return True
@@ -707,7 +717,7 @@ Namespace Syncfusion.Windows.Forms.Edit
                 SelectedText = vbLf & s.Substring(0, s.Length - s.TrimStart(" "c, ChrW(9)).Length)
                 Return True
             End If
-            Return MyBase.ProcessCmdKey(msg, keyData)
+            Return False
         End Function
 
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)

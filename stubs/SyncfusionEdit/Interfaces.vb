@@ -112,29 +112,37 @@ Namespace Syncfusion.Windows.Forms.Edit.Utils
             VirtualColumn = column
             Me.Offset = offset
         End Sub
+
+        Public Shared Operator <(ByVal a As TextPoint, ByVal b As TextPoint) As Boolean
+            Return a.Offset < b.Offset
+        End Operator
+
+        Public Shared Operator >(ByVal a As TextPoint, ByVal b As TextPoint) As Boolean
+            Return a.Offset > b.Offset
+        End Operator
     End Class
 
-    ''' <summary>A stretch of text: the selection. Start and End are offsets, Top and Bottom the
-    ''' first and last places.</summary>
+    ''' <summary>A stretch of text: the selection. Top and Bottom are its first and last places,
+    ''' Start and End the same places in the order the selection was made.</summary>
     Public Interface ITextRange
         ReadOnly Property Top As TextPoint
         ReadOnly Property Bottom As TextPoint
-        ReadOnly Property Start As Integer
-        ReadOnly Property [End] As Integer
+        ReadOnly Property Start As TextPoint
+        ReadOnly Property [End] As TextPoint
     End Interface
 
     Friend Class TextRange
         Implements ITextRange
         Public ReadOnly Property Top As TextPoint Implements ITextRange.Top
         Public ReadOnly Property Bottom As TextPoint Implements ITextRange.Bottom
-        Public ReadOnly Property Start As Integer Implements ITextRange.Start
+        Public ReadOnly Property Start As TextPoint Implements ITextRange.Start
             Get
-                Return Top.Offset
+                Return Top
             End Get
         End Property
-        Public ReadOnly Property [End] As Integer Implements ITextRange.End
+        Public ReadOnly Property [End] As TextPoint Implements ITextRange.End
             Get
-                Return Bottom.Offset
+                Return Bottom
             End Get
         End Property
         Public Sub New(ByVal top As TextPoint, ByVal bottom As TextPoint)
