@@ -16,6 +16,7 @@ Namespace Xceed.Chart.Core
     End Class
 
     Public Class NumericScale
+        Public Property AutoLabels As Boolean = True
         Public Property AutoMin As Boolean = True
         Public Property AutoMax As Boolean = True
         Public Property Min As Double
@@ -26,6 +27,7 @@ Namespace Xceed.Chart.Core
     End Class
 
     Public Class DateTimeScale
+        Public Property AutoLabels As Boolean = True
         Public Property AutoMin As Boolean = True
         Public Property AutoMax As Boolean = True
         Public Property Min As Double
@@ -89,8 +91,8 @@ Namespace Xceed.Chart.Core
     End Class
 
     Public Class LightModel
-        Public Property Scheme As Integer
-        Public Sub SetPredefinedScheme(ByVal scheme As Integer)
+        Public Property Scheme As LightScheme
+        Public Sub SetPredefinedScheme(ByVal scheme As LightScheme)
             Me.Scheme = scheme
         End Sub
     End Class

@@ -90,7 +90,7 @@ Namespace Xceed.Chart
             End Set
         End Property
 
-        Public ReadOnly Property ImageExport As New ImageExport(Me)
+        Public ReadOnly Property ImageExport As New Core.ImageExport(Me)
         Public ReadOnly Property PrintManager As New PrintManager(Me)
         Public ReadOnly Property State As New ChartState(Me)
 
@@ -118,28 +118,6 @@ Namespace Xceed.Chart
                 f.ShowDialog(Me)
             End Using
             Refresh()
-        End Sub
-    End Class
-
-    Public Class ImageExport
-        Private ReadOnly m_owner As ChartControl
-
-        Friend Sub New(ByVal owner As ChartControl)
-            m_owner = owner
-        End Sub
-
-        Public Sub SaveToImageFile(ByVal fileName As String, ByVal size As Size, ByVal pixelFormat As Imaging.PixelFormat, ByVal format As Imaging.ImageFormat, ByVal quality As Integer, ByVal transparent As Boolean)
-            Using bmp = m_owner.RenderToBitmap(size)
-                bmp.Save(fileName, format)
-            End Using
-        End Sub
-
-        Public Sub ShowDialog()
-            Using dlg As New SaveFileDialog With {.Filter = "PNG|*.png|JPEG|*.jpg|Bitmap|*.bmp|GIF|*.gif|TIFF|*.tif"}
-                If dlg.ShowDialog() <> DialogResult.OK Then Return
-                Dim fmts() = {Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg, Imaging.ImageFormat.Bmp, Imaging.ImageFormat.Gif, Imaging.ImageFormat.Tiff}
-                SaveToImageFile(dlg.FileName, m_owner.Size, Imaging.PixelFormat.Format32bppArgb, fmts(dlg.FilterIndex - 1), 100, False)
-            End Using
         End Sub
     End Class
 
@@ -175,6 +153,30 @@ Namespace Xceed.Chart
             m_owner.Refresh()
         End Sub
     End Class
+
+    Namespace Core
+        Public Class ImageExport
+            Private ReadOnly m_owner As ChartControl
+
+            Friend Sub New(ByVal owner As ChartControl)
+                m_owner = owner
+            End Sub
+
+            Public Sub SaveToImageFile(ByVal fileName As String, ByVal size As Size, ByVal pixelFormat As Imaging.PixelFormat, ByVal format As Imaging.ImageFormat, ByVal quality As Integer, ByVal transparent As Boolean)
+                Using bmp = m_owner.RenderToBitmap(size)
+                    bmp.Save(fileName, format)
+                End Using
+            End Sub
+
+            Public Sub ShowDialog()
+                Using dlg As New SaveFileDialog With {.Filter = "PNG|*.png|JPEG|*.jpg|Bitmap|*.bmp|GIF|*.gif|TIFF|*.tif"}
+                    If dlg.ShowDialog() <> DialogResult.OK Then Return
+                    Dim fmts() = {Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg, Imaging.ImageFormat.Bmp, Imaging.ImageFormat.Gif, Imaging.ImageFormat.Tiff}
+                    SaveToImageFile(dlg.FileName, m_owner.Size, Imaging.PixelFormat.Format32bppArgb, fmts(dlg.FilterIndex - 1), 100, False)
+                End Using
+            End Sub
+        End Class
+    End Namespace
 
     ''' <summary>A toolbar for a ChartControl: copy, save as image and print.</summary>
     Public Class ChartToolbarControl

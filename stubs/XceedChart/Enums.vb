@@ -14,13 +14,22 @@ Namespace Xceed.Chart.GraphicsCore
 End Namespace
 
 Namespace Xceed.Chart.Utilities
+    ' The chart window writes DateShort, HourMinute or HourMinuteSecond and reads the same axis
+    ' back as the three *Meridian names, so each pair is one value.
     Public Enum ValueFormat
         Normal
+        ShortFormat
         [Date]
+        DateFormat = [Date]
+        DateShort
+        DateShortMonthAndMeridian = DateShort
         Time
-        DateShortMonthAndMeridian
-        DateDayOfWeekAndMeridian
-        TimeDayOfWeekAndMeridian
+        HourMinute
+        DateDayOfWeekAndMeridian = HourMinute
+        HourMinuteSecond
+        TimeDayOfWeekAndMeridian = HourMinuteSecond
+        SimpleTimeFormat
+        DetailedTimeFormat
         Custom
     End Enum
 End Namespace
@@ -128,6 +137,7 @@ Namespace Xceed.Chart.Core
         Line = LineSeriesStyleNormal
         Tape
         Tube
+        Ellipsoid
     End Enum
     Public Enum PointStyle
         PointStyleEllipse
@@ -155,6 +165,17 @@ Namespace Xceed.Chart.Core
     Public Enum AppearanceFillMode
         Series
         Cycle
+    End Enum
+    Public Enum LightScheme
+        None
+        SoftTopLeft
+        SoftFrontal
+        SoftTopRight
+        ShinyTopLeft
+        ShinyFrontal
+        ShinyTopRight
+        MetallicLustre
+        NorthernLights
     End Enum
     Public Enum RenderDevice
         GDI

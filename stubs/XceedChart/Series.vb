@@ -63,7 +63,7 @@ Namespace Xceed.Chart.Core
         Public ReadOnly Property LineProperties As New List(Of LineProperties)
     End Class
 
-    Public MustInherit Class Series
+    Public MustInherit Class SeriesBase
         Public Property Name As String = ""
         Public Property Visible As Boolean = True
         Public ReadOnly Property Values As New DataSeries
@@ -102,6 +102,10 @@ Namespace Xceed.Chart.Core
         End Function
     End Class
 
+    Public MustInherit Class Series
+        Inherits SeriesBase
+    End Class
+
     ''' <summary>A series with X values (used when the category axis is scaled by value).</summary>
     Public MustInherit Class XYSeries
         Inherits Series
@@ -115,6 +119,7 @@ Namespace Xceed.Chart.Core
         Public Property WidthPercent As Integer = 50
         Public Property DepthPercent As Integer = 50
         Public Property BarFillEffect As FillEffect = New FillEffect(Color.SteelBlue)
+        Public Property BarBorder As LineProperties = New LineProperties(1, Color.Black)
         Public Property MultiBarMode As MultiBarMode = MultiBarMode.None
         Friend Overrides Function MainFill() As FillEffect
             Return BarFillEffect
@@ -138,6 +143,7 @@ Namespace Xceed.Chart.Core
         Public Property DepthPercent As Integer = 50
         Public Property DropLines As Boolean
         Public Property AreaFillEffect As FillEffect = New FillEffect(Color.SteelBlue)
+        Public Property AreaBorder As LineProperties = New LineProperties(1, Color.Black)
         Public Property MultiAreaMode As MultiAreaMode = MultiAreaMode.None
         Friend Overrides Function MainFill() As FillEffect
             Return AreaFillEffect
@@ -149,6 +155,7 @@ Namespace Xceed.Chart.Core
         Public Property PointStyle As PointStyle = PointStyle.PointStyleEllipse
         Public Property Size As Single = 3
         Public Property PointFillEffect As FillEffect = New FillEffect(Color.SteelBlue)
+        Public Property PointBorder As LineProperties = New LineProperties(1, Color.Black)
         Public ReadOnly Property ZValues As New DataSeries
         Public Property UseZValues As Boolean
         Friend Overrides Function MainFill() As FillEffect

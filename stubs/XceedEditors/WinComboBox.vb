@@ -16,6 +16,12 @@ Namespace Xceed.Editors
             End Get
         End Property
 
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Object
+            Get
+                Return m_values(index)
+            End Get
+        End Property
+
         Public Overrides Function ToString() As String
             If m_values Is Nothing OrElse m_values.Length = 0 OrElse m_values(0) Is Nothing Then Return ""
             Return m_values(0).ToString
@@ -45,6 +51,7 @@ Namespace Xceed.Editors
         Private ReadOnly m_image As New PictureBox
         Private m_index As Integer = -1
         Private m_setting As Boolean
+        Private m_drop As ToolStripDropDown
 
         Public Event SelectedIndexChanged As EventHandler
         Public Event SelectedValueChanged As EventHandler
@@ -169,8 +176,21 @@ Namespace Xceed.Editors
             e.Handled = True
         End Sub
 
+        Public Property DroppedDown As Boolean
+            Get
+                Return m_drop IsNot Nothing AndAlso m_drop.Visible
+            End Get
+            Set(ByVal value As Boolean)
+                If value Then
+                    OpenDropDown()
+                ElseIf m_drop IsNot Nothing Then
+                    m_drop.Close()
+                End If
+            End Set
+        End Property
+
         Public Sub OpenDropDown()
-            If m_items.Count = 0 Then Return
+            If m_items.Count = 0 OrElse DroppedDown Then Return
             Dim list As New ListBox With {.BorderStyle = Windows.Forms.BorderStyle.None, .IntegralHeight = False}
             For Each item In m_items
                 list.Items.Add(item)
@@ -179,6 +199,7 @@ Namespace Xceed.Editors
             list.Size = New Size(Math.Max(Me.Width, 60), Math.Min(m_items.Count, 12) * list.ItemHeight + 4)
             Dim host As New ToolStripControlHost(list) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False, .Size = list.Size}
             Dim drop As New ToolStripDropDown With {.Padding = Padding.Empty}
+            m_drop = drop
             drop.Items.Add(host)
             AddHandler list.Click, Sub(s, e)
                                        SelectedIndex = list.SelectedIndex
