@@ -31,6 +31,8 @@ Namespace Syncfusion.Windows.Forms.Edit
         Private findDlg As FindDialog
         Private replaceDlg As FindDialog
         Private backBrush As Syncfusion.Drawing.BrushInfo
+        Private cacheRaw As String
+        Private cacheLines As String()
 
         Public Event SelectionChanged As EventHandler
         Public Event CursorPositionChanged As EventHandler
@@ -182,26 +184,32 @@ Namespace Syncfusion.Windows.Forms.Edit
 
         Public Shadows Property Lines As EditLines
             Get
-                Return New EditLines(Text.Split(ChrW(10)))
+                Return New EditLines(AllLines())
             End Get
             Set(ByVal value As EditLines)
                 Text = String.Join(vbLf, CType(value, String()))
             End Set
         End Property
 
+        ''' <summary>The lines, split again only when the text has changed.</summary>
+        Private Function AllLines() As String()
+            Dim t = MyBase.Text
+            If cacheLines Is Nothing OrElse t <> cacheRaw Then
+                cacheRaw = t
+                cacheLines = t.Replace(vbCrLf, vbLf).Split(ChrW(10))
+            End If
+            Return cacheLines
+        End Function
+
         Private ReadOnly Property LineCount As Integer
             Get
-                Dim n = 1, t = MyBase.Text
-                For i = 0 To t.Length - 1
-                    If t(i) = ChrW(10) Then n += 1
-                Next
-                Return n
+                Return AllLines().Length
             End Get
         End Property
 
         ''' <summary>The text of a 1-based line; "" past the ends.</summary>
         Public Function GetLineText(ByVal line As Integer) As String
-            Dim ls = Text.Split(ChrW(10))
+            Dim ls = AllLines()
             If line < 1 OrElse line > ls.Length Then Return ""
             Return ls(line - 1)
         End Function
