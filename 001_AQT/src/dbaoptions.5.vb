@@ -483,13 +483,13 @@ handle_err:
 
     End Sub
 
-    Private Sub chkadmin_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkadmin_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkadmin.CheckStateChanged
         ' Changes are ignored while the checkbox is disabled, for example when its option is
         ' locked.
         If Not chkadmin.Enabled Then Exit Sub
         comallowc(2).Enabled = (chkadmin.CheckState = System.Windows.Forms.CheckState.Checked)
     End Sub
-    Private Sub chkallows_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkallows_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkallows.CheckStateChanged
         comallowc(0).Enabled = (chkallows.CheckState = System.Windows.Forms.CheckState.Checked)
 
     End Sub
@@ -529,7 +529,7 @@ handle_err:
             End If
         End If
     End Sub
-    Private Sub chkdrivers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkdrivers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkdrivers.CheckStateChanged
         Dim driver_str As String
         If Not chkdrivers.Enabled Then Exit Sub
         fpdriver.Visible = CBool(chkdrivers.Checked)
@@ -545,7 +545,7 @@ handle_err:
             load_drivers(True, driver_str)
         End If
     End Sub
-    Private Sub chkedcheck_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkedcheck_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkedcheck.CheckStateChanged
         ' The warning appears only when the user unchecks the box. The change flag below is set
         ' during loading as well.
         If Not formload And chkedcheck.CheckState = System.Windows.Forms.CheckState.Unchecked Then
@@ -553,7 +553,7 @@ handle_err:
         End If
         optedit_changed = True
     End Sub
-    Private Sub chkedel_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkedel_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkedel.CheckStateChanged
         optedit_changed = True
     End Sub
 
@@ -567,7 +567,7 @@ handle_err:
         opthist_changed = True
     End Sub
 
-    Private Sub chkhistproc_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkhistproc_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkhistproc.CheckStateChanged
         opthist_changed = True
     End Sub
 

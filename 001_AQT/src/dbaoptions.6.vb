@@ -211,7 +211,7 @@ bye:
 
     End Sub
 
-    Private Sub chkodbc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkodbc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkodbc.CheckedChanged
         Me.comallowc(4).Enabled = (chkodbc.CheckState = CheckState.Checked)
     End Sub
 
@@ -287,7 +287,7 @@ bye:
         If Not formload Then ed_options_changed = True
     End Sub
 
-    Private Sub chksynttab_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chksynttab_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chksynttab.CheckedChanged
         ' The fixed tab stop and the syntax tab size are mutually exclusive. Only one box is
         ' editable at a time.
         txttabstop.Enabled = Not chksynttab.Checked

@@ -27,7 +27,7 @@ Partial Friend Class dbaoptions
 
     End Sub
 
-    Private Sub chkmon_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkmon_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkmon.CheckStateChanged
 
         ' Same rule for the monitor option: lock button 5 follows the checkbox.
         comallowc.Item(5).Enabled = chkmon.CheckState = CheckState.Checked
@@ -73,7 +73,7 @@ Partial Friend Class dbaoptions
 
 
 
-    Private Sub chksavepw_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksavepw_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksavepw.CheckStateChanged
 
 
         ' The lock button for saving passwords (comallowc 3) is usable only while the box is
@@ -84,7 +84,7 @@ Partial Friend Class dbaoptions
 
 
 
-    Private Sub chksyntb_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksyntb_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksyntb.CheckStateChanged
 
         ' While syntax colours are being loaded into the controls, the check change must not be
         ' written back as a user edit.
@@ -94,7 +94,7 @@ Partial Friend Class dbaoptions
 
     End Sub
 
-    Private Sub chksynti_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksynti_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksynti.CheckStateChanged
 
         ' Control changes made while the form loads must not mark the editor options as changed.
         If Not formload Then ed_options_changed = True
@@ -102,7 +102,7 @@ Partial Friend Class dbaoptions
     End Sub
 
 
-    Private Sub chksynttab_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksynttab_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksynttab.CheckStateChanged
 
         If Not formload Then ed_options_changed = True
 
@@ -123,7 +123,7 @@ Partial Friend Class dbaoptions
     End Sub
 
 
-    Private Sub cmbdelim_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbdelim_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbdelim.SelectedIndexChanged
 
         ' SelectedIndex is shifted down by one so that "/" (list item 1) gives 0 and "GO" (item 2)
         ' gives 1. "Semicolon" gives -1, and "#", "@" and "None" give 2 to 4; all of these clear
@@ -253,7 +253,7 @@ err_comaudview:
 
     End Sub
 
-    Private Sub comcancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comcancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comcancel.Click, CloseToolStripMenuItem.Click
 
 
         Close()
@@ -295,7 +295,7 @@ err_comaudview:
 
     End Sub
 
-    Private Sub comdef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comdef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Comdef.Click, mendefault.Click
 
         opt.ResetOptions()
 
@@ -408,7 +408,7 @@ err_seldir:
     End Sub
 
 
-    Private Sub comhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comhelp.Click
 
         menhelp_Click(menhelp, New System.EventArgs())
 
@@ -447,7 +447,7 @@ err_otrcf:
 
     End Sub
 
-    Private Sub comsave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comsave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comsave.Click, mensave.Click
         Dim retc As Object
 
         retc = save_options()
@@ -560,7 +560,7 @@ err_otrcf:
 
     End Sub
 
-    Private Sub comsynreset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comsynreset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comsynreset.Click
 
         set_default_colors(False)
 
@@ -595,7 +595,7 @@ err_comsyntc:
 
 
 
-    Private Sub comsyntf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comsyntf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comsyntf.Click
         On Error GoTo err_comsyntf
         ' Val gives 0 for text that is not numeric. A font size of 0 makes the Font constructor
         ' throw, and the handler then ends the routine without any message.
@@ -646,7 +646,7 @@ err_comunitf:
     End Sub
 
 
-    Private Sub dbaoptions_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dbaoptions_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo err_load
 
         initialise_form(Me)
@@ -819,7 +819,7 @@ err_load:
 
     End Sub
 
-    Private Sub lstdriver_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lstdriver_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstdriver.Enter
 
         ' Once the driver option has been locked, chkdrivers is disabled and focus is sent back to
         ' the tree, so the driver list cannot be worked with.
