@@ -33,6 +33,20 @@ Namespace Xceed.Chart
                 OrElse t Is GetType(Color) OrElse t Is GetType(Font) OrElse t Is GetType(Point) OrElse t Is GetType(PointF) OrElse t Is GetType(Size)
         End Function
 
+        ' PointF has no type converter: it is written as "x;y".
+        Private Function ToText(ByVal v As Object) As String
+            If TypeOf v Is PointF Then Return CType(v, PointF).X.ToString(Globalization.CultureInfo.InvariantCulture) & ";" & CType(v, PointF).Y.ToString(Globalization.CultureInfo.InvariantCulture)
+            Return TypeDescriptor.GetConverter(v.GetType).ConvertToInvariantString(v)
+        End Function
+
+        Private Function FromText(ByVal t As Type, ByVal s As String) As Object
+            If t Is GetType(PointF) Then
+                Dim xy = s.Split(";"c)
+                Return New PointF(Single.Parse(xy(0), Globalization.CultureInfo.InvariantCulture), Single.Parse(xy(1), Globalization.CultureInfo.InvariantCulture))
+            End If
+            Return TypeDescriptor.GetConverter(t).ConvertFromInvariantString(s)
+        End Function
+
         Private Function Props(ByVal t As Type) As IEnumerable(Of PropertyInfo)
             Return t.GetProperties(BindingFlags.Public Or BindingFlags.Instance).Where(Function(p) p.GetIndexParameters.Length = 0)
         End Function
@@ -43,7 +57,7 @@ Namespace Xceed.Chart
                 el.SetAttributeValue("null", "1")
             ElseIf IsSimple(o.GetType) Then
                 el.SetAttributeValue("t", o.GetType.FullName)
-                el.Value = TypeDescriptor.GetConverter(o.GetType).ConvertToInvariantString(o)
+                el.Value = ToText(o)
             Else
                 el.SetAttributeValue("type", o.GetType.FullName)
                 If TypeOf o Is IList Then
@@ -55,7 +69,7 @@ Namespace Xceed.Chart
                         Dim v = p.GetValue(o, Nothing)
                         If v Is Nothing Then Continue For
                         If IsSimple(p.PropertyType) Then
-                            If p.CanWrite Then el.SetAttributeValue(p.Name, TypeDescriptor.GetConverter(p.PropertyType).ConvertToInvariantString(v))
+                            If p.CanWrite Then el.SetAttributeValue(p.Name, ToText(v))
                         Else
                             el.Add(ToXml(p.Name, v))
                         End If
@@ -73,7 +87,7 @@ Namespace Xceed.Chart
             If el.Attribute("null") IsNot Nothing Then Return Nothing
             If el.Attribute("t") IsNot Nothing Then
                 Dim t = If(FindType(el.Attribute("t").Value), GetType(String))
-                Return TypeDescriptor.GetConverter(t).ConvertFromInvariantString(el.Value)
+                Return FromText(t, el.Value)
             End If
             Dim o = Activator.CreateInstance(FindType(el.Attribute("type").Value))
             ReadInto(el, o)
@@ -92,7 +106,7 @@ Namespace Xceed.Chart
             For Each p In Props(o.GetType)
                 If IsSimple(p.PropertyType) Then
                     Dim a = el.Attribute(p.Name)
-                    If a IsNot Nothing AndAlso p.CanWrite Then p.SetValue(o, TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(a.Value), Nothing)
+                    If a IsNot Nothing AndAlso p.CanWrite Then p.SetValue(o, FromText(p.PropertyType, a.Value), Nothing)
                     Continue For
                 End If
                 Dim child = el.Element(p.Name)
