@@ -22,8 +22,6 @@ Namespace Xceed.Grid
         Public Event ValueChanged As EventHandler
         Public Event EnteringEdit As EventHandler(Of EnteringEditEventArgs)
         Public Event LeavingEdit As EventHandler(Of LeavingEditEventArgs)
-        Public Event EditEntered As EventHandler
-        Public Event EditLeft As EventHandler
 
         Protected Friend Overrides ReadOnly Property ParentElement As GridElement
             Get
@@ -238,7 +236,6 @@ Namespace Xceed.Grid
             If ctl Is Nothing Then Return
             m_editControl = ctl
             g.ShowEditor(Me, ctl)
-            RaiseEvent EditEntered(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>Takes the editor control away; with commit the edited value becomes the cell's.</summary>
@@ -262,7 +259,6 @@ Namespace Xceed.Grid
             Dim g = GridControl
             If g IsNot Nothing Then g.HideEditor(ctl)
             If commit Then Value = le.NewValue
-            RaiseEvent EditLeft(Me, EventArgs.Empty)
         End Sub
 
         Public Sub BringIntoView()
@@ -286,8 +282,6 @@ Namespace Xceed.Grid
             ValueChangedEvent = c.ValueChangedEvent
             EnteringEditEvent = c.EnteringEditEvent
             LeavingEditEvent = c.LeavingEditEvent
-            EditEnteredEvent = c.EditEnteredEvent
-            EditLeftEvent = c.EditLeftEvent
         End Sub
     End Class
 
@@ -336,7 +330,6 @@ Namespace Xceed.Grid
         Inherits Cell
 
         Public Property StatFunction As StatFunction = StatFunction.None
-        Public Property StatFieldName As String = ""
 
         Private m_format As String
         Public Property FormatSpecifier As String
@@ -354,9 +347,6 @@ Namespace Xceed.Grid
                 Return FormatSpecifier
             End Get
         End Property
-        Public Property ResultDataType As Type
-        Public Property TitleFormat As String = "%StatResult%"
-        Public Property TitlePosition As Integer
 
         Public Overrides Property Value As Object
             Get
@@ -369,7 +359,7 @@ Namespace Xceed.Grid
         End Property
 
         Private Function Compute() As Object
-            Dim fname = If(StatFieldName <> "", StatFieldName, Me.FieldName)
+            Dim fname = Me.FieldName
             Dim rows As IEnumerable
             If m_row IsNot Nothing AndAlso m_row.ParentGroup IsNot Nothing Then
                 rows = m_row.ParentGroup.GetSortedDataRows(True)
@@ -403,20 +393,9 @@ Namespace Xceed.Grid
                 Case StatFunction.Avg : result = If(n = 0, CObj(Nothing), CObj(sum / n))
                 Case Else : result = best
             End Select
-            If result IsNot Nothing AndAlso ResultDataType IsNot Nothing Then
-                Try
-                    result = Convert.ChangeType(result, ResultDataType)
-                Catch ex As Exception
-                End Try
-            End If
             Return result
         End Function
 
-        Public Overrides Function GetDisplayText() As String
-            Dim s = FormatValue(Value)
-            If StatFunction = StatFunction.None OrElse TitleFormat Is Nothing Then Return s
-            Return TitleFormat.Replace("%StatResult%", s)
-        End Function
     End Class
 
     ''' <summary>A summary row: its cells compute statistics.</summary>

@@ -105,12 +105,6 @@ Namespace Xceed.Grid.Collections
             End Get
         End Property
 
-        Public ReadOnly Property VisibleColumnCount As Integer
-            Get
-                Return DisplayOrder.Count
-            End Get
-        End Property
-
         Public Function GetColumnAtDisplayableIndex(ByVal index As Integer) As Column
             Dim l = DisplayOrder
             If index < 0 OrElse index >= l.Count Then Return Nothing

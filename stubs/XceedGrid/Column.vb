@@ -85,7 +85,6 @@ Namespace Xceed.Grid
             FormatSpecifier = ""
         End Sub
         Public Property CanBeSorted As Boolean = True
-        Public Property CanBeGrouped As Boolean = True
         Public Property MinWidth As Integer = 4
         Public Property MaxWidth As Integer = 0
         Public Property CellEditorDisplayConditions As CellEditorDisplayConditions

@@ -1190,7 +1190,6 @@ Namespace Xceed.Grid
             Dim c = cell.ParentColumn
             If c Is Nothing Then Return
             If TypeOf h.Row Is GroupByRow Then
-                If Not c.CanBeGrouped Then Return
                 For Each t In m_groupTemplates
                     If t.GroupBy = c.FieldName Then Return
                 Next

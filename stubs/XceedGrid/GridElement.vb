@@ -123,9 +123,6 @@ Namespace Xceed.Grid
         Public Sub ResetForeColor()
             ForeColor = Color.Empty
         End Sub
-        Public Sub ResetFont()
-            Font = Nothing
-        End Sub
 
         Public Overridable Property Visible As Boolean
             Get

@@ -68,8 +68,4 @@ Namespace Xceed.Grid.Viewers
         End Function
     End Class
 
-    Public Class CheckBoxViewer
-        Inherits CellViewerManager
-    End Class
-
 End Namespace
