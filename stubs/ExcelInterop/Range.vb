@@ -193,35 +193,28 @@ Namespace Microsoft.Office.Interop.Excel
             Return True
         End Function
 
-        ' Pastes the copied cells' values over this range; Operation 2 (add) adds them to the
-        ' values here, which turns text that reads as a number or a date into one.
+        ' Pastes the copied cells' values over this range with Operation 2 (add), the one paste the
+        ' program asks for: they are added to the values here, which turns text that reads as a
+        ' number or a date into one.
         Public Function PasteSpecial(Optional Paste As Object = Nothing, Optional Operation As Object = Nothing) As Object
             Dim src As Range = ws.Parent.Application.CopiedRange
             If src Is Nothing Then Throw New COMException("Nothing has been copied.")
+            If Operation Is Nothing OrElse CInt(Operation) <> 2 Then Throw New COMException("This stand-in pastes with the Add operation only.")
             ws.CheckWritable()
-            Dim add As Boolean = Operation IsNot Nothing AndAlso CInt(Operation) = 2
             Dim h As Integer = src.r2 - src.r1 + 1, w As Integer = src.c2 - src.c1 + 1
-            Dim used = ws.Values.Keys.Where(Function(k) CInt(k >> 16) >= r1 AndAlso CInt(k >> 16) <= r2 AndAlso CInt(k And &HFFFF) >= c1 AndAlso CInt(k And &HFFFF) <= c2).ToArray()
-            For Each k As Long In If(add, used, Enumerable.Empty(Of Long)().ToArray())
+            For Each k As Long In ws.Values.Keys.ToArray()
                 Dim r As Integer = CInt(k >> 16), c As Integer = CInt(k And &HFFFF)
+                If r < r1 OrElse r > r2 OrElse c < c1 OrElse c > c2 Then Continue For
                 Dim s As Object = src.CellValue(src.r1 + (r - r1) Mod h, src.c1 + (c - c1) Mod w)
                 Dim v As Object = ws.Values(k)
                 If TypeOf v Is String Then v = Typed(CStr(v))
                 If TypeOf v Is Date Then
                     If s IsNot Nothing Then v = Date.FromOADate(CDate(v).ToOADate() + CDbl(s))
-                ElseIf TypeOf v Is Double OrElse IsNumeric(v) AndAlso Not TypeOf v Is String Then
+                ElseIf Not TypeOf v Is String AndAlso IsNumeric(v) Then
                     v = CDbl(v) + If(s Is Nothing, 0, CDbl(s))
                 End If
                 ws.Values(k) = v
             Next
-            If Not add Then
-                For r As Integer = r1 To r2
-                    For c As Integer = c1 To c2
-                        Dim s As Object = src.CellValue(src.r1 + (r - r1) Mod h, src.c1 + (c - c1) Mod w)
-                        SetCell(r, c, s)
-                    Next
-                Next
-            End If
             Return True
         End Function
 
