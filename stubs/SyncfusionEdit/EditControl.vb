@@ -162,6 +162,7 @@ Namespace Syncfusion.Windows.Forms.Edit
                 MyBase.Text = ToCrLf(value)
                 loading = False
                 modifiedFlag = False
+                [Select](0, 0)
             End Set
         End Property
 

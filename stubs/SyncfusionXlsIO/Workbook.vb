@@ -87,6 +87,7 @@ Namespace Syncfusion.XlsIO
 
         Friend ReadOnly Owner As WorkbookImpl
         Friend ReadOnly Sheet As ISheet
+        Private formatter As DataFormatter
 
         Friend Sub New(ByVal owner As WorkbookImpl, ByVal sheet As ISheet)
             Me.Owner = owner
@@ -185,7 +186,8 @@ Namespace Syncfusion.XlsIO
         Public Sub AutofitColumn(ByVal column As Integer) Implements IWorksheet.AutofitColumn
             Dim longest = 0
             For r = 1 To Sheet.LastRowNum + 1
-                longest = Math.Max(longest, Range(r, column).DisplayText.Length)
+                Dim c = Cell(r, column, False)
+                If c IsNot Nothing Then longest = Math.Max(longest, Shown(c).Length)
             Next
             If longest > 0 Then Sheet.SetColumnWidth(column - 1, Math.Min(255, longest + 2) * 256)
         End Sub
@@ -201,6 +203,18 @@ Namespace Syncfusion.XlsIO
                 Next
             Next
         End Sub
+
+        ''' <summary>A cell's value as its number format shows it; a formula shows its last result.</summary>
+        Friend Function Shown(ByVal c As ICell) As String
+            If formatter Is Nothing Then formatter = New DataFormatter(CultureInfo.CurrentCulture)
+            If c.CellType <> CellType.Formula Then Return formatter.FormatCellValue(c)
+            Select Case c.CachedFormulaResultType
+                Case CellType.Numeric : Return formatter.FormatRawCellContents(c.NumericCellValue, c.CellStyle.DataFormat, c.CellStyle.GetDataFormatString())
+                Case CellType.String : Return c.StringCellValue
+                Case CellType.Boolean : Return If(c.BooleanCellValue, "TRUE", "FALSE")
+                Case Else : Return ""
+            End Select
+        End Function
 
         ''' <summary>The cell, made when asked for with create (taking its column's default style).</summary>
         Friend Function Cell(ByVal row As Integer, ByVal column As Integer, ByVal create As Boolean) As ICell
@@ -305,13 +319,7 @@ Namespace Syncfusion.XlsIO
         Public ReadOnly Property DisplayText As String Implements IRange.DisplayText
             Get
                 Dim c = First
-                If c Is Nothing Then Return ""
-                Dim fmt As New DataFormatter(CultureInfo.CurrentCulture)
-                Try
-                    Return fmt.FormatCellValue(c, ws.Owner.Book.GetCreationHelper().CreateFormulaEvaluator())
-                Catch ex As Exception
-                    Return fmt.FormatCellValue(c)
-                End Try
+                Return If(c Is Nothing, "", ws.Shown(c))
             End Get
         End Property
 
