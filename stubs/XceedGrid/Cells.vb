@@ -99,6 +99,8 @@ Namespace Xceed.Grid
                 m_value = v
                 RaiseEvent ValueChanged(Me, EventArgs.Empty)
                 If m_row IsNot Nothing Then m_row.RaiseCellValueChanged(Me)
+                Dim g = GridControl
+                If g IsNot Nothing Then g.OnCellValueChanged(Me)
                 Invalidate()
             End Set
         End Property

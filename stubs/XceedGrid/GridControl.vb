@@ -93,6 +93,8 @@ Namespace Xceed.Grid
         Private m_resizeStart As Integer
         Private m_editing As Cell
         Private m_updatingBars As Boolean
+        Private m_layoutDirty As Boolean = True
+        Private m_rowsCache As List(Of Row)
 
         Public Event CurrentRowChanged As EventHandler
         Public Event CurrentCellChanged As EventHandler
@@ -485,6 +487,21 @@ Namespace Xceed.Grid
             UpdateLayout()
         End Sub
 
+        ''' <summary>A changed value of a sorted or grouped column moves its row.</summary>
+        Friend Sub OnCellValueChanged(ByVal cell As Cell)
+            If Not TypeOf cell.ParentRow Is DataRow OrElse cell.ParentColumn Is Nothing Then Return
+            For Each t In m_groupTemplates
+                If t.GroupBy = cell.ParentColumn.FieldName Then m_groupsDirty = True
+            Next
+            If m_groupsDirty OrElse m_sorted.Contains(cell.ParentColumn) Then UpdateLayout()
+        End Sub
+
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            ' Focus going elsewhere on the form ends the cell's edit and keeps the value.
+            If m_editing IsNot Nothing Then m_editing.LeaveEdit(True)
+            MyBase.OnLeave(e)
+        End Sub
+
         Friend Sub OnRowRemoved(ByVal r As Row)
             If m_selected.Contains(r) Then m_selected.Remove(r)
             If m_anchorRow Is r Then m_anchorRow = Nothing
@@ -520,6 +537,7 @@ Namespace Xceed.Grid
 
         ''' <summary>The rows that scroll, in display order: header rows, groups or data rows, footer rows.</summary>
         Private Function ScrollingRows() As List(Of Row)
+            If m_rowsCache IsNot Nothing Then Return m_rowsCache
             EnsureGroups()
             Dim l As New List(Of Row)
             For Each r In m_headers
@@ -537,6 +555,7 @@ Namespace Xceed.Grid
             For Each r In m_footers
                 If r.Visible Then l.Add(r)
             Next
+            m_rowsCache = l
             Return l
         End Function
 
@@ -602,6 +621,7 @@ Namespace Xceed.Grid
 
         ''' <summary>Where each shown row is drawn.</summary>
         Private Function LayoutRows() As List(Of RowBox)
+            EnsureLayout()
             Dim area = ViewArea
             Dim boxes As New List(Of RowBox)
             Dim y = area.Top
@@ -647,8 +667,22 @@ Namespace Xceed.Grid
             Return lefts
         End Function
 
+        ''' <summary>Marks the rows and the scroll bars for a new layout, made when next needed.</summary>
         Friend Sub UpdateLayout()
-            If m_updatingBars Then Return
+            m_rowsCache = Nothing
+            m_layoutDirty = True
+            Invalidate()
+        End Sub
+
+        ''' <summary>Marks the scroll bars (not the rows) for a new layout.</summary>
+        Private Sub Relayout()
+            m_layoutDirty = True
+            Invalidate()
+        End Sub
+
+        Private Sub EnsureLayout()
+            If Not m_layoutDirty OrElse m_updatingBars Then Return
+            m_layoutDirty = False
             m_updatingBars = True
             Try
                 Dim cols = m_columns.DisplayOrder
@@ -703,7 +737,6 @@ Namespace Xceed.Grid
             Finally
                 m_updatingBars = False
             End Try
-            Invalidate()
         End Sub
 
         Private Sub VBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -724,12 +757,13 @@ Namespace Xceed.Grid
             If i < 0 Then i = 0
             If i = m_topIndex Then Return
             m_topIndex = i
-            UpdateLayout()
+            Relayout()
             RaiseEvent FirstVisibleRowChanged(Me, EventArgs.Empty)
         End Sub
 
         Public Property FirstVisibleRow As Row
             Get
+                EnsureLayout()
                 Dim rows = ScrollingRows()
                 If m_topIndex < rows.Count Then Return rows(m_topIndex)
                 Return Nothing
@@ -765,11 +799,12 @@ Namespace Xceed.Grid
         Private Sub SetHOffset(ByVal x As Integer)
             Dim oldFirst = FirstVisibleColumn
             m_hOffset = Math.Max(0, x)
-            UpdateLayout()
+            Relayout()
             If FirstVisibleColumn IsNot oldFirst Then RaiseEvent FirstVisibleColumnChanged(Me, EventArgs.Empty)
         End Sub
 
         Friend Sub BringRowIntoView(ByVal r As Row)
+            EnsureLayout()
             Dim rows = ScrollingRows()
             Dim i = rows.IndexOf(r)
             If i < 0 Then Return
@@ -789,6 +824,7 @@ Namespace Xceed.Grid
         End Sub
 
         Friend Sub BringColumnIntoView(ByVal c As Column)
+            EnsureLayout()
             If c.Fixed OrElse Not c.Visible Then Return
             Dim cols = m_columns.DisplayOrder
             Dim x = 0
@@ -806,7 +842,7 @@ Namespace Xceed.Grid
 
         Protected Overrides Sub OnResize(ByVal e As EventArgs)
             MyBase.OnResize(e)
-            UpdateLayout()
+            Relayout()
         End Sub
 
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
@@ -819,6 +855,7 @@ Namespace Xceed.Grid
 #Region "Painting"
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            EnsureLayout()
             Dim g = e.Graphics
             g.Clear(BackColor)
             Dim area = ViewArea
@@ -1008,6 +1045,7 @@ Namespace Xceed.Grid
         End Function
 
         Public Sub Scroll(ByVal direction As ScrollDirection)
+            EnsureLayout()
             Select Case direction
                 Case ScrollDirection.Up : SetTopIndex(m_topIndex - 1)
                 Case ScrollDirection.Down : If m_vbar.Visible AndAlso m_topIndex < m_vbar.Maximum - m_vbar.LargeChange + 1 Then SetTopIndex(m_topIndex + 1)
@@ -1215,6 +1253,7 @@ Namespace Xceed.Grid
         End Sub
 
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
+            EnsureLayout()
             If m_vbar.Visible Then
                 Dim maxTop = Math.Max(0, m_vbar.Maximum - m_vbar.LargeChange + 1)
                 SetTopIndex(Math.Min(maxTop, Math.Max(0, m_topIndex - Math.Sign(e.Delta) * 3)))
@@ -1237,6 +1276,7 @@ Namespace Xceed.Grid
                 m_currentRow.RaiseKeyDown(e)
                 If e.Handled Then Return
             End If
+            EnsureLayout()
             Dim rows = ScrollingRows().Where(Function(r) r.CanBeCurrent).ToList()
             Dim i = If(m_currentRow Is Nothing, -1, rows.IndexOf(m_currentRow))
             Select Case e.KeyCode
@@ -1383,7 +1423,7 @@ Namespace Xceed.Grid
             For Each r In m_fixedHeaders
                 If r.Visible AndAlso TypeOf r Is CellRow Then headers.Add(r)
             Next
-            Dim l = ScrollingRows()
+            Dim l = New List(Of Row)(ScrollingRows())
             For Each r In m_fixedFooters
                 If r.Visible Then l.Add(r)
             Next
