@@ -24,11 +24,14 @@ Namespace Xceed.Chart.GraphicsCore
             Return Color.FromArgb(CInt(Color.A * (100 - Transparency) / 100), Color)
         End Function
 
-        Public Sub ShowEditor()
+        ''' <summary>Lets the user pick the colour; True when it was changed.</summary>
+        Public Function ShowEditor() As Boolean
             Using dlg As New ColorDialog With {.Color = Me.Color, .FullOpen = True}
-                If dlg.ShowDialog() = DialogResult.OK Then Me.Color = dlg.Color
+                If dlg.ShowDialog() <> DialogResult.OK Then Return False
+                Me.Color = dlg.Color
+                Return True
             End Using
-        End Sub
+        End Function
     End Class
 
     Public Class LineProperties
@@ -43,11 +46,13 @@ Namespace Xceed.Chart.GraphicsCore
             Me.Color = color
         End Sub
 
-        Public Sub ShowEditor()
+        Public Function ShowEditor() As Boolean
             Using dlg As New ColorDialog With {.Color = Me.Color}
-                If dlg.ShowDialog() = DialogResult.OK Then Me.Color = dlg.Color
+                If dlg.ShowDialog() <> DialogResult.OK Then Return False
+                Me.Color = dlg.Color
+                Return True
             End Using
-        End Sub
+        End Function
     End Class
 
     Public Class Backplane
@@ -65,14 +70,14 @@ Namespace Xceed.Chart.GraphicsCore
         Public Property Offset As Point
         Public ReadOnly Property Backplane As New Backplane With {.Visible = False}
 
-        Public Sub ShowEditor()
+        Public Function ShowEditor() As Boolean
             Using dlg As New FontDialog With {.Font = Me.Font, .Color = Me.Color, .ShowColor = True}
-                If dlg.ShowDialog() = DialogResult.OK Then
-                    Me.Font = dlg.Font
-                    Me.Color = dlg.Color
-                End If
+                If dlg.ShowDialog() <> DialogResult.OK Then Return False
+                Me.Font = dlg.Font
+                Me.Color = dlg.Color
+                Return True
             End Using
-        End Sub
+        End Function
     End Class
 
 End Namespace

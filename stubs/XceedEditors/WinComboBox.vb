@@ -59,6 +59,8 @@ Namespace Xceed.Editors
 
         Public Property AllowFreeText As Boolean = True
         Public Property SearchMode As SearchMode = SearchMode.None
+        ''' <summary>Size of the drop-down list; empty for the combo's width and up to 12 rows.</summary>
+        Public Property DropDownSize As Size
 
         Public Sub New()
             MyBase.New()
@@ -196,7 +198,7 @@ Namespace Xceed.Editors
                 list.Items.Add(item)
             Next
             list.SelectedIndex = m_index
-            list.Size = New Size(Math.Max(Me.Width, 60), Math.Min(m_items.Count, 12) * list.ItemHeight + 4)
+            list.Size = If(DropDownSize.IsEmpty, New Size(Math.Max(Me.Width, 60), Math.Min(m_items.Count, 12) * list.ItemHeight + 4), DropDownSize)
             Dim host As New ToolStripControlHost(list) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False, .Size = list.Size}
             Dim drop As New ToolStripDropDown With {.Padding = Padding.Empty}
             m_drop = drop
