@@ -86,7 +86,6 @@ Namespace Xceed.Grid
         End Sub
         Public Property CanBeSorted As Boolean = True
         Public Property MinWidth As Integer = 4
-        Public Property MaxWidth As Integer = 0
         Public Property CellEditorDisplayConditions As CellEditorDisplayConditions
 
         Public Property Width As Integer
@@ -95,7 +94,6 @@ Namespace Xceed.Grid
             End Get
             Set(ByVal value As Integer)
                 If value < MinWidth Then value = MinWidth
-                If MaxWidth > 0 AndAlso value > MaxWidth Then value = MaxWidth
                 If value = m_width Then Return
                 m_width = value
                 RaiseEvent WidthChanged(Me, EventArgs.Empty)

@@ -1403,7 +1403,9 @@ Namespace Xceed.Grid
             If cell Is Nothing Then Return
             Select Case e.KeyCode
                 Case Keys.Enter
+                    ' Enter keeps the value and ends the row's edit (an insertion row adds its data row).
                     cell.LeaveEdit(True)
+                    If Not cell.IsBeingEdited AndAlso cell.ParentRow IsNot Nothing Then cell.ParentRow.EndEdit()
                     e.Handled = True
                 Case Keys.Escape
                     cell.LeaveEdit(False)
