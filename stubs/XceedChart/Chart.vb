@@ -141,8 +141,9 @@ Namespace Xceed.Chart.Core
     Public Class Legend
         Public Property Mode As LegendMode = LegendMode.Automatic
         ''' <summary>Position of the legend in percent of the control's width and height.</summary>
-        Public Property HorizontalMargin As Integer = 98
-        Public Property VerticalMargin As Integer = 2
+        ''' <summary>When set, the legend's top left corner in percent of the control's size.</summary>
+        Public Property HorizontalMargin As Integer
+        Public Property VerticalMargin As Integer
         Public Property HorzAlign As HorzAlign = HorzAlign.Right
         Public Property VertAlign As VertAlign = VertAlign.Top
         Public ReadOnly Property Data As New LegendData
@@ -150,15 +151,20 @@ Namespace Xceed.Chart.Core
         Public ReadOnly Property Footer As New Xceed.Chart.Standard.ChartLabel
         Public ReadOnly Property Backplane As New Backplane
 
-        ''' <summary>Places the legend: 0 left, 1 bottom left, 2 top, 3 top right, 4 right, 5 centre.</summary>
+        ''' <summary>The place chosen last: 0 top, 1 bottom, 2 left, 3 right, 4 top right, 5 top left.</summary>
+        Public Property Style As PredefinedLegendStyle = PredefinedLegendStyle.LegendStyle3
+
+        ''' <summary>Places the legend. The alignments set per style are those the chart window reads
+        ''' back to find the style again.</summary>
         Public Sub SetPredefinedLegendStyle(ByVal style As PredefinedLegendStyle)
             Dim h() = {HorzAlign.Left, HorzAlign.Left, HorzAlign.Center, HorzAlign.Right, HorzAlign.Right, HorzAlign.Center}
             Dim v() = {VertAlign.Center, VertAlign.Bottom, VertAlign.Top, VertAlign.Top, VertAlign.Center, VertAlign.Center}
             Dim i = Math.Max(0, Math.Min(5, CInt(style)))
+            Me.Style = i
+            HorizontalMargin = 0
+            VerticalMargin = 0
             HorzAlign = h(i)
             VertAlign = v(i)
-            HorizontalMargin = {2, 2, 50, 98, 98, 50}(i)
-            VerticalMargin = {50, 98, 2, 2, 50, 50}(i)
         End Sub
     End Class
 

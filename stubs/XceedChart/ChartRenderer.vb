@@ -94,7 +94,7 @@ Namespace Xceed.Chart
             SetAxis(valScale, chart.Axis(StandardAxis.PrimaryY))
             SetAxis(val2Scale, chart.Axis(StandardAxis.SecondaryY))
             valScale.MajorGrid.IsVisible = chart.Axis(StandardAxis.PrimaryY).GridWalls.Count > 0
-            val2Scale.IsVisible = False
+            val2Scale.IsVisible = chart.Axis(StandardAxis.SecondaryY).Visible
 
             Dim bars = chart.Series.OfType(Of BarSeries).ToList
             If bars.Any(Function(s) s.MultiBarMode = MultiBarMode.Stacked100) Then
@@ -156,7 +156,8 @@ Namespace Xceed.Chart
                     Dim every = Math.Max(1, s.DataLabels.DrawEvery)
                     For i = 0 To y.Length - 1 Step every
                         Dim t As New TextObj(s.FormatText(s.DataLabels.Format, i), If(horizontal, y(i), x(i)), If(horizontal, x(i), y(i)),
-                                             If(item.IsY2Axis, CoordType.AxisXY2Scale, CoordType.AxisXYScale), AlignH.Center, AlignV.Bottom)
+                                             If(item.IsY2Axis, CoordType.AxisXY2Scale, CoordType.AxisXYScale),
+                                             If(horizontal, AlignH.Left, AlignH.Center), If(horizontal, AlignV.Center, AlignV.Bottom))
                         t.FontSpec.Border.IsVisible = False
                         t.FontSpec.Fill.IsVisible = False
                         t.FontSpec.Size = 9
@@ -172,14 +173,22 @@ Namespace Xceed.Chart
             End If
 
             Dim leg = cc.Legends(0)
+            ' The legend's header and footer are entries without a line or symbol.
+            For Each t In {leg.Header.Text, leg.Footer.Text}
+                If String.IsNullOrEmpty(t) Then Continue For
+                Dim entry = New LineItem(t, New Double() {}, New Double() {}, Color.Black, SymbolType.None)
+                entry.Line.IsVisible = False
+                If t Is leg.Header.Text Then pane.CurveList.Insert(0, entry) Else pane.CurveList.Add(entry)
+            Next
             pane.Legend.IsVisible = leg.Mode <> LegendMode.Disabled
             pane.Legend.Fill = New Fill(leg.Backplane.FillEffect.DrawColor)
             pane.Legend.Border.IsVisible = leg.Backplane.Visible
-            Select Case leg.HorzAlign
-                Case HorzAlign.Left : pane.Legend.Position = LegendPos.Left
-                Case HorzAlign.Right : pane.Legend.Position = LegendPos.Right
-                Case Else : pane.Legend.Position = If(leg.VertAlign = VertAlign.Bottom, LegendPos.Bottom, LegendPos.Top)
-            End Select
+            Dim places() = {LegendPos.Top, LegendPos.Bottom, LegendPos.Left, LegendPos.Right, LegendPos.InsideTopRight, LegendPos.InsideTopLeft}
+            pane.Legend.Position = places(Math.Max(0, Math.Min(5, CInt(leg.Style))))
+            If leg.HorizontalMargin <> 0 OrElse leg.VerticalMargin <> 0 Then
+                pane.Legend.Position = LegendPos.Float
+                pane.Legend.Location = New Location(leg.HorizontalMargin / 100, leg.VerticalMargin / 100, CoordType.PaneFraction, AlignH.Left, AlignV.Top)
+            End If
             pane.Legend.IsHStack = leg.Data.ExpandMode = LegendExpandMode.ColsOnly OrElse leg.Data.ExpandMode = LegendExpandMode.ColsFixed
             Return pane
         End Function
@@ -189,7 +198,7 @@ Namespace Xceed.Chart
             z.Title.Text = a.Title
             z.Title.IsVisible = a.Title <> ""
             z.Title.FontSpec.Size = a.TitleText.Font.SizeInPoints
-            z.Scale.FontSpec.Angle = a.Text.Orientation
+            z.Scale.FontSpec.Angle += a.Text.Orientation
             z.Scale.FontSpec.Size = a.Text.Font.SizeInPoints
             If a.ScaleMode = AxisScaleMode.Linear Then
                 Dim n = a.NumericScale
@@ -213,9 +222,12 @@ Namespace Xceed.Chart
                 Return
             End If
             Select Case style
-                Case PointStyle.Bar : line.Symbol.Type = SymbolType.Square
-                Case PointStyle.Triangle : line.Symbol.Type = SymbolType.Triangle
-                Case PointStyle.Diamond : line.Symbol.Type = SymbolType.Diamond
+                Case PointStyle.Bar, PointStyle.Cylinder : line.Symbol.Type = SymbolType.Square
+                Case PointStyle.Cone, PointStyle.Pyramid : line.Symbol.Type = SymbolType.Triangle
+                Case PointStyle.InvertedCone, PointStyle.InvertedPyramid : line.Symbol.Type = SymbolType.TriangleDown
+                Case PointStyle.Cross : line.Symbol.Type = SymbolType.Plus
+                Case PointStyle.DiagonalCross : line.Symbol.Type = SymbolType.XCross
+                Case PointStyle.Star : line.Symbol.Type = SymbolType.Star
                 Case Else : line.Symbol.Type = SymbolType.Circle
             End Select
             line.Symbol.Size = size

@@ -72,19 +72,22 @@ Namespace Xceed.Chart.Core
         Top
         Depth
     End Enum
+    ' The chart window lists these in this order: horizontal, vertical, tilted up, tilted down,
+    ' staggered in 1 and 2 rows.
     Public Enum PredefinedTextLayout
         Normal
+        Rotate90
+        Angled45
+        Angled315
         LetterStaggered1
         LetterStaggered2
-        Angled45
-        Rotate90
-        Angled315
     End Enum
     Public Enum PredefinedChartStyle
         Vertical
         HorizontalLeft
         Line2D_Horizontal = HorizontalLeft
     End Enum
+    ' The chart window lists the places top, bottom, left, right, top right, top left.
     Public Enum PredefinedLegendStyle
         LegendStyle0
         LegendStyle1
@@ -105,8 +108,8 @@ Namespace Xceed.Chart.Core
         None
     End Enum
     Public Enum LegendExpandMode
-        None
         RowsOnly
+        None = RowsOnly
         ColsOnly
         RowsFixed
         ColsFixed
@@ -123,14 +126,24 @@ Namespace Xceed.Chart.Core
         Rim
         Spider
     End Enum
+    ' Bar, pie and point shapes in the order the chart window lists them (3D shapes are drawn flat).
     Public Enum BarStyle
-        BarStyleNormal
-        Bar = BarStyleNormal
+        Bar
+        BarStyleNormal = Bar
         Cylinder
         Cone
+        InvertedCone
+        Pyramid
+        InvertedPyramid
+        Ellipsoid
+        SmoothEdgeBar
+        CutEdgeBar
     End Enum
     Public Enum PieStyle
-        PieStyleNormal
+        Pie
+        PieStyleNormal = Pie
+        Toros
+        SmoothEdgePie
     End Enum
     Public Enum LineSeriesStyle
         LineSeriesStyleNormal
@@ -140,11 +153,18 @@ Namespace Xceed.Chart.Core
         Ellipsoid
     End Enum
     Public Enum PointStyle
-        PointStyleEllipse
-        Ellipse = PointStyleEllipse
         Bar
-        Triangle
-        Diamond
+        Cylinder
+        Cone
+        InvertedCone
+        Pyramid
+        InvertedPyramid
+        Sphere
+        Ellipse
+        PointStyleEllipse = Ellipse
+        Cross
+        DiagonalCross
+        Star
     End Enum
     Public Enum MultiBarMode
         None
