@@ -222,10 +222,8 @@ err_comstylef:
         ' The Document Locator page is in the tree only while the interface is enabled.
         build_tv(chkenabledl.Checked)
         Dim n() As TreeNode = tvopt.Nodes.Find("gen", True)
-        If n.Length > 0 Then
-            tvopt.SelectedNode = n(0)
-            nodeclick(n(0))
-        End If
+        ' Selecting the General page shows it (tvopt_AfterSelect).
+        If n.Length > 0 Then tvopt.SelectedNode = n(0)
     End Sub
 
     Private Sub chkgridformat_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkgridformat.CheckedChanged
