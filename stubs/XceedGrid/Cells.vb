@@ -163,9 +163,10 @@ Namespace Xceed.Grid
 
         Public Overrides Property [ReadOnly] As Boolean
             Get
-                If MyBase.ReadOnly Then Return True
-                If m_column IsNot Nothing AndAlso m_column.ReadOnly Then Return True
-                If m_row IsNot Nothing AndAlso m_row.ReadOnly Then Return True
+                ' The nearest element that sets ReadOnly decides: the cell, its row, its column, the grid.
+                If HasOwnReadOnly Then Return MyBase.ReadOnly
+                If m_row IsNot Nothing AndAlso m_row.HasOwnReadOnly Then Return m_row.ReadOnly
+                If m_column IsNot Nothing AndAlso m_column.HasOwnReadOnly Then Return m_column.ReadOnly
                 Dim g = GridControl
                 Return g IsNot Nothing AndAlso g.ReadOnly
             End Get

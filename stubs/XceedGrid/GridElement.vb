@@ -142,7 +142,16 @@ Namespace Xceed.Grid
             End Get
             Set(ByVal value As Boolean)
                 m_readOnly = value
+                m_readOnlySet = True
             End Set
+        End Property
+
+        Private m_readOnlySet As Boolean
+        ''' <summary>Whether ReadOnly was set on this element (else it follows its parents).</summary>
+        Friend ReadOnly Property HasOwnReadOnly As Boolean
+            Get
+                Return m_readOnlySet
+            End Get
         End Property
 
         Public Property HorizontalAlignment As HorizontalAlignment
@@ -198,7 +207,7 @@ Namespace Xceed.Grid
         ''' <summary>Copies what was set on a template to a new instance.</summary>
         Protected Friend Overridable Sub CopyFrom(ByVal t As GridElement)
             m_back = t.m_back : m_fore = t.m_fore : m_font = t.m_font
-            m_visible = t.m_visible : m_readOnly = t.m_readOnly
+            m_visible = t.m_visible : m_readOnly = t.m_readOnly : m_readOnlySet = t.m_readOnlySet
             m_hAlign = t.m_hAlign : m_vAlign = t.m_vAlign
             m_trimming = t.m_trimming : m_trimSet = t.m_trimSet
             m_wordWrap = t.m_wordWrap : m_wrapSet = t.m_wrapSet
