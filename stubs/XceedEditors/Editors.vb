@@ -34,7 +34,9 @@ Namespace Xceed.Editors
             AddHandler m_area.TextChanged, Sub(s, e) OnTextChanged(e)
             AddHandler m_area.KeyDown, Sub(s, e) OnKeyDown(e)
             AddHandler m_area.KeyPress, Sub(s, e) OnKeyPress(e)
-            AddHandler m_area.Leave, Sub(s, e) OnLeave(e)
+            AddHandler m_area.KeyUp, Sub(s, e) OnKeyUp(e)
+            AddHandler m_area.Click, Sub(s, e) OnClick(e)
+            AddHandler m_area.DoubleClick, Sub(s, e) OnDoubleClick(e)
         End Sub
 
         Public Sub New(ByVal borderStyle As EnhancedBorderStyle)

@@ -64,7 +64,10 @@ Namespace Xceed.Editors
 
         Public Sub New()
             MyBase.New()
-            m_button.Text = "▾"
+            AddHandler m_button.Paint, Sub(s, e)
+                                           Dim c = New Point(m_button.Width \ 2, m_button.Height \ 2)
+                                           e.Graphics.FillPolygon(Brushes.Black, {New Point(c.X - 4, c.Y - 2), New Point(c.X + 4, c.Y - 2), New Point(c.X, c.Y + 3)})
+                                       End Sub
             m_button.Width = 18
             m_button.Dock = DockStyle.Right
             m_button.FlatStyle = FlatStyle.Flat
@@ -193,12 +196,12 @@ Namespace Xceed.Editors
 
         Public Sub OpenDropDown()
             If m_items.Count = 0 OrElse DroppedDown Then Return
-            Dim list As New ListBox With {.BorderStyle = Windows.Forms.BorderStyle.None, .IntegralHeight = False}
+            Dim list As New ListBox With {.BorderStyle = Windows.Forms.BorderStyle.None, .IntegralHeight = False, .Font = Me.Font}
             For Each item In m_items
                 list.Items.Add(item)
             Next
             list.SelectedIndex = m_index
-            list.Size = If(DropDownSize.IsEmpty, New Size(Math.Max(Me.Width, 60), Math.Min(m_items.Count, 12) * list.ItemHeight + 4), DropDownSize)
+            list.Size = If(DropDownSize.IsEmpty, New Size(Math.Max(Me.Width, 60), Math.Min(m_items.Count, 12) * (Me.Font.Height + 2) + 4), DropDownSize)
             Dim host As New ToolStripControlHost(list) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False, .Size = list.Size}
             Dim drop As New ToolStripDropDown With {.Padding = Padding.Empty}
             m_drop = drop
