@@ -1125,7 +1125,7 @@ Namespace Xceed.Grid
         End Sub
 
         Private Sub SelectFromClick(ByVal r As Row)
-            If Not r.CanBeSelected OrElse SelectionMode = SelectionMode.None Then Return
+            If Not r.CanBeSelected OrElse Not TypeOf r Is DataRow OrElse SelectionMode = SelectionMode.None Then Return
             Dim mods = Control.ModifierKeys
             Dim multi = SelectionMode = SelectionMode.MultiExtended OrElse SelectionMode = SelectionMode.MultiSimple
             If multi AndAlso (mods And Keys.Shift) = Keys.Shift AndAlso m_anchorRow IsNot Nothing Then
@@ -1309,7 +1309,7 @@ Namespace Xceed.Grid
             If m_currentRow IsNot r Then Return
             If extend Then
                 SelectFromClick(r)
-            ElseIf r.CanBeSelected AndAlso SelectionMode <> SelectionMode.None Then
+            ElseIf r.CanBeSelected AndAlso TypeOf r Is DataRow AndAlso SelectionMode <> SelectionMode.None Then
                 m_anchorRow = r
                 m_selected.SetTo({r})
             End If
