@@ -84,7 +84,8 @@ Namespace Xceed.Grid
         Private m_borderStyle As BorderStyle = BorderStyle.Fixed3D
         Private m_scrollBars As GridScrollBars = GridScrollBars.Both
         Private m_anchorRow As Row
-        Private m_hover As GridElement
+        Private m_hover As Cell
+        Private m_hoverRow As Row
         Private m_downCell As Cell
         Private m_downGroupBy As GroupByRow.GroupByCell
         Private m_downPoint As Point
@@ -1074,10 +1075,6 @@ Namespace Xceed.Grid
             Return cr.Cells(h.Column)
         End Function
 
-        Private Shared Function Translate(ByVal e As MouseEventArgs, ByVal origin As Rectangle) As MouseEventArgs
-            Return New MouseEventArgs(e.Button, e.Clicks, e.X - origin.Left, e.Y - origin.Top, e.Delta)
-        End Function
-
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             If Not Focused AndAlso Not ContainsFocus Then Focus()
             Dim h = HitTest(e.Location)
@@ -1088,7 +1085,7 @@ Namespace Xceed.Grid
             If m_editing IsNot Nothing AndAlso m_editing IsNot m_downCell Then m_editing.LeaveEdit(True)
             If h.Row IsNot Nothing Then
                 If h.OnSelector Then
-                    If h.Row.RowSelector IsNot Nothing Then h.Row.RowSelector.RaiseMouseDown(Translate(e, h.Bounds))
+                    If h.Row.RowSelector IsNot Nothing Then h.Row.RowSelector.RaiseMouseDown(e)
                     SelectFromClick(h.Row)
                 ElseIf TypeOf h.Row Is ColumnManagerRow Then
                     ' Near a header's right edge the mouse resizes the column.
@@ -1103,8 +1100,10 @@ Namespace Xceed.Grid
                             m_resizeStart = e.X - cols(i - 1).Width
                         End If
                     End If
-                    If m_downCell IsNot Nothing Then m_downCell.RaiseMouseDown(Translate(e, h.CellBounds))
-                    h.Row.RaiseMouseDown(Translate(e, h.Bounds))
+                    If m_downCell IsNot Nothing Then m_downCell.RaiseMouseDown(e)
+                    h.Row.RaiseMouseDown(e, m_downCell)
+                    ' A left click on a header makes its column the current one.
+                    If m_resizeColumn Is Nothing AndAlso e.Button = MouseButtons.Left AndAlso h.Column IsNot Nothing AndAlso AllowCellNavigation Then CurrentColumn = h.Column
                 ElseIf TypeOf h.Row Is CellRow Then
                     If h.Row.CanBeCurrent Then
                         If m_downCell IsNot Nothing AndAlso AllowCellNavigation AndAlso m_downCell.CanBeCurrent Then
@@ -1114,10 +1113,10 @@ Namespace Xceed.Grid
                         End If
                         SelectFromClick(h.Row)
                     End If
-                    If m_downCell IsNot Nothing Then m_downCell.RaiseMouseDown(Translate(e, h.CellBounds))
-                    h.Row.RaiseMouseDown(Translate(e, h.Bounds))
+                    If m_downCell IsNot Nothing Then m_downCell.RaiseMouseDown(e)
+                    h.Row.RaiseMouseDown(e, m_downCell)
                 Else
-                    h.Row.RaiseMouseDown(Translate(e, h.Bounds))
+                    h.Row.RaiseMouseDown(e)
                     h.Row.OnRowClick(e)
                 End If
             End If
@@ -1155,13 +1154,18 @@ Namespace Xceed.Grid
             End If
             Dim h = HitTest(e.Location)
             Dim cell = CellOf(h)
-            Dim over As GridElement = If(cell, CType(h.Row, GridElement))
-            If over IsNot m_hover Then
-                If m_hover IsNot Nothing Then m_hover.RaiseMouseLeave()
-                m_hover = over
-                If over IsNot Nothing Then over.RaiseMouseEnter()
+            ' Rows and cells each get MouseEnter and MouseLeave as the mouse crosses them.
+            If h.Row IsNot m_hoverRow Then
+                If m_hoverRow IsNot Nothing Then m_hoverRow.RaiseMouseLeave()
+                m_hoverRow = h.Row
+                If h.Row IsNot Nothing Then h.Row.RaiseMouseEnter()
             End If
-            If cell IsNot Nothing Then cell.RaiseMouseMove(Translate(e, h.CellBounds))
+            If cell IsNot m_hover Then
+                If m_hover IsNot Nothing Then m_hover.RaiseMouseLeave()
+                m_hover = cell
+                If cell IsNot Nothing Then cell.RaiseMouseEnter()
+            End If
+            If cell IsNot Nothing Then cell.RaiseMouseMove(e)
             If e.Button = MouseButtons.Left AndAlso TypeOf m_downCell Is ColumnManagerCell AndAlso
                (Math.Abs(e.X - m_downPoint.X) > 4 OrElse Math.Abs(e.Y - m_downPoint.Y) > 4) Then m_dragging = True
             If TypeOf h.Row Is ColumnManagerRow AndAlso h.Column IsNot Nothing AndAlso
@@ -1175,7 +1179,9 @@ Namespace Xceed.Grid
 
         Protected Overrides Sub OnMouseLeave(ByVal e As EventArgs)
             If m_hover IsNot Nothing Then m_hover.RaiseMouseLeave()
+            If m_hoverRow IsNot Nothing Then m_hoverRow.RaiseMouseLeave()
             m_hover = Nothing
+            m_hoverRow = Nothing
             MyBase.OnMouseLeave(e)
         End Sub
 
@@ -1190,17 +1196,17 @@ Namespace Xceed.Grid
             ElseIf m_dragging AndAlso TypeOf m_downCell Is ColumnManagerCell Then
                 DropHeader(CType(m_downCell, ColumnManagerCell), h)
             ElseIf cell IsNot Nothing AndAlso cell Is m_downCell Then
-                cell.RaiseMouseUp(Translate(e, h.CellBounds))
+                cell.RaiseMouseUp(e)
                 If TypeOf cell Is ColumnManagerCell AndAlso e.Button = MouseButtons.Left Then
                     SortByHeader(cell.ParentColumn)
                 End If
                 cell.RaiseClick()
-                h.Row.RaiseClick()
+                h.Row.RaiseClick(cell)
                 If SingleClickEdit AndAlso e.Button = MouseButtons.Left AndAlso Not TypeOf cell Is ColumnManagerCell AndAlso cell Is CurrentCell Then
                     cell.EnterEdit()
                 End If
             ElseIf h.Row IsNot Nothing AndAlso cell Is Nothing Then
-                h.Row.RaiseMouseUp(Translate(e, h.Bounds))
+                h.Row.RaiseMouseUp(e)
                 h.Row.RaiseClick()
             End If
             m_dragging = False
@@ -1244,7 +1250,7 @@ Namespace Xceed.Grid
             Dim cell = CellOf(h)
             If cell IsNot Nothing Then
                 cell.RaiseDoubleClick()
-                h.Row.RaiseDoubleClick()
+                h.Row.RaiseDoubleClick(cell)
                 If Not SingleClickEdit AndAlso Not TypeOf cell Is ColumnManagerCell AndAlso cell Is CurrentCell Then cell.EnterEdit()
             ElseIf h.Row IsNot Nothing Then
                 h.Row.RaiseDoubleClick()

@@ -20,6 +20,7 @@ Namespace Xceed.Grid
 
         Public Property Tag As Object
 
+        ''' <summary>Mouse events of a row over one of its cells come with the cell as sender; points are in the grid's coordinates.</summary>
         Public Event MouseDown As MouseEventHandler
         Public Event MouseUp As MouseEventHandler
         Public Event MouseMove As MouseEventHandler
@@ -218,14 +219,14 @@ Namespace Xceed.Grid
             DoubleClickEvent = t.DoubleClickEvent
         End Sub
 
-        Friend Sub RaiseMouseDown(ByVal e As MouseEventArgs)
-            RaiseEvent MouseDown(Me, e)
+        Friend Sub RaiseMouseDown(ByVal e As MouseEventArgs, Optional ByVal sender As Object = Nothing)
+            RaiseEvent MouseDown(If(sender, Me), e)
         End Sub
-        Friend Sub RaiseMouseUp(ByVal e As MouseEventArgs)
-            RaiseEvent MouseUp(Me, e)
+        Friend Sub RaiseMouseUp(ByVal e As MouseEventArgs, Optional ByVal sender As Object = Nothing)
+            RaiseEvent MouseUp(If(sender, Me), e)
         End Sub
-        Friend Sub RaiseMouseMove(ByVal e As MouseEventArgs)
-            RaiseEvent MouseMove(Me, e)
+        Friend Sub RaiseMouseMove(ByVal e As MouseEventArgs, Optional ByVal sender As Object = Nothing)
+            RaiseEvent MouseMove(If(sender, Me), e)
         End Sub
         Friend Sub RaiseMouseEnter()
             RaiseEvent MouseEnter(Me, EventArgs.Empty)
@@ -233,11 +234,11 @@ Namespace Xceed.Grid
         Friend Sub RaiseMouseLeave()
             RaiseEvent MouseLeave(Me, EventArgs.Empty)
         End Sub
-        Friend Sub RaiseClick()
-            RaiseEvent Click(Me, EventArgs.Empty)
+        Friend Sub RaiseClick(Optional ByVal sender As Object = Nothing)
+            RaiseEvent Click(If(sender, Me), EventArgs.Empty)
         End Sub
-        Friend Sub RaiseDoubleClick()
-            RaiseEvent DoubleClick(Me, EventArgs.Empty)
+        Friend Sub RaiseDoubleClick(Optional ByVal sender As Object = Nothing)
+            RaiseEvent DoubleClick(If(sender, Me), EventArgs.Empty)
         End Sub
 
         Protected Sub Invalidate()
