@@ -53,7 +53,7 @@ Namespace Xceed.Chart
 
         Private Function ToXml(ByVal name As String, ByVal o As Object) As XElement
             Dim el As New XElement(name)
-            If o Is Nothing Then
+            If o Is Nothing OrElse TypeOf o Is DBNull Then
                 el.SetAttributeValue("null", "1")
             ElseIf IsSimple(o.GetType) Then
                 el.SetAttributeValue("t", o.GetType.FullName)

@@ -89,6 +89,7 @@ Namespace Xceed.Chart
             Else
                 catScale.Type = AxisType.Text
                 catScale.Scale.TextLabels = cats.ToArray
+                If catAxis.DimensionScale.NumberOfDataPointsBetweenLabels > 1 Then catScale.Scale.MajorStep = catAxis.DimensionScale.NumberOfDataPointsBetweenLabels
             End If
             SetAxis(catScale, catAxis)
             SetAxis(valScale, chart.Axis(StandardAxis.PrimaryY))
@@ -109,7 +110,7 @@ Namespace Xceed.Chart
             Dim areaSums As Double() = Nothing
             For Each s As Series In chart.Series
                 If Not s.Visible Then Continue For
-                Dim y = s.Values.ToDoubleArray
+                Dim y = s.Values.ToDoubleArray.Select(Function(d) If(Double.IsNaN(d), PointPair.Missing, d)).ToArray
                 Dim x(y.Length - 1) As Double
                 Dim xy = TryCast(s, XYSeries)
                 Dim xs = If(xy IsNot Nothing AndAlso scaled AndAlso xy.XValues.Count = y.Length, xy.XValues.ToDoubleArray, Nothing)
@@ -130,7 +131,7 @@ Namespace Xceed.Chart
                 Else
                     If TypeOf s Is AreaSeries AndAlso CType(s, AreaSeries).MultiAreaMode <> MultiAreaMode.None AndAlso areaSums IsNot Nothing Then
                         For i = 0 To Math.Min(y.Length, areaSums.Length) - 1
-                            y(i) += areaSums(i)
+                            If y(i) <> PointPair.Missing AndAlso areaSums(i) <> PointPair.Missing Then y(i) += areaSums(i)
                         Next
                     End If
                     If TypeOf s Is AreaSeries Then areaSums = y
@@ -155,6 +156,7 @@ Namespace Xceed.Chart
                 If s.DataLabels.Mode = DataLabelsMode.Every AndAlso Not String.IsNullOrEmpty(s.DataLabels.Format) Then
                     Dim every = Math.Max(1, s.DataLabels.DrawEvery)
                     For i = 0 To y.Length - 1 Step every
+                        If y(i) = PointPair.Missing Then Continue For
                         Dim t As New TextObj(s.FormatText(s.DataLabels.Format, i), If(horizontal, y(i), x(i)), If(horizontal, x(i), y(i)),
                                              If(item.IsY2Axis, CoordType.AxisXY2Scale, CoordType.AxisXYScale),
                                              If(horizontal, AlignH.Left, AlignH.Center), If(horizontal, AlignV.Center, AlignV.Bottom))
@@ -237,7 +239,7 @@ Namespace Xceed.Chart
 
         Private Sub DrawPie(ByVal pane As GraphPane, ByVal s As PieSeries, ByVal y As Double())
             For i = 0 To y.Length - 1
-                If Double.IsNaN(y(i)) Then Continue For
+                If y(i) = PointPair.Missing Then Continue For
                 Dim slice = pane.AddPieSlice(Math.Abs(y(i)), s.SliceColor(i), 0, s.FormatText(s.Legend.Format, i))
                 slice.Fill = New Fill(s.SliceColor(i))
                 slice.LabelType = If(s.DataLabels.Mode = DataLabelsMode.Every, PieLabelType.Name, PieLabelType.None)
