@@ -6,6 +6,7 @@ Imports Xceed.Chart.Standard
 
 Namespace Xceed.Chart
 
+    ''' <summary>Holds the key the program hands over; the stand-in checks no licence.</summary>
     Public NotInheritable Class Licenser
         Public Shared Property LicenseKey As String
     End Class
