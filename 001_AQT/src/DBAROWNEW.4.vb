@@ -177,7 +177,7 @@ ErrorHandler:
                     coltypename = col_type(db.db_group, coltype, False)
                     Select Case coltype
 
-                        Case ODBC.SQL_DECIMAL, ODBC.SQL_NUMERIC, ODBC.SQL_SMALLINT, ODBC.SQL_INTEGER, ODBC.SQL_REAL, ODBC.SQL_DOUBLE, ODBC.SQL_FLOAT
+                        Case ODBC.SQL_DECIMAL, ODBC.SQL_NUMERIC, Database.SQL_SMALLINT, Database.SQL_INTEGER, ODBC.SQL_REAL, ODBC.SQL_DOUBLE, ODBC.SQL_FLOAT
                             litcolvalue = "0"
 
                             'date - set to today date

@@ -7,6 +7,7 @@ Imports System.Threading
 Partial Module Module1
 
     Public Const vbUnchecked As Short = 0
+    Public ComPopup As Short
 
     ''' <summary>
     ''' How the DBMS stores unquoted names (ODBC SQL_IDENTIFIER_CASE).

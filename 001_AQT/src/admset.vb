@@ -1,0 +1,5 @@
+''' <summary>
+''' Declared by callers that do not use it yet; it holds nothing.
+''' </summary>
+Class admset
+End Class
