@@ -20,6 +20,7 @@ Namespace Xceed.Chart
             ' Labels above the middle push the plot down, those below push it up.
             Dim top As Single = bounds.Top, bottom As Single = bounds.Bottom
             For Each l As ChartLabel In cc.Labels
+                If String.IsNullOrEmpty(l.Text) Then Continue For
                 Dim r = LabelRect(g, l, bounds)
                 If l.VerticalMargin < 50 Then top = Math.Max(top, r.Bottom + 2)
                 If l.VerticalMargin > 50 Then bottom = Math.Min(bottom, r.Top - 2)
