@@ -72,7 +72,6 @@ End Namespace
 Namespace Syncfusion.Windows.Forms.Edit.Implementation.Config
     ''' <summary>The configuration a designer hands to an editor (its Configurator).</summary>
     Public Class Config
-        Public Property Languages As New List(Of ConfigLanguage)
     End Class
 
     ''' <summary>A language: its formats and its lexems.</summary>
@@ -80,13 +79,11 @@ Namespace Syncfusion.Windows.Forms.Edit.Implementation.Config
         Inherits Formatting.FormatManager
         Implements IConfigLexem
 
-        Public Property Name As String
         ''' <summary>What a comment line starts with.</summary>
         Public Property CommentText As String = "--"
         Public ReadOnly Property Lexems As New ArrayList
 
-        Public Sub New(ByVal name As String)
-            Me.Name = name
+        Public Sub New()
             For Each f In New String() {"Text", "KeyWord", "Number", "Comment", "String", "Operator"}
                 Add(f)
             Next

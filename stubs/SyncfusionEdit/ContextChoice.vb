@@ -13,9 +13,7 @@ Namespace Syncfusion.Windows.Forms.Edit
     Public Class ContextChoiceTextInsertEventArgs
         Inherits EventArgs
         Public Property InsertText As String
-        Public ReadOnly Property SelectedItem As IContextChoiceItem
         Public Sub New(ByVal item As IContextChoiceItem)
-            SelectedItem = item
             InsertText = item.Text
         End Sub
     End Class

@@ -51,7 +51,7 @@ Namespace Syncfusion.Windows.Forms.Edit
             WordWrap = False
             MaxLength = 0
             HideSelection = False
-            Language = New ConfigLanguage("SQL")
+            Language = New ConfigLanguage()
             KeyBinder.Bind(Keys.Control Or Keys.Z, AddressOf Undo)
             KeyBinder.Bind(Keys.Control Or Keys.Y, AddressOf Redo)
             KeyBinder.Bind(Keys.Control Or Keys.F, AddressOf ShowFindDialog)
@@ -105,9 +105,9 @@ Namespace Syncfusion.Windows.Forms.Edit
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
-        ''' <summary>Takes the named language's formats and lexems afresh.</summary>
+        ''' <summary>Starts the language afresh: the SQL formats and no lexems yet.</summary>
         Public Sub ApplyConfiguration(ByVal lang As KnownLanguages)
-            Language = New ConfigLanguage(lang.ToString())
+            Language = New ConfigLanguage()
         End Sub
 
         Public Shadows Property RenderRightToLeft As Boolean

@@ -19,7 +19,6 @@ Namespace Syncfusion.Windows.Forms.Edit.Enums
 
     ''' <summary>The languages ApplyConfiguration knows; the program applies 7, its SQL set.</summary>
     Public Enum KnownLanguages
-        Text = 0
         SQL = 7
     End Enum
 End Namespace

@@ -13,7 +13,6 @@ Namespace Syncfusion.Windows.Forms.Edit
 
     ''' <summary>The editor's status bar settings (kept; the status bar is not drawn).</summary>
     Public Class StatusBarSettings
-        Public Property Visible As Boolean
         Public Property CoordsPanel As New StatusBarPanelSettings
         Public Property EncodingPanel As New StatusBarPanelSettings
         Public Property FileNamePanel As New StatusBarPanelSettings
