@@ -64,12 +64,12 @@ Namespace Syncfusion.Windows.Forms.Edit
         End Property
 
         ''' <summary>Shows the items on the editor's form, at a point in the form's coordinates.</summary>
-        Friend Sub Show(ByVal host As Control, ByVal location As Point, ByVal size As Size, ByVal font As Font)
+        Friend Sub Show(ByVal host As Control, ByVal location As Point, ByVal size As Size, ByVal font As Font, ByVal prefix As String)
             If Box.Parent IsNot host Then host.Controls.Add(Box)
             Box.Font = font
             Box.ItemHeight = Math.Max(font.Height, 18)
             Box.Bounds = New Rectangle(location, size)
-            Refill("")
+            Refill(prefix)
             Box.Visible = True
             Box.BringToFront()
         End Sub

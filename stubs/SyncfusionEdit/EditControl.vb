@@ -653,10 +653,15 @@ Namespace Syncfusion.Windows.Forms.Edit
             RaiseEvent ContextChoiceOpen(Choice)
             Dim host = If(FindForm(), Parent)
             If Choice.Items.Count = 0 OrElse host Is Nothing Then Return
-            Choice.StartOffset = Caret
+            ' Opened by hand, the list takes over the word already typed before the caret.
+            Dim w = Caret
+            While Not typed AndAlso w > 0 AndAlso (Char.IsLetterOrDigit(t(w - 1)) OrElse t(w - 1) = "_"c)
+                w -= 1
+            End While
+            Choice.StartOffset = w
             Dim p = GetPositionFromCharIndex(Math.Max(0, Math.Min(Caret, t.Length - 1)))
             Dim at = host.PointToClient(PointToScreen(New Point(p.X, p.Y + Font.Height + 2)))
-            Choice.Show(host, at, ContextChoiceSize, Font)
+            Choice.Show(host, at, ContextChoiceSize, Font, t.Substring(w, Caret - w))
         End Sub
 
         ''' <summary>While the list is open: closes it when the caret leaves the typed word,
