@@ -9,7 +9,7 @@ Partial Friend Class dbadata
 	''' cached metadata for Tname. Returns 0 when there is no connection, no table name, metadata
 	''' could not be loaded, or no name matches. Errors are reported and also leave 0.
 	''' </summary>
-	Private Function get_col_number_in_table(ByRef cname As String, ByRef cno As Short, Optional ByRef Tname As String = "") As Short
+	Private Function get_col_number_in_table(ByRef cname As String, Optional ByRef cno As Short = 0, Optional ByRef Tname As String = "") As Short
 		On Error GoTo err_handler
 		
 		'UPGRADE_WARNING: Array has a new behavior. Click for more: 'ms-help://MS.MSDNQTR.v90.en/dv_commoner/local/redirect.htm?keyword="FCDE1AFB-4AB9-4710-9D31-D434CEF0FF59"'

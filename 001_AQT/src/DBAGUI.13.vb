@@ -44,7 +44,7 @@ PROC_ERR:
 	Private Sub menrevert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrevert.Click
         ' Reloads the builder from the full SQL stored with the current grid.
         Dim info As aqtsqlgridinfo = DirectCast((current_xg.Tag), aqtsqlgridinfo)
-		sql = info.FullSQL()
+		sql = info.FullSQL
 		setgui(0)
 	End Sub
 	
@@ -80,7 +80,7 @@ PROC_ERR:
                 MsgBox("You are no longer connected to " + info.grid_dbname)
                 Exit Sub
             End If
-            RunQuery(info.FullSQL(), local_db, "S", _
+            RunQuery(info.FullSQL, local_db, "S", _
                  info.grid_queryname, info.grid_querytime, current_xg)
 
             ' Totals are applied again after the rerun when the menu is checked.

@@ -130,7 +130,7 @@ Module Database
     '--------------------------------------------------------------------
     '  DB_TRANS - ready database for transaction mode
     '--------------------------------------------------------------------
-    Public Function db_trans(ByRef db As AQTDatabase, ByRef seton As Boolean, Optional ByRef doaudit As Boolean = True) As String
+    Public Function db_trans(ByRef db As AQTDatabase, Optional ByRef seton As Boolean = False, Optional ByRef doaudit As Boolean = True) As String
         Dim dbobj As aqtdbinterface.aqtdb = db.dbobj
         db_trans = ""
         If dbobj Is Nothing Then Exit Function
@@ -749,8 +749,8 @@ E_handler:
                 End If
             End If
             objuser = ""
-            tabname = table.TableName()
-            tabarg = table.TableType()
+            tabname = table.TableName
+            tabarg = table.TableType
             If db.aqt_type = "L" Then
                 If Left(tabarg, 3) = "SYS" Then
                     tabarg = "Worksheet"
@@ -925,7 +925,7 @@ E_handler:
             stat.Text = ("Fetching data - " & i & " rows fetched so far. Click on Abort to cancel" & mess)
         End If
     End Sub
-    Public Function get_db_name(ByRef db As AQTDatabase, ByVal ToolStripStatusLabel1 As ToolStripStatusLabel, ByVal abortbutton As Button) As String
+    Public Function get_db_name(ByRef db As AQTDatabase, ByVal ToolStripStatusLabel1 As ToolStripStatusLabel, Optional ByVal abortbutton As Button = Nothing) As String
         Try
             Dim searchstring As String
             get_db_name = ""

@@ -341,7 +341,7 @@ oops:
             End Try
         End If
     End Sub
-    Public Function get_save_file_name(ByRef filename As String, ByRef filetype As String, Optional ByRef filterindex As Short = 1, Optional ByRef Caption As String = "", Optional InitialDirectory As String = "", Optional MayUseDLDirectory As Boolean = True) As String
+    Public Function get_save_file_name(ByRef filename As String, Optional ByRef filetype As String = "", Optional ByRef filterindex As Short = 1, Optional ByRef Caption As String = "", Optional InitialDirectory As String = "", Optional MayUseDLDirectory As Boolean = True) As String
         'Uses SaveFile common dialog to get file name
         On Error GoTo oops
         If dbug Then mod_trace("get_save_filename", filename, filetype, Caption)
@@ -377,7 +377,7 @@ oops:
 oops:
         If dbug Then mod_trace("get_save_filename", Err.Description)
     End Function
-    Public Function get_open_file_name(ByRef filename As String, ByRef filetype As String, Optional ByRef filterindex As Short = 1, Optional ByRef Caption As String = "", Optional ByRef dlg As OpenFileDialog = Nothing, Optional start_dir As String = "") As String
+    Public Function get_open_file_name(ByRef filename As String, Optional ByRef filetype As String = "", Optional ByRef filterindex As Short = 1, Optional ByRef Caption As String = "", Optional ByRef dlg As OpenFileDialog = Nothing, Optional start_dir As String = "") As String
         'Uses OpenFile common dialog to get file name
         On Error GoTo oops
         If opt.DLEnableInterface.value Then

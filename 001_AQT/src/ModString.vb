@@ -1034,7 +1034,7 @@ err_num:
     ''' </summary>
     Function findstring(ByRef fstring As String, _
      ByVal spos As Integer, ByRef outlen As Short, ByRef sstring As String, _
-     ByRef ignoreinbrak As Boolean, Optional ByRef sstring2 As String = "", _
+     Optional ByRef ignoreinbrak As Boolean = False, Optional ByRef sstring2 As String = "", _
      Optional ByRef fdelim As Boolean = False, _
      Optional ByRef xstring As String = "", _
      Optional ByRef ignoreinsquarebrak As Boolean = False, _
@@ -1574,7 +1574,7 @@ next_char:
     ''' Hyphens are removed, digits go to keypart and everything else is appended to charpart.
     ''' keypart is cleared first but charpart is not, so the caller passes charpart in empty.
     ''' </summary>
-    Sub getchars(ByRef keyval As String, ByRef keypart As String, ByRef charpart As String)
+    Sub getchars(ByRef keyval As String, Optional ByRef keypart As String = "", Optional ByRef charpart As String = "")
         Dim s As String
         Dim i As Short
         Dim c As String
@@ -1708,7 +1708,7 @@ next_char:
     ''' start; "" when only blanks precede. With ignore_ctl_chars, a trailing comma stays part of
     ''' the word, and words also stop at "(", "=" and commas.
     ''' </summary>
-    Function prevword(ByRef s As String, ByRef spos As Integer, ByRef wordpos As Integer, _
+    Function prevword(ByRef s As String, ByRef spos As Integer, Optional ByRef wordpos As Integer = 0, _
     Optional ByVal ignore_ctl_chars As Boolean = False) As String
         Dim endword, startword As Integer
 
@@ -2631,11 +2631,12 @@ dtfv:
     ''' <summary>
     ''' Removes t once from the end when present. An empty s or an empty t returns "" rather than s.
     ''' </summary>
-    Function remove_last_char(ByRef s As String, ByRef t As String) As String
+    Function remove_last_char(ByRef s As String, Optional ByRef t As String = Nothing) As String
         remove_last_char = ""
         If Len(s) = 0 Then
             Exit Function
         End If
+        If t Is Nothing Then Return Left(s, Len(s) - 1)
         If Len(t) = 0 Then Exit Function
         If s.EndsWith(t) Then
             remove_last_char = Left(s, Len(s) - Len(t))
@@ -3531,7 +3532,7 @@ err_num:
     ''' Every item is followed by delim, including the last. An item containing delim is wrapped in
     ''' double quotes, after the optional quote and line-break tags are applied.
     ''' </summary>
-    Function collection_tostring(ByVal coll As Collection, ByVal delim As String, ByVal replace_delim As Boolean, Optional replace_crlf As Boolean = False) As String
+    Function collection_tostring(ByVal coll As Collection, Optional ByVal delim As String = "+", Optional ByVal replace_delim As Boolean = False, Optional replace_crlf As Boolean = False) As String
         Dim result_value As String
         Dim item_value As String
         Dim obj As Object

@@ -110,7 +110,7 @@ col_type_return:
     '----------- disp_colinfo_tv_new ---------------
     '
     Public Function disp_colinfo_tv_new(ByRef db As AQTDatabase, ByRef basenode As TreeNode, ByRef sql As String, _
-        ByRef stat As ToolStripStatusLabel, ByRef ca As Button, schemacoll As Collection, ByRef numitems As Integer, ByRef procok As Boolean) As Short
+        ByRef stat As ToolStripStatusLabel, ByRef ca As Button, Optional schemacoll As Collection = Nothing, Optional ByRef numitems As Integer = 0, Optional ByRef procok As Boolean = False) As Short
 
         Dim base, creator, creatorid As String
         Dim retcode As Short

@@ -461,7 +461,7 @@ Error_Handler:
         err_msg_simple("splitsql_table_list", Err.Description, "")
     End Sub
 
-    Public Sub splitup_line(ByVal inline As String, ByRef delim As String, ByRef ignorequotes As Boolean, Optional ByRef ignore_in_brak As Boolean = True)
+    Public Sub splitup_line(ByVal inline As String, ByRef delim As String, Optional ByRef ignorequotes As Boolean = False, Optional ByRef ignore_in_brak As Boolean = True)
         ' this just splits up a list of tables or whatever
 
         On Error GoTo Error_Handler

@@ -13,10 +13,10 @@ Partial Module Module1
    ''' <returns>Function: slot number in tabinfo (>0 = success)
    ''' </returns>
    Public Function get_colinfo(ByRef db As AQTDatabase, ByVal tabname As String _
-   , ByVal creator As String, ByVal Tname As String _
-   , ByRef dbname As String, ByRef creator_id As String _
-   , ByRef tname_id As String _
-   , ByRef stat As ToolStripStatusLabel, ByRef ca As Button _
+   , Optional ByVal creator As String = "", Optional ByVal Tname As String = "" _
+   , Optional ByRef dbname As String = "", Optional ByRef creator_id As String = "" _
+   , Optional ByRef tname_id As String = "" _
+   , Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing _
    , Optional ByRef alwaysget As Boolean = False _
    , Optional ByRef keep_abort_button_active As Boolean = False _
    , Optional ByRef sort_columns As Boolean = False _
@@ -500,8 +500,8 @@ error_handler:
 
 
    Public Sub get_colinfo_mysql(ByRef db As AQTDatabase, ByRef tabname As String _
-                  , ByRef slotno As Short, ByRef stat As ToolStripStatusLabel, ByRef ca As Button _
-                  , ByVal abortbutton As ToolStripButton)
+                  , ByRef slotno As Short, ByRef stat As ToolStripStatusLabel, Optional ByRef ca As Button = Nothing _
+                  , Optional ByVal abortbutton As ToolStripButton = Nothing)
       Dim row As Integer
       Dim sql = "show columns from " & tabname
       disp_colinfo_array_new(db, sql, stat, ca, True, "", "", "", Nothing, abortbutton, -1, "")

@@ -150,7 +150,7 @@ Partial Module Module1
 
     End Sub
 
-    Public Sub set_backcolor(ByVal f As Form, ByVal db As AQTDatabase)
+    Public Sub set_backcolor(ByVal f As Form, Optional ByVal db As AQTDatabase = Nothing)
 
         ' On any error the form keeps its current color.
         Try
@@ -161,7 +161,7 @@ Partial Module Module1
 
     End Sub
 
-    Public Sub set_trial_days(ByRef daydiff As Short, ByRef keyval As String)
+    Public Sub set_trial_days(ByRef daydiff As Short, Optional ByRef keyval As String = "")
 
         Dim date1 As Date
         Dim datestr As String

@@ -321,7 +321,7 @@ nextone:
 		format_sql_one = st
 	End Function
 	
-	Public Function format_sql(ByRef db As AQTDatabase, ByRef s As String, ByRef msg As String, Optional ByVal rewrite As Boolean = False) As String
+	Public Function format_sql(ByRef db As AQTDatabase, ByRef s As String, Optional ByRef msg As String = "", Optional ByVal rewrite As Boolean = False) As String
 		Dim s3, s2, s1 As String, i As Integer
 		Dim parens_on_end As Boolean
 		On Error GoTo L1

@@ -349,9 +349,9 @@ ErrorHandler:
 
     End Sub
     Public Function get_tabsql(ByRef db As AQTDatabase, ByRef tabname As String _
-    , ByRef Schema As String, ByRef Tname As String _
-    , ByRef dbname As String, ByRef schema_id As String, ByRef name_id As String _
-    , ByRef stat As ToolStripStatusLabel, ByRef ca As Button _
+    , Optional ByRef Schema As String = "", Optional ByRef Tname As String = "" _
+    , Optional ByRef dbname As String = "", Optional ByRef schema_id As String = "", Optional ByRef name_id As String = "" _
+    , Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing _
     , Optional ByVal abortbutton As ToolStripButton = Nothing, Optional ByVal tabtype As String = "") As String
         'quick return the info for this table.
         'this is used to create the select from ....  statement

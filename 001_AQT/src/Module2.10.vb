@@ -366,7 +366,7 @@ errhandler:
 
     End Function
 
-    Public Function change_sql_database(ByRef db As AQTDatabase, ByRef sql As String, ByRef D As String, ByVal servername As String) As String
+    Public Function change_sql_database(ByRef db As AQTDatabase, ByRef sql As String, ByRef D As String, Optional ByVal servername As String = "") As String
         'Change sql to operate against specified catalog
         Dim sqlwork As String
         Dim qsurname, tt As String
@@ -601,7 +601,7 @@ errhandler:
         Return t
     End Function
 
-    Public Function Get_Setting(ByRef sys2 As String, ByRef key As String, ByRef default_value As String, Optional ByRef machine_key As Boolean = False, _
+    Public Function Get_Setting(ByRef sys2 As String, ByRef key As String, Optional ByRef default_value As String = "", Optional ByRef machine_key As Boolean = False, _
         Optional ByRef machine_key_only As Boolean = False) As String
         On Error GoTo errhandler
         Get_Setting = ""

@@ -267,7 +267,7 @@ Partial Module Module2
             cmbfunc.Text = initval
         End If
     End Sub
-    Public Sub build_func_menu(ByRef db As AQTDatabase, ByRef mn As ContextMenuStrip, ByRef ctype_Renamed As String, ByRef bgy As Boolean)
+    Public Sub build_func_menu(ByRef db As AQTDatabase, ByRef mn As ContextMenuStrip, ByRef ctype_Renamed As String, Optional ByRef bgy As Boolean = False)
         Dim c As AQTCfgFunc
         Dim g As AQTDBGroup
         g = db.db_group

@@ -277,7 +277,7 @@ Partial Module Module2
 
     End Sub
 
-    Public Sub set_list_value(ByRef t As String, ByRef listcoll As Collection, ByRef collsize As Short)
+    Public Sub set_list_value(ByRef t As String, ByRef listcoll As Collection, Optional ByRef collsize As Short = 10)
         'Same as set_list_value_unused except that we are using a collection.
         Dim i, oldest As Short
         Try
@@ -309,7 +309,7 @@ Partial Module Module2
 
     End Sub
 
-    Public Sub set_save_history(ByVal fdir As String, ByRef fnamef As String)
+    Public Sub set_save_history(ByVal fdir As String, Optional ByRef fnamef As String = "")
         Dim fname As String
         Dim ontop As Boolean
         If Microsoft.VisualBasic.Right(fdir, 1) <> "\" Then fdir = fdir & "\"
@@ -334,7 +334,7 @@ Partial Module Module2
 
     End Sub
 
-    Public Sub query_read(ByRef fname As String, ByRef trunc32 As Boolean, ByRef retrieved_text As String, ByRef retrieve_status As Boolean, Optional ByRef checklargefile As Boolean = False, Optional ByVal DLinfo As DLdata = Nothing)
+    Public Sub query_read(ByRef fname As String, Optional ByRef trunc32 As Boolean = False, Optional ByRef retrieved_text As String = "", Optional ByRef retrieve_status As Boolean = False, Optional ByRef checklargefile As Boolean = False, Optional ByVal DLinfo As DLdata = Nothing)
         On Error GoTo err_jump
         'put all common code in here
         Dim filelen As Integer

@@ -245,7 +245,7 @@ err_section:
     End Function
 
     Function saved_results_sql(ByRef fname As String, _
-                                ByRef inc_layout As Boolean, _
+                                Optional ByRef inc_layout As Boolean = False, _
                                 Optional ByRef tabname As String = "", _
                                Optional ByRef dbname As String = "", _
                                Optional ByRef numrows As Integer = 0, _

@@ -60,7 +60,7 @@ vbe_error:
 	End Function
 	
 	' Generates SQL
-    Public Sub gen_sql(ByRef include_title As Boolean)
+    Public Sub gen_sql(Optional ByRef include_title As Boolean = False)
 
         On Error GoTo vbe_error
 

@@ -17,7 +17,7 @@ Partial Friend Class dbadata
     '
     ' Once the initial sql is applied we can just reapply the sql
     '-----------------------------------------------------------------------
-    Private Sub refresh_data(ByRef index As Short, ByRef save_in_history As Boolean, Optional ByVal apply_filter As Boolean = True)
+    Private Sub refresh_data(Optional ByRef index As Short = 0, Optional ByRef save_in_history As Boolean = False, Optional ByVal apply_filter As Boolean = True)
         On Error GoTo err
         Dim errmsg As String = ""
         Dim res As Boolean = False

@@ -351,7 +351,7 @@ QueryBlank:
     ''' "t" and columns id and name selected, tlist is "t.id, t.name" if format_col_name leaves the
     ''' names unchanged.
     ''' </summary>
-    Private Sub get_tlist(ByRef usetabid As Boolean)
+    Private Sub get_tlist(Optional ByRef usetabid As Boolean = False)
         tlist = ""
         Dim colname As String
         Dim idx As Short

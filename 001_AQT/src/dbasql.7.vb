@@ -249,7 +249,7 @@ err_:
 		End If
 	End Sub
 
-	Public Sub setvars(ByRef s As String, ByRef indb As AQTDatabase, ByRef tnq As String, ByRef cr As String, ByRef Tname As String, ByRef qname As String, ByRef qtime As String, Optional ByRef paste_selected As Boolean = False, Optional ByRef clear_undo_buffer As Boolean = True, Optional ByVal use_window_defaults As Boolean = True, Optional ByVal in_listboxpos As Integer = 0, Optional ByVal in_showdata As Boolean = False, Optional ByVal parse_sql As Boolean = True)
+	Public Sub setvars(ByRef s As String, ByRef indb As AQTDatabase, Optional ByRef tnq As String = "", Optional ByRef cr As String = "", Optional ByRef Tname As String = "", Optional ByRef qname As String = "", Optional ByRef qtime As String = "", Optional ByRef paste_selected As Boolean = False, Optional ByRef clear_undo_buffer As Boolean = True, Optional ByVal use_window_defaults As Boolean = True, Optional ByVal in_listboxpos As Integer = 0, Optional ByVal in_showdata As Boolean = False, Optional ByVal parse_sql As Boolean = True)
 		On Error GoTo err_
 
 		' x records how far setup got, and the error handler reports it to locate a failure.

@@ -111,7 +111,7 @@ ByVal eventArgs As System.EventArgs) Handles menrunproc.Click
         Call run_procedure(creator, Tname, creator_id, tname_id, tname_id2)
 
     End Sub
-    Private Sub run_procedure(ByVal c As String, ByVal t As String, ByVal cid As String, ByVal tid As String, ByVal tid2 As String)
+    Private Sub run_procedure(ByVal c As String, ByVal t As String, ByVal cid As String, ByVal tid As String, Optional ByVal tid2 As String = "")
         On Error GoTo wegot
 
         ' While another click is being processed, this exits with only a status message, so no

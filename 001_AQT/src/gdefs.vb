@@ -437,7 +437,7 @@ SumEnd:
         End Try
         GetRows = newrow
     End Function
-    Public Function GetSelectedItems(ByVal colno As Short) As Collection
+    Public Function GetSelectedItems(Optional ByVal colno As Short = 0) As Collection
         ' Returns the contents of a collection column in one collection.
         Dim dr As Xceed.Grid.DataRow
         Dim sql As Collection

@@ -79,7 +79,7 @@ Err_handler:
     End Function
 
 
-    Public Function get_window_caption(ByRef db As AQTDatabase, ByRef stmtno As Short, ByRef p1 As String, ByRef p2 As String) As String
+    Public Function get_window_caption(ByRef db As AQTDatabase, ByRef stmtno As Short, ByRef p1 As String, Optional ByRef p2 As String = "") As String
         Dim cap As String
         Dim sq As ExSysQuery
         cap = ""

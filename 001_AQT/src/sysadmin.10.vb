@@ -78,7 +78,7 @@ oops:
         err_msg_simple("adm_gen_ddl_fg_alt", Err.Description, objname)
     End Sub
     '================================================================================
-    Public Function adm_gen_ddl_relobject_obj(ByRef db As AQTDatabase, ByRef dbg As AQTDBGroup, ByRef admrel As admrelobj, ByRef include_title As Boolean, ByRef check_relobj_parent As Boolean, ByRef statmsg As ToolStripStatusLabel, ByRef comabort As Button, ByRef Mode As String, ByRef relobjno As Short, Optional ByRef check_mandatory As Boolean = False) As String
+    Public Function adm_gen_ddl_relobject_obj(ByRef db As AQTDatabase, ByRef dbg As AQTDBGroup, ByRef admrel As admrelobj, ByRef include_title As Boolean, ByRef check_relobj_parent As Boolean, ByRef statmsg As ToolStripStatusLabel, ByRef comabort As Button, Optional ByRef Mode As String = "", Optional ByRef relobjno As Short = 0, Optional ByRef check_mandatory As Boolean = False) As String
         '================================================================================
 
         Dim w_mand As String = ""

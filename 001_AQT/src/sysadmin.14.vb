@@ -7,7 +7,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Module sysadmin
 	
 	'UPGRADE_NOTE: Date was upgraded to System.DateTime. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
-    Function adm_format_value_obj(ByRef db As AQTDatabase, ByRef dataval As String, ByRef fmt As String, ByRef admp As admparm) As String
+    Function adm_format_value_obj(ByRef db As AQTDatabase, ByRef dataval As String, ByRef fmt As String, Optional ByRef admp As admparm = Nothing) As String
         Dim min As Integer
         Dim hrs As Integer
         Dim dataval_dt As Date

@@ -17,7 +17,7 @@ Partial Module sysadmin
     ''' {subobject:separator:n} blocks. blank_parms and unchanged_parms are cleared on entry and set
     ''' when a placeholder resolves blank or unchanged.
     ''' </summary>
-    Function adm_gen_sql_obj(ByRef db As AQTDatabase, ByVal skelsql As String, ByRef adm As admobj, ByRef blank_parms As Boolean, ByRef unchanged_parms As Boolean, _
+    Function adm_gen_sql_obj(ByRef db As AQTDatabase, ByVal skelsql As String, ByRef adm As admobj, Optional ByRef blank_parms As Boolean = False, Optional ByRef unchanged_parms As Boolean = False, _
                                     Optional ByRef queryno As Short = 0, Optional ByRef admp As admparm = Nothing, _
                                     Optional ByRef xg As Xceed.Grid.GridControl = Nothing, _
                                     Optional ByRef parentparms As Boolean = False, _

@@ -67,7 +67,7 @@ Partial Module sysadmin
 err_handler:
         err_msg_simple("adm_set_gr_combo", Err.Description, dummytablename)
     End Sub
-    Public Sub adm_setup_parms_obj(ByRef adm As admobj, ByRef parm1 As String, ByRef parm2 As String, ByRef parm3 As String, ByRef parm4 As String, ByRef parm5 As String, ByRef parm6 As String)
+    Public Sub adm_setup_parms_obj(ByRef adm As admobj, ByRef parm1 As String, ByRef parm2 As String, ByRef parm3 As String, ByRef parm4 As String, Optional ByRef parm5 As String = "", Optional ByRef parm6 As String = "")
         If adm Is Nothing Then Exit Sub
         adm.parm_val(1) = parm1
         adm.parm_val(2) = parm2
