@@ -757,4 +757,39 @@ Friend Module ModGrid
             r.EndEdit()
         Next
     End Sub
+    ''' <summary>
+    ''' Adds one option to an options grid (columns Option, Value): the caption, the value as text
+    ''' (Yes/No for a check option "c", one of the options collection for a list option "d"),
+    ''' and id in the row's Tag, by which the options are read back.
+    ''' </summary>
+    Public Sub LoadOptionGridOne(ByVal xg As GridControl, ByVal caption As String, ByVal value As Object, ByVal id As Short, Optional ByVal edittype As String = "", Optional ByVal options As Collection = Nothing)
+        Dim r As DataRow = xg.DataRows.AddNew()
+        Dim s As String
+        If TypeOf value Is Boolean Then
+            s = IIf(CBool(value), "Yes", "No")
+        Else
+            s = obj_value(value)
+        End If
+        r.Cells(0).Value = caption
+        r.Cells(0).ReadOnly = True
+        Select Case edittype
+            Case "c"
+                If Not TypeOf value Is Boolean Then s = IIf(is_yes(s), "Yes", "No")
+                Dim ed As New Editors.ComboBoxEditor()
+                ed.Items.Add("Yes")
+                ed.Items.Add("No")
+                r.Cells(1).CellEditorManager = ed
+            Case "d"
+                Dim ed As New Editors.ComboBoxEditor()
+                If Not options Is Nothing Then
+                    For Each o As Object In options
+                        ed.Items.Add(o)
+                    Next
+                End If
+                r.Cells(1).CellEditorManager = ed
+        End Select
+        r.Cells(1).Value = s
+        r.Tag = id
+        r.EndEdit()
+    End Sub
 End Module
