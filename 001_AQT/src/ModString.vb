@@ -414,7 +414,7 @@ Friend Module ModString
         ThisString = Space(i)
 
         For C = 1 To i
-            Mid$(ThisString, C, 1) = Chr$(Val("&H" & Mid$(HexStr, C * 2 - 1, 2)))
+            Mid$(ThisString, C, 1) = Chr(Val("&H" & Mid$(HexStr, C * 2 - 1, 2)))
         Next
         HexToStr = ThisString
     End Function

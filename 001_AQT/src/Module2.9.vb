@@ -218,7 +218,7 @@ L0:
             prefix = "#"
         End If
 
-        s = s & Chr(0) & Microsoft.VisualBasic.Right(VB6.Format(Timer), 2)
+        s = s & Chr(0) & Microsoft.VisualBasic.Right(VB6.Format(DateAndTime.Timer), 2)
         If Len(s) < 15 Then
             '$password needs padding
             s = s & Left("thesecretkey", 15 - Len(s))

@@ -198,7 +198,7 @@ err_handler:
         If li.Data Is Nothing Then
             ' Without Data, the type comes from the first character of Value. Any other character
             ' leaves objtype at its previous value.
-            c = Left(li.Value, 1)
+            c = Strings.Left(li.Value, 1)
             If c = "(" Then
                 objtype = "obj"
             ElseIf c = "S" Then

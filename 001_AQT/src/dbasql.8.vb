@@ -45,8 +45,8 @@ Partial Friend Class dbasql
         On Error Resume Next
         ' Focus moves to the editor only if more than a second has passed since the last
         ' activation. Timer resets at midnight, so a negative difference also skips it.
-        If Timer - lastactivate > 1 Then ec.Focus()
-        lastactivate = Timer
+        If DateAndTime.Timer - lastactivate > 1 Then ec.Focus()
+        lastactivate = DateAndTime.Timer
         Exit Sub
 error_handler:
         Call err_msg_simple("sql_act " & debug_pos, Err.Description)

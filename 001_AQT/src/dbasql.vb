@@ -90,7 +90,7 @@ Option Explicit On
     ''' </summary>
     Private rownum As Short
     Private colno As Short
-    Private debug_pos As Short
+    Private debug_pos As Integer
     Private wrapmode As Boolean
     Private linenumbers As Boolean
     Private Splitter As Boolean

@@ -9,7 +9,7 @@ Partial Friend Class dbatab
 
     Private Sub query_show_tree_one(ByVal fdir As String, ByVal nd As TreeNode)
 
-        Dim t1 As Double = Timer
+        Dim t1 As Double = DateAndTime.Timer
         On Error GoTo err_hand
         Dim di As IO.DirectoryInfo
         Dim dic As IO.DirectoryInfo
@@ -27,7 +27,7 @@ Partial Friend Class dbatab
             ' here and the remaining sibling folders are still listed.
             query_show_tree_one(dic.FullName, nod)
         Next dic
-        t1 = Timer - t1
+        t1 = DateAndTime.Timer - t1
         If dbug Then mod_trace("query_show_tree", fdir, t1.ToString, "", "", "", "", "", "")
         Exit Sub
 err_hand:

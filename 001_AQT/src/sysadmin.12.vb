@@ -53,7 +53,7 @@ Partial Module sysadmin
         Dim trim_data As Boolean
         Dim temp As String
 
-        _dt_start = Timer
+        _dt_start = DateAndTime.Timer
         use_dbs = db.db_group
         rw = "adm_get_object_values"
         On Error GoTo get_object_values_eh
@@ -199,7 +199,7 @@ query_done:
             End If
         End If
 
-        _dt_afterSubobj = Timer
+        _dt_afterSubobj = DateAndTime.Timer
 
         For Each adm_sub In adm.SubObjects
             ' Sub-objects with compare_this "n" are skipped only when do_not_always_get_subobj is
@@ -231,7 +231,7 @@ query_done:
         adm_so = Nothing
 
         ' This holds the time spent on sub-objects only, used in the trace.
-        _dt_afterSubobj = Timer - _dt_afterSubobj
+        _dt_afterSubobj = DateAndTime.Timer - _dt_afterSubobj
 
         ' This runs after the sub-object loop because $fn(subobj sources read the flattened_object
         ' values filled there.
@@ -245,7 +245,7 @@ query_done:
         adm.fullname = get_tabname(db, adm.Schema, adm.Tname, True, "", False, False, "")
 
         If dbug Then
-            Call mod_trace(rw & "(finish)", "Timing tot=" & CStr(Timer - _dt_start), "sub=" & CStr(_dt_afterSubobj))
+            Call mod_trace(rw & "(finish)", "Timing tot=" & CStr(DateAndTime.Timer - _dt_start), "sub=" & CStr(_dt_afterSubobj))
         End If
         Exit Sub
 

@@ -527,7 +527,7 @@ line100:
                 If IsDate(dataval) Then
                     dataval_dt = CDate(dataval)
                     adm_format_value_obj = dataval_dt.ToString("HH:mm:ss")
-                    If Day(dataval_dt) <> Day(Now) Then
+                    If DateAndTime.Day(dataval_dt) <> DateAndTime.Day(Now) Then
                         adm_format_value_obj = adm_format_value_obj & " (" & dataval_dt.ToString("dd MMM") & ")"
 
 
