@@ -723,7 +723,7 @@ err_exit:
 
     End Sub
 
-    Public Property Chart3D(ByVal xc As Xceed.Chart.ChartControl) As Boolean
+    Default Public Property ThreeD(ByVal xc As Xceed.Chart.ChartControl) As Boolean
         Get
             Return (xc.Settings.RenderDevice = RenderDevice.OpenGL)
         End Get
@@ -735,6 +735,12 @@ err_exit:
             End If
         End Set
     End Property
+    ''' <summary>
+    ''' True when the chart holds more than one series.
+    ''' </summary>
+    Public Function IsMultiSeries(ByVal xc As Xceed.Chart.ChartControl) As Boolean
+        Return xc.Charts(0).Series.Count > 1
+    End Function
 
     Public Sub SetLegend(ByRef legend As Xceed.Chart.Core.Legend, ByVal cs As AQTChartSeries)
 
@@ -1189,7 +1195,7 @@ skiprow:
 
         ' The z-axis needs the OpenGL render device, a z column name, and only point series among
         ' the active series that have an Xceed series.
-        If Not Chart3D(xc) Then
+        If Not ThreeD(xc) Then
             Return False
         End If
         If ZAxisColName = "" Then
@@ -1760,6 +1766,57 @@ skiprow:
         End Try
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Opens a chart file written by SaveChart: the layout goes to the control, the script footer
+    ''' SaveChart added is read back when LoadChartInfo and then removed, and each series in the file
+    ''' is handed to its AQTChartSeries so DrawChart keeps its settings. SetScriptAttributes puts the
+    ''' script's header and footer on the loaded layout.
+    ''' </summary>
+    Public Sub LoadLayoutFile(ByVal xc As Xceed.Chart.ChartControl, ByVal chartfile As String, Optional ByVal LoadChartInfo As Boolean = True, Optional ByVal LoadSQLInfo As Boolean = True, Optional ByVal SetScriptAttributes As Boolean = False)
+        Dim label As Xceed.Chart.Standard.ChartLabel
+        Dim scriptlabel As Xceed.Chart.Standard.ChartLabel = Nothing
+        Dim ser As AQTChartSeries
+        Dim i As Integer = 0
+
+        Try
+            If chartfile = "" Then
+                Exit Sub
+            End If
+            chartfile = DLGetFile(chartfile)
+            If file_dir(chartfile) = "" Then
+                chartfile = opt.querydir.value & "\" & chartfile
+            End If
+            xc.State.LoadFromFile(chartfile)
+
+            For Each label In xc.Labels
+                If label.Text.Trim.StartsWith("--aqt chart") Then
+                    scriptlabel = label
+                End If
+            Next
+            If Not scriptlabel Is Nothing Then
+                If LoadChartInfo Then
+                    FromScript(scriptlabel.Text, LoadSQLInfo)
+                End If
+                xc.Labels.RemoveAsReferense(scriptlabel)
+            End If
+
+            ' DrawChart made the file's series in chart_series_sorted order.
+            For Each ser In chart_series_sorted()
+                If i < xc.Charts(0).Series.Count Then
+                    ser.Series = CType(xc.Charts(0).Series(i), Xceed.Chart.Core.Series)
+                End If
+                i = i + 1
+            Next
+
+            If SetScriptAttributes Then
+                SetHeaderFooterText(xc, True, header)
+                SetHeaderFooterText(xc, False, footer)
+            End If
+        Catch ex As Exception
+            err_msg_simple("AQTChart > LoadLayoutFile: ", ex.Message, chartfile)
+        End Try
     End Sub
 
     Public Function ExportChart(ByVal xc As Xceed.Chart.ChartControl, ByVal filename As String, ByVal imagesize As Size) As String

@@ -526,7 +526,7 @@ Partial Class dbachart
     Private Sub chkshadow_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkshadow.CheckedChanged
         Try
             If loading_series = False And Not selected_series Is Nothing Then
-                selected_series.shadow = chkshadow.Checked
+                selected_series.set_shadow(chkshadow.Checked)
                 RefreshChart()
             End If
         Catch ex As Exception
