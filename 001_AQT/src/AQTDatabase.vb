@@ -53,6 +53,18 @@ Friend Class AQTDatabase
     Public udr_filename As String = ""  'update count files
     Public pk_filename As String = ""  'name of pk information file 
     Public casenames As Short = 0 'must tab names be cased for odbc compliance?
+    ''' <summary>
+    ''' Values of casenames: how the DBMS stores unquoted names (ODBC SQL_IDENTIFIER_CASE).
+    ''' </summary>
+    Public Enum CaseNameRules As Short
+        cs_uppercase_by_default = 1
+        cs_lowercase_by_default = 2
+        cs_unchanged_by_default = 3
+    End Enum
+    Public Enum casetype As Short
+        Upper = CaseNameRules.cs_uppercase_by_default
+        Lower = CaseNameRules.cs_lowercase_by_default
+    End Enum
     Public switchdbs As String = "" 'do verify view dbs rely on use db command(only used by db2)
     Public datechar As String = "" ' should dates if datetime be surrounded with quotes in extract/load/delete/update statements
     Public need_data_len As Boolean = False  'need a length for char and varchar fields in a sqlbindcol for this ODBC driver
@@ -142,11 +154,20 @@ Friend Class AQTDatabase
         End If
         ExplainTablesExist = (vExplainTablesExist = "y")
     End Function
+    ''' <summary>
+    ''' True when the table, unqualified or qualified as get_colinfo resolves it, has columns.
+    ''' </summary>
+    Private Function table_exists(ByVal db As AQTDatabase, ByVal tabname As String) As Boolean
+        Return tabinfo(get_colinfo(db, tabname)).cols.Count > 0
+    End Function
 
 #Region "database proxy methods"
     Public Sub err_msg_simple(ByRef place As String, ByRef erdesc As String, Optional ByRef errdata As String = "")
         Call Module1.err_msg_simple(place, erdesc, errdata)
     End Sub
+    Public Function SQLExecD(ByRef sql As String, ByRef doaudit As Boolean, ByRef sqlstate As String, Optional ByRef check_query_already_running As Boolean = True, Optional ByRef do_dbug As Boolean = True, Optional ByVal ca As Button = Nothing, Optional ByRef return_code As Integer = 0) As String
+        Return Database.SQLExecD(Me, sql, doaudit, sqlstate, check_query_already_running, do_dbug, ca, return_code)
+    End Function
 
 #Region "schema filters"
     ''' <summary>
