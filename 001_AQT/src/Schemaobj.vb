@@ -7,7 +7,7 @@ Friend Class schemaobj
     Public schemaname As String = ""
     Dim vtablist As New Microsoft.VisualBasic.Collection
     Public db As AQTDatabase = Nothing
-    Public Property tablist(ByVal maxentries As Long, Optional ByVal PopulateCollection As Boolean = True, Optional ByVal refresh As Boolean = False) As Microsoft.VisualBasic.Collection
+    Default Public Property tablist(ByVal maxentries As Long, Optional ByVal PopulateCollection As Boolean = True, Optional ByVal refresh As Boolean = False) As Microsoft.VisualBasic.Collection
         'same basic algorithms as fmain.ObjTree_Fill
         Get
             Try

@@ -481,8 +481,8 @@ err_routine:
         For Each l In tab.TabJoins
             ListItem = dbaselrel.xgrel.DataRows.AddNew()
             ListItem.Cells(0).Value = l.rel_tabname
-            ListItem.Cells(1).Value = l.get_collist(True)
-            ListItem.Cells(2).Value = l.get_collist(False)
+            ListItem.Cells(1).Value = l.collist(True)
+            ListItem.Cells(2).Value = l.collist(False)
             ListItem.Cells(3).Value = l.isfkjoin
             ListItem.Cells(4).Value = l.Desc
             ListItem.Cells(5).Value = l.join_source

@@ -322,7 +322,7 @@ Friend Class QTabJoin
     ''' <summary>
     ''' Quoting is decided by opt.quotenames on the db passed in.
     ''' </summary>
-    ReadOnly Property rel_tabname_quoted(ByVal db As AQTDatabase) As String
+    Default ReadOnly Property rel_tabname_quoted(ByVal db As AQTDatabase) As String
         Get
             rel_tabname_quoted = get_tabname(v_db, v_schema, v_tname, opt.quotenames(db))
         End Get
