@@ -479,7 +479,7 @@ err_hand:
 
     <System.Runtime.CompilerServices.Extension()>
     Public Function GetSQLText_Net(ByVal ec As EditControl, ByRef get_sql_text_partial As Boolean, _
-    Optional ByRef minlen As Short = 5, Optional ByRef maxlines As Integer = 0) As String
+    Optional ByRef minlen As Integer = 5, Optional ByRef maxlines As Integer = 0) As String
         ' This overload takes the line count from the editor itself.
         Return GetSQLText_Net(ec, ec.Lines.Length, get_sql_text_partial, minlen, maxlines)
     End Function
