@@ -250,6 +250,18 @@ get_out:
         End Try
     End Sub
 
+    Private Sub set_pk_list(ByRef index As Short)
+        ' Shows the key read into slot 3 in this side's key box and marks it in its column grid.
+        Dim i As Short
+        Dim s As String = ""
+        If indnum(3) = 0 Then Exit Sub
+        For i = 1 To indnum(3)
+            s = concat(s, format_col_name(db(index), indname(3, i)), ",")
+        Next
+        txtpk(index).Text = s
+        set_pks_in_column_grid(index, s)
+    End Sub
+
 #End Region
 
 #End Region

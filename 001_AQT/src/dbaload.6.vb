@@ -420,6 +420,16 @@ Private Sub dbaload_Load(ByVal eventSender As System.Object, ByVal eventArgs As 
 		End Try
 
 	End Sub
+
+	Private Sub set_pk_list()
+		' Shows the key read into slot 3 as the update key of the target table.
+		Dim i As Short
+		Dim s As String = ""
+		For i = 1 To indnum(3)
+			s = concat(s, format_col_name(db, indname(3, i)), ",")
+		Next
+		txtkey.Text = s
+	End Sub
 	
 	Private Sub dbaload_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) _
 	Handles Me.FormClosed
