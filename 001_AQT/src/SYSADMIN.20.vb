@@ -299,14 +299,14 @@ write_error:
                     ' An add can take up to two statements, get_AddSQL(1) and (2). Each non-empty
                     ' result is appended with the resync delimiter and a new line between them.
                     For x = 1 To 2
-                        If adm.get_AddSQL(x) <> "" Then
+                        If adm.AddSQL(x) <> "" Then
                             If adm.title.ToLower.StartsWith("col") Then
                                 ' For columns this runs before the SQL is built because it may
                                 ' switch the null parameter to "y", so the ADD is generated as
                                 ' nullable.
                                 colname = colname & adm_resync_check_null(adm)
                             End If
-                            sql = adm_get_sql_obj(db.db_group, adm.get_AddSQL(x), adm)
+                            sql = adm_get_sql_obj(db.db_group, adm.AddSQL(x), adm)
                             resync_sql = adm_gen_sql_obj(db, sql, adm, reloadpage, reloadall, 0, Nothing, Nothing, False, False, 1, Nothing, Nothing, 0, False)
                             If resync_sql <> "" Then
                                 If Not colname = "" Then

@@ -129,7 +129,7 @@ oops:
         If objentry And (dispwindow <> "auth") Then
             add_xginfo_row("Auth", adm.Auth)
             For i = 1 To 4
-                strings(i) = adm.get_Auth_Parms(i)
+                strings(i) = adm.Auth_Parms(i)
             Next
             add_xginfo_row("Auth Parms", delimited_list(strings, ", ", 0, False), "authp")
 
@@ -140,9 +140,9 @@ oops:
 
         End If
 
-        add_xginfo_row("Add SQL1", adm.get_AddSQL(1), "addsql")
+        add_xginfo_row("Add SQL1", adm.AddSQL(1), "addsql")
         If objentry And (dispwindow <> "auth") Then
-            add_xginfo_row("Add SQL2", adm.get_AddSQL(2), "addsql")
+            add_xginfo_row("Add SQL2", adm.AddSQL(2), "addsql")
             add_xginfo_row("List Query", adm.List_Query, "listq")
         End If
 
@@ -181,7 +181,7 @@ oops:
             With datarow
                 .Cells(0).Value = query.Query
                 For i = 1 To 4
-                    strings(i) = query.parm(i)
+                    strings(i) = query.Parms(i)
                 Next
                 .Cells(1).Value = delimited_list(strings, ", ", 0, False)
                 .Cells(2).Value = query.concat
@@ -264,7 +264,7 @@ oops:
             With datarow
                 .Cells(0).Value = subobject.obj_name
                 For i = 1 To 4
-                    strings(i) = subobject.parm(i)
+                    strings(i) = subobject.pass_parm(i)
                 Next
                 .Cells(1).Value = delimited_list(strings, ", ", 0, False)
                 .Cells(2).Value = subobject.showparm
@@ -306,7 +306,7 @@ oops:
                 ' position pairs a display column with its search column.
                 For i = 1 To 4
                     strings(i) = relobj.get_disp_col(i)
-                    nums(i) = relobj.search_col(i)
+                    nums(i) = relobj.pass_col(i)
                 Next
                 .Cells(3).Value = delimited_list(strings, ", ", 0, False)
                 .Cells(4).Value = delimited_list_int(nums, "")

@@ -282,6 +282,24 @@ Friend Class admobj
         End Get
     End Property
 
+    ''' <summary>
+    ''' Item and parm_val are the object parameters ObjParms under the names their callers use.
+    ''' </summary>
+    Public Property Item(ByVal index As Int16) As String
+        Set(ByVal Value As String)
+            ObjParms(index) = Value
+        End Set
+        Get
+            Item = ObjParms(index)
+        End Get
+    End Property
+
+    Public WriteOnly Property parm_val(ByVal index As Int16) As String
+        Set(ByVal Value As String)
+            ObjParms(index) = Value
+        End Set
+    End Property
+
     Public Property ActionNo() As Int16
         Set(ByVal Value As Int16)
             mvarActionNo = Value
@@ -1477,7 +1495,7 @@ Friend Class admobj
                         Call dd_arp.set_dataval_array_dispval(next_parm, value)
 656:
                         Call split_two(first_char, ":", value, dbval, True)
-                        Call dd_arp.set_dataval_array_passval(next_parm, passval)
+                        Call dd_arp.set_dataval_array_passval(next_parm, value)
                         dd_arp(next_parm) = dbval
 
 658:

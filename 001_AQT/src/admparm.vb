@@ -244,45 +244,41 @@ Friend Class admparm
 	''' Indexes 1 to 20 are read from the array. Any other index returns "" instead of raising an
 	''' error.
 	''' </summary>
-	Public Property dataval_array_dispval(ByVal index As Short) As String
-		Get
+	Public Function get_dataval_array_dispval(ByVal index As Short) As String
 			If index >= 1 And index <= 20 Then
-				dataval_array_dispval = mvardataval_array_dispval(index)
+				get_dataval_array_dispval = mvardataval_array_dispval(index)
 			Else
-				dataval_array_dispval = ""
+				get_dataval_array_dispval = ""
 			End If
-		End Get
-		Set(ByVal Value As String)
+	End Function
+	Public Sub set_dataval_array_dispval(ByVal index As Short, ByVal Value As String)
 			If index >= 1 And index <= 20 Then
 				mvardataval_array_dispval(index) = Value
 			Else
 				mvardataval_array_dispval(index) = ""
 			End If
-		End Set
-	End Property
+	End Sub
 	''' <summary>
 	''' Same 1 to 20 range as dataval_array_dispval. Out of range reads return "".
 	''' </summary>
-	Public Property dataval_array_passval(ByVal index As Short) As String
-		Get
+	Public Function get_dataval_array_passval(ByVal index As Short) As String
 			If index >= 1 And index <= 20 Then
-				dataval_array_passval = mvardataval_array_passval(index)
+				get_dataval_array_passval = mvardataval_array_passval(index)
 			Else
-				dataval_array_passval = ""
+				get_dataval_array_passval = ""
 			End If
-		End Get
-		Set(ByVal Value As String)
+	End Function
+	Public Sub set_dataval_array_passval(ByVal index As Short, ByVal Value As String)
 			If index >= 1 And index <= 20 Then
 				mvardataval_array_passval(index) = Value
 			Else
 				mvardataval_array_passval(index) = ""
 			End If
-		End Set
-	End Property
+	End Sub
 	''' <summary>
 	''' Same 1 to 20 range as the other dataval arrays. Out of range reads return "".
 	''' </summary>
-	Public Property dataval_array_dbsval(ByVal index As Short) As String
+	Default Public Property dataval_array_dbsval(ByVal index As Short) As String
 		Get
 			If index >= 1 And index <= 20 Then
 				dataval_array_dbsval = mvardataval_array_dbsval(index)

@@ -74,12 +74,12 @@ Friend Class admquery
 			'a:query queryno
 			res1 = Val(show_this)
 			
-			get_sql = Me.adm.get_list_query_text(dbg, res1)
+			get_sql = adm_get_query_text(dbg, res1, True)
 			
 			' Empty dialect text, or an explicit request, falls back to the local default text.
 			If get_sql = "" Or show_def_query Then
 				'use the local default text
-				get_sql = Me.adm.get_default_list_query_text(dbg, res1)
+				get_sql = adm_get_query_text(dbg, res1, False)
 			End If
 		End If
 		
@@ -150,6 +150,18 @@ Err_get_sql2:
 			If Index >= 1 And Index <= 4 Then
 				mvarParms(Index) = Value
 			End If
+		End Set
+	End Property
+	
+	''' <summary>
+	''' Default property: q(i) and q.Item(i) are the query parameters Parms(i).
+	''' </summary>
+	Default Public Property Item(ByVal Index As Short) As String
+		Get
+			Item = Parms(Index)
+		End Get
+		Set(ByVal Value As String)
+			Parms(Index) = Value
 		End Set
 	End Property
 	

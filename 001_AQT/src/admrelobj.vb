@@ -114,7 +114,7 @@ Friend Class admrelobj
 	''' Valid indexes are 1 to 10. An out of range read returns 0, because the result is never
 	''' assigned, and an out of range write is ignored.
 	''' </summary>
-	Public Property pass_col(ByVal index As Short) As Short
+	Default Public Property pass_col(ByVal index As Short) As Short
 		Get
 			If index >= 1 And index <= 10 Then
 				pass_col = mvarpass_col(index)
@@ -131,43 +131,39 @@ Friend Class admrelobj
 	''' <summary>
 	''' Valid indexes are 1 to 10. An out of range read returns "".
 	''' </summary>
-	Public Property disp_col(ByVal index As Short) As String
-		Get
+	Public Function get_disp_col(ByVal index As Short) As String
 			If index >= 1 And index <= 10 Then
-				disp_col = mvardisp_col(index)
+				get_disp_col = mvardisp_col(index)
 			Else
-				disp_col = ""
+				get_disp_col = ""
 			End If
-		End Get
-		Set(ByVal Value As String)
+	End Function
+	Public Sub set_disp_col(ByVal index As Short, ByVal Value As String)
 			If index >= 1 And index <= 10 Then
 				mvardisp_col(index) = Value
 			Else
 				mvardisp_col(index) = ""
 			End If
-		End Set
-	End Property
+	End Sub
 	
 	
 	''' <summary>
 	''' Valid indexes are 1 to 10. An out of range read returns "".
 	''' </summary>
-	Public Property get_list_parm(ByVal index As Short) As String
-		Get
+	Public Function get_get_list_parm(ByVal index As Short) As String
 			If index >= 1 And index <= 10 Then
-				get_list_parm = mvarget_list_parm(index)
+				get_get_list_parm = mvarget_list_parm(index)
 			Else
-				get_list_parm = ""
+				get_get_list_parm = ""
 			End If
-		End Get
-		Set(ByVal Value As String)
+	End Function
+	Public Sub set_get_list_parm(ByVal index As Short, ByVal Value As String)
 			If index >= 1 And index <= 10 Then
 				mvarget_list_parm(index) = Value
 			Else
 				mvarget_list_parm(index) = ""
 			End If
-		End Set
-	End Property
+	End Sub
 	
 	
 	Public Property get_list_queryno() As String

@@ -519,7 +519,7 @@ next_param:
 
                         End If
 
-384:                    sq = objsub.get_genned_sql(sob2)
+384:                    sq = objsub.genned_sql(sob2)
 
 386:                    If Trim(sq) = "" Then blank_parms = True
 

@@ -319,7 +319,7 @@ err_handler:
             ' ord maps the four key slots to result columns. A 0 or out-of-range column leaves the
             ' slot empty.
             For j = 1 To 4
-                pind2 = relobj2.ord(j)
+                pind2 = relobj2.pass_col(j)
                 If pind2 > 0 And pind2 <= numcolsdb2 Then
                     relobject(1)(j) = relobjarr1(k, pind2)
                 Else
@@ -394,7 +394,7 @@ err_handler:
             s1 = ""
             matched = True
             For k = 1 To 4
-                pind = relobj.ord(k)
+                pind = relobj.pass_col(k)
                 If pind > 0 And pind <= numcolsdb1 Then
                     relobject(0)(k) = relobjarr2(i, pind)
                 Else
