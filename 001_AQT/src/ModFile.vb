@@ -517,7 +517,7 @@ oops:
     Public Function read_file_old(ByRef f As String, Optional ByRef maxbytes As Integer = 0, Optional ByRef is_unicode As Boolean = False, Optional ByRef do_convert As Boolean = True, Optional ByRef not_all_file_read As Boolean = False) As String
         Return ""
     End Function
-    Public Function read_file(ByRef f As String, Optional ByRef maxbytes As Integer = 0, Optional ByRef is_unicode As Boolean = False, Optional ByRef do_convert As Boolean = True, Optional ByRef not_all_file_read As Boolean = False, Optional ByRef readok As Boolean = True, Optional DoDoevents As Boolean = True, Optional ByRef errmsg As String = "") As String
+    Public Function read_file(ByRef f As String, Optional ByRef maxbytes As Integer = 0, Optional ByRef is_unicode As Boolean = False, Optional ByRef do_convert As Boolean = True, Optional ByRef not_all_file_read As Boolean = False, Optional ByRef readok As Boolean = True, Optional DoDoevents As Boolean = True, Optional ByRef errmsg As String = "", Optional ByVal Show_Error_msgs As Boolean = False) As String
         'Reads all of a file ( up to maxbytes bytes) into a string
         On Error GoTo oops
         read_file = ""
@@ -606,6 +606,7 @@ oops:
         If Not ts Is Nothing Then ts.Close()
         errmsg = Err.Description
         readok = False
+        If Show_Error_msgs Then err_msg_simple("read_file", errmsg)
     End Function
     Public Function read_file_lines(f As String) As Collection
         'Reads file lines into a collection
@@ -693,7 +694,7 @@ oops:
             End If
             xlengine = New ExcelEngine
             xlapp = xlengine.Excel
-            Call ModLoad.excel_open_workbook(f, xlapp, workbook, errmsg)
+            Call ModLoad.excel_open_workbook(f, xlapp, workbook, errmsg, Nothing, Nothing, True)
             If errmsg <> "" Then Exit Try
             worksheet = ModLoad.excel_open_sheet(workbook, sheetname, errmsg)
             If errmsg <> "" Then Exit Try

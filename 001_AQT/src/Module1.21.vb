@@ -451,7 +451,7 @@ err_handler:
     End Sub
 #Disable Warning BC42105 ' Function doesn't return a value on all code paths
 #Disable Warning BC42105 ' Function doesn't return a value on all code paths
-    Public Sub get_odbc_procparm_xg(ByRef db As AQTDatabase, ByRef xg As GridControl, ByRef parm1 As String, ByRef parm2 As String, ByRef dbname As String)
+    Public Sub get_odbc_procparm_xg(ByRef db As AQTDatabase, ByRef xg As GridControl, ByRef parm1 As String, ByRef parm2 As String, Optional ByRef dbname As String = "")
         Dim i As Short
         Dim row As DataRow
 

@@ -210,7 +210,7 @@ err_handler:
         dbanewtab.db = db
         dbanewtab.dbg = dbg
         dbanewtab.title = "Select object"
-        dbanewtab.set_table_list()
+        dbanewtab.set_table_list("")
         dbanewtab.showdblist = True
         dbanewtab.allow_diffdb = False
         dbanewtab.showcopy = False
