@@ -59,7 +59,7 @@ Partial Module Module1
         ' must carry its own WHERE keyword or be empty. ORDER BY 1 sorts on the single selected
         ' column.
         colname = "SELECT DISTINCT " & colname & " FROM " & from_table & " " & wclause & " ORDER BY 1"
-        do_sql_new(db, colname, numrows, opt.maxcol(db), Nothing, "P", sql_err, erm, numcols, False, stat, comabort, q, True, False, False, False, False, Nothing, Nothing, True, False, 1, False, 1, False, False, False, True, False, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, abortbutton, Nothing, Nothing, "")
+        do_sql_new(db, colname, numrows, opt.maxcol(db), Nothing, "P", sql_err, erm, numcols, False, stat, comabort, q, True, False, False, False, False, Nothing, Nothing, True, False, 1, False, 1, False, False, False, False, True, False, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, abortbutton, Nothing, Nothing, "")
         ' This branch treats a False sql_err, or a result with no columns, as failure. The caller
         ' then gets an empty collection and only the status label shows the error.
         If Not sql_err Or numcols = 0 Then 'if error
@@ -298,7 +298,7 @@ clean_up:
         colname = format_col_name(db, cname, False, False)
         colname = format_col_name_add_function(db, colname, coltype)
         colname = "SELECT DISTINCT " & colname & " FROM " & from_table & " " & wclause & " ORDER BY 1"
-        do_sql_new(db, colname, numrows, opt.maxcol(db), Nothing, "P", sql_err, erm, numcols, False, stat, comabort, q, True, False, False, False, False, Nothing, Nothing, True, False, 1, False, 1, False, False, False, True, False, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, abortbutton, Nothing, Nothing, "")
+        do_sql_new(db, colname, numrows, opt.maxcol(db), Nothing, "P", sql_err, erm, numcols, False, stat, comabort, q, True, False, False, False, False, Nothing, Nothing, True, False, 1, False, 1, False, False, False, False, True, False, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, abortbutton, Nothing, Nothing, "")
         If Not sql_err Or numcols = 0 Then 'if error
 
             stat.Text = "Get Values failed with: " & erm
