@@ -253,7 +253,7 @@ err_handler:
             End If
 		
         Catch ex As Exception
-            err_msg_simple("dbaexlp > load_cmbexpl", ex.Message, x)
+            err_msg_simple("dbaexlp > load_cmbexpl", ex.Message, CStr(x))
         End Try
 	End Sub
 	

@@ -74,7 +74,7 @@ Friend Class dbaguitab
         chkboxes.Clear()
 
         Dim s As String
-        For Each col As QTabCol In tab.Cols(sortbyname, True)
+        For Each col As QTabCol In tab.ColsSorted(sortbyname, True)
             Dim txt As New Label
             txt.Top = toptext
             txt.Left = 20

@@ -300,7 +300,7 @@ Raw_values:
                 End If
                 
             Case "X"
-                get_vals_extended(db, xcol, Nothing, statupd, comabort, dbarow_tabname_quoted, Me, ComboBox, actcoltype, Nothing)
+                get_vals_extended(db, xcol, CType(Nothing, ListBox), statupd, comabort, dbarow_tabname_quoted, Me, ComboBox, actcoltype, Nothing)
                 
             Case "C"
                 build_constants_xg(db, ComboBox, xcol, False)
