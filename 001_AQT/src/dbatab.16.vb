@@ -107,7 +107,7 @@ Partial Friend Class dbatab
             ' Only values longer than 30 characters open in a message box; a double-click on
             ' shorter ones does nothing.
             If Len(s) > 30 Then
-                msg_box(s, Me, "", True, False, False, False, xgdata, truncate_strings:=0)
+                msg_box(s, Me, "", True, False, False, False, xgdata)
                 Exit Sub
             End If
         Catch ex As Exception
@@ -245,7 +245,7 @@ Partial Friend Class dbatab
     End Sub
     Private Sub menxml_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menxml.Click
         Try
-            msg_box(ec.Text, Me, "XML Value", True, True, False, True, xgdata, truncate_strings:=0, wait_milliseconds:=0, word_wrap:=True)
+            msg_box(ec.Text, Me, "XML Value", True, True, False, True, xgdata)
         Catch ex As Exception
             err_msg_simple("menxml", ex.Message)
         End Try
@@ -330,7 +330,7 @@ Partial Friend Class dbatab
                 ' NUL characters are replaced with spaces so the text shown does not stop at the
                 ' first NUL.
                 s = Replace(s, Chr(0), " ")
-                msg_box(s, Me, "XML Value", True, True, False, True, Nothing, truncate_strings:=0, wait_milliseconds:=0, word_wrap:=True)
+                msg_box(s, Me, "XML Value", True, True, False, True, Nothing)
             End If
         Catch ex As Exception
             err_msg_simple("menviewxml", ex.Message)
