@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Collections.Generic
+Imports System.IO
 Imports System.Windows.Forms
 Imports aqtdbinterface
 Imports VB = Microsoft.VisualBasic
@@ -95,8 +96,8 @@ Partial Module ModLoad
 
     ''' <summary>
     ''' Takes a column type as the loader shows it, e.g. "DECIMAL(10,2)", apart: the type name,
-    ''' its length and scale, and its format: N numeric, D date, T time, S timestamp, Y bit, C
-    ''' anything else.
+    ''' its length and scale, and its generic kind (col_type2: N numeric, D date, T time, S
+    ''' timestamp, B binary, Y bit, C anything else).
     ''' </summary>
     Public Sub unformat_column_type(ByVal db As AQTDatabase, ByVal s As String, ByRef C_Type As String, ByRef C_Fmt As String, ByRef C_Len As Integer, ByRef C_Dec As Integer)
         Dim p As Integer
@@ -114,18 +115,7 @@ Partial Module ModLoad
         Else
             C_Type = UCase(s)
         End If
-        Select Case col_type_rev(db.db_group, C_Type)
-            Case SQL_DATE, 91
-                C_Fmt = "D"
-            Case SQL_TIME, 92
-                C_Fmt = "T"
-            Case SQL_TIMESTAMP, 93
-                C_Fmt = "S"
-            Case SQL_BIT
-                C_Fmt = "Y"
-            Case Else
-                If is_coltype_numeric(db, C_Type) Then C_Fmt = "N"
-        End Select
+        C_Fmt = col_type2(db.db_group, C_Type)
     End Sub
 
 End Module
@@ -145,6 +135,421 @@ Partial Module ModComp
         has_order = (Trim(q.order) <> "")
         tabname = q.tab1_quoted
         Return Not (q.ReadOnly_Renamed Or q.groupquery Or q.distinct Or q.is_union Or q.procquery)
+    End Function
+
+End Module
+
+Partial Module ModComp
+
+    ''' <summary>
+    ''' Compares the rows of two tables or queries (datacomp_options) by their unique key. Tables
+    ''' are read in key order; a query must return its rows in key order itself. Rows are matched
+    ''' by key and compared column by column (compare_row); differences go to the grids xg0/xg1
+    ''' when given, the report file, the difference file and the resync script. With two-pass,
+    ''' the differing rows are read again by key (compare_data_two_pass). compare_rc returns 0
+    ''' when the data is the same, 4 when it differs, 8 when the compare stopped, 12 when it
+    ''' could not start; datacomp_options.comp_rc is 1 when aborted and 4 when no key was found.
+    ''' </summary>
+    Public Function compare_data(ByVal bat_mode As Boolean, ByRef compare_rc As Short, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, _
+        ByVal xg0 As Xceed.Grid.GridControl, ByVal xg1 As Xceed.Grid.GridControl) As String
+        Dim procname As String = "compare_data"
+        Dim db(1) As AQTDatabase
+        Dim src(1), sql(1), sql2(1), delim(1), names(1) As String
+        Dim slotno(1) As Short
+        Dim ncols(1) As Short
+        Dim q(1) As aqtdbinterface.aqtquery
+        Dim row1(), row2(), none() As String
+        Dim have1, have2, out1, out2, sqlok, aborted, do_gen, twostep As Boolean
+        Dim gen_insert, gen_delete, gen_update As Boolean
+        Dim i, k, c, numcols, num_pkcols, maxc As Short
+        Dim pkcols(,), compcols(,) As Short
+        Dim diffcol() As Boolean
+        Dim compare_type As Short
+        Dim numcols_read As Integer
+        Dim fwb(3) As StreamWriter
+        Dim frpt As StreamWriter = Nothing
+        Dim fdiff As StreamWriter = Nothing
+        Dim exportbatch(1) As String
+        Dim diff, diff2, status, key, msg, errmsg, s, tn As String
+        Dim numdiff, recno1, recno2 As Integer
+        Dim r0, r1 As Xceed.Grid.DataRow
+        Dim coll As Collection
+        Dim col As column_type
+        Dim timerstart As Single = CSng(DateAndTime.Timer)
+
+        compare_rc = 12
+        msg = ""
+        diff = "" : diff2 = "" : status = ""
+        exportbatch(0) = "" : exportbatch(1) = ""
+        abort = False
+        With datacomp_options
+            Try
+                .reset_counts()
+                If dbug Then mod_trace(procname, .To_String(True))
+                '--- the two sides: database, source and its columns
+                For i = 0 To 1
+                    db(i) = get_db(.dbname(i))
+                    If db(i) Is Nothing Then Return "You are not signed onto database " & .dbname(i)
+                    If .comp_table(i) Then
+                        src(i) = .table(i)
+                    Else
+                        src(i) = "(" & Trim(.query(i)) & ")"
+                    End If
+                    If src(i) = "" Or src(i) = "()" Then Return "Specify a table or query to compare"
+                    slotno(i) = get_colinfo(db(i), src(i), "", "", "", "", "", stat, ca, True, False, False, procname, Nothing, True)
+                    If slotno(i) = 0 Or colinfo_err <> "" Or tabinfo(slotno(i)).cols.Count = 0 Then
+                        Return "Cannot find the columns of " & src(i) & " in database " & db(i).Name & " " & colinfo_err
+                    End If
+                    ncols(i) = tabinfo(slotno(i)).cols.Count
+                    delim(i) = opt.semidelim(db(i))
+                Next
+                maxc = maxI(ncols(0), ncols(1))
+
+                '--- the columns compared: the lists from the options (a leading * leaves a column
+                ' out), else every column of table 1 with the column of that name in table 2
+                coll = splitup_line_coll(.cols(0), ",", True, False, True, "", False, False, False, False)
+                If coll.Count = 0 Then
+                    For Each col In tabinfo(slotno(0)).cols
+                        coll.Add(col.Name)
+                    Next
+                    names(1) = delimited_list_obj(coll, ",")
+                Else
+                    names(1) = .cols(1)
+                End If
+                numcols = coll.Count
+                If numcols > maxc Then maxc = numcols
+                ReDim compcols(1, maxc)
+                ReDim diffcol(maxc)
+                Dim coll2 As Collection = splitup_line_coll(names(1), ",", True, False, True, "", False, False, False, False)
+                For k = 1 To numcols
+                    s = coll(k)
+                    If Left(s, 1) <> "*" Then
+                        compcols(0, k) = compare_find_col(db(0), slotno(0), s)
+                        If k <= coll2.Count Then compcols(1, k) = compare_find_col(db(1), slotno(1), coll2(k))
+                    End If
+                Next
+
+                '--- the unique key: from the options, else the table's key
+                For i = 0 To 1
+                    If .pklist(i) = "" And .comp_table(i) Then
+                        get_primary_key(db(i), 3, "", "", "", stat, ca, False, .table(i), Nothing)
+                        For k = 1 To indnum(3)
+                            .pklist(i) = concat(.pklist(i), format_col_name(db(i), indname(3, k)), ",")
+                        Next
+                    End If
+                Next
+                If .pklist(1) = "" Then .pklist(1) = .pklist(0)
+                If .pklist(0) = "" Then .pklist(0) = .pklist(1)
+                coll = splitup_line_coll(.pklist(0), ",", True, False, True, "", False, False, False, False)
+                coll2 = splitup_line_coll(.pklist(1), ",", True, False, True, "", False, False, False, False)
+                num_pkcols = minI(coll.Count, coll2.Count)
+                If num_pkcols = 0 Then
+                    .comp_rc = 4
+                    Return "No unique key for " & src(0) & ". Specify the key columns"
+                End If
+                ReDim pkcols(1, num_pkcols)
+                For k = 1 To num_pkcols
+                    pkcols(0, k) = compare_find_col(db(0), slotno(0), coll(k))
+                    pkcols(1, k) = compare_find_col(db(1), slotno(1), coll2(k))
+                    If pkcols(0, k) = 0 Or pkcols(1, k) = 0 Then
+                        .comp_rc = 4
+                        Return "Key column " & coll(k) & " is not a column of both sources"
+                    End If
+                Next
+
+                '--- the queries: tables are read in key order, queries run as given
+                For i = 0 To 1
+                    s = ""
+                    key = ""
+                    For k = 1 To ncols(i)
+                        col = tabinfo(slotno(i)).cols(k)
+                        s = concat(s, format_col_name(db(i), col.Name), ", ")
+                    Next
+                    For k = 1 To num_pkcols
+                        col = tabinfo(slotno(i)).cols(pkcols(i, k))
+                        tn = format_col_name(db(i), col.Name)
+                        If InStr(.orderby_mask(i), "<col>", CompareMethod.Text) > 0 Then tn = Replace(.orderby_mask(i), "<col>", tn, , , CompareMethod.Text)
+                        key = concat(key, tn, ", ")
+                    Next
+                    If .orderby_mask(i) <> "" And InStr(.orderby_mask(i), "<col>", CompareMethod.Text) = 0 Then key = .orderby_mask(i)
+                    If .comp_table(i) Then
+                        sql(i) = "select " & s & " from " & .table(i)
+                        If .whereclause(i) <> "" Then sql(i) &= " where " & .whereclause(i)
+                        sql(i) &= " order by " & key
+                        sql2(i) = "select " & s & " from " & .table(i) & " where "
+                    Else
+                        sql(i) = Trim(.query(i))
+                        sql2(i) = "select * from " & src(i) & " aqtq where "
+                    End If
+                    For k = 1 To num_pkcols
+                        col = tabinfo(slotno(i)).cols(pkcols(i, k))
+                        sql2(i) &= IIf(k > 1, " and ", "") & format_col_name(db(i), col.Name) & " = ?"
+                    Next
+                Next
+
+                '--- files
+                tn = compare_name_part(src(0))
+                .actual_reportfile = compare_actual_name(.report_filename, tn)
+                .actual_diff_file = compare_actual_name(.diff_file, tn)
+                .actual_diff_in = IIf(.twopass, file_addtoname(.actual_diff_file, "_pass1"), "")
+                For k = 0 To 3
+                    .actual_gen_filename(k) = compare_actual_name(.gen_filename(k), tn)
+                    If .gen_sql_flag <> 0 And Not .appendmode Then DeleteFile(.actual_gen_filename(k))
+                Next
+                If .do_report Then
+                    errmsg = file_open(frpt, .actual_reportfile, .appendmode, opt.do_unicode.value)
+                    If errmsg <> "" Then Return errmsg
+                    file_write(frpt, "Data compare " & Now.ToString("yyyy-MM-dd HH:mm:ss"))
+                    file_write(frpt, "Compare " & IIf(.comp_table(0), "table ", "query ") & src(0) & " in " & db(0).Name & ", key (" & .pklist(0) & ")")
+                    file_write(frpt, "Compare-to " & IIf(.comp_table(1), "table ", "query ") & src(1) & " in " & db(1).Name & ", key (" & .pklist(1) & ")")
+                End If
+                If .gen_diff Or .twopass Then
+                    errmsg = file_open(fdiff, IIf(.twopass, .actual_diff_in, .actual_diff_file), False, opt.do_unicode.value)
+                    If errmsg <> "" Then GoTo exit_now
+                End If
+
+                '--- the grids: a status column and the columns of table 1; the columns of table 2
+                If xg0 IsNot Nothing Then
+                    xg0.DataRows.Clear() : xg0.Columns.Clear()
+                    xg1.DataRows.Clear() : xg1.Columns.Clear()
+                    xg0.Columns.Add(New Xceed.Grid.Column("aqt_status", GetType(System.Drawing.Image)))
+                    xg0.Columns(0).Title = ""
+                    For i = 0 To 1
+                        For k = 1 To ncols(i)
+                            col = tabinfo(slotno(i)).cols(k)
+                            Dim xc As New Xceed.Grid.Column("c" & k, GetType(String))
+                            xc.Title = col.Name
+                            If i = 0 Then xg0.Columns.Add(xc) Else xg1.Columns.Add(xc)
+                        Next
+                    Next
+                    ' Paired columns share a Tag, so a cell can be shown beside its pair.
+                    For k = 1 To numcols
+                        If compcols(0, k) > 0 Then xg0.Columns(compcols(0, k)).Tag = CStr(k)
+                        If compcols(1, k) > 0 Then xg1.Columns(compcols(1, k) - 1).Tag = CStr(k)
+                    Next
+                End If
+
+                '--- run both queries
+                For i = 0 To 1
+                    If stat IsNot Nothing Then stat.Text = "Reading " & src(i)
+                    q(i) = Nothing
+                    Call do_sql_new(db(i), sql(i), .maxrows, 10000, Nothing, "P", sqlok, errmsg, numcols_read, _
+                        False, stat, ca, q(i), False, False, False, True, True, Nothing, Nothing, True, True, CShort(i + 1), False, 1, _
+                        False, False, True, False, True, .compare_blobs, False, False, Nothing, False, False, Nothing, "", _
+                        Nothing, Nothing, Nothing, Nothing, Nothing, "")
+                    If Not sqlok Or q(i) Is Nothing Then
+                        msg = "Error reading " & src(i) & ": " & errmsg
+                        GoTo exit_now
+                    End If
+                Next
+                If ca IsNot Nothing Then ca.Enabled = True
+                compare_type = IIf(.matchcase, CompareMethod.Binary, CompareMethod.Text)
+                ReDim row1(ncols(0)) : ReDim row2(ncols(1)) : ReDim none(maxc)
+                have1 = compare_fetch(q(0), row1, .rows_read1, .maxrows, msg)
+                have2 = compare_fetch(q(1), row2, .rows_read2, .maxrows, msg)
+                recno1 = 0 : recno2 = 0
+
+                Do While (have1 Or have2) And msg = ""
+                    DoEvents()
+                    If abort Then aborted = True : Exit Do
+                    ' The row with the lower key goes first; equal keys are a pair.
+                    If have1 And have2 Then
+                        c = 0
+                        For k = 1 To num_pkcols
+                            col = tabinfo(slotno(0)).cols(pkcols(0, k))
+                            Dim col2 As column_type = tabinfo(slotno(1)).cols(pkcols(1, k))
+                            c = compare_values(row1(pkcols(0, k)), row2(pkcols(1, k)), col.datatype, col2.datatype, compare_type)
+                            If c <> 0 Then Exit For
+                        Next
+                    ElseIf have1 Then
+                        c = -1
+                    Else
+                        c = 1
+                    End If
+                    out1 = (c <= 0)
+                    out2 = (c >= 0)
+                    Call compare_row(out1, out2, IIf(out1, row1, none), IIf(out2, row2, none), numcols, compcols, slotno, compare_type, diffcol, _
+                        diff, diff2, status, gen_insert, gen_delete, gen_update, .ignore_diff_in_tstamp_scale)
+                    key = ""
+                    For k = 1 To num_pkcols
+                        If out1 Then s = row1(pkcols(0, k)) Else s = row2(pkcols(1, k))
+                        key = key & IIf(k > 1, Chr(1), "") & s
+                    Next
+                    Select Case status
+                        Case "ok" : .rows_compared_ok += 1
+                        Case "tab1" : .rows_in_tab1_not_in_tab2 += 1
+                        Case "tab2" : .rows_in_tab2_not_in_tab1 += 1
+                        Case Else : .rows_different += 1
+                    End Select
+                    If status <> "ok" Then numdiff += 1
+
+                    r0 = Nothing
+                    If xg0 IsNot Nothing And (status <> "ok" Or Not .showdiff) Then
+                        r0 = xg0.DataRows.AddNew() : r0.EndEdit()
+                        r1 = xg1.DataRows.AddNew() : r1.EndEdit()
+                        recno1 = xg0.DataRows.Count - 1 : recno2 = xg1.DataRows.Count - 1
+                        compare_row_write_grid(xg0, xg1, out1, out2, IIf(out1, row1, none), IIf(out2, row2, none), ncols(0), ncols(1), compcols, diffcol, recno1, recno2, status, False)
+                        For k = 1 To numcols
+                            If diffcol(k) And compcols(0, k) > 0 Then r0.Cells(compcols(0, k)).Tag = "diff"
+                        Next
+                    ElseIf xg0 Is Nothing Then
+                        recno1 = .rows_read1 : recno2 = .rows_read2
+                    End If
+
+                    If status <> "ok" Then
+                        If .do_report Then
+                            errmsg = compare_row_report(frpt, diff, key, diff2)
+                            If errmsg <> "" Then msg = errmsg : Exit Do
+                            .report_rows_written += 1
+                        End If
+                        If fdiff IsNot Nothing Then
+                            errmsg = compare_row_diff(fdiff, recno1, recno2, key, diff)
+                            If errmsg <> "" Then msg = errmsg : Exit Do
+                        End If
+                    End If
+
+                    ' The script is written here unless a second pass reads the rows again.
+                    If .gen_sql_flag <> 0 And Not .twopass And status <> "ok" Then
+                        do_gen = False
+                        If gen_delete Then do_gen = .gen_deletes
+                        If gen_insert Then do_gen = .gen_inserts
+                        If gen_update Then do_gen = .gen_updates
+                        If do_gen Then
+                            twostep = False
+                            If .gen_updates_as_delete_insert And gen_update Then
+                                gen_update = False : gen_delete = True : twostep = True
+                            End If
+                            errmsg = compare_gen_sql_changes(fwb, gen_delete, gen_update, gen_insert, exportbatch, IIf(out1, row1, none), IIf(out2, row2, none), num_pkcols, pkcols, db, _
+                                slotno, numcols, compcols, ncols(0), ncols(1), diffcol, delim, r0)
+                            If twostep And errmsg = "" Then
+                                errmsg = compare_gen_sql_changes(fwb, False, False, True, exportbatch, IIf(out1, row1, none), IIf(out2, row2, none), num_pkcols, pkcols, db, _
+                                    slotno, numcols, compcols, ncols(0), ncols(1), diffcol, delim, r0)
+                            End If
+                            If errmsg <> "" Then msg = errmsg : Exit Do
+                        End If
+                    End If
+
+                    If .maxdiffs > 0 And numdiff >= .maxdiffs Then Exit Do
+                    If stat IsNot Nothing And (.rows_read1 + .rows_read2) Mod 100 = 0 Then
+                        stat.Text = "Compared rows: table1=" & .rows_read1 & ", table2=" & .rows_read2 & ", differences=" & numdiff
+                    End If
+                    If out1 Then ReDim row1(ncols(0)) : have1 = compare_fetch(q(0), row1, .rows_read1, .maxrows, msg)
+                    If out2 Then ReDim row2(ncols(1)) : have2 = compare_fetch(q(1), row2, .rows_read2, .maxrows, msg)
+                Loop
+
+exit_now:
+                For i = 0 To 1
+                    If q(i) IsNot Nothing Then q(i).CloseQuery(procname, True) : q(i) = Nothing
+                Next
+                file_close(fdiff)
+                For k = 0 To 3
+                    file_close(fwb(k))
+                Next
+
+                '--- second pass: the differing rows are read again by key
+                If .twopass And msg = "" And Not aborted And numdiff > 0 Then
+                    If .twopass_delay > 0 Then
+                        If stat IsNot Nothing Then stat.Text = "Waiting " & .twopass_delay & " seconds for the second pass"
+                        For k = 1 To CShort(minI(.twopass_delay, 3600))
+                            Sleep(1000) : DoEvents()
+                            If abort Then Exit For
+                        Next
+                    End If
+                    If Not abort Then
+                        ' numdiff comes back as the number of rows that still differ.
+                        msg = compare_data_two_pass(.actual_diff_in, .actual_diff_file, .do_report, frpt, xg0, xg1, db, sql2, numcols, num_pkcols, pkcols, _
+                            ncols(0), ncols(1), compare_type, diffcol, delim, compcols, slotno, stat, ca, numdiff)
+                    End If
+                    If abort Then aborted = True
+                End If
+
+                If aborted Then
+                    .comp_rc = 1
+                    msg = "Compare aborted"
+                End If
+                s = "Rows read: table1=" & .rows_read1 & ", table2=" & .rows_read2 & ". Same=" & .rows_compared_ok & _
+                    ", different=" & .rows_different & ", only in table1=" & .rows_in_tab1_not_in_tab2 & ", only in table2=" & .rows_in_tab2_not_in_tab1
+                If .gen_sql_flag <> 0 Then s &= ". Resync statements=" & .num_script_statements
+                If msg = "" Then
+                    msg = "Compare complete. " & s
+                    compare_rc = IIf(numdiff = 0, 0, 4)
+                Else
+                    msg = msg & ". " & s
+                    compare_rc = 8
+                End If
+                If .do_report Then
+                    file_write(frpt, StrDup(60, "-"))
+                    file_write(frpt, msg & ". Elapsed=" & format_elapsed(CSng(DateAndTime.Timer) - timerstart) & " secs")
+                End If
+                file_close(frpt)
+                If stat IsNot Nothing Then stat.Text = msg
+                If ca IsNot Nothing Then ca.Enabled = False
+
+                If Not bat_mode And Not .doing_mult_compare Then
+                    If .do_report And .report_show Then show_file(.actual_reportfile, Nothing, False)
+                    If .gen_sql_flag <> 0 AndAlso FileSize(.actual_gen_filename(0)) > 0 Then
+                        Select Case .show_script_file
+                            Case 1
+                                If MsgBox("Do you wish to view the Script File?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then show_file(.actual_gen_filename(0), Nothing, False)
+                            Case 2
+                                show_file(.actual_gen_filename(0), Nothing, False)
+                        End Select
+                    End If
+                End If
+                Return msg
+
+            Catch ex As Exception
+                For i = 0 To 1
+                    If q(i) IsNot Nothing Then q(i).CloseQuery(procname, True)
+                Next
+                file_close(frpt) : file_close(fdiff)
+                For k = 0 To 3
+                    file_close(fwb(k))
+                Next
+                compare_rc = 8
+                err_msg_simple(procname, ex.Message, "")
+                Return "Processing error at compare_data " & ex.Message
+            End Try
+        End With
+    End Function
+
+    ' Reads the next row of a compare query into row; False at the end, at maxrows or on error.
+    Private Function compare_fetch(ByVal q As aqtdbinterface.aqtquery, ByRef row() As String, ByRef rows_read As Integer, ByVal maxrows As Integer, ByRef msg As String) As Boolean
+        Dim rc As Short
+        If maxrows > 0 And rows_read >= maxrows Then Return False
+        rc = q.FetchOne(row, 10000, Nothing, True, False, datacomp_options.compare_blobs, False, False, opt.right_trim.value, "", "", "", False, False)
+        If rc = 100 Then Return False
+        If rc <> 0 Then
+            msg = "Error reading rows: " & Module1.errmsg & " " & q.GetError()
+            Return False
+        End If
+        rows_read += 1
+        Return True
+    End Function
+
+    ' The position of a column in a compare source's tabinfo slot, 0 when it has none.
+    Private Function compare_find_col(ByVal db As AQTDatabase, ByVal slot As Short, ByVal colname As String) As Short
+        Dim k As Short = 0
+        Dim col As column_type
+        colname = unformat_col_name(db, colname)
+        For Each col In tabinfo(slot).cols
+            k += 1
+            If StrComp(col.Name, colname, CompareMethod.Text) = 0 Then Return k
+        Next
+        Return 0
+    End Function
+
+    ' The table part of a compare source, for file names; "query" for a query.
+    Private Function compare_name_part(ByVal src As String) As String
+        If Left(src, 1) = "(" Then Return "query"
+        src = Mid(src, InStrRev(src, ".") + 1)
+        Return removechar(removechar(src, """", False), "`", False)
+    End Function
+
+    ' A file name with <tname> (or <name>) taken as the name of the table compared.
+    Private Function compare_actual_name(ByVal f As String, ByVal tn As String) As String
+        f = Replace(f, "<tname>", tn, , , CompareMethod.Text)
+        Return Replace(f, "<name>", tn, , , CompareMethod.Text)
     End Function
 
 End Module
