@@ -340,6 +340,11 @@ Friend Module ModGrid
         End If
     End Sub
 
+    ''' <summary>Puts back a font kept from the grid before it was reloaded.</summary>
+    Public Sub set_font_xg(ByVal xg As GridControl, ByVal f As Font)
+        xg.Font = f
+    End Sub
+
     ''' <summary>
     ''' Applies the style sheet saved under stylename in the style directory, or the built-in one
     ''' (defaultname) when there is none.
