@@ -1,27 +1,6 @@
 Partial Module Module1
 
     ''' <summary>
-    ''' Loads the primary key columns of a table into slot j of indname/indnum. The table is given
-    ''' by creator, tname and dbname, or whole in fulltabname. With checkcache the slot is kept
-    ''' when it already holds this table.
-    ''' </summary>
-    Public Sub get_primary_key(ByRef db As AQTDatabase, ByVal j As Short, ByVal creator As String, ByVal tname As String, ByVal dbname As String, Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing, Optional ByVal checkcache As Boolean = False, Optional ByVal fulltabname As String = "", Optional ByVal abortbutton As ToolStripButton = Nothing)
-        If db Is Nothing Then Exit Sub
-        If fulltabname <> "" Then
-            split_tabname(db, fulltabname, creator, tname, False, dbname, "")
-        End If
-        If Not stat Is Nothing Then stat.Text = "Getting the primary key of " & tname
-        getODBCprimaryindex(db, j, creator, tname, dbname, checkcache)
-        If Not stat Is Nothing Then
-            If indnum(j) = 0 Then
-                stat.Text = "No primary key found for " & tname
-            Else
-                stat.Text = "Primary key: " & pk_setcols(j)
-            End If
-        End If
-    End Sub
-
-    ''' <summary>
     ''' The key columns of slot j as a comma-separated list.
     ''' </summary>
     Public Function pk_setcols(ByVal j As Short) As String
@@ -37,10 +16,16 @@ Partial Module Module1
     ''' one, else the result column's own name.
     ''' </summary>
     Public Function get_actual_colname(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal colinfo As aqtdbinterface.aqtcolinfo) As String
+        Dim qc As QCol = Nothing
         If colinfo Is Nothing Then Return ""
         If TypeOf colinfo.QBCol Is QCol Then
-            Dim qc As QCol = CType(colinfo.QBCol, QCol)
+            qc = CType(colinfo.QBCol, QCol)
+        ElseIf TypeOf colinfo.Tag Is QCol Then
+            qc = CType(colinfo.Tag, QCol)
+        End If
+        If Not qc Is Nothing Then
             If Not qc.TabCol Is Nothing AndAlso qc.TabCol.Colname <> "" Then Return qc.TabCol.Colname
+            If qc.Expression <> "" Then Return qc.Expression
         End If
         Return colinfo.colname
     End Function
@@ -48,32 +33,6 @@ Partial Module Module1
     Public Function is_rowid_column(ByVal db As AQTDatabase, ByVal colname As String) As Boolean
         If db Is Nothing OrElse db.rowid_name = "" Then Return False
         Return StrComp(colname, db.rowid_name, CompareMethod.Text) = 0 Or StrComp(colname, "RowID", CompareMethod.Text) = 0
-    End Function
-
-    Private tabcoll_cache As New Dictionary(Of String, Collection)
-
-    ''' <summary>
-    ''' The names of the tables (and views unless tablesonly) of a schema; read once and then kept
-    ''' until refresh asks for them again.
-    ''' </summary>
-    Public Function GetTableCollection2(ByVal db As AQTDatabase, ByVal schema As String, Optional ByVal refresh As Boolean = False, Optional ByVal tablesonly As Boolean = True) As Collection
-        Dim key As String
-        Dim coll As New Collection
-        Dim err As String = ""
-        If db Is Nothing OrElse db.dbobj Is Nothing Then Return coll
-        key = db.Name & Chr(1) & schema & Chr(1) & tablesonly
-        If Not refresh AndAlso tabcoll_cache.ContainsKey(key) Then Return tabcoll_cache(key)
-        Dim tabs As Collection = db.dbobj.GetTables(schema, IIf(tablesonly, "TABLE", "TABLE,VIEW"), False, err)
-        If err <> "" Then
-            err_msg_simple("GetTableCollection2", err, schema)
-            Return coll
-        End If
-        For Each t As aqtdbinterface.aqtdb_Table In tabs
-            coll.Add(t.TableName)
-        Next
-        coll = collection_sort(coll, True)
-        tabcoll_cache(key) = coll
-        Return coll
     End Function
 
     ''' <summary>
@@ -150,30 +109,6 @@ Partial Module Module1
     End Sub
 
     ''' <summary>
-    ''' Splits a type as written in DDL, e.g. DECIMAL(10,2), into the type name, its generic
-    ''' kind (C, N, D, T, S, B, Y), length and scale.
-    ''' </summary>
-    Public Sub unformat_column_type(ByVal db As AQTDatabase, ByVal typefull As String, ByRef C_Type As String, ByRef C_Fmt As String, ByRef C_Len As Integer, ByRef C_Dec As Short)
-        Dim p As Integer = InStr(typefull, "(")
-        C_Len = 0
-        C_Dec = 0
-        If p > 0 Then
-            C_Type = Trim(Left(typefull, p - 1))
-            Dim inside As String = text_between(typefull, "(", ")")
-            Dim parts() As String = Split(inside, ",")
-            C_Len = CInt(Val(parts(0)))
-            If UBound(parts) > 0 Then C_Dec = CShort(Val(parts(1)))
-        Else
-            C_Type = Trim(typefull)
-        End If
-        If db Is Nothing Then
-            C_Fmt = "C"
-        Else
-            C_Fmt = col_type2(db.db_group, C_Type)
-        End If
-    End Sub
-
-    ''' <summary>
     ''' The type names some drivers report, as the DBMS writes them in DDL.
     ''' </summary>
     Public Function vertica_change_type(ByVal t As String) As String
@@ -200,24 +135,6 @@ Partial Module Module1
         Dim p As Integer = InStr(t, "(")
         If p > 0 Then Return Trim(Left(t, p - 1))
         Return t
-    End Function
-
-    ''' <summary>
-    ''' Whether the result of a query can be written back: a SELECT on one table, without GROUP BY,
-    ''' DISTINCT or UNION. errflg is set when it has no ORDER BY (so its rows do not come in key
-    ''' order); msg, when given, is shown for a query that is not updateable.
-    ''' </summary>
-    Public Function IsUpdateableQuery(ByVal db As AQTDatabase, ByVal sql As String, ByRef errflg As Boolean, Optional ByVal msg As String = "") As Boolean
-        Dim qi As query_info = Nothing
-        Dim ok As Boolean
-        errflg = False
-        If db Is Nothing Or Trim(sql) = "" Then Return False
-        init_query_info_type(qi)
-        splitsql_queryinfo(db, sql, qi)
-        ok = qi.type = "SEL" And Not qi.ReadOnly_Renamed And qi.numtabs <= 1 And Not qi.groupquery And Not qi.distinct And Not qi.is_union
-        errflg = (Trim(qi.order) <> "")
-        If Not ok And msg <> "" Then MsgBox(msg, MsgBoxStyle.Exclamation)
-        Return ok
     End Function
 
     ''' <summary>
