@@ -553,3 +553,572 @@ exit_now:
     End Function
 
 End Module
+
+Partial Module ModLoad
+
+    ''' <summary>
+    ''' Loads the source of load_options (a delimited or fixed-format file "F", an Excel worksheet
+    ''' "X", a table "T" or a query "Q") into the table load_options.Tname: each source row is
+    ''' mapped to the target columns (column_spec) through the load spec ("&lt;n&gt;" is source
+    ''' column n), then inserted (Mode 0), inserted or else updated by the key update_pk (Mode 1),
+    ''' or updated (Mode 2), as parameterized statements, or with insert_mode/update_mode as
+    ''' statements with the values written in (also written to scriptfile with gen_script). It can
+    ''' create (and drop) the table first, or delete its rows. Duplicate and other rejected rows go
+    ''' to the dup and error files and the report; the load stops after the given numbers of
+    ''' them. PreviewMode loads nothing and shows the first mapped rows in dbadetail. ran is True
+    ''' when the load (or preview) went through the source; errcode is the message box style of
+    ''' the result: vbInformation, vbExclamation (rows rejected) or vbCritical (not loaded).
+    ''' </summary>
+    Public Function load_data(ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal PreviewMode As Boolean, _
+        ByVal full_typelist() As String, ByVal null_list() As String, ByRef ran As Boolean, ByRef errcode As Integer, _
+        Optional ByRef xa As Microsoft.Office.Interop.Excel.Application = Nothing, Optional ByRef xw As Microsoft.Office.Interop.Excel.Workbook = Nothing, _
+        Optional ByRef xs As Microsoft.Office.Interop.Excel.Worksheet = Nothing, Optional ByVal numcols_tab As Integer = 0, Optional ByVal scriptfile As String = "", _
+        Optional ByRef excelEngine As Syncfusion.XlsIO.ExcelEngine = Nothing, Optional ByRef excelFile As Syncfusion.XlsIO.IWorkbook = Nothing) As String
+
+        Const PREVIEW_ROWS As Integer = 100
+        Dim procname As String = "load_data"
+        Dim db, source_db As AQTDatabase
+        Dim src As New load_source
+        Dim saved_column_spec As String
+        Dim msg As String = ""
+        Dim errm As String = ""
+        Dim sqlstate As String = ""
+        Dim res As String = ""
+        Dim tn, s As String
+        Dim numcols, j, k, numtypes As Short
+        Dim colnames(), types(), specs(), vals(), pvals() As String
+        Dim pkcolnum(), parm_xref() As Short
+        Dim parminfo As New Collection
+        Dim tabx As Short
+        Dim col As column_type
+        Dim qins As aqtdbinterface.aqtquery = Nothing
+        Dim qupd As aqtdbinterface.aqtquery = Nothing
+        Dim sqlins As String = ""
+        Dim sqlupd As String = ""
+        Dim ok, severe, do_insert, do_update, use_trans, stopped, is_dup, runit As Boolean
+        Dim numok, numupd, numdup, numerr, numnotupd, blank_rows, since_commit As Integer
+        Dim fscript As StreamWriter = Nothing
+        Dim fdup As StreamWriter = Nothing
+        Dim ferr As StreamWriter = Nothing
+        Dim prev As Xceed.Grid.GridControl = Nothing
+        Dim timerstart As Single = CSng(DateAndTime.Timer)
+
+        ran = False
+        errcode = vbCritical
+        abort = False
+        saved_column_spec = load_options.column_spec
+        With load_options
+            Try
+                msg = check_load_options()
+                If msg <> "" Then Return msg
+                db = get_db(.dbname)
+                If db Is Nothing Then db = .db
+                If db Is Nothing Then Return "You are not signed onto database " & .dbname
+                .db = db
+                source_db = Nothing
+                If .source_type = "T" Or .source_type = "Q" Then
+                    source_db = get_db(.source_dbname)
+                    If source_db Is Nothing Then source_db = db
+                End If
+                If .local_filename = "" Then .local_filename = .filename
+                .rows_read = 0 : .rows_loaded = 0 : .dup_rows_written = 0 : .error_rows_written = 0 : .report_rows_written = 0
+                tn = Mid(.Tname, InStrRev(.Tname, ".") + 1)
+                tn = removechar(removechar(tn, """", False), "`", False)
+                .actual_reportfile = Replace(.reportfile, "<tname>", tn, , , CompareMethod.Text)
+                .actual_errorfile = Replace(.errorfile, "<tname>", tn, , , CompareMethod.Text)
+                .actual_dupfile = Replace(.dupfile, "<tname>", tn, , , CompareMethod.Text)
+                If Not PreviewMode Then DeleteFile(.actual_reportfile)
+
+                '--- open the source
+                msg = src.Open(source_db, stat, ca, xa, xw, xs, excelEngine, excelFile)
+                If msg <> "" Then GoTo exit_now
+
+                '--- create the table
+                If .create_table And Not PreviewMode Then
+                    s = load_gen_table_create(.Tname, source_db, db, stat, ca, excelFile, ok, load_options, xa, xw, xs)
+                    If Not ok Or s = "" Then
+                        msg = IIf(s = "", "Unable to generate the Create Table statement", s)
+                        GoTo exit_now
+                    End If
+                    If .create_table_prompt And Not batchmode Then
+                        If MsgBox("The table will be created with:" & vbCrLf & vbCrLf & s & vbCrLf & vbCrLf & "Continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then
+                            msg = "Load cancelled"
+                            GoTo exit_now
+                        End If
+                    End If
+                    If .drop_table Then SQLExecD(db, "drop table " & .Tname, True, sqlstate, True, True, Nothing, 0)
+                    errm = SQLExecD(db, s, True, sqlstate, True, True, Nothing, 0)
+                    If errm <> "" Then
+                        msg = "Error creating table " & .Tname & ": " & errm
+                        GoTo exit_now
+                    End If
+                    If Not db.dbobj.InTransaction Then db_commit(db, False, False)
+                End If
+
+                '--- the target columns, their types and the load spec of each
+                tabx = get_colinfo(db, .Tname, "", "", "", "", "", stat, ca, True, False, False, procname, Nothing, True)
+                If tabx > 0 And colinfo_err <> "" Then tabx = 0
+                If .column_spec = "" Then
+                    If tabx > 0 Then
+                        For Each col In tabinfo(tabx).cols
+                            .column_spec = concat(.column_spec, format_col_name(db, col.Name, False, False), ",")
+                        Next
+                    Else
+                        For k = 1 To src.numcols
+                            .column_spec = concat(.column_spec, format_col_name(db, IIf(src.heading(k) = "", "Column" & k, src.heading(k)), False, False), ",")
+                        Next
+                    End If
+                End If
+                numcols = splitup_line_simple(.column_spec, ",", 1000, words, True, False, True, False, "", False, False, False)
+                If numcols = 0 Then msg = "No columns to load into " & .Tname : GoTo exit_now
+                ReDim colnames(numcols) : ReDim types(numcols) : ReDim specs(numcols) : ReDim vals(numcols) : ReDim pvals(numcols)
+                For j = 1 To numcols
+                    colnames(j) = words(j)
+                Next
+                splitup_line_simple(.load_spec, "^", numcols, specs, True, True, False, False, "", False, False, False)
+                For j = 1 To numcols
+                    If full_typelist IsNot Nothing AndAlso j <= UBound(full_typelist) Then types(j) = full_typelist(j)
+                    If types(j) = "" And tabx > 0 Then
+                        For Each col In tabinfo(tabx).cols
+                            If StrComp(col.Name, unformat_col_name(db, colnames(j)), CompareMethod.Text) = 0 Then types(j) = col.typefull : Exit For
+                        Next
+                    End If
+                    If specs(j) = "" Then specs(j) = "<" & j & ">"
+                    Dim pi As New aqtdbinterface.aqtparminfo
+                    pi.parmtype = IIf(types(j) = "", SQL_VARCHAR, col_type_rev(db.db_group, text_before(types(j), "("), False))
+                    parminfo.Add(pi)
+                Next
+                load_set_default_mappings(db, load_options, numcols, specs, types)
+
+                '--- the key of an update
+                do_insert = (.Mode <> 2)
+                do_update = (.Mode <> 0)
+                ReDim pkcolnum(numcols) : ReDim parm_xref(numcols)
+                If do_update Then
+                    pk_splitcols(.update_pk, 3, db, .Tname)
+                    If indnum(3) = 0 Then msg = "Specify the key columns for an update" : GoTo exit_now
+                    For k = 1 To indnum(3)
+                        For j = 1 To numcols
+                            If StrComp(unformat_col_name(db, colnames(j)), indname(3, k), CompareMethod.Text) = 0 Then pkcolnum(k) = j
+                        Next
+                        If pkcolnum(k) = 0 Then msg = "Key column " & indname(3, k) & " is not a column being loaded" : GoTo exit_now
+                    Next
+                End If
+
+                '--- statements
+                runit = Not PreviewMode And Not ((.insert_mode Or .update_mode) And .gen_script)
+                If Not PreviewMode Then
+                    If do_insert Then
+                        sqlins = load_gen_insert_sql(db, source_db, numcols, .Tname, types, numtypes)
+                        If Not .insert_mode Then
+                            msg = load_prepare(db, sqlins, qins)
+                            If msg <> "" Then GoTo exit_now
+                        End If
+                    End If
+                    If do_update And Not .update_mode Then
+                        sqlupd = load_gen_upd_sql(db, numcols, colnames, pkcolnum, .todate, .Tname, parm_xref, types, numtypes)
+                        msg = load_prepare(db, sqlupd, qupd)
+                        If msg <> "" Then GoTo exit_now
+                    End If
+                    If (.insert_mode Or .update_mode) And .gen_script And scriptfile <> "" Then
+                        msg = file_open(fscript, scriptfile, False, opt.do_unicode.value)
+                        If msg <> "" Then GoTo exit_now
+                    End If
+                    If .delete_contents And Not .create_table And runit Then
+                        errm = SQLExecD(db, "delete from " & .Tname, True, sqlstate, True, True, Nothing, 0)
+                        If errm <> "" Then msg = "Error deleting the rows of " & .Tname & ": " & errm : GoTo exit_now
+                    End If
+                    If .identity_insert And runit And (db.aqt_type = "E" Or db.aqt_type = "S") Then
+                        SQLExecD(db, load_gen_identity(.Tname, "on"), True, sqlstate, True, True, Nothing, 0)
+                    End If
+                    use_trans = runit And .rows_before_commit <> 1 And Not db.dbobj.InTransaction
+                    If use_trans Then db_trans(db, True, False)
+                Else
+                    prev = dbadetail.xgDetail
+                    prev.DataRows.Clear() : prev.Columns.Clear()
+                    For j = 1 To numcols
+                        Dim xc As New Xceed.Grid.Column("c" & j, GetType(String))
+                        xc.Title = unformat_col_name(db, colnames(j))
+                        prev.Columns.Add(xc)
+                    Next
+                End If
+
+                '--- the rows
+                If ca IsNot Nothing Then ca.Enabled = True
+                Do
+                    DoEvents()
+                    If abort Then msg = "Load aborted" : Exit Do
+                    If .numrows > 0 And .rows_read >= .numrows Then Exit Do
+                    If PreviewMode And .rows_read >= PREVIEW_ROWS Then Exit Do
+                    If Not src.ReadRow(msg, blank_rows) Then Exit Do
+                    .rows_read += 1
+                    For j = 1 To numcols
+                        s = load_setvalue(specs(j), src.values, src.numcols, .rows_read)
+                        If s = "" And .nullifblank Then s = Nothing
+                        If s IsNot Nothing AndAlso .convert_comma_to_dec AndAlso types(j) <> "" AndAlso is_coltype_numeric(db, text_before(types(j), "(")) Then s = Replace(s, ",", ".")
+                        vals(j) = s
+                    Next
+                    If PreviewMode Then
+                        Dim r As Xceed.Grid.DataRow = prev.DataRows.AddNew()
+                        For j = 1 To numcols
+                            r.Cells(j - 1).Value = vals(j)
+                        Next
+                        r.EndEdit()
+                        Continue Do
+                    End If
+
+                    ' The row: insert, and (Mode 1) update when the key is already there; or update.
+                    errm = ""
+                    is_dup = False
+                    If do_insert Then
+                        errm = load_run_insert(db, qins, sqlins, numcols, vals, parminfo, runit, stat, ca, fscript, sqlstate)
+                        is_dup = (errm <> "" And Left(sqlstate, 2) = "23")
+                        If errm = "" Then numok += 1
+                    End If
+                    If do_update And (Not do_insert Or is_dup) Then
+                        For k = 1 To numcols
+                            If parm_xref(k) > 0 Then pvals(k) = vals(parm_xref(k))
+                        Next
+                        errm = load_run_update(db, qupd, numcols, colnames, pkcolnum, vals, pvals, parminfo, runit, stat, ca, fscript, sqlstate)
+                        If errm = "" Then
+                            is_dup = False
+                            If runit And sqlexec_numrows = 0 Then numnotupd += 1 Else numupd += 1
+                        End If
+                    End If
+                    If errm <> "" Then
+                        s = delimited_list(vals, ",", numcols, False)
+                        If is_dup Then
+                            numdup += 1
+                            load_write_row(fdup, .actual_dupfile, s, .dup_rows_written)
+                            load_print_reportline(load_options, "Row " & .rows_read & " is a duplicate: " & errm)
+                            If Not .dup_continue Or (.dup_stopafter > 0 And numdup >= .dup_stopafter) Then
+                                stopped = True
+                                If use_trans Then If .dup_commit Then db_commit(db, False, False) Else db_rollback(db, False, False)
+                                msg = "Load stopped after " & format_word("duplicate row", numdup, False)
+                                Exit Do
+                            End If
+                        Else
+                            numerr += 1
+                            load_write_row(ferr, .actual_errorfile, s, .error_rows_written)
+                            load_print_reportline(load_options, "Row " & .rows_read & " was rejected: " & errm)
+                            If Not .err_continue Or (.err_stopafter > 0 And numerr >= .err_stopafter) Then
+                                stopped = True
+                                If use_trans Then If .err_commit Then db_commit(db, False, False) Else db_rollback(db, False, False)
+                                msg = "Load stopped after " & format_word("error", numerr, False) & ": " & errm
+                                Exit Do
+                            End If
+                        End If
+                    End If
+                    since_commit += 1
+                    If use_trans And .rows_before_commit > 0 And since_commit >= .rows_before_commit Then
+                        db_commit(db, False, False)
+                        since_commit = 0
+                    End If
+                    If stat IsNot Nothing And .rows_read Mod 100 = 0 Then
+                        stat.Text = "Rows read=" & .rows_read & ". " & load_msg(do_insert, do_update, numok, numupd, numdup, numerr, numnotupd, blank_rows)
+                    End If
+                Loop
+                ran = (msg = "" Or stopped)
+                If use_trans And Not stopped Then
+                    db_commit(db, False, False)
+                End If
+
+exit_now:
+                src.Close()
+                If qins IsNot Nothing Then qins.CloseQuery(procname, True)
+                If qupd IsNot Nothing Then qupd.CloseQuery(procname, True)
+                If use_trans Then db_trans(db, False, False)
+                If Not PreviewMode And .identity_insert And runit And db IsNot Nothing Then
+                    If db.aqt_type = "E" Or db.aqt_type = "S" Then SQLExecD(db, load_gen_identity(.Tname, "off"), True, sqlstate, True, True, Nothing, 0)
+                End If
+                file_close(fscript) : file_close(fdup) : file_close(ferr)
+                If ca IsNot Nothing Then ca.Enabled = False
+
+                .rows_loaded = numok + numupd
+                If PreviewMode Then
+                    If ran Then msg = "Preview of the first " & format_word("row", .rows_read, False) & " to be loaded into " & .Tname
+                Else
+                    s = "Rows read=" & .rows_read & ". " & load_msg(do_insert, do_update, numok, numupd, numdup, numerr, numnotupd, blank_rows)
+                    If ran Or .rows_read > 0 Then msg = IIf(msg = "", "", msg & ". ") & s
+                    If ran Then
+                        load_print_reportline(load_options, "Load of " & .Tname & " completed. " & s & ". Elapsed=" & format_elapsed(CSng(DateAndTime.Timer) - timerstart) & " secs")
+                    ElseIf msg <> "" Then
+                        load_print_reportline(load_options, msg)
+                    End If
+                End If
+                If .reportx <> 0 Then FileClose(.reportx) : .reportx = 0
+                If Not ran Then
+                    errcode = vbCritical
+                ElseIf numdup + numerr > 0 Or stopped Or abort Then
+                    errcode = vbExclamation
+                Else
+                    errcode = vbInformation
+                End If
+                If abort Then msg = "Load aborted. " & msg
+                .column_spec = saved_column_spec
+                Return msg
+
+            Catch ex As Exception
+                src.Close()
+                If qins IsNot Nothing Then qins.CloseQuery(procname, True)
+                If qupd IsNot Nothing Then qupd.CloseQuery(procname, True)
+                file_close(fscript) : file_close(fdup) : file_close(ferr)
+                If .reportx <> 0 Then FileClose(.reportx) : .reportx = 0
+                .column_spec = saved_column_spec
+                errcode = vbCritical
+                err_msg_simple(procname, ex.Message, "")
+                Return "Processing error at load_data " & ex.Message
+            End Try
+        End With
+    End Function
+
+    ' Prepares a parameterized load statement on a new query of db.
+    Private Function load_prepare(ByVal db As AQTDatabase, ByVal sql As String, ByRef q As aqtdbinterface.aqtquery) As String
+        Dim diag As String = ""
+        Dim sqlstate As String = ""
+        Dim n As Integer
+        q = db.dbobj.CreateQuery(-1)
+        If q Is Nothing Then Return db.dbobj.GetError()
+        Return do_prepare(db, q, sql, 0, False, False, True, False, False, diag, sqlstate, False, n)
+    End Function
+
+    ' Inserts one row: with the prepared statement, or (insert_mode) as a statement with the values
+    ' written in, which also goes to the script. Returns "" or the error; sqlstate tells a duplicate.
+    Private Function load_run_insert(ByVal db As AQTDatabase, ByVal q As aqtdbinterface.aqtquery, ByVal part1 As String, ByVal numcols As Short, ByVal vals() As String, _
+        ByVal parminfo As Collection, ByVal runit As Boolean, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal fscript As StreamWriter, ByRef sqlstate As String) As String
+        Dim ok, severe As Boolean
+        Dim res As String = ""
+        Dim loadsql As String = ""
+        sqlstate = ""
+        If q Is Nothing Then
+            res = load_data_do_insert(db, numcols, part1, load_options.rows_read, loadsql, runit, stat, ca, load_options.todate, vals, parminfo, sqlstate)
+            If fscript IsNot Nothing Then file_write(fscript, loadsql & opt.semidelim(db))
+            Return res
+        End If
+        do_sql_reexecute(q, ok, res, severe, load_parm_values(vals, numcols), sqlstate)
+        If ok Then Return ""
+        If res = "" Then res = "Insert failed"
+        Return res
+    End Function
+
+    ' Updates one row by its key, like load_run_insert; pvals are the values in the order of the
+    ' prepared statement's markers (set columns, then key columns).
+    Private Function load_run_update(ByVal db As AQTDatabase, ByVal q As aqtdbinterface.aqtquery, ByVal numcols As Short, ByVal colnames() As String, ByVal pkcolnum() As Short, _
+        ByVal vals() As String, ByVal pvals() As String, ByVal parminfo As Collection, ByVal runit As Boolean, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, _
+        ByVal fscript As StreamWriter, ByRef sqlstate As String) As String
+        Dim ok, severe As Boolean
+        Dim res As String = ""
+        Dim updsql As String = ""
+        sqlstate = ""
+        sqlexec_numrows = 0
+        If q Is Nothing Then
+            res = load_data_do_update(db, numcols, colnames, pkcolnum, load_options.rows_read, updsql, runit, stat, ca, load_options.todate, load_options.Tname, vals, parminfo, sqlstate)
+            If fscript IsNot Nothing Then file_write(fscript, updsql & opt.semidelim(db))
+            Return res
+        End If
+        do_sql_reexecute(q, ok, res, severe, load_parm_values(pvals, numcols), sqlstate)
+        If ok Then Return ""
+        If res = "" Then res = "Update failed"
+        Return res
+    End Function
+
+    ' The values of a row as statement parameters: a null is sent as NULL.
+    Private Function load_parm_values(ByVal vals() As String, ByVal numcols As Short) As String()
+        Dim p(numcols) As String
+        For i As Short = 1 To numcols
+            If vals(i) Is Nothing OrElse isnullstring(vals(i)) Then p(i) = AQTNULLB Else p(i) = vals(i)
+        Next
+        Return p
+    End Function
+
+    ' Appends a rejected row to the dup or error file, opened on first use.
+    Private Sub load_write_row(ByRef fw As StreamWriter, ByVal fname As String, ByVal line As String, ByRef count As Integer)
+        If fname = "" Then Exit Sub
+        If fw Is Nothing Then
+            If file_open(fw, fname, False, opt.do_unicode.value) <> "" Then Exit Sub
+        End If
+        If file_write(fw, line) = "" Then count += 1
+    End Sub
+
+    ''' <summary>
+    ''' The rows of a load's source, one at a time, as text (Nothing for a null): a delimited or
+    ''' fixed-format file, an Excel worksheet (native, or through Excel), or the result of a table
+    ''' or query on the source database.
+    ''' </summary>
+    Private Class load_source
+        Public values() As String
+        Public heading() As String
+        Public numcols As Short
+        Private fr As StreamReader
+        Private lineno As Integer
+        Private q As aqtdbinterface.aqtquery
+        Private xsI As Syncfusion.XlsIO.IWorksheet
+        Private xs As Microsoft.Office.Interop.Excel.Worksheet
+        Private own_engine As Syncfusion.XlsIO.ExcelEngine
+        Private own_wb As Syncfusion.XlsIO.IWorkbook
+        Private xr, xl_erow As Integer
+        Private xc, xl_ecol As Short
+        Private delim As String
+        Private culture_set As Boolean
+
+        Public Function Open(ByVal source_db As AQTDatabase, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByRef xa As Microsoft.Office.Interop.Excel.Application, _
+            ByRef xw As Microsoft.Office.Interop.Excel.Workbook, ByRef xs_in As Microsoft.Office.Interop.Excel.Worksheet, _
+            ByRef excelEngine As Syncfusion.XlsIO.ExcelEngine, ByRef excelFile As Syncfusion.XlsIO.IWorkbook) As String
+            Dim msg As String = ""
+            Dim i As Short
+            Dim ok As Boolean
+            Dim ncols As Integer
+            ReDim heading(0)
+            With load_options
+                Select Case .source_type
+                    Case "T", "Q"
+                        Dim sql As String = IIf(.source_type = "T", "select * from " & .source_tname, .querytext)
+                        do_sql_new(source_db, sql, 0, 32000, Nothing, "P", ok, msg, ncols, False, stat, ca, q, False, False, False, True, True, Nothing, Nothing, True, True, _
+                            1, False, 1, False, False, True, False, True, True, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, Nothing, Nothing, Nothing, "")
+                        If Not ok Or q Is Nothing Then Return "Error reading the source: " & msg
+                        numcols = q.Columns.Count
+                        ReDim heading(numcols)
+                        For i = 1 To numcols
+                            heading(i) = CType(q.Columns(i), aqtdbinterface.aqtcolinfo).colname
+                        Next
+                    Case "X"
+                        CultureSet() : culture_set = True
+                        If .xl_use_native Then
+                            If excelFile Is Nothing Then
+                                If excelEngine Is Nothing Then own_engine = New Syncfusion.XlsIO.ExcelEngine : excelEngine = own_engine
+                                excelFile = excel_open_workbook(.local_filename, excelEngine.Excel, excelFile, msg, xa, stat, .xl_readonly)
+                                If msg <> "" Then Return msg
+                                If own_engine IsNot Nothing Then own_wb = excelFile
+                            End If
+                            xsI = excel_open_sheet(excelFile, .sheetname, msg)
+                            If msg <> "" Or xsI Is Nothing Then Return IIf(msg = "", "Unable to find Excel Worksheet " & .sheetname, msg)
+                        Else
+                            xs = excel_open_file(.local_filename, .sheetname, xa, xw, False, False, .xl_readonly)
+                            If errmsg <> "" Or xs Is Nothing Then Return IIf(errmsg = "", "Unable to open Excel Worksheet " & .sheetname, errmsg)
+                            xs_in = xs
+                        End If
+                        xr = .xl_start_row : xc = .xl_start_col : xl_erow = .xl_end_row : xl_ecol = .xl_end_col
+                        If xr = 0 Then xr = 1
+                        If xc = 0 Then xc = 1
+                        If xl_erow = 0 Then xl_erow = IIf(xsI Is Nothing, excel_get_lastrow(xs), excel_get_lastrow(xsI))
+                        If xl_ecol = 0 Then xl_ecol = IIf(xsI Is Nothing, excel_get_lastcol(xs), excel_get_lastcol(xsI))
+                        numcols = maxI(xl_ecol - xc + 1, 1)
+                        lineno = xr - 1
+                    Case Else
+                        delim = load_delim_decode(.delim)
+                        If delim = "" Then delim = ","
+                        Dim fname As String = .local_filename
+                        If .fixed_format Then
+                            If .fixed_format_positions Is Nothing Then .Fixed_Get_Positions()
+                            If .fixed_format_positions Is Nothing OrElse .fixed_format_positions.Count = 0 Then Return "No column positions for the fixed-format file"
+                            If .fixed_format_data_in_control_file Then fname = .fixed_format_control_file
+                            numcols = .fixed_format_positions.Count
+                        End If
+                        If fileexists(fname, True) = False Then Return "File " & fname & " does not exist"
+                        If .GetEncoding() Is Nothing Then
+                            fr = New StreamReader(fname, True)
+                        Else
+                            fr = New StreamReader(fname, .GetEncoding())
+                        End If
+                        If .fixed_format And .fixed_format_data_in_control_file Then
+                            For lineno = 1 To .fixed_format_datastart - 1
+                                If fr.ReadLine() Is Nothing Then Exit For
+                            Next
+                            lineno = 0
+                        End If
+                End Select
+            End With
+            ReDim values(maxI(numcols, 1))
+            Return ""
+        End Function
+
+        ' Reads the next source row into values; False at the end of the source or on an error
+        ' (msg). The header line and the lines before the start row are passed over, and blank
+        ' lines too when ignoreblank is set (counted in blank_rows).
+        Public Function ReadRow(ByRef msg As String, ByRef blank_rows As Integer) As Boolean
+            Dim line As String
+            Dim i As Short
+            Dim n As Short
+            Dim rc As Short
+            Dim v As String
+            With load_options
+                Select Case .source_type
+                    Case "T", "Q"
+                        ReDim values(numcols)
+                        rc = q.FetchOne(values, 32000, Nothing, True, False, True, False, False, opt.right_trim.value, "", "", "", False, False)
+                        If rc = 100 Then Return False
+                        If rc <> 0 Then msg = "Error reading the source: " & q.GetError() : Return False
+                        Return True
+                    Case "X"
+                        Do
+                            lineno += 1
+                            If lineno > xl_erow Then Return False
+                            If .fileheader And lineno = xr Then Continue Do
+                            If lineno - xr + 1 < .startrow Then Continue Do
+                            ReDim values(numcols)
+                            Dim blank As Boolean = True
+                            For i = 1 To numcols
+                                If xsI IsNot Nothing Then
+                                    v = xsI.Range(lineno, i + xc - 1).Value
+                                Else
+                                    v = xs.Cells(lineno, i + xc - 1).text
+                                End If
+                                If .format_dates AndAlso v <> "" AndAlso Not IsNumeric(v) AndAlso IsDate(v) Then
+                                    Dim d As Date = CDate(v)
+                                    v = IIf(d.TimeOfDay.Ticks = 0, d.ToString("yyyy-MM-dd"), d.ToString("yyyy-MM-dd HH:mm:ss"))
+                                End If
+                                values(i) = v
+                                If v <> "" Then blank = False
+                            Next
+                            If blank And .ignoreblank Then blank_rows += 1 : Continue Do
+                            Return True
+                        Loop
+                    Case Else
+                        Do
+                            line = fr.ReadLine()
+                            If line Is Nothing Then Return False
+                            lineno += 1
+                            If .fileheader And lineno = 1 And Not .fixed_format Then
+                                numcols = splitup_line_simple(line, delim, 1000, words, False, False, False, False, .sdelim, False, False, False)
+                                ReDim heading(numcols)
+                                For i = 1 To numcols
+                                    heading(i) = removechar(words(i), .sdelim, False)
+                                Next
+                                Continue Do
+                            End If
+                            If lineno < .startrow Then Continue Do
+                            If Trim(line) = "" And .ignoreblank Then blank_rows += 1 : Continue Do
+                            If .fixed_format Then
+                                ReDim values(numcols)
+                                i = 0
+                                For Each fp As AQTLoadFixedFormatPositions In .fixed_format_positions
+                                    i += 1
+                                    values(i) = RTrim(Mid(line, fp.startpos, Math.Max(fp.endpos - fp.startpos + 1, 0)))
+                                Next
+                            Else
+                                n = splitup_line_simple(line, delim, 1000, words, False, False, False, False, .sdelim, False, False, False)
+                                If n > numcols Then numcols = n
+                                ReDim values(numcols)
+                                For i = 1 To n
+                                    values(i) = removechar(words(i), .sdelim, False)
+                                Next
+                            End If
+                            Return True
+                        Loop
+                End Select
+            End With
+            Return False
+        End Function
+
+        Public Sub Close()
+            On Error Resume Next
+            If fr IsNot Nothing Then fr.Close() : fr = Nothing
+            If q IsNot Nothing Then q.CloseQuery("load_data", True) : q = Nothing
+            If culture_set Then CultureReset() : culture_set = False
+            ' A workbook opened here (no caller's engine) is closed again.
+            If own_wb IsNot Nothing Then own_wb.Close() : own_wb = Nothing
+            If own_engine IsNot Nothing Then own_engine.Dispose() : own_engine = Nothing
+        End Sub
+    End Class
+
+End Module
