@@ -158,7 +158,9 @@ Friend Class AQTDatabase
     ''' True when the table, unqualified or qualified as get_colinfo resolves it, has columns.
     ''' </summary>
     Private Function table_exists(ByVal db As AQTDatabase, ByVal tabname As String) As Boolean
-        Return tabinfo(get_colinfo(db, tabname)).cols.Count > 0
+        Dim slot As Short = get_colinfo(db, tabname)
+        ' get_colinfo gives slot 0, which holds no table, when it fails early.
+        Return slot > 0 AndAlso tabinfo(slot).cols.Count > 0
     End Function
 
 #Region "database proxy methods"
