@@ -296,7 +296,9 @@ Partial Module ModComp
                     .actual_gen_filename(k) = compare_actual_name(.gen_filename(k), tn)
                     If .gen_sql_flag <> 0 And Not .appendmode Then DeleteFile(.actual_gen_filename(k))
                 Next
+                If .gen_sql_flag <> 0 Then Create_Dir_If_Doesnt_Exist(file_dir(.actual_gen_filename(0)))
                 If .do_report Then
+                    Create_Dir_If_Doesnt_Exist(file_dir(.actual_reportfile))
                     errmsg = file_open(frpt, .actual_reportfile, .appendmode, opt.do_unicode.value)
                     If errmsg <> "" Then Return errmsg
                     file_write(frpt, "Data compare " & Now.ToString("yyyy-MM-dd HH:mm:ss"))
@@ -304,6 +306,7 @@ Partial Module ModComp
                     file_write(frpt, "Compare-to " & IIf(.comp_table(1), "table ", "query ") & src(1) & " in " & db(1).Name & ", key (" & .pklist(1) & ")")
                 End If
                 If .gen_diff Or .twopass Then
+                    Create_Dir_If_Doesnt_Exist(file_dir(.actual_diff_file))
                     errmsg = file_open(fdiff, IIf(.twopass, .actual_diff_in, .actual_diff_file), False, opt.do_unicode.value)
                     If errmsg <> "" Then GoTo exit_now
                 End If
@@ -620,7 +623,12 @@ Partial Module ModLoad
                     source_db = get_db(.source_dbname)
                     If source_db Is Nothing Then source_db = db
                 End If
-                If .local_filename = "" Then .local_filename = .filename
+                ' A file of the Document Locator is read from its local copy.
+                .local_filename = .filename
+                If .source_isfile AndAlso ModDocLoc.IsDLFile(.filename) Then
+                    .local_filename = ModDocLoc.DLGetFileFromRepository(.filename, errm, False)
+                    If errm <> "" Then Return errm
+                End If
                 .rows_read = 0 : .rows_loaded = 0 : .dup_rows_written = 0 : .error_rows_written = 0 : .report_rows_written = 0
                 tn = Mid(.Tname, InStrRev(.Tname, ".") + 1)
                 tn = removechar(removechar(tn, """", False), "`", False)
@@ -675,7 +683,9 @@ Partial Module ModLoad
                 For j = 1 To numcols
                     colnames(j) = words(j)
                 Next
-                splitup_line_simple(.load_spec, "^", numcols, specs, True, True, False, False, "", False, False, False)
+                If .load_spec <> "" Then splitup_line_simple(.load_spec, "^", numcols, specs, True, True, False, False, "", False, False, False)
+                If UBound(specs) < numcols Then ReDim Preserve specs(numcols)
+                numtypes = numcols
                 For j = 1 To numcols
                     If full_typelist IsNot Nothing AndAlso j <= UBound(full_typelist) Then types(j) = full_typelist(j)
                     If types(j) = "" And tabx > 0 Then
@@ -790,7 +800,7 @@ Partial Module ModLoad
                         If is_dup Then
                             numdup += 1
                             load_write_row(fdup, .actual_dupfile, s, .dup_rows_written)
-                            load_print_reportline(load_options, "Row " & .rows_read & " is a duplicate: " & errm)
+                            load_report("Row " & .rows_read & " is a duplicate: " & errm)
                             If Not .dup_continue Or (.dup_stopafter > 0 And numdup >= .dup_stopafter) Then
                                 stopped = True
                                 If use_trans Then If .dup_commit Then db_commit(db, False, False) Else db_rollback(db, False, False)
@@ -800,7 +810,7 @@ Partial Module ModLoad
                         Else
                             numerr += 1
                             load_write_row(ferr, .actual_errorfile, s, .error_rows_written)
-                            load_print_reportline(load_options, "Row " & .rows_read & " was rejected: " & errm)
+                            load_report("Row " & .rows_read & " was rejected: " & errm)
                             If Not .err_continue Or (.err_stopafter > 0 And numerr >= .err_stopafter) Then
                                 stopped = True
                                 If use_trans Then If .err_commit Then db_commit(db, False, False) Else db_rollback(db, False, False)
@@ -839,11 +849,12 @@ exit_now:
                     If ran Then msg = "Preview of the first " & format_word("row", .rows_read, False) & " to be loaded into " & .Tname
                 Else
                     s = "Rows read=" & .rows_read & ". " & load_msg(do_insert, do_update, numok, numupd, numdup, numerr, numnotupd, blank_rows)
+                    If Not runit And scriptfile <> "" Then s &= ". The statements were written to " & scriptfile
                     If ran Or .rows_read > 0 Then msg = IIf(msg = "", "", msg & ". ") & s
                     If ran Then
-                        load_print_reportline(load_options, "Load of " & .Tname & " completed. " & s & ". Elapsed=" & format_elapsed(CSng(DateAndTime.Timer) - timerstart) & " secs")
+                        load_report("Load of " & .Tname & " completed. " & s & ". Elapsed=" & format_elapsed(CSng(DateAndTime.Timer) - timerstart) & " secs")
                     ElseIf msg <> "" Then
-                        load_print_reportline(load_options, msg)
+                        load_report(msg)
                     End If
                 End If
                 If .reportx <> 0 Then FileClose(.reportx) : .reportx = 0
@@ -931,10 +942,18 @@ exit_now:
         Return p
     End Function
 
+    ' Writes a line to the load's report file, when it has one; its folder is made on first use.
+    Private Sub load_report(ByVal line As String)
+        If load_options.actual_reportfile = "" Then Exit Sub
+        If load_options.reportx = 0 Then Create_Dir_If_Doesnt_Exist(file_dir(load_options.actual_reportfile))
+        load_print_reportline(load_options, line)
+    End Sub
+
     ' Appends a rejected row to the dup or error file, opened on first use.
     Private Sub load_write_row(ByRef fw As StreamWriter, ByVal fname As String, ByVal line As String, ByRef count As Integer)
         If fname = "" Then Exit Sub
         If fw Is Nothing Then
+            Create_Dir_If_Doesnt_Exist(file_dir(fname))
             If file_open(fw, fname, False, opt.do_unicode.value) <> "" Then Exit Sub
         End If
         If file_write(fw, line) = "" Then count += 1
