@@ -197,7 +197,7 @@ Partial Module ModComp
                     End If
                     If src(i) = "" Or src(i) = "()" Then Return "Specify a table or query to compare"
                     slotno(i) = get_colinfo(db(i), src(i), "", "", "", "", "", stat, ca, True, False, False, procname, Nothing, True)
-                    If slotno(i) = 0 Or colinfo_err <> "" Or tabinfo(slotno(i)).cols.Count = 0 Then
+                    If slotno(i) = 0 OrElse tabinfo(slotno(i)).cols.Count = 0 Then
                         Return "Cannot find the columns of " & src(i) & " in database " & db(i).Name & " " & colinfo_err
                     End If
                     ncols(i) = tabinfo(slotno(i)).cols.Count
@@ -308,7 +308,7 @@ Partial Module ModComp
                 If .gen_diff Or .twopass Then
                     Create_Dir_If_Doesnt_Exist(file_dir(.actual_diff_file))
                     errmsg = file_open(fdiff, IIf(.twopass, .actual_diff_in, .actual_diff_file), False, opt.do_unicode.value)
-                    If errmsg <> "" Then GoTo exit_now
+                    If errmsg <> "" Then msg = errmsg : GoTo exit_now
                 End If
 
                 '--- the grids: a status column and the columns of table 1; the columns of table 2
@@ -665,7 +665,7 @@ Partial Module ModLoad
 
                 '--- the target columns, their types and the load spec of each
                 tabx = get_colinfo(db, .Tname, "", "", "", "", "", stat, ca, True, False, False, procname, Nothing, True)
-                If tabx > 0 And colinfo_err <> "" Then tabx = 0
+                If tabx > 0 AndAlso tabinfo(tabx).cols.Count = 0 Then tabx = 0
                 If .column_spec = "" Then
                     If tabx > 0 Then
                         For Each col In tabinfo(tabx).cols
@@ -763,7 +763,14 @@ Partial Module ModLoad
                     If Not src.ReadRow(msg, blank_rows) Then Exit Do
                     .rows_read += 1
                     For j = 1 To numcols
-                        s = load_setvalue(specs(j), src.values, src.numcols, .rows_read)
+                        ' A spec that is one source column takes its value as it is, a null included.
+                        k = 0
+                        If Left(specs(j), 1) = "<" And Right(specs(j), 1) = ">" And IsNumeric(Mid(specs(j), 2, Math.Max(Len(specs(j)) - 2, 0))) Then k = CShort(Val(Mid(specs(j), 2)))
+                        If k > 0 Then
+                            If k <= src.numcols Then s = src.values(k) Else s = ""
+                        Else
+                            s = load_setvalue(specs(j), src.values, src.numcols, .rows_read)
+                        End If
                         If s = "" And .nullifblank Then s = Nothing
                         If s IsNot Nothing AndAlso .convert_comma_to_dec AndAlso types(j) <> "" AndAlso is_coltype_numeric(db, text_before(types(j), "(")) Then s = Replace(s, ",", ".")
                         vals(j) = s
