@@ -352,25 +352,29 @@ Friend Module ModGrid
     Public Sub GridApplyStyle(ByVal xg As GridControl, ByVal stylename As String, Optional ByVal defaultname As String = "AQT1")
         If xg Is Nothing Then Exit Sub
         Try
-            xg.ApplyStyleSheet(GridStyleSheet(stylename, defaultname))
+            Dim ss As StyleSheet = GridStyleSheet(stylename, defaultname)
+            If ss Is Nothing Then ss = GridStyleSheet(defaultname, defaultname)
+            xg.ApplyStyleSheet(ss)
         Catch ex As Exception
             If dbug Then mod_trace("GridApplyStyle", stylename, ex.Message)
         End Try
     End Sub
 
     ''' <summary>
-    ''' The style sheet saved as stylename (a file in the style directory), or a plain built-in one.
+    ''' The style sheet called stylename: "<file>" followed by the name of a style file (in the
+    ''' default directory unless a path is given), or a built-in style (simple, AQT1); an empty
+    ''' name gives the built-in defaultname. Nothing when the file cannot be read.
     ''' </summary>
     Public Function GridStyleSheet(ByVal stylename As String, ByVal defaultname As String) As StyleSheet
-        If stylename <> "" Then
-            Dim fname As String = stylename
-            If Not System.IO.File.Exists(fname) Then fname = System.IO.Path.Combine(opt.report_styles_directory.value, stylename & ".xgs")
-            If System.IO.File.Exists(fname) Then
-                Try
-                    Return StyleSheet.Load(fname)
-                Catch ex As Exception
-                End Try
-            End If
+        If stylename Is Nothing OrElse stylename = "" Then stylename = defaultname
+        If stylename.StartsWith("<file>") Then
+            Dim fname As String = Mid(stylename, 7)
+            If InStr(fname, "\") = 0 And InStr(fname, "/") = 0 Then fname = opt.defdir.value & "\" & fname
+            Try
+                Return StyleSheet.Load(fname)
+            Catch ex As Exception
+                Return Nothing
+            End Try
         End If
         Dim ss As New StyleSheet()
         ss.Grid.BackColor = Color.White
@@ -379,13 +383,42 @@ Friend Module ModGrid
         Dim even As New VisualGridElementStyle()
         even.BackColor = Color.White
         ss.DataRows.Add(even)
-        If defaultname <> "simple" Then
+        If LCase(stylename) <> "simple" Then
             Dim odd As New VisualGridElementStyle()
             odd.BackColor = Color.FromArgb(240, 245, 255)
             ss.DataRows.Add(odd)
         End If
         Return ss
     End Function
+
+    ''' <summary>
+    ''' Lists the style sheets (the built-in ones, then "<file>" and each style_*.xml file of the
+    ''' default directory) in a combo box, or in an editor's combo box.
+    ''' </summary>
+    Public Sub load_styles(ByVal cmb As ComboBox, ByVal wcmb As Xceed.Editors.WinComboBox)
+        Dim names As New List(Of String)
+        names.Add("AQT1")
+        names.Add("simple")
+        Try
+            If System.IO.Directory.Exists(opt.defdir.value) Then
+                For Each f As String In System.IO.Directory.GetFiles(opt.defdir.value, "style_*.xml")
+                    names.Add("<file>" & System.IO.Path.GetFileName(f))
+                Next
+            End If
+        Catch ex As Exception
+        End Try
+        If Not cmb Is Nothing Then
+            cmb.Items.Clear()
+            For Each n As String In names
+                cmb.Items.Add(n)
+            Next
+        End If
+        If Not wcmb Is Nothing Then
+            For Each n As String In names
+                wcmb.Items.Add(n)
+            Next
+        End If
+    End Sub
 
     Public Sub GridSetHotStyle(ByVal xg As GridControl)
         If xg Is Nothing Then Exit Sub
