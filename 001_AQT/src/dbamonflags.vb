@@ -27,7 +27,7 @@ Friend Class dbamonflags
         Try
 
             Dim sq As String
-            sq = Get_System_Query_Text(db, db_group.monitor_switches)
+            sq = Get_System_Query_Text(db, db.db_group.monitor_switches)
             disp_colinfo_array_new(db, sq, ToolStripStatusLabel1)
             'populate the check boxes
             Dim iter As Short
