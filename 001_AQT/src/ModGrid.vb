@@ -456,7 +456,7 @@ Friend Module ModGrid
     ''' <summary>
     ''' The totals row (a summary row in the fixed footer), or Nothing.
     ''' </summary>
-    Public Function grid_get_total_row(ByVal xg As GridControl) As SummaryRow
+    Public Function grid_get_total_row(ByVal xg As GridControl) As CellRow
         If xg Is Nothing Then Return Nothing
         For Each r As Row In xg.FixedFooterRows
             If TypeOf r Is SummaryRow Then Return CType(r, SummaryRow)
@@ -468,7 +468,7 @@ Friend Module ModGrid
     ''' Shows or removes the totals row, which sums each numeric column.
     ''' </summary>
     Public Sub grid_show_totals(ByVal xg As GridControl, ByVal show As Boolean)
-        Dim tr As SummaryRow = grid_get_total_row(xg)
+        Dim tr As SummaryRow = CType(grid_get_total_row(xg), SummaryRow)
         If Not show Then
             If Not tr Is Nothing Then xg.FixedFooterRows.Remove(tr)
             Exit Sub
@@ -489,7 +489,7 @@ Friend Module ModGrid
     End Sub
 
     Public Sub grid_set_totals_row_style(ByVal xg As GridControl)
-        Dim tr As SummaryRow = grid_get_total_row(xg)
+        Dim tr As CellRow = grid_get_total_row(xg)
         If tr Is Nothing Then Exit Sub
         tr.BackColor = SystemColors.Info
         tr.Font = New Font(xg.Font, FontStyle.Bold)
