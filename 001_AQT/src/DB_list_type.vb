@@ -30,7 +30,8 @@ Partial Module Module1
             Get
                 Dim s As String
                 If connect_string <> "" Then
-                    s = connect_string
+                    ' a password in the connect string is not shown
+                    s = System.Text.RegularExpressions.Regex.Replace(connect_string, "((?:pwd|password)\s*=)[^;]*", "$1***", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                 Else
                     s = dbs
                     If uid <> "" Then s = s & " (" & uid & ")"
