@@ -528,6 +528,15 @@ err_comstylef:
         If grid_move_row(xgprof, IIf(sender Is comprofup, -1, 1)) Then xgprof_DataRowsChanged(xgprof, e)
     End Sub
 
+    Private Sub drtp_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles drtp.CellValueChanged
+        ' An edited profile counts as a change to save, as an added or removed one does.
+        xgprof_DataRowsChanged(sender, e)
+    End Sub
+
+    Private Sub drtO_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles drtO.CellValueChanged
+        xgprofopt_DataRowsChanged(sender, e)
+    End Sub
+
     Private Sub cmbprof_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbprof.SelectedIndexChanged
         load_profile_options_grid()
     End Sub
