@@ -78,8 +78,8 @@ err_menexp:
         txtdlprof.Text = opt.DLProfileName.defaultval
         txtdldir.Text = opt.DLLocalDir.defaultval
         txtdlmode.Text = opt.DLDefaultMode.defaultval
-        chkldlprompt.Checked = CBool(opt.DLPromptImportOptions.defaultval)
-        chkdlbox.Checked = CBool(opt.DLShowImportProgressBox.defaultval)
+        chkldlprompt.Checked = is_yes(opt.DLPromptImportOptions.defaultval)
+        chkdlbox.Checked = is_yes(opt.DLShowImportProgressBox.defaultval)
         flash_caption(comdldef)
     End Sub
 

@@ -230,8 +230,8 @@ err_load_config:
     Private Sub default_colors(ByVal fore As AQTOptionColor, ByVal back As AQTOptionColor, ByVal bold As AQTOptionBoolean, ByVal italic As AQTOptionBoolean)
         txtsyntfor.ForeColor = fore.DefaultColor
         txtsyntfor.BackColor = back.DefaultColor
-        chksyntb.Checked = CBool(bold.defaultval)
-        chksyntit.Checked = CBool(italic.defaultval)
+        chksyntb.Checked = is_yes(bold.defaultval)
+        chksyntit.Checked = is_yes(italic.defaultval)
     End Sub
 
     Private Sub chksyntit_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksyntit.CheckStateChanged
