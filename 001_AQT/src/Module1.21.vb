@@ -193,10 +193,8 @@ ODBCerrorhandler:
         Dim windir As String = GetWinDir()
         wintempdir = Space(255)
         Dim retval As Integer
-        ' The return value is the length written into the 255-character buffer; 0 on failure
-        ' leaves wintempdir empty.
-        retval = GetTempPath(255, wintempdir)
-        wintempdir = Microsoft.VisualBasic.Left(wintempdir, retval)
+        ' The temporary folder, with its trailing separator (kernel32's GetTempPath is not here).
+        wintempdir = System.IO.Path.GetTempPath()
 
         regkey = Get_Registration_Key("Key4")
         regkeyU = Get_Registration_Key("KeyU")
