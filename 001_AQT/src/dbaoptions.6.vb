@@ -447,7 +447,7 @@ bye:
             ' return False.
             If reg_shell Is Nothing Then : Return False
             ElseIf reg_shell.GetSubKeyNames.Length = 0 Then : Return False
-            ElseIf Array.IndexOf(reg_shell.GetSubKeyNames, "AQT") >= 0 Then : Return True
+            ElseIf Array.Exists(reg_shell.GetSubKeyNames, Function(k) StrComp(k, "AQT", CompareMethod.Text) = 0) Then : Return True
             Else : Return False
             End If
 

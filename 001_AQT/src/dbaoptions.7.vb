@@ -326,6 +326,10 @@ err_comstylef:
         DefaultAss("xlsx", chkdefxls.Checked)
     End Sub
 
+    Private Sub chkdefqry_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkdefqry.Click
+        DefaultAss("qry", chkdefqry.Checked)
+    End Sub
+
     Private Sub btnassrem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnassrem.Click
         For Each ft As String In New String() {"sql", "ddl", "mdb", "accdb", "dbf", "xls", "xlsx", "xcf", "qry"}
             remove_file_association(ft)
