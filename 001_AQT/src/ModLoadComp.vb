@@ -400,7 +400,8 @@ Partial Module ModComp
                     End If
 
                     If status <> "ok" Then
-                        If .do_report Then
+                        ' With two passes the report takes the rows as the second pass finds them.
+                        If .do_report And Not .twopass Then
                             errmsg = compare_row_report(frpt, diff, key, diff2)
                             If errmsg <> "" Then msg = errmsg : Exit Do
                             .report_rows_written += 1
@@ -1071,7 +1072,8 @@ exit_now:
                 Select Case .source_type
                     Case "T", "Q"
                         ReDim values(numcols)
-                        rc = q.FetchOne(values, 32000, Nothing, True, False, True, False, False, opt.right_trim.value, "", "", "", False, False)
+                        ' Long values are read whole as text, not written to LOB files.
+                        rc = q.FetchOne(values, 32000, Nothing, True, False, False, True, False, opt.right_trim.value, "", "", "", False, False)
                         If rc = 100 Then Return False
                         If rc <> 0 Then msg = "Error reading the source: " & q.GetError() : Return False
                         Return True

@@ -552,7 +552,9 @@ Partial Module Module1
     ''' </summary>
     Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
     Declare Function OpenProcess Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal dwProcessId As Integer) As Integer
-    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+    Sub Sleep(ByVal dwMilliseconds As Integer)
+        System.Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
     ''' <summary>
     ''' A result greater than 32 means success; 32 or less is an error code.
     ''' </summary>
