@@ -1,0 +1,56 @@
+' Sets the program up for its own code as init_AQT does (init_var, the global options, the
+' library environment with the program's licence), then opens a database behind the library's
+' licence check: aqtdb is set up as aqtdbenv.CreateConnection would, and handed to an AQTDatabase
+' as do_connect does after CreateConnection (its options and statement permissions). The connect strings come from AQT_TEST_PG and
+' AQT_TEST_MARIADB (.ci/run sets both).
+Imports aqtdbinterface
+Imports AQT
+
+Friend Module ProgramDb
+
+    Public ReadOnly Dbs As New TheoryData(Of String) From {"AQT_TEST_PG", "AQT_TEST_MARIADB"}
+    Private started As Boolean
+    Private conn_no As Integer
+
+    Sub StartProgram()
+        If started Then Return
+        init_var()
+        appdir = GetAppDir()
+        opt = New AQTGlobalOptions(OPTIONS)
+        opt.LoadOptions()
+        LoadOptionProfiles()
+        batchmode = True
+        dbenv = New aqtdbenv
+        dbenv.SetLicense(ZALVITRA, 416960)
+        dbenv.SetBatchMode()
+        started = True
+    End Sub
+
+    Function Open(envvar As String) As AQTDatabase
+        StartProgram()
+        Dim conn = Environment.GetEnvironmentVariable(envvar)
+        Assert.False(String.IsNullOrEmpty(conn), envvar & " is not set: it must hold an ODBC connect string (see .ci/run)")
+        Dim dbobj As New aqtdb
+        dbobj.EnvHandle = dbenv.EnvHandle
+        dbobj.AllocHandle()
+        dbobj.batchmode = True
+        dbobj.dbenv = dbenv
+        dbobj.SetDebug(False)
+        conn_no += 1
+        dbobj.connection_id = "t" & conn_no
+        dbenv.Connections.Add(dbobj, dbobj.connection_id)
+        Dim rc As Integer = dbobj.Connect(conn, 0, Nothing)
+        Assert.True(rc = 0 Or rc = 1, "Connect rc=" & rc & " " & dbobj.GetError())
+        Dim db As New AQTDatabase
+        Databases.Add(db)
+        db.dbms_name = dbobj.Properties.name
+        db.dsn_name = envvar
+        db.dbobj = dbobj
+        db.aqtopt = New aqtoptions
+        setup_aqtoptions(db.aqtopt, db)
+        dbobj.Options = db.aqtopt
+        set_db_options(db)
+        Return db
+    End Function
+
+End Module

@@ -1,0 +1,22 @@
+' Running SQL through the program's own do_sql_new (J6), behind the library's licence check.
+Imports AQT
+
+Public Class SqlTests
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Do_sql_new_runs_a_query_and_its_rows_are_fetched(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim ok As Boolean, result As String = "", numcols As Integer, q As aqtdbinterface.aqtquery = Nothing
+        do_sql_new(db, "select 1 + 1 as two, 'abc' as txt", 100, 1000, Nothing, "P", ok, result, numcols, q:=q)
+        Assert.True(ok, result)
+        Assert.Equal(2, numcols)
+        Dim v(numcols) As String
+        Assert.Equal(0, CInt(q.FetchOne(v, 1000, Nothing, False, False, True, False, False, True, "", "", "", False, False)))
+        Assert.Equal("2", v(1))
+        Assert.Equal("abc", v(2))
+        q.CloseQuery("test", True)
+        db.dbobj.Disconnect()
+    End Sub
+
+End Class
