@@ -1,0 +1,50 @@
+' A query's result in a result grid (J10/J11) and query parameters filled in batch mode (J8),
+' through the program's own do_sql_new, get_data_xg and --aqt commands, behind the library's
+' licence check.
+Imports AQT
+
+Public Class GridParmTests
+
+    Private Shared Function Fetch(db As AQTDatabase, sql As String) As String
+        Dim ok As Boolean, result As String = "", numcols As Integer, q As aqtdbinterface.aqtquery = Nothing
+        do_sql_new(db, sql, 100, 1000, Nothing, "P", ok, result, numcols, q:=q)
+        Assert.True(ok, result)
+        Dim v(numcols) As String
+        Assert.Equal(0, CInt(q.FetchOne(v, 1000, Nothing, False, False, True, False, False, True, "", "", "", False, False)))
+        q.CloseQuery("test", True)
+        Return v(1)
+    End Function
+
+    ' Mode Y fills a grid the caller holds, as the data window fills its related-rows grid.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub A_query_result_fills_the_grid(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim xg As New Xceed.Grid.GridControl
+        Dim s As New ToolStripStatusLabel
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, "select 1 as id, 'abc' as txt union all select 2, null", 100, 1000, xg, "Y", ok, result, numcols, s:=s)
+        Assert.True(ok, result)
+        Assert.Equal(2, xg.Columns.Count)
+        Assert.Equal(2, xg.DataRows.Count)
+        Assert.Equal("abc", CStr(xg.DataRows(0).Cells(1).Value))
+        Assert.Equal(2, CInt(xg.DataRows(1).Cells(0).Value))
+        Assert.Null(xg.DataRows(1).Cells(1).Value)
+        Assert.Contains("2 rows displayed", s.Text)
+        db.dbobj.Disconnect()
+    End Sub
+
+    ' A script's SETPARM fills a user-defined parameter and PARMS the value of a ? marker, so the
+    ' query runs with no parameter dialog.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Batch_parameters_fill_a_query_without_the_dialog(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Assert.Equal("", interpret_aqtcomm("--aqt setparm,parm=low,value=2", db, db))
+        Assert.Equal("", interpret_aqtcomm("--aqt parms,parmno=1,value=c", db, db))
+        Dim sql = parms_replace("select id from (select 1 as id, 'c' as txt union all select 2, 'b' union all select 3, 'c') t where id >= $low and txt = ?")
+        Assert.Equal("3", Fetch(db, sql))
+        db.dbobj.Disconnect()
+    End Sub
+
+End Class
