@@ -330,7 +330,7 @@ Namespace Xceed.Grid
 
     ''' <summary>A cell that computes a statistic over the data rows of its group (or of the grid).</summary>
     Public Class SummaryCell
-        Inherits Cell
+        Inherits ValueCell
 
         Public Property StatFunction As StatFunction = StatFunction.None
 
@@ -401,9 +401,10 @@ Namespace Xceed.Grid
 
     End Class
 
-    ''' <summary>A summary row: its cells compute statistics.</summary>
+    ''' <summary>A summary row: a value row whose cells compute statistics (the program keeps its
+    ''' totals row in ValueRow variables).</summary>
     Public Class SummaryRow
-        Inherits CellRow
+        Inherits ValueRow
 
         Public Sub New()
             CanBeCurrent = False
