@@ -1,0 +1,118 @@
+' Loading a delimited file into a table (J22) and comparing the data of two tables (J23) through
+' the program's batch commands LOAD and DATACOMP (interpret_aqtcomm), behind the library's
+' licence check.
+Imports System.IO
+Imports AQT
+
+Public Class LoadCompareTests
+
+    ' init_AQT runs init() (the column caches, the data compare options), and do_connect gives an
+    ' ODBC connection (no cfg file) its DBMS group and a name of its own; ProgramDb leaves both out.
+    Private Shared Function OpenDb(envvar As String) As AQTDatabase
+        Dim db = ProgramDb.Open(envvar)
+        If tabinfo(1) Is Nothing Then init()
+        db.basename = "jtc" & Guid.NewGuid().ToString("N")
+        db.useodbc = True
+        db.db_group = New AQTDBGroup With {.inifile = "(none)"}
+        DB_Groups.Add(db.db_group)
+        getODBC_Coltypes(db)
+        load_system_odbc(db)
+        load_system_info(db.db_group, "")
+        set_dbname(db)
+        Return db
+    End Function
+
+    Private Shared Sub CloseDb(db As AQTDatabase)
+        db.dbobj.Disconnect()
+        Databases.Remove(db)
+    End Sub
+
+    Private Shared Sub Exec(db As AQTDatabase, sql As String)
+        Dim state As String = ""
+        Assert.Equal("", SQLExecD(db, sql, False, state, True, False))
+    End Sub
+
+    Private Shared Function Rows(db As AQTDatabase, sql As String) As String
+        Dim ok As Boolean
+        Dim coll = get_data_into_collection(db, sql, 100, Nothing, Nothing, ok, True)
+        Assert.True(ok, sql)
+        Return String.Join("|", coll.Cast(Of String)())
+    End Function
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Load_command_loads_a_delimited_file_into_a_table(envvar As String)
+        Dim db = OpenDb(envvar)
+        Dim t = "jtc_load_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dir = Path.Combine(Path.GetTempPath(), t)
+        Directory.CreateDirectory(dir)
+        Dim fn = Path.Combine(dir, "in.csv")
+        File.WriteAllText(fn, "id,name" & vbCrLf & "1,""Smith, J""" & vbCrLf & "2,Brown" & vbCrLf)
+        Exec(db, "create table " & t & " (id integer not null primary key, name varchar(20))")
+        Try
+            Dim res As String = ""
+            Dim err = interpret_aqtcomm("--aqt load,dbs=" & db.Name & ",tab=" & t & ",source=file,filename=" & fn &
+                ",fileheader=y,delim=comma,reportfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
+            Assert.True(err = "", err & " / " & res)
+            Assert.Equal("1" & vbTab & "Smith, J|2" & vbTab & "Brown", Rows(db, "select id, name from " & t & " order by id"))
+        Finally
+            Exec(db, "drop table " & t)
+            CloseDb(db)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Load_update_mode_updates_the_rows_whose_key_is_there_and_inserts_the_others(envvar As String)
+        Dim db = OpenDb(envvar)
+        Dim t = "jtc_upd_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dir = Path.Combine(Path.GetTempPath(), t)
+        Directory.CreateDirectory(dir)
+        Dim fn = Path.Combine(dir, "in.csv")
+        File.WriteAllText(fn, "1,new" & vbCrLf & "2,added" & vbCrLf & "3,more" & vbCrLf)
+        Exec(db, "create table " & t & " (id integer not null primary key, name varchar(20))")
+        Try
+            Exec(db, "insert into " & t & " values (1, 'old')")
+            Dim res As String = ""
+            Dim err = interpret_aqtcomm("--aqt load,dbs=" & db.Name & ",tab=" & t & ",source=file,filename=" & fn &
+                ",delim=comma,mode=load-update,pk=(id),reportfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
+            Assert.True(err = "", err & " / " & res)
+            Assert.Equal("1" & vbTab & "new|2" & vbTab & "added|3" & vbTab & "more", Rows(db, "select id, name from " & t & " order by id"))
+        Finally
+            Exec(db, "drop table " & t)
+            CloseDb(db)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Datacomp_command_reports_the_differing_rows_and_writes_a_resync_script(envvar As String)
+        Dim db = OpenDb(envvar)
+        Dim t = "jtc_comp_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dir = Path.Combine(Path.GetTempPath(), t)
+        Directory.CreateDirectory(dir)
+        Exec(db, "create table " & t & "a (id integer not null primary key, name varchar(20))")
+        Exec(db, "create table " & t & "b (id integer not null primary key, name varchar(20))")
+        Try
+            Exec(db, "insert into " & t & "a values (1, 'same'), (2, 'old'), (3, 'gone')")
+            Exec(db, "insert into " & t & "b values (1, 'same'), (2, 'new'), (4, 'added')")
+            Dim script = Path.Combine(dir, "sync.sql")
+            Dim res As String = ""
+            Dim err = interpret_aqtcomm("--aqt datacomp,dbs1=" & db.Name & ",tab1=" & t & "a,dbs2=" & db.Name & ",tab2=" & t & "b" &
+                ",genscript=1,genfile=" & script & ",rptfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
+            ' Differences make the command fail (the batch exit code), and the script makes table 1 as table 2.
+            Assert.StartsWith("***ERROR", err)
+            Assert.Contains("Same=1, different=1, only in table1=1, only in table2=1", res)
+            Assert.Equal("update " & t & "a set name='new' where id=2;" & vbLf & "delete from " & t & "a where id=3;" & vbLf &
+                "insert into " & t & "a (id, name) values(4, 'added');", File.ReadAllText(script).Replace(vbCr, "").Trim())
+        Finally
+            Exec(db, "drop table " & t & "a")
+            Exec(db, "drop table " & t & "b")
+            CloseDb(db)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+End Class
