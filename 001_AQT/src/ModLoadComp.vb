@@ -681,8 +681,12 @@ Partial Module ModLoad
                 numcols = splitup_line_simple(.column_spec, ",", 1000, words, True, False, True, False, "", False, False, False)
                 If numcols = 0 Then msg = "No columns to load into " & .Tname : GoTo exit_now
                 ReDim colnames(numcols) : ReDim types(numcols) : ReDim specs(numcols) : ReDim vals(numcols) : ReDim pvals(numcols)
+                ' The names are quoted as the target database quotes them (the loader window
+                ' writes them in double quotes), and the statements take them so.
+                .column_spec = ""
                 For j = 1 To numcols
-                    colnames(j) = words(j)
+                    colnames(j) = format_col_name(db, unformat_col_name(db, words(j)), False, False)
+                    .column_spec = concat(.column_spec, colnames(j), ",")
                 Next
                 If .load_spec <> "" Then splitup_line_simple(.load_spec, "^", numcols, specs, True, True, False, False, "", False, False, False)
                 If UBound(specs) < numcols Then ReDim Preserve specs(numcols)
@@ -799,8 +803,10 @@ Partial Module ModLoad
                         Next
                         errm = load_run_update(db, qupd, numcols, colnames, pkcolnum, vals, pvals, parminfo, runit, stat, ca, fscript, sqlstate)
                         If errm = "" Then
+                            ' A row whose insert found its key is there, even when the update
+                            ' changed no value (some databases then count no row).
+                            If runit And sqlexec_numrows = 0 And Not is_dup Then numnotupd += 1 Else numupd += 1
                             is_dup = False
-                            If runit And sqlexec_numrows = 0 Then numnotupd += 1 Else numupd += 1
                         End If
                     End If
                     If errm <> "" Then
