@@ -1094,7 +1094,7 @@ Exiting:
         If fileexists(fname, True) = False Then Exit Sub
         If load_options.source_type = "F" Then
             infile = FreeFile()
-            FileOpen(infile, fname, OpenMode.Input)
+            FileOpen(infile, fname, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
         Else
             CultureSet()
             xlalreadyopen = True

@@ -86,6 +86,29 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
+    ' The load reads the file while the create-table option scans it for the column types.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Load_creates_the_table_from_the_file_it_loads(envvar As String)
+        Dim db = OpenDb(envvar)
+        Dim t = "jtc_cre_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dir = Path.Combine(Path.GetTempPath(), t)
+        Directory.CreateDirectory(dir)
+        Dim fn = Path.Combine(dir, "in.csv")
+        File.WriteAllText(fn, "id,name,amount" & vbCrLf & "1,abc,1.5" & vbCrLf & "22,defgh,-3.25" & vbCrLf)
+        Try
+            Dim res As String = ""
+            Dim err = interpret_aqtcomm("--aqt load,dbs=" & db.Name & ",tab=" & t & ",tabcols=(id,name,amount),source=file,filename=" & fn &
+                ",fileheader=y,delim=comma,tabcreate=y,reportfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
+            Assert.True(err = "", err & " / " & res)
+            Assert.Equal("1" & vbTab & "abc" & vbTab & "1.50|22" & vbTab & "defgh" & vbTab & "-3.25", Rows(db, "select id, name, amount from " & t & " order by id"))
+            Exec(db, "drop table " & t)
+        Finally
+            CloseDb(db)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Datacomp_command_reports_the_differing_rows_and_writes_a_resync_script(envvar As String)
