@@ -2,6 +2,10 @@
 ' compare (J24), through the program's own routines, behind the library's licence check.
 Imports AQT
 
+' The program keeps its state in shared globals (tabinfo, errmsg, query_results, ...), so test
+' classes that run its code must not run at the same time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class BrowseDdlTests
 
     Private Shared initdone As Boolean
