@@ -1787,11 +1787,11 @@ next_char:
         quote_string = "'" & Replace(val_Renamed, "'", "''") & "'"
     End Function
     ''' <summary>
-    ''' Keeps the trailing backslash: "c:\a\b.txt" gives "c:\a\". A name with no backslash gives "".
+    ''' Keeps the trailing backslash: "c:\a\b.txt" gives "c:\a\". A Unix path splits at its last "/" the same way. A name with neither gives "".
     ''' </summary>
     Function file_dir(ByRef fname As String) As String
         Dim i As Short
-        i = InStrRev(fname, "\")
+        i = Math.Max(InStrRev(fname, "\"), InStrRev(fname, "/"))
         If i > 0 Then
             file_dir = Left(fname, i)
         Else

@@ -343,7 +343,7 @@ nextone:
 			End If
 		End If
 		s1 = ""
-		Call split_two(s2, " ", s1, s, True)
+		Call split_two(s2, " ", s1, (s), True)
 		splitup_line_simple(s2, " ", 4, words, True, True, True, False, "", False, False, False)
 		s1 = words(1)
 		Select Case LCase(s1)

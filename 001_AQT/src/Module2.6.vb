@@ -189,8 +189,8 @@ Partial Module Module2
                             newdelim = delim
                         End If
                         ' An included file uses its own delimiter if one was given, otherwise the
-                        ' current one. It runs one batch level deeper.
-                        ok = process_batch_file(db, include_fname, newdelim, batch_level + 1)
+                        ' current one. It runs one batch level deeper, given a copy of the name (its own commands clear include_fname).
+                        ok = process_batch_file(db, (include_fname), newdelim, batch_level + 1)
                     End If
                 Else
                     If Not batchmode Then
