@@ -102,8 +102,8 @@ Public Class LoadCompareTests
                 ",fileheader=y,delim=comma,tabcreate=y,reportfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
             Assert.True(err = "", err & " / " & res)
             Assert.Equal("1" & vbTab & "abc" & vbTab & "1.50|22" & vbTab & "defgh" & vbTab & "-3.25", Rows(db, "select id, name, amount from " & t & " order by id"))
-            Exec(db, "drop table " & t)
         Finally
+            SQLExecD(db, "drop table " & t, False, "", True, False)
             CloseDb(db)
             Directory.Delete(dir, True)
         End Try
