@@ -47,4 +47,31 @@ Public Class GridParmTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' A page stops at maxrows and says more rows were there; the grid keeps only that page.
+    <Fact>
+    Public Sub A_grid_page_stops_at_maxrows()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim xg As New Xceed.Grid.GridControl
+        Dim s As New ToolStripStatusLabel
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, "select 1 as a union all select 2 union all select 3", 2, 1000, xg, "Y", ok, result, numcols, s:=s)
+        Assert.True(ok, result)
+        Assert.Equal(2, xg.DataRows.Count)
+        Assert.StartsWith("First 2 rows displayed", s.Text)
+        db.dbobj.Disconnect()
+    End Sub
+
+    ' PARMS needs a VALUE for an in parameter and a known PTYPE; a SETPARM value may name
+    ' another parameter, which parms_replace resolves.
+    <Fact>
+    Public Sub Batch_parameter_commands_check_their_values()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Assert.Contains("VALUE must be specified for parameter 2", interpret_aqtcomm("--aqt parms,parmno=2", db, db))
+        Assert.Contains("PTYPE sideways is not valid", interpret_aqtcomm("--aqt parms,parmno=1,ptype=sideways,value=1", db, db))
+        sql_gotsomeparms = False
+        Assert.Equal("", interpret_aqtcomm("--aqt setparm,parm=outer,value=$inner", db, db) & interpret_aqtcomm("--aqt setparm,parm=inner,value=7", db, db))
+        Assert.Equal("select 7", parms_replace("select $outer"))
+        db.dbobj.Disconnect()
+    End Sub
+
 End Class
