@@ -45,10 +45,11 @@ Public Class BrowseDdlTests
     End Function
 
     ' The explorer's tree (query 1 into grid 1), object list (grid 2) and the Table Info entries
-    ' Columns (3), Primary Key (7) and Indexes (10), each into a grid set up as dbatab sets it up.
+    ' Columns (3), Primary Key (7) and Indexes (10), each into a grid set up as dbatab sets it up,
+    ' and the first rows (query 5) through get_tab_cont_xg.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
-    Public Sub Explorer_lists_schema_table_columns_key_and_indexes(envvar As String)
+    Public Sub Explorer_lists_schema_table_columns_key_indexes_and_rows(envvar As String)
         Dim db = OpenDb(envvar)
         Dim t = "jta" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Exec(db, "create table " & t & " (id int primary key, name varchar(20) not null, amt decimal(9,2))")
@@ -75,6 +76,10 @@ Public Class BrowseDdlTests
             Assert.Equal({"id|"}, got(7))
             Assert.Contains(got(10), Function(r) r.EndsWith("|" & t & "ix|N|name|"))
             Assert.Contains(got(10), Function(r) r.EndsWith("|Y|id|"))
+            Exec(db, "insert into " & t & " values (7, 'x', 2.5)")
+            Dim xd As New Xceed.Grid.GridControl
+            get_tab_cont_xg(xd, db, "Y", 1, get_tabname(db, sch, t, True), sch, t, "", m, 30, "b1", stat, Nothing, "", "")
+            Assert.Equal({"7|x|2.5|"}, Cells(xd))
         Finally
             Exec(db, "drop table " & t)
             db.dbobj.Disconnect()
