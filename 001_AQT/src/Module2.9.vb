@@ -278,44 +278,27 @@ L0:
         ProvName = "Microsoft Base Cryptographic Provider v1.0" & Chr(0)
         encrypt = "" 'initialise, for extra caution
 
-        If CryptAcquireContext(hProv, PP, ProvName, 1, 0) = 0 Then
-            If CryptAcquireContext(hProv, PP, ProvName, 1, 8) = 0 Then
-                emsg = "Error creating key container! " & geterror()
-                Exit Function
-            End If
-        End If
-
-        If CryptCreateHash(hProv, CALG_MD5, 0, 0, hHash) = 0 Then
-            MsgBox("Error " & geterror() & " during CryptCreateHash!")
-        Else
-            If CryptHashData(hHash, startkey, Len(startkey), 0) = 0 Then
-                emsg = "Error " & geterror() & " during CryptHashData!"
-            Else
-                If CryptDeriveKey(hProv, &H6801, hHash, 0, hKey) = 0 Then
-                    emsg = "Error " & geterror() & " during CryptDeriveKey!"
-                Else
-                    CryptDestroyHash(hHash)
-                    hHash = 0
-                    Num = Len(instring)
-                    EntryPoint = Num * 2
-                    plaintext = New String(Chr(0), EntryPoint)
-                    plaintext = LSet(instring, Len(plaintext))
-
-                    If doencrypt Then
-                        If CryptEncrypt(hKey, 0, 1, 0, plaintext, Num, EntryPoint) = 0 Then
-                            emsg = "Error " & geterror() & " during Encrypt!"
-                            GoTo Finish
-                        End If
-                    Else
-                        If CryptDecrypt(hKey, 0, 1, 0, plaintext, Num) = 0 Then
-                            emsg = "Error " & geterror() & " during Decrypt!"
-                            GoTo Finish
-                        End If
-                    End If
-                    encrypt = Mid(plaintext, 1, Num)
-                End If
-            End If
-        End If
+        ' The Base Cryptographic Provider's RC4 with the key CryptDeriveKey makes from the MD5 hash
+        ' of startkey (40 bits: the hash's first 5 bytes, then 11 zero bytes of salt), done in .NET:
+        ' advapi32's Crypt* calls are not on this machine. The text goes in and out as ANSI bytes,
+        ' as the calls took it. RC4 is its own inverse, so doencrypt needs no branch.
+        Dim ansi As System.Text.Encoding = System.Text.Encoding.GetEncoding(1252)
+        Dim k(15), sbox(255), b As Byte, j As Integer
+        Array.Copy(System.Security.Cryptography.MD5.Create().ComputeHash(ansi.GetBytes(startkey)), k, 5)
+        Dim data() As Byte = ansi.GetBytes(instring)
+        For i = 0 To 255 : sbox(i) = i : Next
+        For i = 0 To 255
+            j = (j + sbox(i) + k(i Mod 16)) And 255
+            b = sbox(i) : sbox(i) = sbox(j) : sbox(j) = b
+        Next
+        i = 0 : j = 0
+        For Num = 0 To data.Length - 1
+            i = (i + 1) And 255
+            j = (j + sbox(i)) And 255
+            b = sbox(i) : sbox(i) = sbox(j) : sbox(j) = b
+            data(Num) = data(Num) Xor sbox((CInt(sbox(i)) + sbox(j)) And 255)
+        Next
+        encrypt = ansi.GetString(data)
 Finish:
         If hKey Then i = CryptDestroyKey(hKey)
         If lAlg Then CryptDestroyKey(lAlg)

@@ -1,5 +1,6 @@
-' Small utilities through the program's own code: the Base64 / EBCDIC / Hex window (J46) as its
-' buttons run it, and Edit > Format SQL's formatter (J7), which needs no editor window.
+' Small utilities through the program's own code: the Base64 / EBCDIC / Hex and the encrypted
+' password windows (J46) as their controls run them, and Edit > Format SQL's formatter (J7),
+' which needs no editor window.
 Imports AQT
 
 Public Class UtilityTests
@@ -24,6 +25,24 @@ Public Class UtilityTests
             f.txtenc(0).Text = ""
             f.comencode(1).PerformClick()
             Assert.Equal("AQT 1", f.txtenc(0).Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' Tools > Generate Encrypted Password: the password is encrypted as typed and decrypted back
+    ' (a script's --aqt connect takes it as EPWD=).
+    <Fact>
+    Public Sub Encrypted_password_window_encrypts_and_decrypts_the_password()
+        ProgramDb.StartProgram()
+        Dim f As New dbap
+        f.Show()
+        Try
+            f.txtpass.Text = "s3cret pw"
+            Assert.StartsWith("$", f.txtepass.Text)
+            Assert.DoesNotContain("s3cret", f.txtepass.Text)
+            Assert.Equal("s3cret pw", f.txtdec.Text)
+            Assert.Equal("s3cret pw", do_dec(f.txtepass.Text))
         Finally
             f.Close()
         End Try
