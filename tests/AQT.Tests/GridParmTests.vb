@@ -74,4 +74,19 @@ Public Class GridParmTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' A refresh that keeps the data window's filter (J10) hides the rows without the value.
+    <Fact>
+    Public Sub A_filtered_refresh_shows_only_the_matching_rows()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim xg As New Xceed.Grid.GridControl
+        Dim s As New ToolStripStatusLabel
+        Dim qr As New AQTQueryReq With {.DoRowFilter = True, .datasearch_style = 1, .datasearch_string = "b"}
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, "select 'a' as t union all select 'b' union all select 'c'", 100, 1000, xg, "Y", ok, result, numcols, s:=s, qr:=qr)
+        Assert.True(ok, result)
+        Assert.Equal({False, True, False}, xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) r.Visible).ToArray())
+        Assert.StartsWith("1 of 3 rows displayed", s.Text)
+        db.dbobj.Disconnect()
+    End Sub
+
 End Class
