@@ -296,6 +296,38 @@ err_comstylef:
         opthist_changed = True
     End Sub
 
+    Private Sub cmbrows_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbrows.TextChanged
+        ' As the copy options' boxes do: a change made by the user, not by load_options, is marked.
+        If Not formload Then txtmaxtab_changed = True
+    End Sub
+
+    Private Sub cmbcols_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbcols.SelectedIndexChanged
+        If Not formload Then txtmaxcol_changed = True
+    End Sub
+
+    Private Sub cmbstyle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbstyle.SelectedIndexChanged
+        ' As the style editor's list does: a chosen style file that gives no style sheet is
+        ' reported (the window's own loading and the style buttons also set the box).
+        If Not cmbstyle.Focused Then Exit Sub
+        If GridStyleSheet(cmbstyle.Text, "AQT1") Is Nothing Then MsgBox("This file is not a valid stylesheet.", MsgBoxStyle.Exclamation)
+    End Sub
+
+    Private Sub optcan_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optcan.CheckedChanged
+        ' The driver's asynchronous mode needs drivers that offer it (dbsasync, found at sign-on).
+        If formload Or Not (eventSender Is optcan(1) And optcan(1).Checked) Then Exit Sub
+        Dim s As String = ""
+        For Each d As AQTDatabase In Databases.Databases
+            If d.Name <> "" And Not d.dbsasync Then s = s & vbCrLf & d.Name
+        Next
+        If s <> "" Then MsgBox("The ODBC driver of these databases does not support asynchronous execution:" & s, MsgBoxStyle.Exclamation)
+    End Sub
+
+    Private Sub TabPage1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage1.Click
+        ' The page's panel is shown as every page is: by selecting its node (tvopt_AfterSelect).
+        Dim n() As TreeNode = tvopt.Nodes.Find(CStr(pict30.Tag), True)
+        If n.Length > 0 Then tvopt.SelectedNode = n(0)
+    End Sub
+
     '----- file associations
 
     Private Sub chkassqry_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkassqry.CheckedChanged
@@ -347,6 +379,20 @@ err_comstylef:
             End Try
         Next
         msg_box(s, Me, "Assemblies", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
+    End Sub
+
+    '----- IDMS explain tables
+
+    Private Sub comexpcr_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comexpcr1.Click, comexpcr2.Click
+        ' Create beside the ACCESS_PLAN (comexpcr1) or ACCESS_CODE (comexpcr2) table name.
+        Dim tabtype As String = IIf(sender Is comexpcr1, "ACCESS_PLAN", "ACCESS_CODE")
+        Dim tabname As String = Trim(IIf(sender Is comexpcr1, txtidmsplan.Text, txtidmscode.Text))
+        If tabname = "" Then
+            MsgBox("Enter the QUALIFIED name of the " & tabtype & " table first (eg. JDOE." & tabtype & ")")
+            Exit Sub
+        End If
+        ' AQT holds no definition of the IDMS explain tables, so it cannot create them itself.
+        MsgBox("AQT does not hold the IDMS definition of the " & tabtype & " table. Create " & tabname & " with the " & tabtype & " definition from your IDMS explain documentation" & IIf(sender Is comexpcr2, ", and load its data", "") & "; Explain uses the table once it exists.", MsgBoxStyle.Information)
     End Sub
 
     '----- config file grid
