@@ -89,4 +89,25 @@ Public Class GridParmTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' User-defined parameters are kept in the parameters file; a hidden one is not written as
+    ' plain text and reads back as it was.
+    <Fact>
+    Public Sub User_parameters_are_written_and_read_back()
+        ProgramDb.StartProgram()
+        Dim saved = batch_parms, savedfile = batch_parms_filename
+        Try
+            batch_parms_filename = IO.Path.Combine(IO.Path.GetTempPath(), "jte-parms-" & Guid.NewGuid().ToString("N") & ".txt")
+            batch_parms = New Collection From {New aqt_batch_parms With {.Name = "region", .Value = "north"}, New aqt_batch_parms With {.Name = "secret", .Value = "s3cr3t", .pwd = True}}
+            parms_write()
+            Assert.DoesNotContain("s3cr3t", IO.File.ReadAllText(batch_parms_filename))
+            batch_parms = New Collection
+            parms_read()
+            IO.File.Delete(batch_parms_filename)
+            Assert.Equal({"region=north/False", "secret=s3cr3t/True"}, batch_parms.Cast(Of aqt_batch_parms).Select(Function(x) x.Name & "=" & x.Value & "/" & x.pwd).ToArray())
+        Finally
+            batch_parms = saved
+            batch_parms_filename = savedfile
+        End Try
+    End Sub
+
 End Class
