@@ -100,6 +100,15 @@ Partial Module Module1
     ''' </summary>
     Public Sub set_dbname(ByVal db As AQTDatabase)
         If db Is Nothing Then Exit Sub
+        ' The base name is the data source's, numbered when that one is already open.
+        If db.basename = "" Then
+            Dim n As Integer = 1
+            db.basename = db.dsn_name
+            Do While Databases.Databases.Cast(Of AQTDatabase)().Any(Function(d) d IsNot db AndAlso StrComp(d.basename, db.basename, CompareMethod.Text) = 0)
+                n += 1
+                db.basename = db.dsn_name & n
+            Loop
+        End If
         Dim s As String = opt.DBTitle(db)
         If s = "" Then s = "<dbs>"
         s = Replace(s, "<dbs>", db.basename, , , CompareMethod.Text)
