@@ -1,0 +1,50 @@
+' Exporting a result set to a file the way a batch script does (J20): "--aqt export" then the
+' query, both through do_sql_new, behind the library's licence check.
+Imports System.IO
+Imports AQT
+
+Public Class ExportTests
+
+    ' ProgramDb.Open, plus what do_connect sets next and these jobs read: the names' owner and
+    ' quote characters, and the database's group (ODBC mode, no cfg file).
+    Private Shared Function OpenDb(envvar As String) As AQTDatabase
+        Dim db = ProgramDb.Open(envvar)
+        db.dbms_owner = db.dbobj.Properties.Owner
+        db.dbms_char_left = db.dbobj.Properties.char_left
+        db.dbms_char_right = db.dbms_char_left
+        db.useodbc = True
+        db.db_group = New AQTDBGroup With {.inifile = "(none)"}
+        DB_Groups.Add(db.db_group)
+        getODBC_Coltypes(db)
+        load_system_odbc(db)
+        load_system_info(db.db_group, "")
+        Return db
+    End Function
+
+    ' Runs one SQL line through do_sql_new as a script line is run (showgrid "S", no grid).
+    Private Shared Function RunLine(db As AQTDatabase, sql As String) As String
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, sql, 100, 1000, Nothing, "S", ok, result, numcols)
+        Return result
+    End Function
+
+    Private Shared Function TempDir() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "aqtexp" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(d)
+        Directory.SetCurrentDirectory(d)
+        Return d
+    End Function
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Export_command_writes_the_query_rows_as_csv(envvar As String)
+        Dim db = OpenDb(envvar)
+        Dim d = TempDir()
+        Assert.Equal("Command Processed OK", RunLine(db, "--aqt export,file=out.csv,type=csv,header=yes,sdelim=dquote"))
+        Assert.StartsWith("2 rows written", RunLine(db, "select 1 as n, 'a,b' as t union all select 2, 'c'"))
+        Dim lines = File.ReadAllLines(Path.Combine(d, "out.csv"))
+        Assert.Equal({"n,t", "1,""a,b""", "2,""c"""}, lines)
+        db.dbobj.Disconnect()
+    End Sub
+
+End Class
