@@ -1,9 +1,14 @@
 ' Exporting a result set to a file the way a batch script does (J20): "--aqt export" then the
-' query, both through do_sql_new, behind the library's licence check.
+' query, both through do_sql_new, behind the library's licence check. CSV (quoted strings and a
+' header) and INSERT statements (quotes doubled in literals, NULL for a null).
 Imports System.IO
 Imports AQT
 
 Public Class ExportTests
+    Implements IDisposable
+
+    Private ReadOnly olddir As String = Directory.GetCurrentDirectory()
+    Private dir As String
 
     ' ProgramDb.Open, plus what do_connect sets next and these jobs read: the names' owner and
     ' quote characters, and the database's group (ODBC mode, no cfg file).
@@ -28,12 +33,18 @@ Public Class ExportTests
         Return result
     End Function
 
-    Private Shared Function TempDir() As String
-        Dim d = Path.Combine(Path.GetTempPath(), "aqtexp" & Guid.NewGuid().ToString("N").Substring(0, 8))
-        Directory.CreateDirectory(d)
-        Directory.SetCurrentDirectory(d)
-        Return d
+    ' A fresh folder made current: a script's relative export file names go there.
+    Private Function TempDir() As String
+        dir = Path.Combine(Path.GetTempPath(), "aqtexp" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(dir)
+        Directory.SetCurrentDirectory(dir)
+        Return dir
     End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.SetCurrentDirectory(olddir)
+        If dir IsNot Nothing Then Directory.Delete(dir, True)
+    End Sub
 
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
@@ -44,6 +55,18 @@ Public Class ExportTests
         Assert.StartsWith("2 rows written", RunLine(db, "select 1 as n, 'a,b' as t union all select 2, 'c'"))
         Dim lines = File.ReadAllLines(Path.Combine(d, "out.csv"))
         Assert.Equal({"n,t", "1,""a,b""", "2,""c"""}, lines)
+        db.dbobj.Disconnect()
+    End Sub
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Export_as_insert_statements_writes_one_statement_a_row(envvar As String)
+        Dim db = OpenDb(envvar)
+        Dim d = TempDir()
+        RunLine(db, "--aqt export,file=ins.sql,type=insert,insert_tab=t1")
+        Assert.StartsWith("2 rows written", RunLine(db, "select 1 as n, 'it''s' as t union all select 2, null"))
+        Dim lines = File.ReadAllLines(Path.Combine(d, "ins.sql")).Where(Function(l) l <> "")
+        Assert.Equal({"Insert into t1 values(1, 'it''s');", "Insert into t1 values(2, NULL);"}, lines)
         db.dbobj.Disconnect()
     End Sub
 
