@@ -8,25 +8,15 @@ Imports AQT
 
 Public Class BrowseDdlTests
 
-    Private Shared initdone As Boolean
-
-    ' ProgramDb.Open and then the rest of do_connect (Module1.9) that these jobs read: the globals
-    ' init_AQT sets through get_options and init, the server's names and quotes, the DBMS type of
-    ' its Inifiles entry ("Postgres" is P; MariaDB has none) and, with no cfg file on this machine,
-    ' the ODBC catalogue group of load_system_odbc.
+    ' ProgramDb.Open and then what else do_connect (Module1.9) sets that these jobs read: the DBMS
+    ' type of its Inifiles entry ("Postgres" is P; MariaDB has none) and the catalogue functions,
+    ' with the ODBC catalogue group of load_system_odbc for that type.
     Private Shared Function OpenDb(envvar As String) As AQTDatabase
         Dim db = ProgramDb.Open(envvar)
-        If Not initdone Then get_options() : init() : initdone = True
-        Dim p = db.dbobj.Properties
-        db.dbms_ver = p.Version : db.dbms_owner = p.Owner : db.dbms_user = p.User : db.casenames = p.namecase
-        db.dbms_char_left = p.char_left : db.dbms_char_right = p.char_left
         db.aqt_type = If(UCase(Left(db.dbms_name, 8)) = "POSTGRES", "P", "?")
         If db.aqt_type = "P" Then db.dbms_owner = "x" : db.rowid_name = "oid"
-        db.useodbc = True
         db.supports_SQLForeignKeys = True : db.supports_SQLPrimaryKey = True : db.supports_SQLStatistics = True
-        Dim group As New AQTDBGroup
-        DB_Groups.Add(group) : group.inifile = "(none)" : db.db_group = group
-        getODBC_Coltypes(db) : load_system_odbc(db) : load_system_info(group, "")
+        load_system_odbc(db)
         Return db
     End Function
 

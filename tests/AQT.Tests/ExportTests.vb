@@ -10,22 +10,6 @@ Public Class ExportTests
     Private ReadOnly olddir As String = Directory.GetCurrentDirectory()
     Private dir As String
 
-    ' ProgramDb.Open, plus what do_connect sets next and these jobs read: the names' owner and
-    ' quote characters, and the database's group (ODBC mode, no cfg file).
-    Private Shared Function OpenDb(envvar As String) As AQTDatabase
-        Dim db = ProgramDb.Open(envvar)
-        db.dbms_owner = db.dbobj.Properties.Owner
-        db.dbms_char_left = db.dbobj.Properties.char_left
-        db.dbms_char_right = db.dbms_char_left
-        db.useodbc = True
-        db.db_group = New AQTDBGroup With {.inifile = "(none)"}
-        DB_Groups.Add(db.db_group)
-        getODBC_Coltypes(db)
-        load_system_odbc(db)
-        load_system_info(db.db_group, "")
-        Return db
-    End Function
-
     ' Runs one SQL line through do_sql_new as a script line is run (showgrid "S", no grid).
     Private Shared Function RunLine(db As AQTDatabase, sql As String) As String
         Dim ok As Boolean, result As String = "", numcols As Integer
@@ -49,7 +33,7 @@ Public Class ExportTests
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Export_command_writes_the_query_rows_as_csv(envvar As String)
-        Dim db = OpenDb(envvar)
+        Dim db = ProgramDb.Open(envvar)
         Dim d = TempDir()
         Assert.Equal("Command Processed OK", RunLine(db, "--aqt export,file=out.csv,type=csv,header=yes,sdelim=dquote"))
         Assert.StartsWith("2 rows written", RunLine(db, "select 1 as n, 'a,b' as t union all select 2, 'c'"))
@@ -61,7 +45,7 @@ Public Class ExportTests
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Export_as_insert_statements_writes_one_statement_a_row(envvar As String)
-        Dim db = OpenDb(envvar)
+        Dim db = ProgramDb.Open(envvar)
         Dim d = TempDir()
         RunLine(db, "--aqt export,file=ins.sql,type=insert,insert_tab=t1")
         Assert.StartsWith("2 rows written", RunLine(db, "select 1 as n, 'it''s' as t union all select 2, null"))

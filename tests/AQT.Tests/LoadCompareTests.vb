@@ -6,22 +6,6 @@ Imports AQT
 
 Public Class LoadCompareTests
 
-    ' init_AQT runs init() (the column caches, the data compare options), and do_connect gives an
-    ' ODBC connection (no cfg file) its DBMS group and a name of its own; ProgramDb leaves both out.
-    Private Shared Function OpenDb(envvar As String) As AQTDatabase
-        Dim db = ProgramDb.Open(envvar)
-        If tabinfo(1) Is Nothing Then init()
-        db.basename = "jtc" & Guid.NewGuid().ToString("N")
-        db.useodbc = True
-        db.db_group = New AQTDBGroup With {.inifile = "(none)"}
-        DB_Groups.Add(db.db_group)
-        getODBC_Coltypes(db)
-        load_system_odbc(db)
-        load_system_info(db.db_group, "")
-        set_dbname(db)
-        Return db
-    End Function
-
     Private Shared Sub CloseDb(db As AQTDatabase)
         db.dbobj.Disconnect()
         Databases.Remove(db)
@@ -42,7 +26,7 @@ Public Class LoadCompareTests
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Load_command_loads_a_delimited_file_into_a_table(envvar As String)
-        Dim db = OpenDb(envvar)
+        Dim db = ProgramDb.Open(envvar)
         Dim t = "jtc_load_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)
@@ -65,7 +49,7 @@ Public Class LoadCompareTests
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Load_update_mode_updates_the_rows_whose_key_is_there_and_inserts_the_others(envvar As String)
-        Dim db = OpenDb(envvar)
+        Dim db = ProgramDb.Open(envvar)
         Dim t = "jtc_upd_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)
@@ -90,7 +74,7 @@ Public Class LoadCompareTests
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Load_creates_the_table_from_the_file_it_loads(envvar As String)
-        Dim db = OpenDb(envvar)
+        Dim db = ProgramDb.Open(envvar)
         Dim t = "jtc_cre_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)
@@ -112,7 +96,7 @@ Public Class LoadCompareTests
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Datacomp_command_reports_the_differing_rows_and_writes_a_resync_script(envvar As String)
-        Dim db = OpenDb(envvar)
+        Dim db = ProgramDb.Open(envvar)
         Dim t = "jtc_comp_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)

@@ -1,7 +1,8 @@
 ' Sets the program up for its own code as init_AQT does (init_var, the global options, the
-' library environment with the program's licence), then opens a database behind the library's
-' licence check: aqtdb is set up as aqtdbenv.CreateConnection would, and handed to an AQTDatabase
-' as do_connect does after CreateConnection (its options and statement permissions). The connect strings come from AQT_TEST_PG and
+' library environment with the program's licence, get_options and init), then opens a database
+' behind the library's licence check: aqtdb is set up as aqtdbenv.CreateConnection would, and
+' handed to an AQTDatabase as do_connect does after CreateConnection (its options, statement
+' permissions, the server's names and quotes, a DBMS group from the ODBC catalogue, its name). The connect strings come from AQT_TEST_PG and
 ' AQT_TEST_MARIADB (.ci/run sets both).
 Imports aqtdbinterface
 Imports AQT
@@ -23,6 +24,8 @@ Friend Module ProgramDb
         dbenv = New aqtdbenv
         dbenv.SetLicense(ZALVITRA, 416960)
         dbenv.SetBatchMode()
+        get_options()
+        init()
         started = True
     End Sub
 
@@ -50,6 +53,16 @@ Friend Module ProgramDb
         setup_aqtoptions(db.aqtopt, db)
         dbobj.Options = db.aqtopt
         set_db_options(db)
+        Dim p = dbobj.Properties
+        db.dbms_ver = p.Version : db.dbms_owner = p.Owner : db.dbms_user = p.User : db.casenames = p.namecase
+        db.dbms_char_left = p.char_left : db.dbms_char_right = p.char_left
+        db.useodbc = True
+        db.db_group = New AQTDBGroup With {.inifile = "(none)"}
+        DB_Groups.Add(db.db_group)
+        getODBC_Coltypes(db)
+        load_system_odbc(db)
+        load_system_info(db.db_group, "")
+        set_dbname(db)
         Return db
     End Function
 
