@@ -1,0 +1,35 @@
+' Charting a query the way a batch script does (J34): a "--aqt chart" line through do_sql_new,
+' behind the library's licence check, charts the query's rows, exports the chart as an image of
+' the asked size and saves it as an .xcf that LoadLayoutFile reopens with the same series.
+Imports System.IO
+Imports AQT
+
+Public Class ChartTests
+
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Chart_command_exports_an_image_and_saves_a_chart_file(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim dir = Path.Combine(Path.GetTempPath(), "aqtchart" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(dir)
+        Dim png = Path.Combine(dir, "c.png"), xcf = Path.Combine(dir, "c.xcf")
+        Try
+            Dim ok As Boolean, result As String = "", numcols As Integer
+            do_sql_new(db, "--aqt chart,dbs=" & db.name & ",sql=""select 'a' as l, 3 as n union all select 'b', 5"",labelcol=l,series=(col=n),exportfile=(" & png &
+                       "),exportimagesize=(400,300),saveas=" & xcf, 100, 1000, Nothing, "S", ok, result, numcols)
+            Assert.Equal("Command Processed OK", result)
+            Using img = System.Drawing.Image.FromFile(png)
+                Assert.Equal(New System.Drawing.Size(400, 300), img.Size)
+            End Using
+            Dim cc As New Xceed.Chart.ChartControl
+            Dim chrt As New AQTChart(cc)
+            chrt.LoadLayoutFile(cc, xcf)
+            Assert.Equal("n", chrt.chart_series(1).ColName)
+            Assert.Equal(1, cc.Charts(0).Series.Count)
+        Finally
+            db.dbobj.Disconnect()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+End Class
