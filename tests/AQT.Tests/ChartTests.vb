@@ -32,4 +32,15 @@ Public Class ChartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Chart_export_refuses_an_image_type_it_does_not_know()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim f = Path.Combine(Path.GetTempPath(), "aqtchart" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".jpeg")
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, "--aqt chart,dbs=" & db.name & ",sql=""select 'a' as l, 3 as n"",labelcol=l,series=(col=n),exportfile=(" & f & ")", 100, 1000, Nothing, "S", ok, result, numcols)
+        db.dbobj.Disconnect()
+        Assert.Contains("Unknown file type jpeg", result)
+        Assert.False(File.Exists(f))
+    End Sub
+
 End Class
