@@ -17,6 +17,24 @@ Public Class ConnectTests
         Assert.Equal(before, Databases.Databases.Count)
     End Sub
 
+    ' The Options' driver list (DriverList) lets only the drivers it names connect: the driver is
+    ' read from the connect string's DRIVER={...}, and one not in the list is refused before the
+    ' library is asked.
+    <Fact>
+    Public Sub Do_connect_refuses_a_driver_the_driver_list_does_not_name()
+        ProgramDb.StartProgram()
+        Dim conn = Environment.GetEnvironmentVariable("AQT_TEST_PG")
+        Dim old = opt.driverlist.value
+        Try
+            opt.driverlist.value = "MariaDB Unicode;"
+            Assert.Equal("You are not authorised to connect to this database", do_connect(conn, "", "", "", "", 0, Nothing))
+            opt.driverlist.value = "MariaDB Unicode;postgresql unicode;"
+            Assert.Contains("You are not licensed to run this component", do_connect(conn, "", "", "", "", 0, Nothing))
+        Finally
+            opt.driverlist.value = old
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Connect_panel_lists_a_data_source_defined_in_odbc_ini()
         ProgramDb.StartProgram()
