@@ -439,7 +439,7 @@ err_handler:
 			' Only history_filename_new is searched, and the first match wins. The result is ""
 			' when nothing matches or the read fails.
 			If word(8) = explid Then
-				history_get_sql_with_explainid = word(5)
+				history_get_sql_with_explainid = Replace(Replace(word(5), Chr(1), vbCr), Chr(2), vbLf)
 				Exit For
 			End If
 		Next line

@@ -12,7 +12,7 @@ Public Class HistoryFavTests
         Dim db = ProgramDb.Open(envvar)
         Dim oldfile = history_filename_new
         history_filename_new = Path.Combine(Path.GetTempPath(), "jtf_hist_" & Guid.NewGuid().ToString("N") & ".txt")
-        Dim sql = "select 'jtf" & Guid.NewGuid().ToString("N").Substring(0, 8) & "' as a"
+        Dim sql = "select 'jtf" & Guid.NewGuid().ToString("N").Substring(0, 8) & "'" & vbCrLf & "as a"
         Try
             For i = 1 To 2 ' the same statement again on the same database is not recorded twice
                 Dim ok As Boolean, result As String = "", numcols As Integer, q As aqtdbinterface.aqtquery = Nothing
@@ -21,7 +21,7 @@ Public Class HistoryFavTests
                 q.CloseQuery("test", True)
             Next
             Assert.Equal(1, read_file_lines(history_filename_new).Count)
-            ' a statement run without explain is recorded with an empty explain id
+            ' a statement run without explain is recorded with an empty explain id; its line break comes back
             Assert.Equal(sql, history_get_sql_with_explainid(""))
         Finally
             File.Delete(history_filename_new)
