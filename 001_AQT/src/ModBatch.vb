@@ -6,42 +6,58 @@ Partial Module Module1
     ''' the main window runs the script itself.
     ''' </summary>
     Public Sub do_batch_mode()
-        Dim rc As Integer
+        Dim dt As String
 
-        ExitCode = 0
-        batch_message("-----" & AQT_Version() & " started")
-        outseq = 0
-        If startupmsg <> "" Then
-            batch_message(startupmsg)
-        End If
+        If batchmode Then
+            ExitCode = 0
 
-        If startupmode = 99 Then
-            batch_message("AQT has expired and will cease working")
-            End
-        End If
+            batch_message("-----" & AQT_Version() & " started")
+            outseq = 0
+            If startupmsg <> "" Then
+                batch_message(startupmsg)
+            End If
 
-        If startupmode = 0 Then
-            startupmode = 1
-        End If
+            If startupmode = 99 Then
+                batch_message("AQT has expired and will cease working")
 
-        process_batch_file(Nothing, batchfile, ";", 1)
-        If startupmode = 1 Then
-            For Each dblistitem As AQTDatabase In Databases.Databases
-                Dim dbdbref As aqtdbinterface.aqtdb = dblistitem.dbobj
-                rc = dbdbref.Disconnect
-                If rc <> 0 And rc <> 1 Then
-                    Dim err1 As String = dbdbref.GetError
-                    batch_message("Error disconnecting from database " & dblistitem.Name)
-                    batch_message(err1)
+                End
+            End If
+
+            If startupmode = 0 Then
+                startupmode = 1
+            End If
+
+            process_batch_file(Nothing, batchfile, ";", 1)
+            If startupmode = 1 Then
+
+                Dim dbdbref As aqtdbinterface.aqtdb
+                Dim dblistitem As AQTDatabase
+
+                For Each dblistitem In Databases.Databases
+                    dbdbref = dblistitem.dbobj
+
+
+                    rc = dbdbref.Disconnect
+                    If rc <> 0 And rc <> 1 Then
+                        Dim err1 As String = dbdbref.GetError
+                        batch_message("Error disconnecting from database " & dblistitem.Name)
+                        batch_message(err1)
+                    End If
+                Next
+
+                batch_message("-----AQT finished")
+                get_data_file_msg()
+
+                batch_message("-----AQT terminating code " & CStr(ExitCode))
+                If dt <> "" Then
+                    DLSaveFileToRepository(batchlog, "replace", opt.DLProfileName.value, dt, "", "", "", errmsg, Nothing, Nothing)
                 End If
-            Next
+                Environment.Exit(ExitCode)
 
-            batch_message("-----AQT finished")
-            get_data_file_msg()
-            batch_message("-----AQT terminating code " & CStr(ExitCode))
-            Environment.Exit(ExitCode)
-            End
+                End
+            End If
+            batchfile = ""
         End If
-        batchfile = ""
+
     End Sub
 End Module

@@ -7,7 +7,6 @@ Partial Module Module1
     Public Sub init_AQT()
         Dim accdmainfile As String
         Dim namelen As Integer
-        Dim dt As String
         Dim dbslist As String
         Dim startupcommand As String = ""
         ' Execution continues past any failing statement, so a failed step does not stop the ones
@@ -171,58 +170,6 @@ Partial Module Module1
         mdimax = Get_Setting(SCREENPOS, "ChildFormsMaximised", "Y") = "Y"
         Exit Sub
 
-bad_trap:
-
-        If batchmode Then
-            ExitCode = 0
-
-            batch_message("-----" & AQT_Version() & " started")
-            outseq = 0
-            If startupmsg <> "" Then
-                batch_message(startupmsg)
-            End If
-
-            If startupmode = 99 Then
-                batch_message("AQT has expired and will cease working")
-
-                End
-            End If
-
-            If startupmode = 0 Then
-                startupmode = 1
-            End If
-
-            process_batch_file(Nothing, batchfile, ";", 1)
-            If startupmode = 1 Then
-
-                Dim dbdbref As aqtdbinterface.aqtdb
-                Dim dblistitem As AQTDatabase
-
-                For Each dblistitem In Databases.Databases
-                    dbdbref = dblistitem.dbobj
-
-
-                    rc = dbdbref.Disconnect
-                    If rc <> 0 And rc <> 1 Then
-                        Dim err1 As String = dbdbref.GetError
-                        batch_message("Error disconnecting from database " & dblistitem.Name)
-                        batch_message(err1)
-                    End If
-                Next
-
-                batch_message("-----AQT finished")
-                get_data_file_msg()
-
-                batch_message("-----AQT terminating code " & CStr(ExitCode))
-                If dt <> "" Then
-                    DLSaveFileToRepository(batchlog, "replace", opt.DLProfileName.value, dt, "", "", "", errmsg, Nothing, Nothing)
-                End If
-                Environment.Exit(ExitCode)
-
-                End
-            End If
-            batchfile = ""
-        End If
 
     End Sub
 
