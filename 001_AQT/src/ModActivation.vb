@@ -223,26 +223,15 @@ Partial Module Module1
             If reg_get_activation_code_for_machine(keytyp, rkey, rhash) > 0 Then Continue For
 
             If silent Or Not showui Then
-                Dim serv As New aqtservice.aqtserv
-                Dim din As New aqtservice.actin
                 Dim dout As aqtservice.actout = Nothing
-                Try
-                    Activation(True, rname, rkey, keytyp, IIf(username = "", realuser, username), comments, serv, din, dout)
-                    msg = ActivationResponse(True, din, dout, keytyp, showmsg)
-                Catch ex As Exception
-                    msg = "Activation Server could not be contacted. " & ex.Message
-                End Try
+                msg = reg_contact_server(True, rname, rkey, keytyp, username, comments, showmsg, dout)
                 If batchmode Then
                     batch_message(msg, "")
                 ElseIf showmsg And Not (dout IsNot Nothing AndAlso dout.activated_ok) Then
                     MsgBox(msg, MsgBoxStyle.Exclamation)
                 End If
             Else
-                dbaact.actregname = rname
-                dbaact.actregkey = rkey
-                dbaact.keytype = keytyp
-                dbaact.do_activate = True
-                dbaact.ShowDialog()
+                reg_show_activation_window(True, rname, rkey, keytyp)
             End If
 
             If keytyp = "k" And reg_get_activation_code_for_machine(keytyp, rkey, rhash) = 0 Then
@@ -269,21 +258,9 @@ Partial Module Module1
             If reg_get_activation_code_for_machine(keytyp, rkey, rhash) = 0 Then Continue For
             found = True
             If showui Then
-                dbaact.actregname = rname
-                dbaact.actregkey = rkey
-                dbaact.keytype = keytyp
-                dbaact.do_activate = False
-                dbaact.ShowDialog()
+                reg_show_activation_window(False, rname, rkey, keytyp)
             Else
-                Dim serv As New aqtservice.aqtserv
-                Dim din As New aqtservice.actin
-                Dim dout As aqtservice.actout = Nothing
-                Try
-                    Activation(False, rname, rkey, keytyp, IIf(username = "", realuser, username), comments, serv, din, dout)
-                    msg = ActivationResponse(False, din, dout, keytyp, False)
-                Catch ex As Exception
-                    msg = "Activation Server could not be contacted. " & ex.Message
-                End Try
+                msg = reg_contact_server(False, rname, rkey, keytyp, username, comments, False, Nothing)
                 If batchmode Then batch_message(msg, "")
             End If
         Next
@@ -295,5 +272,29 @@ Partial Module Module1
                 MsgBox(msg, MsgBoxStyle.Information)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Sends one key's activation (activate) or deactivation request to the activation server and
+    ''' returns the message for the user; dout is the server's answer, Nothing when none came.
+    ''' </summary>
+    Private Function reg_contact_server(ByVal activate As Boolean, ByVal rname As String, ByVal rkey As String, ByVal keytyp As String, ByVal username As String, ByVal comments As String, ByVal showmsg As Boolean, ByRef dout As aqtservice.actout) As String
+        Dim serv As New aqtservice.aqtserv
+        Dim din As New aqtservice.actin
+        Try
+            Activation(activate, rname, rkey, keytyp, IIf(username = "", realuser, username), comments, serv, din, dout)
+            Return ActivationResponse(activate, din, dout, keytyp, showmsg)
+        Catch ex As Exception
+            Return "Activation Server could not be contacted. " & ex.Message
+        End Try
+    End Function
+
+    ' Shows the activation window for one key, to activate or to deactivate it.
+    Private Sub reg_show_activation_window(ByVal activate As Boolean, ByVal rname As String, ByVal rkey As String, ByVal keytyp As String)
+        dbaact.actregname = rname
+        dbaact.actregkey = rkey
+        dbaact.keytype = keytyp
+        dbaact.do_activate = activate
+        dbaact.ShowDialog()
     End Sub
 End Module
