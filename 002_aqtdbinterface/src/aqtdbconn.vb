@@ -658,7 +658,8 @@ err_routine:
     End Function
 
     ''' <summary>
-    ''' fctype "P": the keys this table holds (its parents); otherwise the keys of other tables that
+    ''' fctype "P" or "F": the keys this table holds (its parents), as the query builder ("P") and
+    ''' the explorer's referenced tables ("F") ask; otherwise ("D") the keys of other tables that
     ''' refer to this one. One aqtdb_ForeignKey per key name, its columns in KEY_SEQ order.
     ''' </summary>
     Public Function GetForeignKeys(ByVal creator As String, ByVal tname As String, ByVal fctype As String, ByRef err As String) As Collection
@@ -668,9 +669,10 @@ err_routine:
         Dim fc As aqtdb_ForeignKeyCol
         Dim key As String
         Dim lastkey As String = Nothing
-        If fctype = "P" And creator <> "" Then
+        Dim parents As Boolean = (fctype = "P" Or fctype = "F")
+        If parents And creator <> "" Then
             rows = cat_rows("GetForeignKeys", Function(h) SQLForeignKeysF1(h, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, creator, SQL_NTS, tname, SQL_NTS), err)
-        ElseIf fctype = "P" Then
+        ElseIf parents Then
             rows = cat_rows("GetForeignKeys", Function(h) SQLForeignKeysF2(h, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, tname, SQL_NTS), err)
         ElseIf creator <> "" Then
             rows = cat_rows("GetForeignKeys", Function(h) SQLForeignKeysP1(h, IntPtr.Zero, 0, creator, SQL_NTS, tname, SQL_NTS, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0), err)
