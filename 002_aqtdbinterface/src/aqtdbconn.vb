@@ -569,14 +569,21 @@ err_routine:
         Dim rows As Collection
         Dim row() As String
         Dim t As aqtdb_Table
+        Dim cat As IntPtr = IntPtr.Zero
+        Dim catname As String = ""
+        ' A driver without schemas (MariaDB) lists the tables of every catalogue unless it is given
+        ' one; the column, key and index look-ups search the current one, so the list holds that.
+        If mvarProperties.Owner_Usage = 0 Then catname = info_string(SQL_DATABASE_NAME)
+        If catname <> "" Then cat = Marshal.StringToHGlobalAnsi(catname)
         If schema <> "" And tabletype <> "" Then
-            rows = cat_rows("GetTables", Function(h) SQLTablesTS(h, IntPtr.Zero, 0, schema, SQL_NTS, IntPtr.Zero, 0, tabletype, SQL_NTS), err)
+            rows = cat_rows("GetTables", Function(h) SQLTablesTS(h, cat, SQL_NTS, schema, SQL_NTS, IntPtr.Zero, 0, tabletype, SQL_NTS), err)
         ElseIf tabletype <> "" Then
-            rows = cat_rows("GetTables", Function(h) SQLTablesT(h, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, tabletype, SQL_NTS), err)
+            rows = cat_rows("GetTables", Function(h) SQLTablesT(h, cat, SQL_NTS, IntPtr.Zero, 0, IntPtr.Zero, 0, tabletype, SQL_NTS), err)
         Else
             ' no form takes the owner alone: all tables, filtered on the owner pattern here
-            rows = cat_rows("GetTables", Function(h) SQLTablesN(h, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0), err)
+            rows = cat_rows("GetTables", Function(h) SQLTablesN(h, cat, SQL_NTS, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0), err)
         End If
+        Marshal.FreeHGlobal(cat)
         GetTables = New Collection
         For Each row In rows
             If schema <> "" And tabletype = "" Then
