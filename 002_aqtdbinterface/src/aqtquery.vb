@@ -54,6 +54,8 @@ End Enum
     Private qtimer As New Stopwatch
     Private exec_time As Single
     Private num_fetches As Integer
+    Private max_rows As Long
+    Private last_row As Long
     Private num_execs As Integer
     Private num_rows As Integer = -1
     Private errmsg As String = ""
@@ -144,8 +146,12 @@ End Enum
         set_attr = rc
     End Function
 
+    ' The row limit holds for the rows of each result set and is applied as they are fetched: as
+    ' the driver's SQL_MAX_ROWS it reached statements that return none, and MariaDB's driver adds
+    ' a LIMIT to every statement (a CREATE TABLE failed, a DELETE removed only that many rows).
     Public Function SetMaxRows(ByVal n As Long) As Short
-        SetMaxRows = set_attr(SQL_MAX_ROWS, CInt(Math.Min(n, Integer.MaxValue)), "SetMaxRows")
+        max_rows = n
+        SetMaxRows = 0
     End Function
 
     ' 0 none, 1 the driver's asynchronous mode, 2 a worker thread
@@ -234,6 +240,7 @@ End Enum
         Dim nc As Short
         Dim rows As IntPtr
         If rc <> 0 And rc <> 1 And rc <> 100 Then Exit Sub
+        last_row = IIf(max_rows > 0, num_fetches + max_rows, 0)
         num_rows = -1
         nc = 0
         SQLNumResultCols(hstmt, nc)
@@ -860,7 +867,7 @@ End Enum
         End If
         n = UBound(colbuf)
         If Not nullvalue Is Nothing Then nullstr = CStr(nullvalue)
-        rc = SQLFetch(hstmt)
+        rc = If(last_row > 0 And num_fetches >= last_row, SQL_NO_DATA_FOUND, SQLFetch(hstmt))
         If rc = SQL_NO_DATA_FOUND Then
             status = "Completed"
             Return 100
@@ -1216,7 +1223,7 @@ End Enum
             errmsg = "Query aborted"
             Return SQL_ERROR
         End If
-        rc = SQLFetch(hstmt)
+        rc = If(last_row > 0 And num_fetches >= last_row, SQL_NO_DATA_FOUND, SQLFetch(hstmt))
         If rc = SQL_NO_DATA_FOUND Then Return 100
         If rc <> 0 And rc <> 1 Then
             get_diag(rc, "FetchSimple")

@@ -1,6 +1,17 @@
-' Tests of the library's table list as the program's callers use it (J4, J24), on PostgreSQL and
-' MariaDB; the helpers are LibraryTests'.
+' Tests of the library's table list and row limit as the program's callers use them (J4, J6, J24),
+' on PostgreSQL and MariaDB; the helpers are LibraryTests'.
 Partial Public Class LibraryTests
+
+    ' A statement run as the SQL window runs it: do_prepare sets the row limit, then Prepare and
+    ' do_sql_new's Execute.
+    Private Shared Function Run(db As aqtdb, sql As String, maxrows As Long) As aqtquery
+        Dim q = db.CreateQuery(-1)
+        q.SetMaxRows(maxrows)
+        Dim rc As Integer = q.Prepare(sql)
+        If rc = 0 Or rc = 1 Then rc = q.Execute(False)
+        Assert.True(rc = 0 Or rc = 1 Or rc = 100, sql & ": rc=" & rc & " " & q.GetError())
+        Return q
+    End Function
 
     <Theory, MemberData(NameOf(Dbs))>
     Public Sub Tables_listed_are_the_ones_whose_columns_are_found(envvar As String)
@@ -15,5 +26,20 @@ Partial Public Class LibraryTests
         Next
         Assert.Equal("", err)
         Assert.Contains("aqt_child", names)
+    End Sub
+
+    <Theory, MemberData(NameOf(Dbs))>
+    Public Sub Row_limit_holds_for_rows_and_leaves_other_statements_whole(envvar As String)
+        Dim db = MakeTables(envvar)
+        Dim q = Run(db, "SELECT id FROM aqt_child ORDER BY id", 1)
+        Assert.Equal("1", Assert.Single(Rows(q))(1))
+        q.CloseQuery("test", True)
+        Run(db, "DROP TABLE IF EXISTS aqt_limit", 1).CloseQuery("test", True)
+        Run(db, "CREATE TABLE aqt_limit (id INTEGER)", 1).CloseQuery("test", True)
+        Run(db, "INSERT INTO aqt_limit SELECT id FROM aqt_child", 1).CloseQuery("test", True)
+        q = Run(db, "DELETE FROM aqt_limit", 1)
+        Assert.Equal(2, q.GetNumRows())
+        q.CloseQuery("test", True)
+        Run(db, "DROP TABLE aqt_limit", 1).CloseQuery("test", True)
     End Sub
 End Class
