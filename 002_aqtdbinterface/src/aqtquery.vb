@@ -366,8 +366,6 @@ End Enum
         severe_error = False
         begin_call()
         SQLFreeStmt(hstmt, SQL_CLOSE)
-        qtimer.Reset()
-        qtimer.Start()
         rc = run_call("Execute", Function() SQLExecute(hstmt))
         If rc = SQL_NEED_DATA Then rc = put_data()
         num_execs = num_execs + 1
@@ -1318,7 +1316,8 @@ End Enum
         GetThread = worker
     End Function
 
-    ' seconds since the execution started, fetching included
+    ' seconds since Prepare or ExecDirect started the timer, execution and fetching included (Execute
+    ' keeps it running: do_sql_new subtracts the time its parameter dialog took after Prepare)
     Public Function GetQueryTime() As Double
         GetQueryTime = qtimer.Elapsed.TotalSeconds
     End Function

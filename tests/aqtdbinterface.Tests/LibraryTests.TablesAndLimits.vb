@@ -1,5 +1,5 @@
-' Tests of the library's table list and row limit as the program's callers use them (J4, J6, J24),
-' on PostgreSQL and MariaDB; the helpers are LibraryTests'.
+' Tests of the library's table list, row limit and query time as the program's callers use them
+' (J4, J6, J8, J24), on PostgreSQL and MariaDB; the helpers are LibraryTests'.
 Partial Public Class LibraryTests
 
     ' A statement run as the SQL window runs it: do_prepare sets the row limit, then Prepare and
@@ -41,5 +41,17 @@ Partial Public Class LibraryTests
         Assert.Equal(2, q.GetNumRows())
         q.CloseQuery("test", True)
         Run(db, "DROP TABLE aqt_limit", 1).CloseQuery("test", True)
+    End Sub
+
+    <Theory, MemberData(NameOf(Dbs))>
+    Public Sub Query_time_runs_from_prepare_through_execute(envvar As String)
+        Dim db = Open(envvar)
+        Dim q = db.CreateQuery(-1)
+        Assert.Equal(0, CInt(q.Prepare("SELECT 1")))
+        ' do_sql_new's parameter dialog is shown here, and its time is taken off GetQueryTime.
+        Threading.Thread.Sleep(300)
+        Assert.Equal(0, CInt(q.Execute(False)))
+        Assert.True(q.GetQueryTime() >= 0.3, "GetQueryTime=" & q.GetQueryTime())
+        q.CloseQuery("test", True)
     End Sub
 End Class
