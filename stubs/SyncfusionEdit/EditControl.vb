@@ -249,9 +249,11 @@ Namespace Syncfusion.Windows.Forms.Edit
             Return New TextPoint(line, offset - start + 1, offset)
         End Function
 
+        ''' <summary>The selection's end: Mono's SelectionLength counts line breaks its own way, the
+        ''' selected text does not.</summary>
         Private ReadOnly Property Caret As Integer
             Get
-                Return SelectionStart + SelectionLength
+                Return SelectionStart + MyBase.SelectedText.Length
             End Get
         End Property
 
@@ -302,7 +304,7 @@ Namespace Syncfusion.Windows.Forms.Edit
         Public ReadOnly Property Selection As ITextRange
             Get
                 If SelectionLength = 0 Then Return Nothing
-                Return New TextRange(PointAt(SelectionStart), PointAt(SelectionStart + SelectionLength))
+                Return New TextRange(PointAt(SelectionStart), PointAt(Caret))
             End Get
         End Property
 
