@@ -239,6 +239,7 @@ Namespace Xceed.Grid
             If ctl Is Nothing Then Return
             m_editControl = ctl
             g.ShowEditor(Me, ctl)
+            ed.RaiseActivatingControl(Me, ctl)
         End Sub
 
         ''' <summary>Takes the editor control away; with commit the edited value becomes the cell's.</summary>

@@ -51,9 +51,13 @@ Namespace Xceed.Grid.Editors
             If ctl Is Nothing Then Return Nothing
             ctl.Font = cell.Font
             SetControlValue(ctl, cell)
-            RaiseEvent ActivatingControl(Me, New CellEditorEventArgs(cell, ctl))
             Return ctl
         End Function
+
+        ''' <summary>Raised once the control is over the cell, so a combo's list opens under it.</summary>
+        Friend Sub RaiseActivatingControl(ByVal cell As Cell, ByVal ctl As Control)
+            RaiseEvent ActivatingControl(Me, New CellEditorEventArgs(cell, ctl))
+        End Sub
 
         Friend Sub DeactivateControl(ByVal cell As Cell, ByVal ctl As Control)
             RaiseEvent DeactivatingControl(Me, New CellEditorEventArgs(cell, ctl))
