@@ -1404,6 +1404,17 @@ Namespace Xceed.Grid
             End If
         End Sub
 
+        ''' <summary>Return and Escape in a cell's editor are the grid's: they come here before a
+        ''' dialog takes them for its accept or cancel button.</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+            If m_editing IsNot Nothing AndAlso (keyData And Keys.KeyCode) <> Keys.Tab Then
+                Dim e As New KeyEventArgs(keyData)
+                Editor_KeyDown(Me, e)
+                If e.Handled Then Return True
+            End If
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+
         Private Sub Editor_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
             Dim cell = m_editing
             If cell Is Nothing Then Return
