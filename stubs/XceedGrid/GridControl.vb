@@ -1377,7 +1377,6 @@ Namespace Xceed.Grid
             PlaceEditor()
             ctl.Visible = True
             ctl.BringToFront()
-            AddHandler ctl.KeyDown, AddressOf Editor_KeyDown
             ctl.Focus()
             Invalidate()
         End Sub
@@ -1385,7 +1384,6 @@ Namespace Xceed.Grid
         Friend Sub HideEditor(ByVal ctl As Control)
             m_editing = Nothing
             If ctl Is Nothing Then Return
-            RemoveHandler ctl.KeyDown, AddressOf Editor_KeyDown
             Dim hadFocus = ctl.ContainsFocus
             ctl.Visible = False
             Controls.Remove(ctl)
@@ -1404,10 +1402,10 @@ Namespace Xceed.Grid
             End If
         End Sub
 
-        ''' <summary>Return and Escape in a cell's editor are the grid's: they come here before a
-        ''' dialog takes them for its accept or cancel button.</summary>
+        ''' <summary>Return, Escape and Tab in a cell's editor are the grid's: they come here before
+        ''' a dialog takes them for its accept button or its next control.</summary>
         Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-            If m_editing IsNot Nothing AndAlso (keyData And Keys.KeyCode) <> Keys.Tab Then
+            If m_editing IsNot Nothing Then
                 Dim e As New KeyEventArgs(keyData)
                 Editor_KeyDown(Me, e)
                 If e.Handled Then Return True
