@@ -42,11 +42,11 @@ Namespace Xceed.Grid
 
     Public Enum StatFunction
         None
+        Min
+        Max
         Count
         Sum
         Avg
-        Min
-        Max
     End Enum
 
     Public Enum ScrollDirection
