@@ -276,11 +276,12 @@ Namespace Xceed.Grid.Collections
             m_grid = grid
         End Sub
 
-        ''' <summary>A new data row made from the grid's DataRowTemplate, added and in edit.</summary>
+        ''' <summary>A new data row made from the grid's DataRowTemplate, announced by AddingDataRow, added and in edit.</summary>
         Public Function AddNew() As DataRow
             Dim r = m_grid.DataRowTemplate.CreateFromTemplate(m_grid)
             r.m_newRow = True
             r.StartEditInternal()
+            m_grid.OnAddingDataRow(r)
             AddInternal(r)
             Return r
         End Function
