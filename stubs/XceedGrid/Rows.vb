@@ -187,6 +187,9 @@ Namespace Xceed.Grid
         Private ReadOnly m_cells As CellList
         Private m_editing As Boolean
         Friend m_newRow As Boolean
+        ' The template the row was made from: the handlers it holds, also those the program adds
+        ' after the row was made (as the data window's Edit Mode does), are raised for the row too.
+        Private m_template As CellRow
 
         Public Event CellValueChanged As EventHandler
         Public Event BeginningEdit As CancelEventHandler
@@ -234,10 +237,10 @@ Namespace Xceed.Grid
         Public Overridable Sub BeginEdit()
             If m_editing Then Return
             Dim e As New CancelEventArgs
-            RaiseEvent BeginningEdit(Me, e)
+            WithTemplate(BeginningEditEvent, Function(r) r.BeginningEditEvent)?.Invoke(Me, e)
             If e.Cancel Then Return
             m_editing = True
-            RaiseEvent EditBegun(Me, EventArgs.Empty)
+            WithTemplate(EditBegunEvent, Function(r) r.EditBegunEvent)?.Invoke(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>Ends the row's edit; a handler that cancels EndingEdit raises ValidationError.</summary>
@@ -248,17 +251,17 @@ Namespace Xceed.Grid
             End If
             If Not m_editing Then Return
             Dim e As New CancelEventArgs
-            RaiseEvent EndingEdit(Me, e)
+            WithTemplate(EndingEditEvent, Function(r) r.EndingEditEvent)?.Invoke(Me, e)
             If e.Cancel Then
                 Dim v As New RowValidationErrorEventArgs(Me, New InvalidOperationException("The row's edit was cancelled."))
-                RaiseEvent ValidationError(Me, v)
+                WithTemplate(ValidationErrorEvent, Function(r) r.ValidationErrorEvent)?.Invoke(Me, v)
                 If v.CancelEdit Then CancelEdit()
                 Return
             End If
             m_editing = False
             m_newRow = False
             OnEditCommitted()
-            RaiseEvent EditEnded(Me, EventArgs.Empty)
+            WithTemplate(EditEndedEvent, Function(r) r.EditEndedEvent)?.Invoke(Me, EventArgs.Empty)
             If g IsNot Nothing Then g.OnRowEdited(Me)
         End Sub
 
@@ -275,7 +278,7 @@ Namespace Xceed.Grid
             For Each c As Cell In m_cells
                 c.RestoreValue()
             Next
-            RaiseEvent EditCanceled(Me, EventArgs.Empty)
+            WithTemplate(EditCanceledEvent, Function(r) r.EditCanceledEvent)?.Invoke(Me, EventArgs.Empty)
             If m_newRow Then Remove()
         End Sub
 
@@ -295,18 +298,21 @@ Namespace Xceed.Grid
             m_editing = True
         End Sub
 
+        ''' <summary>The row's own handlers of an event, then those its template holds now.</summary>
+        Private Function WithTemplate(Of T As Class)(ByVal own As T, ByVal ofTemplate As Func(Of CellRow, T)) As T
+            If m_template Is Nothing Then Return own
+            Return TryCast([Delegate].Combine(TryCast(own, [Delegate]), TryCast(ofTemplate(m_template), [Delegate])), T)
+        End Function
+
         Friend Sub RaiseCellValueChanged(ByVal cell As Cell)
-            RaiseEvent CellValueChanged(Me, EventArgs.Empty)
+            WithTemplate(CellValueChangedEvent, Function(r) r.CellValueChangedEvent)?.Invoke(Me, EventArgs.Empty)
         End Sub
 
         Protected Friend Overrides Sub CopyFrom(ByVal t As GridElement)
             MyBase.CopyFrom(t)
             Dim r = TryCast(t, CellRow)
             If r Is Nothing Then Return
-            CellValueChangedEvent = r.CellValueChangedEvent
-            BeginningEditEvent = r.BeginningEditEvent : EditBegunEvent = r.EditBegunEvent
-            EndingEditEvent = r.EndingEditEvent : EditEndedEvent = r.EditEndedEvent
-            EditCanceledEvent = r.EditCanceledEvent : ValidationErrorEvent = r.ValidationErrorEvent
+            m_template = r
             For i = 0 To Math.Min(m_cells.Count, r.m_cells.Count) - 1
                 m_cells(i).CopyFrom(r.m_cells(i))
             Next
