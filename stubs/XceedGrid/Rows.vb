@@ -260,6 +260,9 @@ Namespace Xceed.Grid
             End If
             m_editing = False
             m_newRow = False
+            For Each c As Cell In m_cells
+                c.ForgetOldValue()
+            Next
             OnEditCommitted()
             WithTemplate(EditEndedEvent, Function(r) r.EditEndedEvent)?.Invoke(Me, EventArgs.Empty)
             If g IsNot Nothing Then g.OnRowEdited(Me)
@@ -278,6 +281,7 @@ Namespace Xceed.Grid
             For Each c As Cell In m_cells
                 c.RestoreValue()
             Next
+            Invalidate()
             WithTemplate(EditCanceledEvent, Function(r) r.EditCanceledEvent)?.Invoke(Me, EventArgs.Empty)
             If m_newRow Then Remove()
         End Sub
