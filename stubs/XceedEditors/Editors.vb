@@ -52,8 +52,6 @@ Namespace Xceed.Editors
 
         Public Overrides Property Text As String
             Get
-                ' Mono's Control constructor asks for the text before the text box is made.
-                If m_area Is Nothing Then Return MyBase.Text
                 Return m_area.Text
             End Get
             Set(ByVal value As String)
