@@ -1,0 +1,66 @@
+' Grid cells edited the way a user edits them, through the program's own windows: Tools >
+' Parameters' new-row line (J8) and the Customize Shortcut keys window with its key combo (J38).
+Imports AQT
+
+Public Class GridEditorTests
+
+    ' A key pressed in a control, routed as the message loop routes it (command keys, then dialog keys).
+    Private Shared Sub Press(c As Control, k As Keys)
+        Dim m = Message.Create(c.Handle, &H100, New IntPtr(CInt(k)), IntPtr.Zero)
+        c.PreProcessMessage(m)
+    End Sub
+
+    Private Shared Sub TypeIn(cell As Xceed.Grid.Cell, text As String, k As Keys)
+        cell.EnterEdit()
+        Dim area = CType(cell.CellEditorControl, Xceed.Editors.WinTextBoxBase).TextBoxArea
+        area.Text = text
+        Press(area, k)
+    End Sub
+
+    ' A name, Tab, a value and Return in the new-row line add the parameter (the dialog's accept
+    ' button must not take Return, nor its next control Tab); Shift+Tab goes back a cell.
+    <Fact>
+    Public Sub Parameters_new_row_typed_with_Tab_and_Return_is_added()
+        ProgramDb.StartProgram()
+        Dim f As New dbaparameters
+        f.Show()
+        Try
+            Dim xg = CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl)
+            Dim ins = xg.HeaderRows.OfType(Of Xceed.Grid.InsertionRow)().First()
+            Dim n = xg.DataRows.Count
+            TypeIn(ins.Cells(0), "p14", Keys.Tab)
+            Assert.Same(ins.Cells(3), xg.CurrentCell)
+            TypeIn(ins.Cells(3), "v14", Keys.Tab Or Keys.Shift)
+            Assert.Same(ins.Cells(0), xg.CurrentCell)
+            TypeIn(ins.Cells(0), "p14", Keys.Return)
+            Assert.Equal(n + 1, xg.DataRows.Count)
+            Dim r = xg.DataRows(n)
+            Assert.Equal("p14", CStr(r.Cells(0).Value))
+            Assert.Equal("v14", CStr(r.Cells(3).Value))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Shortcut_keys_window_lists_commands_with_their_keys()
+        ProgramDb.StartProgram()
+        Dim ms As New MenuStrip
+        Dim file As New ToolStripMenuItem("&File")
+        file.DropDownItems.Add(New ToolStripMenuItem("&Open Query") With {.Name = "menopen", .ShortcutKeys = Keys.Control Or Keys.O})
+        ms.Items.Add(file)
+        Dim f As New dbaShortcutKeys With {.menuname = "T14", .tsCol = ms.Items}
+        f.Show()
+        Try
+            Assert.Equal(1, f.xg.DataRows.Count)
+            Dim r = f.xg.DataRows(0)
+            Assert.Equal("File > Open Query", CStr(r.Cells("Description").Value))
+            Assert.True(CBool(r.Cells("Ctrl").Value))
+            Assert.Equal("O", CStr(r.Cells("Key").Value))
+            Assert.Equal(49, CType(f.xg.Columns("Key").CellEditorManager, Xceed.Grid.Editors.ComboBoxEditor).Items.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+End Class
