@@ -95,7 +95,7 @@ Friend Class dbaShortcutKeys
             ' Each top-level entry gives the first part of the path. Only its drop-down items are
             ' listed.
             For Each item As ToolStripMenuItem In tsCol
-                menuPath = item.Text.Replace("&", "")
+                menuPath = (item.Text & "").Replace("&", "")
                 For i = 0 To item.DropDownItems.Count - 1
                     If TypeOf item.DropDownItems(i) Is ToolStripMenuItem Then
                         Dim tsmen As System.Windows.Forms.ToolStripMenuItem = CType(item.DropDownItems(i), System.Windows.Forms.ToolStripMenuItem)
