@@ -718,8 +718,8 @@ Friend Module ModGrid
 
     Public Function grid_get_sorted_column_list(ByVal xg As GridControl) As Collection
         Dim coll As New Collection
-        For Each col As Column In xg.SortedColumns
-            coll.Add(col)
+        For i As Integer = 0 To xg.Columns.Count - 1
+            coll.Add(xg.Columns.GetColumnAtVisibleIndex(i))
         Next
         Return coll
     End Function
