@@ -79,6 +79,7 @@ Partial Friend Module ModGrid
         If xg Is Nothing Or highlights Is Nothing Then Return 0
         For Each h As aqtcellhigh In highlights
             h.colindex = grid_get_colno_from_name_xg(xg, h.colname, True)
+            If h.colindex >= 0 Then h.isnumeric = GridColIsNumeric(xg.Columns(h.colindex))
         Next
         For Each r As DataRow In xg.DataRows
             Dim matched As Boolean = False
