@@ -276,12 +276,14 @@ Namespace Xceed.Grid.Collections
             m_grid = grid
         End Sub
 
-        ''' <summary>A new data row made from the grid's DataRowTemplate, added and in edit.</summary>
+        ''' <summary>A new data row made from the grid's DataRowTemplate, added (raising the grid's
+        ''' AddingDataRow) and in edit.</summary>
         Public Function AddNew() As DataRow
             Dim r = m_grid.DataRowTemplate.CreateFromTemplate(m_grid)
             r.m_newRow = True
             r.StartEditInternal()
             AddInternal(r)
+            m_grid.OnAddingDataRow(r)
             Return r
         End Function
 
