@@ -137,7 +137,7 @@ Partial Friend Module ModGrid
     ''' </summary>
     Public Function grid_save_state_net(ByVal xg As GridControl, ByVal groupcals As Collection, ByVal groupcalsTxtRow As Boolean, ByVal groupcalsText As String, ByVal stylesheet As String, ByVal groupby_vis As Boolean, ByVal rowselect_vis As Boolean, ByVal fixed_height As Boolean, ByVal groupcalsShowWhenCollapsed As Boolean, ByVal cellhighlights As Collection, ByVal cellhighlight_onlyshow As Boolean) As String
         Dim sb As New System.Text.StringBuilder
-        sb.Append("AQTLAYOUT2" & vbCrLf)
+        sb.Append("AQTLAYOUT2 **aqtv9**" & vbCrLf)
         sb.Append("style=" & stylesheet & vbCrLf)
         sb.Append("groupby=" & set_yn(groupby_vis, False) & vbCrLf)
         sb.Append("rowsel=" & set_yn(rowselect_vis, False) & vbCrLf)
