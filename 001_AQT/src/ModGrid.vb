@@ -797,14 +797,14 @@ Friend Module ModGrid
     End Sub
     ''' <summary>
     ''' Adds one option to an options grid (columns Option, Value): the caption, the value as text
-    ''' (Yes/No for a check option "c", one of the options collection for a list option "d"),
-    ''' and id in the row's Tag, by which the options are read back.
+    ''' (True/False for a check option "c", which the readers convert, one of the options collection
+    ''' for a list option "d"), and id in the row's Tag, by which the options are read back.
     ''' </summary>
     Public Sub LoadOptionGridOne(ByVal xg As GridControl, ByVal caption As String, ByVal value As Object, ByVal id As Short, Optional ByVal edittype As String = "", Optional ByVal options As Collection = Nothing)
         Dim r As DataRow = xg.DataRows.AddNew()
         Dim s As String
         If TypeOf value Is Boolean Then
-            s = IIf(CBool(value), "Yes", "No")
+            s = CStr(CBool(value))
         Else
             s = obj_value(value)
         End If
@@ -812,10 +812,10 @@ Friend Module ModGrid
         r.Cells(0).ReadOnly = True
         Select Case edittype
             Case "c"
-                If Not TypeOf value Is Boolean Then s = IIf(is_yes(s), "Yes", "No")
+                If Not TypeOf value Is Boolean Then s = CStr(is_yes(s))
                 Dim ed As New Editors.ComboBoxEditor()
-                ed.Items.Add("Yes")
-                ed.Items.Add("No")
+                ed.Items.Add("True")
+                ed.Items.Add("False")
                 r.Cells(1).CellEditorManager = ed
             Case "d"
                 Dim ed As New Editors.ComboBoxEditor()
