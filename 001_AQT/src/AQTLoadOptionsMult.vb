@@ -278,7 +278,8 @@ err_:
         InitializeReport = ""
         Try
             ' Each run starts a fresh report, so the old file is removed before the header is
-            ' written.
+            ' written (in a folder made first when missing, as a single table's load does).
+            Create_Dir_If_Doesnt_Exist(file_dir(report_filename))
             Call DeleteFile(report_filename)
             reporttext = "Load Multiple Tables run at " & Now() & vbCrLf
             reporttext &= "dbname=" & dbname & vbCrLf
