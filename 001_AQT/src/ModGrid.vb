@@ -748,8 +748,8 @@ Friend Module ModGrid
     End Sub
 
     ''' <summary>
-    ''' The grid's rows as text: optionally the column titles first, then each row's values, the
-    ''' values separated by coldelim and the rows ended by rowdelim.
+    ''' The grid's rows as text: optionally the column titles first, then each row's values and its
+    ''' Tag when it has one, the values separated by coldelim and the rows ended by rowdelim.
     ''' </summary>
     Public Function grid_export(ByVal xg As GridControl, ByVal coldelim As String, ByVal rowdelim As String, ByVal headers As Boolean) As String
         Dim sb As New System.Text.StringBuilder
@@ -767,13 +767,15 @@ Friend Module ModGrid
                 If i > 0 Then sb.Append(coldelim)
                 sb.Append(obj_value(r.Cells(i).Value))
             Next
+            If Not r.Tag Is Nothing Then sb.Append(coldelim & obj_value(r.Tag))
             sb.Append(rowdelim)
         Next
         Return sb.ToString()
     End Function
 
     ''' <summary>
-    ''' Adds the rows of text written by grid_export (with headers, the first line is skipped).
+    ''' Adds the rows of text written by grid_export (with headers, the first line is skipped); a
+    ''' value after the last column is the row's Tag.
     ''' </summary>
     Public Sub grid_import(ByVal xg As GridControl, ByVal dbg As AQTDBGroup, ByVal text As String, ByVal coldelim As String, ByVal rowdelim As String, ByVal headers As Boolean)
         Dim rows() As String
@@ -792,6 +794,7 @@ Friend Module ModGrid
             For i As Integer = 0 To Math.Min(UBound(vals), xg.Columns.Count - 1)
                 grid_set_cell_value(r.Cells(i), vals(i), grid_get_coltype(xg.Columns(i)))
             Next
+            If UBound(vals) >= xg.Columns.Count Then r.Tag = vals(xg.Columns.Count)
             r.EndEdit()
         Next
     End Sub
