@@ -79,6 +79,7 @@ Partial Friend Module ModGrid
         If xg Is Nothing Or highlights Is Nothing Then Return 0
         For Each h As aqtcellhigh In highlights
             h.colindex = grid_get_colno_from_name_xg(xg, h.colname, True)
+            If h.colindex >= 0 Then h.isnumeric = GridColIsNumeric(xg.Columns(h.colindex))
         Next
         For Each r As DataRow In xg.DataRows
             Dim matched As Boolean = False
@@ -136,7 +137,7 @@ Partial Friend Module ModGrid
     ''' </summary>
     Public Function grid_save_state_net(ByVal xg As GridControl, ByVal groupcals As Collection, ByVal groupcalsTxtRow As Boolean, ByVal groupcalsText As String, ByVal stylesheet As String, ByVal groupby_vis As Boolean, ByVal rowselect_vis As Boolean, ByVal fixed_height As Boolean, ByVal groupcalsShowWhenCollapsed As Boolean, ByVal cellhighlights As Collection, ByVal cellhighlight_onlyshow As Boolean) As String
         Dim sb As New System.Text.StringBuilder
-        sb.Append("AQTLAYOUT2" & vbCrLf)
+        sb.Append("AQTLAYOUT2 **aqtv9**" & vbCrLf)
         sb.Append("style=" & stylesheet & vbCrLf)
         sb.Append("groupby=" & set_yn(groupby_vis, False) & vbCrLf)
         sb.Append("rowsel=" & set_yn(rowselect_vis, False) & vbCrLf)

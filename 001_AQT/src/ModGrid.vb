@@ -718,8 +718,8 @@ Friend Module ModGrid
 
     Public Function grid_get_sorted_column_list(ByVal xg As GridControl) As Collection
         Dim coll As New Collection
-        For Each col As Column In xg.SortedColumns
-            coll.Add(col)
+        For i As Integer = 0 To xg.Columns.Count - 1
+            coll.Add(xg.Columns.GetColumnAtVisibleIndex(i))
         Next
         Return coll
     End Function
@@ -748,8 +748,8 @@ Friend Module ModGrid
     End Sub
 
     ''' <summary>
-    ''' The grid's rows as text: optionally the column titles first, then each row's values, the
-    ''' values separated by coldelim and the rows ended by rowdelim.
+    ''' The grid's rows as text: optionally the column titles first, then each row's values and its
+    ''' Tag when it has one, the values separated by coldelim and the rows ended by rowdelim.
     ''' </summary>
     Public Function grid_export(ByVal xg As GridControl, ByVal coldelim As String, ByVal rowdelim As String, ByVal headers As Boolean) As String
         Dim sb As New System.Text.StringBuilder
@@ -767,13 +767,15 @@ Friend Module ModGrid
                 If i > 0 Then sb.Append(coldelim)
                 sb.Append(obj_value(r.Cells(i).Value))
             Next
+            If Not r.Tag Is Nothing Then sb.Append(coldelim & obj_value(r.Tag))
             sb.Append(rowdelim)
         Next
         Return sb.ToString()
     End Function
 
     ''' <summary>
-    ''' Adds the rows of text written by grid_export (with headers, the first line is skipped).
+    ''' Adds the rows of text written by grid_export (with headers, the first line is skipped); a
+    ''' value after the last column is the row's Tag.
     ''' </summary>
     Public Sub grid_import(ByVal xg As GridControl, ByVal dbg As AQTDBGroup, ByVal text As String, ByVal coldelim As String, ByVal rowdelim As String, ByVal headers As Boolean)
         Dim rows() As String
@@ -792,19 +794,20 @@ Friend Module ModGrid
             For i As Integer = 0 To Math.Min(UBound(vals), xg.Columns.Count - 1)
                 grid_set_cell_value(r.Cells(i), vals(i), grid_get_coltype(xg.Columns(i)))
             Next
+            If UBound(vals) >= xg.Columns.Count Then r.Tag = vals(xg.Columns.Count)
             r.EndEdit()
         Next
     End Sub
     ''' <summary>
     ''' Adds one option to an options grid (columns Option, Value): the caption, the value as text
-    ''' (Yes/No for a check option "c", one of the options collection for a list option "d"),
-    ''' and id in the row's Tag, by which the options are read back.
+    ''' (True/False for a check option "c", which the readers convert, one of the options collection
+    ''' for a list option "d"), and id in the row's Tag, by which the options are read back.
     ''' </summary>
     Public Sub LoadOptionGridOne(ByVal xg As GridControl, ByVal caption As String, ByVal value As Object, ByVal id As Short, Optional ByVal edittype As String = "", Optional ByVal options As Collection = Nothing)
         Dim r As DataRow = xg.DataRows.AddNew()
         Dim s As String
         If TypeOf value Is Boolean Then
-            s = IIf(CBool(value), "Yes", "No")
+            s = CStr(CBool(value))
         Else
             s = obj_value(value)
         End If
@@ -812,10 +815,10 @@ Friend Module ModGrid
         r.Cells(0).ReadOnly = True
         Select Case edittype
             Case "c"
-                If Not TypeOf value Is Boolean Then s = IIf(is_yes(s), "Yes", "No")
+                If Not TypeOf value Is Boolean Then s = CStr(is_yes(s))
                 Dim ed As New Editors.ComboBoxEditor()
-                ed.Items.Add("Yes")
-                ed.Items.Add("No")
+                ed.Items.Add("True")
+                ed.Items.Add("False")
                 r.Cells(1).CellEditorManager = ed
             Case "d"
                 Dim ed As New Editors.ComboBoxEditor()
