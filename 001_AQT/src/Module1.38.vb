@@ -237,6 +237,7 @@ Partial Module Module1
                     Exit Sub
                 End If
             End If
+            dbarow_window.SetUpdbaLoad(xg, db)
             dbarow_window.setvars(f, xg, db, tabname, Mid("*UDIN", upmoden + 1, 1), upmoden, Not db Is Nothing, IIf(db Is Nothing, "", db.Name), readonly_mode, caption, True, procquery)
             dbarow_window.Show()
             dbarow_window.BringToFront()
