@@ -3,13 +3,13 @@ Partial Module Module1
     ''' <summary>
     ''' Runs sql and puts its rows into query_results(row, col), both from 1, with their numbers in
     ''' query_results_rows and query_results_cols (query_results_limit is the column bound), and
-    ''' the columns' descriptions (aqtcolinfo) into cols when it is given. trim_data trims the end
+    ''' the columns' descriptions (aqtcolinfo) into cols (made when Nothing). trim_data trims the end
     ''' of each value. concat lists the columns (numbers, comma separated) whose text is carried on
     ''' over consecutive rows: a row equal to the one before in the other columns adds its text to
     ''' that row (after concat_delim) instead of making a new row. maxrows -1 reads every row. The
     ''' error text goes to errmsg and the SQLSTATE to sqlstate.
     ''' </summary>
-    Public Sub disp_colinfo_array_new(ByRef db As AQTDatabase, ByVal sql As String, Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing, Optional ByVal trim_data As Boolean = True, Optional ByVal concat As String = "", Optional ByVal concat_delim As String = "", Optional ByVal query_flag As String = "", Optional ByVal cols As Collection = Nothing, Optional ByVal abortbutton As ToolStripButton = Nothing, Optional ByVal maxrows As Integer = -1, Optional ByRef sqlstate As String = "")
+    Public Sub disp_colinfo_array_new(ByRef db As AQTDatabase, ByVal sql As String, Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing, Optional ByVal trim_data As Boolean = True, Optional ByVal concat As String = "", Optional ByVal concat_delim As String = "", Optional ByVal query_flag As String = "", Optional ByRef cols As Collection = Nothing, Optional ByVal abortbutton As ToolStripButton = Nothing, Optional ByVal maxrows As Integer = -1, Optional ByRef sqlstate As String = "")
         Const procname As String = "disp_colinfo_array_new"
         Dim numcols As Integer
         Dim procok As Boolean
@@ -41,11 +41,10 @@ Partial Module Module1
                 errmsg = "Query returned no data"
                 GoTo procexit
             End If
-            If Not cols Is Nothing Then
-                For c = 1 To q.Columns.Count
-                    cols.Add(q.Columns(c))
-                Next
-            End If
+            If cols Is Nothing Then cols = New Collection
+            For c = 1 To q.Columns.Count
+                cols.Add(q.Columns(c))
+            Next
             ReDim vals(numcols)
             Do While q.FetchOne(vals, opt.maxcol(db), Nothing, True, False, True, False, False, trim_data, "", "", "", False, False) = 0
                 If abort Then
