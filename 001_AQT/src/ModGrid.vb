@@ -691,14 +691,16 @@ Friend Module ModGrid
     End Sub
 
     ''' <summary>
-    ''' The selected data rows (the current one when none is selected).
+    ''' The visible rows ticked in the select column; with not_done, only those whose name cell
+    ''' (Cells(1)) is not marked done (Tag True), as a resumed search wants.
     ''' </summary>
-    Public Function GridGetSelected(ByVal xg As GridControl, Optional ByVal unused As Boolean = False) As Collection
+    Public Function GridGetSelected(ByVal xg As GridControl, Optional ByVal not_done As Boolean = False) As Collection
         Dim coll As New Collection
-        For Each r As Row In xg.SelectedRows
-            If TypeOf r Is DataRow Then coll.Add(r)
+        Dim c As Integer = select_col(xg)
+        If c < 0 Then Return coll
+        For Each r As DataRow In xg.DataRows
+            If r.Visible AndAlso obj_value(r.Cells(c).Value) = "True" AndAlso Not (not_done AndAlso obj_value(r.Cells(1).Tag) = "True") Then coll.Add(r)
         Next
-        If coll.Count = 0 AndAlso TypeOf xg.CurrentRow Is DataRow Then coll.Add(xg.CurrentRow)
         Return coll
     End Function
 
