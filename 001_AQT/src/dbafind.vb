@@ -376,6 +376,7 @@ Class dbafind
             stat.Text = "Searching " & FullName
             Dim casewarning As String = ""
             errorstate = 0
+            numrows = 0
             numcolssearched = 0
 
             search_sql = GenSearchSQL(Creator, Tname, FullName, fopt, numcolssearched, casewarning, cols_searched)
