@@ -439,14 +439,13 @@ Friend Module ModGrid
     End Sub
 
     ''' <summary>
-    ''' Prints the grid, after a preview.
+    ''' Prints the grid through the Print Settings window (dbaxgprint: preview, printer, pages).
     ''' </summary>
     Public Sub Grid_Print(ByVal xg As GridControl)
         If xg Is Nothing Then Exit Sub
         Try
-            Dim doc As New GridPrintDocument(xg)
-            Dim dlg As New PrintPreviewDialog()
-            dlg.Document = doc
+            Dim dlg As New dbaxgprint
+            dlg.xg = xg
             dlg.ShowDialog()
         Catch ex As Exception
             err_msg_simple("Grid_Print", ex.Message, "")
