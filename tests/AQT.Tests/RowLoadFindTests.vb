@@ -1,0 +1,140 @@
+' The row window of a result grid (J18), the Data Loader's preview from a query (J22), Find Text
+' in Table (J33), printing a grid (J12) and an XML export's DTD (J20), through the program's own
+' windows and routines, behind the library's licence check.
+Imports System.IO
+Imports AQT
+
+Public Class RowLoadFindTests
+
+    Private Shared Sub Exec(db As AQTDatabase, sql As String)
+        Assert.Equal("", SQLExecD(db, sql, False, "", True, False))
+    End Sub
+
+    ' Runs act; each modal window it opens is handed to look and then closed, as a user would.
+    Private Shared Sub WithModals(act As Action, look As Action(Of Form))
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   look(f)
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Values(xg As Xceed.Grid.GridControl, Optional col As Integer = -1) As String
+        Return String.Join("|", xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(
+            Function(r) If(col < 0, String.Join(",", r.Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) CStr(c.Value))), CStr(r.Cells(col).Value))))
+    End Function
+
+    ' Row > Show Row Detail on a data window's grid (open_dbarow), then the row window's Next.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub The_row_window_shows_a_grid_row_and_moves_to_the_next(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim xg As New Xceed.Grid.GridControl
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, "select 1 as id, 'a' as txt union all select 2, 'b'", 100, 1000, xg, "Y", ok, result, numcols, s:=New ToolStripStatusLabel)
+        Assert.True(ok, result)
+        Assert.Equal(2, xg.DataRows.Count)
+        xg.CurrentRow = xg.DataRows(0)
+        Dim w As dbarownew = Nothing
+        OpenDbarowWindow(0, db, xg, w, Nothing, "")
+        Assert.Equal("id|txt", Values(w.xg, 0))
+        Assert.Equal("1|a", Values(w.xg, 4))
+        w.comnext.PerformClick()
+        Assert.Equal("2|b", Values(w.xg, 4))
+        w.Close()
+        db.dbobj.Disconnect()
+    End Sub
+
+    ' Tools > Data Loader, source Query, Preview: the rows the query gives, with no error shown on
+    ' the way (the source's columns are read first).
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub The_loader_previews_the_rows_of_a_source_query(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim t = "jrl_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec(db, "create table " & t & " (id integer, name varchar(20))")
+        Try
+            Dim shown = "", errs = global_errors
+            WithModals(Sub()
+                           Dim w As New dbaload
+                           w.setvars(db, "", t)
+                           w.Show()
+                           w.tvsource.SelectedNode = w.tvsource.Nodes(0).Nodes(3)
+                           w.txtquery.Text = "select 7 as id, 'x' as name union all select 8, 'y'"
+                           w._comload_1.PerformClick()
+                           w.Close()
+                       End Sub, Sub(f) If TypeOf f Is dbadetail Then shown = Values(CType(f, dbadetail).xgDetail))
+            Assert.Equal("7,x|8,y", shown)
+            Assert.Equal(errs, global_errors)
+        Finally
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+    ' Find Text in Table searches the rows ticked in its list (a grid with a Select column, as
+    ' dbafind sets it up), the visible ones; a resumed search leaves out those done. The find
+    ' window itself needs a DB Explorer, which opens the main window.
+    <Fact>
+    Public Sub The_selected_rows_are_the_ticked_ones_and_a_resume_skips_those_done()
+        ProgramDb.StartProgram()
+        Dim xg As New Xceed.Grid.GridControl
+        grid_setcols_xg(xg, "Select,Name", "", False, "b,s")
+        For Each v In {"True,done", "True,todo", "False,no", "True,hidden"}
+            Dim r = xg.DataRows.AddNew()
+            r.Cells(0).Value = CBool(Split(v, ",")(0))
+            r.Cells(1).Value = Split(v, ",")(1)
+            r.Cells(1).Tag = (Split(v, ",")(1) = "done")
+            r.Visible = Split(v, ",")(1) <> "hidden"
+            r.EndEdit()
+        Next
+        Assert.Equal({"done", "todo"}, GridGetSelected(xg, False).Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+        Assert.Equal({"todo"}, GridGetSelected(xg, True).Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+    End Sub
+
+    ' File > Print Data: the Print Settings window, for the grid printed.
+    <Fact>
+    Public Sub Print_opens_the_print_settings_window_for_the_grid()
+        ProgramDb.StartProgram()
+        Dim xg As New Xceed.Grid.GridControl
+        Dim seen As dbaxgprint = Nothing
+        WithModals(Sub() Grid_Print(xg), Sub(f) If TypeOf f Is dbaxgprint Then seen = CType(f, dbaxgprint))
+        Assert.NotNull(seen)
+        Assert.Same(xg, seen.xg)
+    End Sub
+
+    ' The Export Options window names the DTD after the file typed in; an XML export with that DTD
+    ' name (as the window's script line gives it) writes the DTD beside the XML file.
+    <Fact>
+    Public Sub An_xml_export_writes_its_dtd_beside_the_file()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim olddir = Directory.GetCurrentDirectory()
+        Dim dir = Path.Combine(Path.GetTempPath(), "jrx_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(dir)
+        Directory.SetCurrentDirectory(dir)
+        Try
+            get_options_export()
+            Dim w As New dbaoutput
+            w.cmbfile.Text = Path.Combine(dir, "cust.xml")
+            Assert.Equal("cust.dtd", w.txtxdtd.Text)
+            Dim ok As Boolean, result As String = "", numcols As Integer
+            do_sql_new(db, "--aqt export,file=cust.xml,type=xml,dtdname=" & w.txtxdtd.Text, 100, 1000, Nothing, "S", ok, result, numcols)
+            do_sql_new(db, "select 1 as id", 100, 1000, Nothing, "S", ok, result, numcols)
+            Assert.Contains("<!DOCTYPE dataset SYSTEM ""cust.dtd"">", File.ReadAllText(Path.Combine(dir, "cust.xml")))
+            Assert.Contains("id CDATA", File.ReadAllText(Path.Combine(dir, "cust.dtd")))
+        Finally
+            Directory.SetCurrentDirectory(olddir)
+            Directory.Delete(dir, True)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+End Class
