@@ -53,8 +53,8 @@ Public Class RowLoadFindTests
         db.dbobj.Disconnect()
     End Sub
 
-    ' Tools > Data Loader, source Query, Preview: the rows the query gives, with no error shown on
-    ' the way (the source's columns are read first).
+    ' Tools > Data Loader, mode load, source Query, Preview: the rows the query gives, with no
+    ' error shown on the way (the source's columns are read first).
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub The_loader_previews_the_rows_of_a_source_query(envvar As String)
@@ -67,6 +67,7 @@ Public Class RowLoadFindTests
                            Dim w As New dbaload
                            w.setvars(db, "", t)
                            w.Show()
+                           w.cmbmode.SelectedIndex = 0
                            w.tvsource.SelectedNode = w.tvsource.Nodes(0).Nodes(3)
                            w.txtquery.Text = "select 7 as id, 'x' as name union all select 8, 'y'"
                            w._comload_1.PerformClick()
