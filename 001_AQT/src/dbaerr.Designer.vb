@@ -4,6 +4,7 @@ Imports System.Windows.Forms
 
 #End Region 'Imports
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class dbaerr
 	Inherits System.Windows.Forms.Form
 
