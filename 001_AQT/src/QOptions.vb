@@ -79,7 +79,7 @@ Friend Class QOptions
         sortcols = get_bool("SortCols", False)
         tabid_opt = get_short("TabIdOpt", 0)
         tabid_numchars = get_short("TabIdChars", 1)
-        tabid_numchars_end = get_short("TabIdCharsEnd", 0)
+        tabid_numchars_end = get_short("TabIdCharsEnd", 1)
         tabid_numchars_off = get_short("TabIdCharsOff", 0)
         tabid_numchars_end_off = get_short("TabIdCharsEndOff", 0)
         ' the native outer join form exists only for the DBMS types that offer it in dbagui

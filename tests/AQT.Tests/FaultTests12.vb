@@ -25,4 +25,16 @@ Public Class FaultTests12
         Assert.Equal("Processing error at here" & vbCrLf & "went wrong", shown)
     End Sub
 
+    ' A new user's Query Builder options (J9) are values its option tab accepts: build_options
+    ' sets them into the table-id scroll bars, whose Minimum is 1 (the builder's window needs the
+    ' main window, so the options are read here as the window's load_options reads them).
+    <Fact>
+    Public Sub Query_builder_default_options_fit_its_scroll_bars()
+        ProgramDb.StartProgram()
+        Dim o As New QOptions
+        o.LoadOptions(Nothing)
+        Assert.InRange(o.tabid_numchars, 1S, 20S)
+        Assert.InRange(o.tabid_numchars_end, 1S, 20S)
+    End Sub
+
 End Class
