@@ -275,7 +275,7 @@ Partial Friend Class dbasql
 		If Not check_database() Then Exit Sub
 		
 		' db_trans returns error text. The menus change only when it comes back empty.
-		If Len(db_trans(db)) > 0 Then
+		If Len(db_trans(db, True)) > 0 Then
 			MsgBox(errmsg)
 		Else
 			mencom.Enabled = True

@@ -37,4 +37,40 @@ Public Class FaultTests12
         Assert.InRange(o.tabid_numchars_end, 1S, 20S)
     End Sub
 
+    Private Shared Sub Exec(db As AQTDatabase, sql As String)
+        Assert.Equal("", SQLExecD(db, sql, False, ""))
+    End Sub
+
+    Private Shared Function Ids(db As AQTDatabase, t As String) As String
+        Dim ok As Boolean
+        Dim coll = get_data_into_collection(db, "select id from " & t & " order by id", 100, Nothing, Nothing, ok, True)
+        Assert.True(ok, errmsg)
+        Return String.Join(",", coll.Cast(Of String)().Select(Function(v) Trim(v)))
+    End Function
+
+    ' Transaction > Begin Trans in the SQL window (J6) calls db_trans(db, True): another connection
+    ' does not see an insert until Commit, and Rollback takes one back.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Begin_trans_holds_an_insert_until_commit_or_rollback(envvar As String)
+        Dim db = ProgramDb.Open(envvar), other = ProgramDb.Open(envvar)
+        Dim t = "tr" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec(db, "create table " & t & " (id int)")
+        Try
+            Assert.Equal("", db_trans(db, True))
+            Exec(db, "insert into " & t & " values (1)")
+            Assert.Equal("", Ids(other, t))
+            Assert.Equal("", db_rollback(db))
+            Exec(db, "insert into " & t & " values (2)")
+            Assert.Equal("", Ids(other, t))
+            Assert.Equal("", db_commit(db))
+            Assert.Equal("2", Ids(other, t))
+        Finally
+            db_trans(db, False)
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+            other.dbobj.Disconnect()
+        End Try
+    End Sub
+
 End Class
