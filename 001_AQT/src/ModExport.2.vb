@@ -50,10 +50,10 @@ Partial Module ModExport
             Select Case LCase(parameter_name)
                 Case "file"
                     ' A value is treated as relative unless it has a drive letter (":" as the
-                    ' second character), starts with "\\", or IsDLFile accepts it. Relative names
+                    ' second character), starts with "\\", is rooted, or IsDLFile accepts it. Relative names
                     ' go under the current directory in batch mode, otherwise under the query
                     ' directory.
-                    If Mid$(param_value, 2, 1) <> ":" And Left$(param_value, 2) <> "\\" And Not IsDLFile(param_value) Then
+                    If Mid$(param_value, 2, 1) <> ":" And Left$(param_value, 2) <> "\\" And Not IO.Path.IsPathRooted(param_value) And Not IsDLFile(param_value) Then
                         If batchmode Then
                             export_options.filename = GetCurrDir() & "\" & param_value
                         Else

@@ -1817,7 +1817,7 @@ next_char:
     End Function
     Function file_fname(ByRef fname As String) As String
         Dim i As Short
-        i = InStrRev(fname, "\")
+        i = Math.Max(InStrRev(fname, "\"), InStrRev(fname, "/"))
         If i > 0 Then
             file_fname = Mid(fname, i + 1)
         Else

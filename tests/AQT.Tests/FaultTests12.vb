@@ -1,5 +1,6 @@
 ' Faults seen when the jobs were run (issue 12): the error box, the Query Builder's default
 ' options, Begin Trans in the SQL window, absolute export paths and the -export switch.
+Imports System.IO
 Imports AQT
 
 Public Class FaultTests12
@@ -70,6 +71,25 @@ Public Class FaultTests12
             Exec(db, "drop table " & t)
             db.dbobj.Disconnect()
             other.dbobj.Disconnect()
+        End Try
+    End Sub
+
+    ' A script's export to an absolute Unix path (J39, J20) writes that file, not one under the
+    ' current folder.
+    <Fact>
+    Public Sub Export_command_writes_to_an_absolute_path()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim dir = Path.Combine(Path.GetTempPath(), "aqtabs" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(dir)
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        Try
+            do_sql_new(db, "--aqt export,file=" & dir & "/bt.csv,type=csv", 100, 1000, Nothing, "S", ok, result, numcols)
+            Assert.Equal("Command Processed OK", result)
+            do_sql_new(db, "select 1 as n", 100, 1000, Nothing, "S", ok, result, numcols)
+            Assert.Equal({"n", "1"}, File.ReadAllLines(Path.Combine(dir, "bt.csv")))
+        Finally
+            Directory.Delete(dir, True)
+            db.dbobj.Disconnect()
         End Try
     End Sub
 
