@@ -93,9 +93,9 @@ Partial Module Module1
 
         t = Command()
         If Len(t) > 0 Then
-            ' A leading "-" switches to a mode, except for "-e", which goes to batch handling with
-            ' any other argument.
-            If t.StartsWith("-") And Not t.StartsWith("-e") Then
+            ' A leading "-" switches to a mode, except for the word "-e" (-e file), which goes to batch
+            ' handling with any other argument.
+            If t.StartsWith("-") And Not (t & " ").StartsWith("-e ") Then
                 'Switch to a mode
                 startupcommand = t
             Else

@@ -87,6 +87,8 @@ Public Class CommandLineTests
         Assert.Contains("Command Processed OK", output)
         Assert.Equal(12, RunAqt("-sleep,for=x", home, output))
         Assert.Contains("***ERROR: Sleep FOR not numeric", output)
+        Assert.Equal(0, RunAqt("-export,file=" & Path.Combine(home, "x.csv"), home, output))
+        Assert.Contains("Command Processed OK", output)
     End Sub
 
 End Class
