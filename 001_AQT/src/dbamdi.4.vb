@@ -488,7 +488,7 @@ err_handler:
         Case System.Windows.Forms.MouseButtons.Right
           If TypeOf sender Is ToolStripButton Then
             show_popup_menu(CType(sender, ToolStripButton))
-          Else
+          ElseIf Not TypeOf ts.GetItemAt(e.Location) Is ToolStripButton Then
             show_popup_menu(Nothing)
           End If
         Case System.Windows.Forms.MouseButtons.Middle
@@ -500,10 +500,11 @@ err_handler:
       If opt.WindowListBarCloseButton.value Then
         If TypeOf sender Is ToolStripButton Then
           tb = CType(sender, ToolStripButton)
-          ' The close hot zone is the top 16 pixels within 16 pixels of the right edge. For
-          ' example, width 120 and X 110 gives 10 < 16, so the window closes. tb_MouseMove uses
-          ' the same zone.
-          If ((tb.Width - e.X) < 16) And e.Y < 16 Then
+          ' The close hot zone is the top 16 pixels within 16 pixels of the button's right edge.
+          ' The point comes in the bar's coordinates here, so it is tested against the button's
+          ' bounds: bounds X=170 Width=175 and X 335 gives 345 - 335 = 10 < 16, so the window
+          ' closes. tb_MouseMove uses the same zone.
+          If ((tb.Bounds.Right - e.X) < 16) And e.Y < tb.Bounds.Top + 16 Then
             button_selected = tb
             menbutclose_Click(Nothing, Nothing)
           End If
@@ -521,7 +522,7 @@ err_handler:
         Dim tb As ToolStripButton = CType(sender, ToolStripButton)
         If Not TypeOf tb.Tag Is buttontag Then Exit Sub
         Dim bt As buttontag = CType(tb.Tag, buttontag)
-        Dim x As Boolean = (((tb.Width - e.X) < 16) And e.Y < 16)
+        Dim x As Boolean = (((tb.Bounds.Right - e.X) < 16) And e.Y < tb.Bounds.Top + 16)
         ' The tooltip is swapped only when the hover state changes. This keeps the saved text from
         ' being overwritten by "Close".
         If x <> bt.MouseIsOver Then
@@ -560,10 +561,11 @@ err_handler:
 
   ''' <summary>
   ''' ts_MouseDown also handles this event, so a right click reaches show_popup_menu from both
-  ''' handlers.
+  ''' handlers. Here the bar's event also follows a button's own, so a click on a button keeps
+  ''' the button's menu.
   ''' </summary>
   Private Sub tsb_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ts.MouseDown
-    If e.Button <> MouseButtons.Right Then Exit Sub
+    If e.Button <> MouseButtons.Right Or TypeOf ts.GetItemAt(e.Location) Is ToolStripButton Then Exit Sub
     If TypeOf sender Is ToolStripButton Then
       'popup can open twice
       show_popup_menu(Nothing)
