@@ -585,9 +585,10 @@ Friend Module ModGrid
         Return l
     End Function
 
+    ' Numbers the rows from 0, as the grids that keep an order column number them.
     Private Sub renumber(ByVal l As List(Of DataRow), ByVal seqcol As String)
         For i As Integer = 0 To l.Count - 1
-            grid_set_cell_value(l(i).Cells(seqcol), i + 1, grid_get_coltype(l(i).Cells(seqcol).ParentColumn))
+            grid_set_cell_value(l(i).Cells(seqcol), i, grid_get_coltype(l(i).Cells(seqcol).ParentColumn))
         Next
     End Sub
 
