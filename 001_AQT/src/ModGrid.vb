@@ -525,6 +525,9 @@ Friend Module ModGrid
         End If
         c.BackgroundImage = img
         c.BackgroundImageAlignment = ContentAlignment.MiddleLeft
+        ' The text stands four blanks to the right of the icon; readers take the name from the
+        ' fifth character (set_tname_xg).
+        If TypeOf c.Value Is String AndAlso Not CStr(c.Value).StartsWith("    ") Then c.Value = "    " & CStr(c.Value)
     End Sub
 
     Public Sub grid_set_image_imglAQT(ByVal c As Cell, ByVal key As String, Optional ByRef img As Image = Nothing)
