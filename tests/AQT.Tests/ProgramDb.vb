@@ -2,7 +2,8 @@
 ' library environment with the program's licence, get_options and init), then opens a database
 ' behind the library's licence check: aqtdb is set up as aqtdbenv.CreateConnection would, and
 ' handed to an AQTDatabase as do_connect does after CreateConnection (its options, statement
-' permissions, the server's names and quotes, a DBMS group from the ODBC catalogue, its name). The connect strings come from AQT_TEST_PG and
+' permissions, the server's names and quotes, a DBMS group from the ODBC catalogue or, with
+' asconnect, from its cfg file, its name). The connect strings come from AQT_TEST_PG and
 ' AQT_TEST_MARIADB (.ci/run sets both).
 Imports aqtdbinterface
 Imports AQT
@@ -26,10 +27,14 @@ Friend Module ProgramDb
         dbenv.SetBatchMode()
         get_options()
         init()
+        DLIM = 1000 ' init_AQT's row limit for a user who is not registered
         started = True
     End Sub
 
-    Function Open(envvar As String) As AQTDatabase
+    ' With asconnect, the database is also configured as do_connect does it (Module1.9.vb): the cfg
+    ' and adm files of its Inifiles entry in the cfg folder, its DBMS type, ODBC-catalogue mode
+    ' only without a cfg file, and load_system_info with the file.
+    Function Open(envvar As String, Optional asconnect As Boolean = False) As AQTDatabase
         StartProgram()
         Dim conn = Environment.GetEnvironmentVariable(envvar)
         Assert.False(String.IsNullOrEmpty(conn), envvar & " is not set: it must hold an ODBC connect string (see .ci/run)")
@@ -57,13 +62,37 @@ Friend Module ProgramDb
         db.dbms_ver = p.Version : db.dbms_owner = p.Owner : db.dbms_user = p.User : db.casenames = p.namecase
         db.dbms_char_left = p.char_left : db.dbms_char_right = p.char_left
         db.useodbc = True
-        db.db_group = New AQTDBGroup With {.inifile = "(none)"}
+        If asconnect Then Configure(db)
+        db.db_group = New AQTDBGroup With {.inifile = IIf(db.inifile = "", "(none)", db.inifile)}
         DB_Groups.Add(db.db_group)
         getODBC_Coltypes(db)
-        load_system_odbc(db)
-        load_system_info(db.db_group, "")
+        If db.useodbc Then load_system_odbc(db)
+        load_system_info(db.db_group, db.inifile)
         set_dbname(db)
         Return db
     End Function
+
+    Private Sub Configure(db As AQTDatabase)
+        ' The test runner runs a shadow copy of AQT.exe; the cfg folder (option CfgDir) is the build
+        ' output, where the files stand beside AQT.exe.
+        opt.inidir.value = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        Dim dir = opt.inidir.value & "\", ini = "", adm = ""
+        db.aqt_type = "?"
+        For i = 0 To 35
+            Dim t = Get_Setting(INIFILES, "dbs" & i, "", False, False)
+            If t <> "" AndAlso UCase(Left(db.dbms_name, Len(t))) = UCase(t) Then
+                ini = Get_Setting(INIFILES, "ini" & i, "", False, False)
+                adm = Get_Setting(INIFILES, "adm" & i, "", False, False)
+                db.aqt_type = Get_Setting(INIFILES, "type" & i, "", False, False)
+                Exit For
+            End If
+        Next
+        If ini <> "" Then db.inifile = dir & ini & ".cfg"
+        db.adm_inifile = dir & IIf(adm <> "" AndAlso fileexists(dir & adm & ".cfg"), adm, "default_adm") & ".cfg"
+        db.adm_inifile_usr = Left(db.adm_inifile, Len(db.adm_inifile) - 4) & "_usr.cfg"
+        db.dbobj.db_type = db.aqt_type
+        db.useodbc = db.inifile = "" OrElse Not fileexists(db.inifile)
+        If db.useodbc Then db.inifile = ""
+    End Sub
 
 End Module
