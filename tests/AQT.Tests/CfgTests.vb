@@ -1,0 +1,186 @@
+' The data files beside AQT.exe, read as do_connect reads them (ProgramDb.Open with asconnect):
+' postgresql.cfg for the DB Explorer, the SQL window's table list and Find Text (J4, J7, J16, J31,
+' J33), postgresql_adm.cfg and default_adm.cfg for the admin actions (J27-J30).
+Imports AQT
+
+Public Class CfgTests
+
+    Private Shared Sub Exec(db As AQTDatabase, sql As String)
+        Assert.Equal("", SQLExecD(db, sql, False, ""))
+    End Sub
+
+    Private Shared Function Column1(db As AQTDatabase, sql As String) As List(Of String)
+        disp_colinfo_array_new(db, sql)
+        Dim l As New List(Of String)
+        For r = 1 To query_results_rows : l.Add(query_results(r, 1)) : Next
+        Return l
+    End Function
+
+    ' A list or detail query into a grid as dbatab sets it up and fills it (flextab_setup and
+    ' flextab_populate, xgdata_setup and grdtabclick).
+    Private Shared Function Grid(db As AQTDatabase, gridno As Short, q As Short, schema As String, name As String, objtype As String) As Xceed.Grid.GridControl
+        Dim xg As New Xceed.Grid.GridControl, m = ""
+        setup_system_grid_xg(xg, q, db, Nothing, False)
+        get_system_info_xg(xg, gridno, q, db, m, schema, name, "", True, New ToolStripStatusLabel, Nothing, Nothing, schema, name, objtype)
+        Assert.Equal("", m & errmsg)
+        Return xg
+    End Function
+
+    Private Shared Function Detail(db As AQTDatabase, objtype As String, title As String) As Short
+        Return db.db_group.FindObjDetail(objtype).ObjDetailEntry.Cast(Of AQTCfgObjDetailEntry).First(Function(e) e.title = title).query
+    End Function
+
+    ' postgresql.cfg: no ODBC-catalogue mode (so View System Queries is offered); the tree's
+    ' schemas; the table list, whose rows are typed T/V and named from the fifth character as
+    ' set_tname_xg reads them; the function list typed B with the name last, as Run Procedure takes
+    ' it, and its parameters; a table's columns, primary key and foreign key; the SQL window's
+    ' table list after "schema."; Find Text's case-independent template.
+    <Fact>
+    Public Sub Explorer_sql_window_and_find_text_read_postgresql_cfg()
+        Dim db = ProgramDb.Open("AQT_TEST_PG", True)
+        Assert.False(db.useodbc)
+        Assert.EndsWith("postgresql.cfg", db.db_group.inifile)
+        Dim s = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec(db, "create schema " & s)
+        Try
+            Exec(db, "create table " & s & ".a (id int primary key, name varchar(20))")
+            Exec(db, "create table " & s & ".b (n int, aid int references " & s & ".a(id))")
+            Exec(db, "create view " & s & ".v as select * from " & s & ".a")
+            Exec(db, "create function " & s & ".f(i int) returns int as 'select i' language sql")
+            Exec(db, "insert into " & s & ".a values (1, 'Ada')")
+            Dim tree = db.db_group.ObjTree.Cast(Of AQTCfgObjTree).ToList()
+            Assert.Equal({"Z", "B", "Z"}, tree.Select(Function(o) o.type))
+            Dim node As New TreeNode("db") With {.Name = "T1"}
+            get_system_info_xg(New Xceed.Grid.GridControl, 1, tree(0).query, db, "", "", "", "", True, New ToolStripStatusLabel, Nothing, Nothing, "", "", "Z", node)
+            Assert.Contains(s, node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            Dim tabs = Grid(db, 2, db.db_group.FindObjList(tree(0).showmenu).ObjListEntry(1).query, s, "", "Z")
+            Assert.Equal({"    a|T", "    b|T", "    v|V"}, tabs.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) r.Cells(0).Value & "|" & r.Tag))
+            Dim procs = Grid(db, 2, db.db_group.FindObjList(tree(1).showmenu).ObjListEntry(1).query, s, "", "B")
+            Dim f = procs.DataRows(0)
+            Assert.Equal("B", f.Tag)
+            Assert.Equal("f", f.Cells(procs.Columns.Count - 1).Value)
+            getODBCProcCols(db, s, "f", "")
+            Assert.Contains("i", Enumerable.Range(1, query_results_rows).Select(Function(r) query_results(r, 1)))
+            Assert.Equal({"id", "name"}, Grid(db, 3, Detail(db, "T", "Columns"), s, "a", "T").DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            Assert.Equal("id", Trim(Grid(db, 3, Detail(db, "T", "Primary Key"), s, "a", "T").DataRows(0).Cells(0).Value))
+            Assert.Equal("a", Grid(db, 3, Detail(db, "T", "Referenced Tables (foreign keys)"), s, "b", "T").DataRows(0).Cells(1).Value)
+            Assert.Equal({"a", "b", "v"}, get_schemaobj(db, s)(100).Cast(Of schematab).Select(Function(t) t.tabname))
+            Dim contains = db.db_group.datafind_types.Cast(Of AQTDBGroup.datafind_column_type).First(Function(t) t.searchtype = "contains")
+            Assert.True(contains.CanDoCaseIndependentSearch)
+            Dim where = Replace(Replace(contains.searchstring, "<colname>", Replace(db.db_group.datafind_lower, "<colname>", "name")), "<value>", "ada")
+            Assert.Equal({"1"}, Column1(db, "select id from " & s & ".a where " & where))
+        Finally
+            SQLExecD(db, "drop schema " & s & " cascade", False, "")
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+    ' An admin action of the adm file as its window runs it: the action's parameters with the
+    ' selected object's names, their defaults, the values typed, then the SQL generated.
+    Private Shared Function ActionSql(db As AQTDatabase, title As String, schema As String, name As String, ParamArray values() As String) As String
+        Dim act = db.db_group.actions.admactions.Cast(Of admactionobj).First(Function(a) a.title = title)
+        Dim adm As New admobj
+        Assert.True(adm.get_parms(db.db_group, db, act.actionno))
+        Dim pass(8) As String
+        adm_set_passparms(pass, schema, name, get_tabname(db, schema, name, True, "", False, False, ""))
+        adm_get_passparms(adm, pass, False)
+        admin_get_object_defaults_obj(db, adm)
+        For i = 0 To values.Length - 1 Step 2
+            adm.Parameters.Cast(Of admparm).First(Function(p) p.id = values(i)).Value = values(i + 1)
+        Next
+        adm_sql_count = 0
+        adm_gen_ddl_fromgrid_obj(db, "", adm, False, False, False, "oth", Nothing, Nothing)
+        Return adm_sql(adm_sql_count).sql
+    End Function
+
+    Private Shared Function OpenAdmin(envvar As String, ByRef schema As String) As AQTDatabase
+        Dim db = ProgramDb.Open(envvar, True)
+        load_admin_info(db.db_group, db.adm_inifile, db, False)
+        Assert.True(db.adm_inifile.EndsWith(If(db.aqt_type = "P", "postgresql_adm.cfg", "default_adm.cfg")), db.adm_inifile & " " & db.aqt_type & " " & db.dbms_name & " " & opt.inidir.value)
+        schema = If(db.aqt_type = "P", "public", "")
+        Return db
+    End Function
+
+    Private Shared Function Columns(db As AQTDatabase, t As String) As List(Of String)
+        Return Column1(db, "select column_name from information_schema.columns where table_name = '" & t & "' order by ordinal_position")
+    End Function
+
+    ' Administer > Add Column, Rename Table, Create Index, Drop Index and Drop Table (J28).
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Admin_actions_alter_rename_index_and_drop_a_table(envvar As String)
+        Dim sch = "", db = OpenAdmin(envvar, sch)
+        Dim t = "a" & Guid.NewGuid().ToString("N").Substring(0, 8), t2 = t & "r"
+        Exec(db, "create table " & t & " (id int)")
+        Try
+            Exec(db, ActionSql(db, "Add Column", sch, t, "col", "note", "type", "varchar(10)"))
+            Assert.Equal({"id", "note"}, Columns(db, t))
+            Exec(db, ActionSql(db, "Create Index", sch, t, "cols", "note"))
+            Exec(db, ActionSql(db, "Drop Index", sch, t, "ix", t & "_ix"))
+            Exec(db, ActionSql(db, "Rename Table", sch, t, "newname", t2))
+            Assert.Equal({"id", "note"}, Columns(db, t2))
+            Assert.Equal("drop table " & get_tabname(db, sch, t2, True, "", False, False, ""), ActionSql(db, "Drop Table", sch, t2))
+            Exec(db, ActionSql(db, "Drop Table", sch, t2))
+            Assert.Empty(Columns(db, t2))
+        Finally
+            SQLExecD(db, "drop table " & t, False, "")
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+    ' Security > Grant and Revoke (J29): PUBLIC gets SELECT and loses it again.
+    <Fact>
+    Public Sub Admin_grant_and_revoke_on_a_table()
+        Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
+        Dim t = "g" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim q = "select grantee from information_schema.role_table_grants where table_name = '" & t & "' and grantee = 'PUBLIC'"
+        Exec(db, "create table " & t & " (id int)")
+        Try
+            Exec(db, ActionSql(db, "Grant", sch, t, "grantee", "public"))
+            Assert.Equal({"PUBLIC"}, Column1(db, q))
+            Exec(db, ActionSql(db, "Revoke", sch, t, "grantee", "public"))
+            Assert.Empty(Column1(db, q))
+        Finally
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+    ' The System Monitor's Sessions (J30): the mon action's query lists this connection.
+    <Fact>
+    Public Sub Monitor_sessions_list_this_connection()
+        Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
+        Assert.True(db.db_group.actions.has_monitor)
+        Dim mon As New Collection
+        get_actions_for_obj(db, "mon", mon)
+        Dim adm As New admobj
+        Assert.True(adm.get_parms(db.db_group, db, CType(mon(1), admactionobj).actionno))
+        Dim pids = Column1(db, CType(adm.queries(1), admquery).get_sql(db, db.db_group))
+        Assert.Contains(Column1(db, "select pg_backend_pid()")(0), pids)
+        db.dbobj.Disconnect()
+    End Sub
+
+    ' A script's --aqt genddl line (J27) writes the table's CREATE from the Table object.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Genddl_writes_the_create_table(envvar As String)
+        Dim sch = "", db = OpenAdmin(envvar, sch)
+        Dim t = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Exec(db, "create table " & t & " (id int not null, name varchar(20), amt decimal(9,2))")
+        Try
+            Assert.Equal("", interpret_aqtcomm_ddlgen("--aqt genddl,db=" & db.Name & ",schema=" & sch & ",objname=Table,filter=" & t & ",output=file,fname=" & f, Nothing, Nothing, "", Nothing))
+            Dim ddl = IO.File.ReadAllText(f)
+            If db.aqt_type = "P" Then
+                Assert.Contains("create table public." & t & " (id integer not null, name character varying(20), amt numeric(9,2))", ddl)
+            Else
+                Assert.Contains("create table " & t & " (id int not null, name varchar(20), amt decimal(9,2))", ddl)
+            End If
+        Finally
+            Exec(db, "drop table " & t)
+            IO.File.Delete(f)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+End Class
