@@ -183,4 +183,26 @@ Public Class CfgTests
         End Try
     End Sub
 
+    ' A script's --aqt objcomp line (J25): the Table object of two schemas compared column by
+    ' column, and a resync script that makes the second table like the first.
+    <Fact>
+    Public Sub Objcomp_writes_the_resync_script()
+        Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
+        Dim s = "o" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), s & ".sql"), r = IO.Path.Combine(IO.Path.GetTempPath(), s & ".txt")
+        Exec(db, "create schema " & s & "a")
+        Exec(db, "create schema " & s & "b")
+        Try
+            Exec(db, "create table " & s & "a.t (id int, name varchar(20), amt numeric(9,2))")
+            Exec(db, "create table " & s & "b.t (id int, name varchar(20))")
+            Assert.Equal("", interpret_aqtcomm_objcomp(db, "--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s & "a,schema2=" & s & "b,objname=Table,filter=t,compcols=y,file=" & r & ",genresync=y,resyncfile=" & f, Nothing, Nothing, "", Nothing))
+            Assert.Contains("alter table " & s & "b.t add amt numeric(9,2)", IO.File.ReadAllText(f))
+        Finally
+            SQLExecD(db, "drop schema " & s & "a cascade", False, "")
+            SQLExecD(db, "drop schema " & s & "b cascade", False, "")
+            IO.File.Delete(f) : IO.File.Delete(r)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
 End Class
