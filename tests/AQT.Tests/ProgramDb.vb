@@ -73,9 +73,11 @@ Friend Module ProgramDb
     End Function
 
     Private Sub Configure(db As AQTDatabase)
-        ' The test runner runs a shadow copy of AQT.exe; the cfg folder (option CfgDir) is the build
-        ' output, where the files stand beside AQT.exe.
-        opt.inidir.value = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        ' The test runner runs a shadow copy of AQT.exe, so the cfg folder (option CfgDir) is set to
+        ' the build output's: the files stand beside AQT.exe there, or in its cfg folder once the
+        ' program's start (StartTests) has moved them as a new user's start does.
+        Dim bin = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        opt.inidir.value = IIf(fileexists(bin & "\postgresql.cfg"), bin, bin & "\cfg")
         Dim dir = opt.inidir.value & "\", ini = "", adm = ""
         db.aqt_type = "?"
         For i = 0 To 35
