@@ -595,16 +595,17 @@ Friend Module ModGrid
     End Sub
 
     ''' <summary>
-    ''' Moves a row (dr, or the current one) one place up or down in the order kept in column
-    ''' seqcol, which is then sorted on.
+    ''' Moves the current row one place up or down in the order kept in column seqcol, which is
+    ''' then sorted on; moved_past is given the row it changed places with.
     ''' </summary>
-    Public Sub xg_MoveRow(ByVal xg As GridControl, ByVal up As Boolean, ByVal seqcol As String, Optional ByVal dr As DataRow = Nothing)
-        If dr Is Nothing Then dr = TryCast(xg.CurrentRow, DataRow)
+    Public Sub xg_MoveRow(ByVal xg As GridControl, ByVal up As Boolean, ByVal seqcol As String, Optional ByRef moved_past As DataRow = Nothing)
+        Dim dr As DataRow = TryCast(xg.CurrentRow, DataRow)
         If dr Is Nothing Then Exit Sub
         Dim l As List(Of DataRow) = rows_in_seq(xg, seqcol)
         Dim p As Integer = l.IndexOf(dr)
         Dim q As Integer = IIf(up, p - 1, p + 1)
         If p < 0 Or q < 0 Or q >= l.Count Then Exit Sub
+        moved_past = l(q)
         l(p) = l(q)
         l(q) = dr
         renumber(l, seqcol)
@@ -613,15 +614,15 @@ Friend Module ModGrid
     End Sub
 
     ''' <summary>
-    ''' Moves the current row to place newpos (1 = first) of the order in column seqcol.
+    ''' Moves the current row to place newpos (0 = first) of the order in column seqcol.
     ''' </summary>
     Public Sub xg_MoveRowTo(ByVal xg As GridControl, ByVal seqcol As String, ByVal newpos As Integer)
         Dim dr As DataRow = TryCast(xg.CurrentRow, DataRow)
         If dr Is Nothing Then Exit Sub
         Dim l As List(Of DataRow) = rows_in_seq(xg, seqcol)
         l.Remove(dr)
-        newpos = Math.Max(1, Math.Min(newpos, l.Count + 1))
-        l.Insert(newpos - 1, dr)
+        newpos = Math.Max(0, Math.Min(newpos, l.Count))
+        l.Insert(newpos, dr)
         renumber(l, seqcol)
         xg.Columns(seqcol).SortDirection = SortDirection.Ascending
         xg.CurrentRow = dr
