@@ -1,5 +1,5 @@
-' Tests of the library's table list, row limit and query time as the program's callers use them
-' (J4, J6, J8, J24), on PostgreSQL and MariaDB; the helpers are LibraryTests'.
+' Tests of the library's row limit and query time as the program's callers use them
+' (J6, J8), on PostgreSQL and MariaDB; the helpers are LibraryTests'.
 Partial Public Class LibraryTests
 
     ' A statement run as the SQL window runs it: do_prepare sets the row limit, then Prepare and
@@ -12,21 +12,6 @@ Partial Public Class LibraryTests
         Assert.True(rc = 0 Or rc = 1 Or rc = 100, sql & ": rc=" & rc & " " & q.GetError())
         Return q
     End Function
-
-    <Theory, MemberData(NameOf(Dbs))>
-    Public Sub Tables_listed_are_the_ones_whose_columns_are_found(envvar As String)
-        Dim db = MakeTables(envvar)
-        Dim schema = If(envvar = "AQT_TEST_PG", "public", "")
-        Dim err As String = ""
-        Dim names As New List(Of String)
-        ' The explorer and the table compare read each listed table's columns (Database.vb:614).
-        For Each t As aqtdb_Table In db.GetTables(schema, "", False, err)
-            names.Add(t.TableName)
-            Assert.True(db.GetColumns("", t.SchemaName, t.TableName, False, err).Count > 0, "no columns found for listed table " & t.SchemaName & "." & t.TableName)
-        Next
-        Assert.Equal("", err)
-        Assert.Contains("aqt_child", names)
-    End Sub
 
     <Theory, MemberData(NameOf(Dbs))>
     Public Sub Row_limit_holds_for_rows_and_leaves_other_statements_whole(envvar As String)

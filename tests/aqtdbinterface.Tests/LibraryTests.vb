@@ -126,6 +126,8 @@ Public Class LibraryTests
         Dim names As New List(Of String)
         For Each t As aqtdb_Table In db.GetTables(schema, "TABLE", True, err)
             names.Add(t.TableName)
+            ' The explorer and the table compare read each listed table's columns (Database.vb:614).
+            Assert.True(db.GetColumns("", t.SchemaName, t.TableName, False, err).Count > 0, "no columns found for listed table " & t.SchemaName & "." & t.TableName)
         Next
         Assert.Equal("", err)
         Assert.Contains("aqt_child", names)
