@@ -258,13 +258,15 @@ Namespace Xceed.Grid
                 If v.CancelEdit Then CancelEdit()
                 Return
             End If
+            ' The edit AddNew began (the program filling the row) raised no EditBegun: its end raises no EditEnded.
+            Dim filled = m_newRow
             m_editing = False
             m_newRow = False
             For Each c As Cell In m_cells
                 c.ForgetOldValue()
             Next
             OnEditCommitted()
-            WithTemplate(EditEndedEvent, Function(r) r.EditEndedEvent)?.Invoke(Me, EventArgs.Empty)
+            If Not filled Then WithTemplate(EditEndedEvent, Function(r) r.EditEndedEvent)?.Invoke(Me, EventArgs.Empty)
             If g IsNot Nothing Then g.OnRowEdited(Me)
         End Sub
 
