@@ -13,17 +13,15 @@ Friend Module ModGrid
     Private Const DEFAULT_COLWIDTH As Integer = 100
 
     ''' <summary>
-    ''' Prepares a grid: with clear set its columns and rows go, it gets a column manager row,
-    ''' is read-only or not, and takes the style sheet named (or the default one).
+    ''' Prepares a grid: with clear set its columns and rows go, it is read-only or not, and takes
+    ''' the style sheet named (or the default one). Its column manager row is the caller's (the
+    ''' designer's, or one added after this, as the find, query builder and SQL result grids do).
     ''' </summary>
     Public Sub grid_setup_xg(ByVal xg As GridControl, Optional ByVal read_only As Boolean = True, Optional ByVal clear As Boolean = True, Optional ByVal stylename As String = "")
         If xg Is Nothing Then Exit Sub
         If clear Then
             xg.DataRows.Clear()
             xg.Columns.Clear()
-        End If
-        If grid_get_column_manager_row(xg) Is Nothing Then
-            xg.FixedHeaderRows.Add(New ColumnManagerRow())
         End If
         xg.ReadOnly = read_only
         GridApplyStyle(xg, stylename, "AQT1")

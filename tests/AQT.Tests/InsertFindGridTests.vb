@@ -1,4 +1,5 @@
-' The Export window's insert-columns list (J20), through the program's own window.
+' The Export window's insert-columns list (J20) and the grid Find Text in Table shows a table's
+' rows in (J33), through the program's own windows.
 Imports AQT
 
 Public Class InsertFindGridTests
@@ -14,6 +15,16 @@ Public Class InsertFindGridTests
         Assert.Equal(3, w.xgcols.DataRows.Count)
         w.comok.PerformClick()
         Assert.Equal("id,name,city", dbainsertc_colnames)
+    End Sub
+
+    ' The grid the find window gives a search query for its rows has one column header row.
+    <Fact>
+    Public Sub A_find_result_grid_has_one_column_header_row()
+        ProgramDb.StartProgram()
+        Dim w As New dbafind
+        Dim xg = w.get_display_grid(True, "shop.customer", "shop.customer", Nothing, Nothing)
+        Assert.Single(xg.FixedHeaderRows.OfType(Of Xceed.Grid.ColumnManagerRow)())
+        w.Dispose()
     End Sub
 
 End Class
