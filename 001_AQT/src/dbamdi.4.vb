@@ -465,7 +465,7 @@ Err_Handler:
       If TypeOf tb.Tag Is buttontag Then
         f = CType(tb.Tag, buttontag).f
         set_button_checked_ts(f)
-        f.Focus()
+        f.Activate()
         action = "enable-" & e.ClickedItem.Text
       End If
     End If
