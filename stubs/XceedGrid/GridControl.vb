@@ -1204,6 +1204,8 @@ Namespace Xceed.Grid
                 h.Row.RaiseClick(cell)
                 If SingleClickEdit AndAlso e.Button = MouseButtons.Left AndAlso Not TypeOf cell Is ColumnManagerCell AndAlso cell Is CurrentCell Then
                     cell.EnterEdit()
+                    ' The click that opens a check box's editor ticks it, as a click on a check box does.
+                    If TypeOf cell.CellEditorManager Is Editors.CheckBoxEditor AndAlso cell.IsBeingEdited Then cell.CellEditorManager.TypeInto(cell.CellEditorControl, " "c)
                 End If
             ElseIf h.Row IsNot Nothing AndAlso cell Is Nothing Then
                 h.Row.RaiseMouseUp(e)
