@@ -64,7 +64,8 @@ Partial Module Module1
     ''' set; words is enlarged when it is too small. clean_up_extras empties the slots after the
     ''' last word, remove_trailing_blanks trims the end of each word, trim_and_reduce_spaces trims
     ''' each word and takes a run of delimiters as one, trim_char is removed from both ends of each
-    ''' word, and delimit_by_char makes each character of delim a delimiter. Empty fields count.
+    ''' word, and delimit_by_char makes each character of delim a delimiter. Empty fields count, but
+    ''' a delimiter at the end of s closes the last word and adds no empty one.
     ''' </summary>
     Public Function splitup_line_simple(ByVal s As String, ByVal delim As String, ByVal num As Integer, ByRef words() As String, Optional ByVal clean_up_extras As Boolean = False, Optional ByVal remove_trailing_blanks As Boolean = False, Optional ByVal autocreate_extra_array_bounds As Boolean = False, Optional ByVal trim_and_reduce_spaces As Boolean = False, Optional ByVal trim_char As String = "", Optional ByVal delimit_by_char As Boolean = False, Optional ByVal consider_all_args_as_strings As Boolean = False, Optional ByVal unused As Boolean = False) As Short
         Dim count As Integer = 0
@@ -101,15 +102,7 @@ Partial Module Module1
                 End If
                 If p = 0 Then Exit Do
                 pos = p + dlen
-                If pos > Len(s) Then
-                    'a delimiter at the end leaves an empty last field
-                    If Not (trim_and_reduce_spaces And Trim(delim) = "") And (num <= 0 Or count < num Or autocreate_extra_array_bounds) Then
-                        count = count + 1
-                        If count > UBound(words) Then ReDim Preserve words(count + 10)
-                        words(count) = ""
-                    End If
-                    Exit Do
-                End If
+                If pos > Len(s) Then Exit Do
             Loop
         End If
 

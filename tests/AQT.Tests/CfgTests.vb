@@ -184,7 +184,8 @@ Public Class CfgTests
     End Sub
 
     ' A script's --aqt objcomp line (J25): the Table object of two schemas compared column by
-    ' column, and a resync script that makes the second table like the first.
+    ' column, by name and by position, and a resync script that makes the second table like the
+    ' first and adds no blank column (each row read from the database ends in a delimiter).
     <Fact>
     Public Sub Objcomp_writes_the_resync_script()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
@@ -195,8 +196,11 @@ Public Class CfgTests
         Try
             Exec(db, "create table " & s & "a.t (id int, name varchar(20), amt numeric(9,2))")
             Exec(db, "create table " & s & "b.t (id int, name varchar(20))")
-            Assert.Equal("", interpret_aqtcomm_objcomp(db, "--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s & "a,schema2=" & s & "b,objname=Table,filter=t,compcols=y,file=" & r & ",genresync=y,resyncfile=" & f, Nothing, Nothing, "", Nothing))
-            Assert.Contains("alter table " & s & "b.t add amt numeric(9,2)", IO.File.ReadAllText(f))
+            For Each c In {"y", "n"}
+                IO.File.Delete(f)
+                Assert.Equal("", interpret_aqtcomm_objcomp(db, "--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s & "a,schema2=" & s & "b,objname=Table,filter=t,compcols=" & c & ",file=" & r & ",genresync=y,resyncfile=" & f, Nothing, Nothing, "", Nothing))
+                Assert.EndsWith(vbLf & "alter table " & s & "b.t add amt numeric(9,2)", IO.File.ReadAllText(f).TrimEnd())
+            Next
         Finally
             SQLExecD(db, "drop schema " & s & "a cascade", False, "")
             SQLExecD(db, "drop schema " & s & "b cascade", False, "")
