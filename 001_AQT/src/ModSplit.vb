@@ -116,13 +116,14 @@ Partial Module Module1
     End Function
 
     ''' <summary>
-    ''' splitup_line_simple with the same arguments, but the words start at words(0).
+    ''' splitup_line_simple with the same arguments, but the words start at words(0) and the index
+    ''' of the last word is returned (-1 for none).
     ''' </summary>
     Public Function splitup_line_simple_net(ByVal s As String, ByVal delim As String, ByVal num As Integer, ByRef words() As String, Optional ByVal clean_up_extras As Boolean = False, Optional ByVal remove_trailing_blanks As Boolean = False, Optional ByVal autocreate_extra_array_bounds As Boolean = False, Optional ByVal trim_and_reduce_spaces As Boolean = False, Optional ByVal trim_char As String = "", Optional ByVal delimit_by_char As Boolean = False, Optional ByVal consider_all_args_as_strings As Boolean = False) As Short
         Dim n As Short = splitup_line_simple(s, delim, num, words, clean_up_extras, remove_trailing_blanks, autocreate_extra_array_bounds, trim_and_reduce_spaces, trim_char, delimit_by_char, consider_all_args_as_strings, False)
         Array.Copy(words, 1, words, 0, n)
         words(n) = ""
-        Return n
+        Return n - 1
     End Function
 
     ''' <summary>

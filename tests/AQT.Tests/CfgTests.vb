@@ -201,6 +201,20 @@ Public Class CfgTests
                 Assert.Equal("", interpret_aqtcomm_objcomp(db, "--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s & "a,schema2=" & s & "b,objname=Table,filter=t,compcols=" & c & ",file=" & r & ",genresync=y,resyncfile=" & f, Nothing, Nothing, "", Nothing))
                 Assert.EndsWith(vbLf & "alter table " & s & "b.t add amt numeric(9,2)", IO.File.ReadAllText(f).TrimEnd())
             Next
+            ' The Compare window, all tables in schema (the second schema as its select button sets
+            ' it): the Column detail lists the three columns.
+            Dim w As New admcompare, pass(8) As String, fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            adm_set_passparms(pass, s & "a", "t", s & "a.t")
+            Assert.True(w.setvars(db, db.db_group.actions.admactions.Cast(Of admactionobj).First(Function(a) a.title = "Compare Table").actionno, pass, "t", False))
+            w.Show()
+            w._optcomp_1.Checked = True : w.cmbdbs.Text = db.Name : w.optresync1.Checked = True
+            w._txtschema_1.Text = s & "b"
+            CType(GetType(admcompare).GetField("creator", fl).GetValue(w), String())(1) = s & "b"
+            w.comcomp.PerformClick()
+            Dim xg = Function(n As String) CType(GetType(admcompare).GetField(n, fl).GetValue(w), Xceed.Grid.GridControl)
+            xg("_xgresults").CurrentCell = CType(xg("_xgresults").DataRows(0), Xceed.Grid.CellRow).Cells(3)
+            Assert.Equal({"id", "name", "amt"}, xg("_xgsub").DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(x) CStr(x.Cells(0).Value)))
+            w.Close()
         Finally
             SQLExecD(db, "drop schema " & s & "a cascade", False, "")
             SQLExecD(db, "drop schema " & s & "b cascade", False, "")
