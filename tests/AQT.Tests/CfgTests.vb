@@ -184,7 +184,8 @@ Public Class CfgTests
     End Sub
 
     ' A script's --aqt objcomp line (J25): the Table object of two schemas compared column by
-    ' column, and a resync script that makes the second table like the first.
+    ' column, by name and by position, and a resync script that makes the second table like the
+    ' first and adds no blank column (each row read from the database ends in a delimiter).
     <Fact>
     Public Sub Objcomp_writes_the_resync_script()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
@@ -195,8 +196,25 @@ Public Class CfgTests
         Try
             Exec(db, "create table " & s & "a.t (id int, name varchar(20), amt numeric(9,2))")
             Exec(db, "create table " & s & "b.t (id int, name varchar(20))")
-            Assert.Equal("", interpret_aqtcomm_objcomp(db, "--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s & "a,schema2=" & s & "b,objname=Table,filter=t,compcols=y,file=" & r & ",genresync=y,resyncfile=" & f, Nothing, Nothing, "", Nothing))
-            Assert.Contains("alter table " & s & "b.t add amt numeric(9,2)", IO.File.ReadAllText(f))
+            For Each c In {"y", "n"}
+                IO.File.Delete(f)
+                Assert.Equal("", interpret_aqtcomm_objcomp(db, "--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s & "a,schema2=" & s & "b,objname=Table,filter=t,compcols=" & c & ",file=" & r & ",genresync=y,resyncfile=" & f, Nothing, Nothing, "", Nothing))
+                Assert.EndsWith(vbLf & "alter table " & s & "b.t add amt numeric(9,2)", IO.File.ReadAllText(f).TrimEnd())
+            Next
+            ' The Compare window, all tables in schema (the second schema as its select button sets
+            ' it): the Column detail lists the three columns.
+            Dim w As New admcompare, pass(8) As String, fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            adm_set_passparms(pass, s & "a", "t", s & "a.t")
+            Assert.True(w.setvars(db, db.db_group.actions.admactions.Cast(Of admactionobj).First(Function(a) a.title = "Compare Table").actionno, pass, "t", False))
+            w.Show()
+            w._optcomp_1.Checked = True : w.cmbdbs.Text = db.Name : w.optresync1.Checked = True
+            w._txtschema_1.Text = s & "b"
+            CType(GetType(admcompare).GetField("creator", fl).GetValue(w), String())(1) = s & "b"
+            w.comcomp.PerformClick()
+            Dim xg = Function(n As String) CType(GetType(admcompare).GetField(n, fl).GetValue(w), Xceed.Grid.GridControl)
+            xg("_xgresults").CurrentCell = CType(xg("_xgresults").DataRows(0), Xceed.Grid.CellRow).Cells(3)
+            Assert.Equal({"id", "name", "amt"}, xg("_xgsub").DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(x) CStr(x.Cells(0).Value)))
+            w.Close()
         Finally
             SQLExecD(db, "drop schema " & s & "a cascade", False, "")
             SQLExecD(db, "drop schema " & s & "b cascade", False, "")
