@@ -943,6 +943,8 @@ Namespace Xceed.Grid
             ElseIf TypeOf value Is Boolean AndAlso Not header Then
                 Dim box = New Rectangle(r.Left + (r.Width - 13) \ 2, r.Top + (r.Height - 13) \ 2, 13, 13)
                 ControlPaint.DrawCheckBox(g, box, If(CBool(value), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+            ElseIf TypeOf value Is Image AndAlso Not header Then
+                DrawAligned(g, CType(value, Image), r, ContentAlignment.MiddleCenter)
             Else
                 Dim tr = r
                 tr.Inflate(-2, 0)
