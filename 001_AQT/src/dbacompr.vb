@@ -379,7 +379,10 @@ End Sub
                         ' Trailing spaces are ignored on both sides. A Nothing cell in this grid
                         ' and the text "(null)" on the other side count as equal, so the branch
                         ' below adds nothing for them.
-                        If RTrim(current.Cells(c).Value) <> RTrim(words(c)) Then 'see if the row column values change
+                        ' A saved file holds each value as grid_write wrote it, through ToString.
+                        s1 = RTrim(current.Cells(c).Value)
+                        If xg2 Is Nothing And current.Cells(c).Value IsNot Nothing Then s1 = RTrim(current.Cells(c).Value.ToString)
+                        If s1 <> RTrim(words(c)) Then 'see if the row column values change
                             'is this an error with null data being compared rather than blanks
                             'seen this is cases comparing with error ....
                             If current.Cells(c).Value Is Nothing And RTrim(words(c)) = "(null)" Then
