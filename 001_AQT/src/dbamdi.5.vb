@@ -54,7 +54,7 @@ Partial Friend Class dbamdi
                 If dlgOpen.ShowDialog = DialogResult.OK Then
                     ' Keeps the trailing backslash, e.g. "C:\S\w.aqt" gives "C:\S\", so sql and
                     ' data file names can be appended directly.
-                    dir = dlgOpen.FileName.Substring(0, dlgOpen.FileName.LastIndexOf("\") + 1)
+                    dir = file_dir(dlgOpen.FileName)
                     ssFile = dlgOpen.FileName
                 Else
                     Exit Sub
@@ -102,9 +102,9 @@ Partial Friend Class dbamdi
         Try
             Dim fn As String
             Dim sf As StreamWriter
-            ' For "C:\Data\Sessions\Work.aqt" this takes "\Work.aqt"; the two Replace calls below
-            ' reduce it to "Work", the stem for every companion file name.
-            fn = fileName.Substring(fileName.LastIndexOf("\"), fileName.Length - fileName.LastIndexOf("\"))
+            ' For "C:\Data\Sessions\Work.aqt" (or a path with /) this takes "Work.aqt"; the two Replace
+            ' calls below reduce it to "Work", the stem for every companion file name.
+            fn = file_fname(fileName)
             Dim af As AQTDatabase
             Dim myform As Form
             Dim fd As String
@@ -120,7 +120,7 @@ Partial Friend Class dbamdi
             fn = fn.Replace("\", "")
             ' False overwrites an existing session file of the same name.
             sf = My.Computer.FileSystem.OpenTextFileWriter(fileName, False)
-            For Each myform In My.Application.OpenForms
+            For Each myform In New ArrayList(My.Application.OpenForms) ' a copy: a message box shown while saving joins OpenForms
                 ' write everything to sessopenfile
                 'for each type of form - write to the file
                 'db, <connectstring quoted for security>, db name, treeview & grid file in quotes <dbname_db1t.txt> <dbname_db1g.txt>
