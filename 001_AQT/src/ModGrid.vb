@@ -778,8 +778,8 @@ Friend Module ModGrid
     End Function
 
     ''' <summary>
-    ''' Adds the rows of text written by grid_export (with headers, the first line is skipped); a
-    ''' value after the last column is the row's Tag.
+    ''' Adds the rows of text written by grid_export (with headers, the first line gives a grid with
+    ''' no columns its columns and is otherwise skipped); a value after the last column is the row's Tag.
     ''' </summary>
     Public Sub grid_import(ByVal xg As GridControl, ByVal dbg As AQTDBGroup, ByVal text As String, ByVal coldelim As String, ByVal rowdelim As String, ByVal headers As Boolean)
         Dim rows() As String
@@ -789,10 +789,16 @@ Friend Module ModGrid
         For Each line As String In rows
             If first And headers Then
                 first = False
+                ' A grid with no columns yet (a session's SQL result grid) takes them from the titles.
+                If xg.Columns.Count = 0 Then
+                    For Each t As String In Split(line, coldelim)
+                        xg.Columns.Add(New Column(t, GetType(String)))
+                    Next
+                End If
                 Continue For
             End If
             first = False
-            If line = "" Then Continue For
+            If line.Trim() = "" Then Continue For ' also the "\n" left when the writer ends its line with \n (Mono)
             Dim vals() As String = Split(line, coldelim)
             Dim r As DataRow = xg.DataRows.AddNew()
             For i As Integer = 0 To Math.Min(UBound(vals), xg.Columns.Count - 1)
