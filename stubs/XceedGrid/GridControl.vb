@@ -79,6 +79,7 @@ Namespace Xceed.Grid
         Private m_groupsDirty As Boolean
         Private m_currentRow As Row
         Private m_currentColumn As Column
+        Private m_movingToCell As Boolean
         Private m_topIndex As Integer
         Private m_hOffset As Integer
         Private m_borderStyle As BorderStyle = BorderStyle.Fixed3D
@@ -313,7 +314,7 @@ Namespace Xceed.Grid
                 If value IsNot Nothing Then BringRowIntoView(value)
                 Invalidate()
                 RaiseEvent CurrentRowChanged(Me, EventArgs.Empty)
-                If CurrentCell IsNot oldCell Then RaiseEvent CurrentCellChanged(Me, EventArgs.Empty)
+                If CurrentCell IsNot oldCell AndAlso Not m_movingToCell Then RaiseEvent CurrentCellChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -344,8 +345,19 @@ Namespace Xceed.Grid
                     CurrentRow = Nothing
                     Return
                 End If
-                CurrentRow = value.ParentRow
-                If m_currentRow Is value.ParentRow AndAlso value.CanBeCurrent Then CurrentColumn = value.ParentColumn
+                ' One move to a cell in another row and column raises CurrentCellChanged once, for that cell.
+                Dim oldCell = CurrentCell
+                m_movingToCell = True
+                Try
+                    CurrentRow = value.ParentRow
+                Finally
+                    m_movingToCell = False
+                End Try
+                If m_currentRow Is value.ParentRow AndAlso value.CanBeCurrent AndAlso value.ParentColumn IsNot m_currentColumn Then
+                    CurrentColumn = value.ParentColumn
+                ElseIf CurrentCell IsNot oldCell Then
+                    RaiseEvent CurrentCellChanged(Me, EventArgs.Empty)
+                End If
             End Set
         End Property
 
