@@ -84,7 +84,9 @@ Namespace Xceed.Grid
         End Property
 
         Public Sub ResetHeight()
-            Height = -1
+            ' A row that sizes itself to its cells takes the height that shows all their text.
+            Dim cr = TryCast(Me, CellRow)
+            Height = If(cr IsNot Nothing AndAlso AutoHeightMode > AutoHeightMode.Manual, cr.GetFittedHeight(AutoHeightMode), -1)
         End Sub
 
         Public ReadOnly Property IsCurrent As Boolean
