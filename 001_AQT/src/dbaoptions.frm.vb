@@ -676,14 +676,18 @@ err_comunitf:
 
         'set focus to tree node first
         tvopt.SelectedNode = tvopt.Nodes(1)
-        ' Nodes(1) is the fallback page. The search covers the top two tree levels only, and a
-        ' later match for start_tab replaces an earlier one.
+        ' Nodes(1) is the fallback page. The search covers the tree's three levels (the main
+        ' Options menu asks for "winlist", under Options > General), and a later match for
+        ' start_tab replaces an earlier one.
         Dim tst As TreeNode = tvopt.Nodes(1)
 
         For Each ch As TreeNode In tvopt.Nodes
             If ch.Name = start_tab Then tst = ch
             For Each ch1 As TreeNode In ch.Nodes
                 If ch1.Name = start_tab Then tst = ch1
+                For Each ch2 As TreeNode In ch1.Nodes
+                    If ch2.Name = start_tab Then tst = ch2
+                Next
             Next
         Next
 

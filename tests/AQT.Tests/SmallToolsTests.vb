@@ -1,4 +1,5 @@
-' Tools > Unicode Character Map and Environment Variables (J46), as their windows run them.
+' Tools > Unicode Character Map and Environment Variables (J46), as their windows run them, and
+' the page the main Options menu opens the Options window on (J35).
 Imports AQT
 Imports System.Windows.Forms
 
@@ -38,6 +39,20 @@ Public Class SmallToolsTests
         Finally
             f.Close()
             Environment.SetEnvironmentVariable("AQT_ENV_LIST", Nothing)
+        End Try
+    End Sub
+
+    ' The main window's Options menu asks for the Window-List bar page, under Options > General.
+    <Fact>
+    Public Sub Options_window_opens_on_the_page_asked_for()
+        ProgramDb.StartProgram()
+        Dim f As New dbaoptions
+        f.start_tab = "winlist"
+        f.Show()
+        Try
+            Assert.Equal("winlist", f.tvopt.SelectedNode.Name)
+        Finally
+            f.Close()
         End Try
     End Sub
 
