@@ -1350,6 +1350,12 @@ Namespace Xceed.Grid
             Invalidate()
         End Sub
 
+        ''' <summary>A grid shown with data rows and no current row makes its first data row current.</summary>
+        Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible AndAlso m_currentRow Is Nothing AndAlso m_dataRows.Count > 0 Then CurrentRow = m_dataRows(0)
+        End Sub
+
         Protected Overrides Sub OnLostFocus(ByVal e As EventArgs)
             MyBase.OnLostFocus(e)
             Invalidate()
