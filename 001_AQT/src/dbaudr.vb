@@ -105,10 +105,9 @@ Friend Class dbaudr
 			Exit Sub
 		End If
 		
-        If QB.QJoins.Count < 1 Then Exit Sub
-
-        ' Only the first join in the builder is read back, and the collection is 1-based.
-        QJ = QB.QJoins(1)
+        ' A new join is the first in the builder (the collection is 1-based); a modified one is QJ,
+        ' which the join window changed in place.
+        If QB.QJoins.Count > 0 Then QJ = QB.QJoins(1)
 
         maxcol = QJ.JoinCols.Count
 

@@ -31,4 +31,43 @@ Public Class RelationshipTests
         Assert.Same(j1, dbaselrel_return)
     End Sub
 
+    ' Tools > Edit List of Related Tables, Edit on a relationship, Another entry with a second
+    ' column pair, OK: the list shows both pairs.
+    <Fact>
+    Public Sub Editing_a_user_relationship_keeps_the_added_column_pair()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        SQLExecD(db, "drop table if exists aqt_udr_a, aqt_udr_b", False, "", True, False)
+        For Each s In {"create table aqt_udr_a (id integer, name varchar(20))", "create table aqt_udr_b (a integer, b varchar(20))"}
+            Assert.Equal("", SQLExecD(db, s, False, "", True, False))
+        Next
+        Dim w As New dbaudr With {.db = db, .addmode = True}
+        w.Show()
+        Dim r = w.xgJoins.DataRows.AddNew()
+        For Each c In {0, 1, 2, 3, 4, 5}
+            r.Cells(c).Value = {"public.aqt_udr_a", "public.aqt_udr_b", "id", "a", "1", "Inner"}(c)
+        Next
+        r.EndEdit()
+        w.xgJoins.CurrentRow = r
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim j = Application.OpenForms.OfType(Of dbajoin)().FirstOrDefault()
+                               If j Is Nothing Then Return
+                               t.Stop()
+                               Try
+                                   j.comanother.PerformClick()
+                                   j.lsttabfrom.SelectedIndex = 1
+                                   j.lsttabto.SelectedIndex = 1
+                                   j.comok.PerformClick()
+                               Finally
+                                   j.Close()
+                               End Try
+                           End Sub
+        t.Start()
+        w.comedit.PerformClick()
+        t.Dispose()
+        Assert.Equal("id,name|a,b", w.xgJoins.DataRows(0).Cells(2).Value & "|" & w.xgJoins.DataRows(0).Cells(3).Value)
+        w.Close()
+        db.dbobj.Disconnect()
+    End Sub
+
 End Class
