@@ -209,6 +209,7 @@ Namespace Xceed.Editors
             AddHandler list.Click, Sub(s, e)
                                        SelectedIndex = list.SelectedIndex
                                        drop.Close()
+                                       TextBoxArea.Focus()
                                    End Sub
             drop.Show(Me, New Point(0, Me.Height))
             list.Focus()
