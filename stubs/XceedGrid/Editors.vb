@@ -150,12 +150,12 @@ Namespace Xceed.Grid.Editors
             cb.SelectAll()
         End Sub
 
-        ''' <summary>The chosen item's value, or the typed text where no item matches.</summary>
+        ''' <summary>The chosen item's value (made into the column's type when it is a plain value), or the typed text where no item matches.</summary>
         Protected Overrides Function ReadControlValue(ByVal ctl As Control, ByVal cell As Cell) As Object
             Dim cb = CType(ctl, WinComboBox)
             If cb.SelectedIndex >= 0 Then
                 Dim v = cb.SelectedValue
-                If v Is Nothing OrElse cell.ParentColumn Is Nothing OrElse cell.ParentColumn.DataType.IsInstanceOfType(v) Then Return v
+                If v Is Nothing OrElse Not TypeOf v Is IConvertible OrElse cell.ParentColumn Is Nothing OrElse cell.ParentColumn.DataType.IsInstanceOfType(v) Then Return v
                 Return ConvertText(v.ToString, cell)
             End If
             Return ConvertText(cb.Text, cell)
