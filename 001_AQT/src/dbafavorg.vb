@@ -701,7 +701,7 @@ ErrorHandler:
 
             ' Only the tree node and its subtree are removed. entries is left unchanged, as saving
             ' reads the tree.
-            tv.Nodes.Remove(n)
+            n.Remove()
             tv.SelectedNode = k
             Call tv_NodeClick(tv, _
                 New System.Windows.Forms.TreeNodeMouseClickEventArgs(k, 0, 0, 0, 0))
@@ -1172,7 +1172,7 @@ ErrorHandler:
                 nn = ni.PrevNode
                 If Not nn Is Nothing Then
                     ' Move the node above down one, then move up the tree
-                    tv.Nodes.Remove(ni)
+                    ni.Remove()
                     If Not nn.Parent Is Nothing Then
                         nn.Parent.Nodes.Insert(nn.Index, ni)
                     Else
@@ -1211,7 +1211,7 @@ ErrorHandler:
                 nn = ni.NextNode
                 If Not nn Is Nothing Then
                     ' Move the node below up one, so the selected node moves down
-                    tv.Nodes.Remove(nn)
+                    nn.Remove()
                     If Not ni.Parent Is Nothing Then
                         ni.Parent.Nodes.Insert(ni.Index, nn)
                     Else
