@@ -12,9 +12,9 @@ Friend Class dbadate
 
         On Error GoTo err
 
-        Dim d As Database.date_type
-        Dim t As Database.time_type
-        Dim ts As Database.timestamp_type
+        Dim d As New Database.date_type
+        Dim t As New Database.time_type
+        Dim ts As New Database.timestamp_type
         Dim lfraction As Short
         Dim dfrac As Boolean
 
