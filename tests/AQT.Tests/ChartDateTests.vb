@@ -1,0 +1,24 @@
+' The chart window's Select Date dialog (J34, dbadate): a timestamp picked for the axis scale.
+Imports AQT
+
+Public Class ChartDateTests
+
+    <Fact>
+    Public Sub Select_date_dialog_formats_the_picked_timestamp()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim w As New dbadate
+        Try
+            w.db = db
+            w.datatype = "S"
+            w.indate = "2024-05-01 10:00:00"
+            w.Show()
+            ' the picked date is formatted into the result box (it stayed empty)
+            Assert.Contains("2024", w.txtdate.Text)
+        Finally
+            w.Dispose()
+            db.dbobj.Disconnect()
+            Databases.Remove(db)
+        End Try
+    End Sub
+
+End Class
