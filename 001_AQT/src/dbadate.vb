@@ -184,6 +184,8 @@ err:
             Me.fpdate.Enabled = .chkdate.Checked
             Me.fptime.Enabled = .chktime.Checked
             Me.fpfrac.Enabled = .chkfrac.Checked
+            ' Mono raises no CheckStateChanged when Checked is set in code, so the result is formatted here.
+            format_datetime()
         End With
         Exit Sub
 err:
