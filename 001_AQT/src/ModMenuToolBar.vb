@@ -1951,8 +1951,8 @@ L1:
 
     ''' <summary>
     ''' Items with children never get a shortcut themselves; their children are searched
-    ''' recursively. Leaves are matched by exact Name. When a name appears more than once, the last
-    ''' numeric entry wins. Non-numeric key values are ignored.
+    ''' recursively. Leaves are matched by exact Name; a leaf with no name never is. When a name
+    ''' appears more than once, the last numeric entry wins. Non-numeric key values are ignored.
     ''' </summary>
     Private Sub AddShortCut(ByVal tsmItemRef As ToolStripMenuItem, ByVal ShortcutCol As Collection)
         'Lookup Id of item and add Shortcut
@@ -1976,7 +1976,7 @@ L1:
             Else
                 For Each keys In ShortcutCol
                     Call ModString.split_two(keys, ":", ShortCutItem, ShortCutKey, True)  'new version returns short cut key as words
-                    If tsmItemRef.Name = ShortCutItem Then
+                    If tsmItemRef.Name <> "" And tsmItemRef.Name = ShortCutItem Then
                         If IsNumeric(ShortCutKey) Then tsmItemRef.ShortcutKeys = CType(ShortCutKey, Keys)
                     End If
                 Next

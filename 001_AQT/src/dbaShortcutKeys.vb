@@ -282,9 +282,10 @@ Friend Class dbaShortcutKeys
             Else
                 res = 10
                 For Each dr As Xceed.Grid.DataRow In xg.DataRows
-                    ' Rows with an empty tag have no shortcut and are left out. The saved string
+                    ' Rows with an empty tag have no shortcut and rows with no name (Mono's window
+                    ' items) no key to save them under, so both are left out. The saved string
                     ' looks like "Name:keycode,Name:keycode," with a trailing comma.
-                    If dr.Tag <> "" Then
+                    If dr.Tag <> "" And dr.Cells("Name").Value & "" <> "" Then
                         sb.Append(dr.Cells("Name").Value & ":" & dr.Tag.ToString & ",")
                     End If
                 Next

@@ -63,4 +63,29 @@ Public Class GridEditorTests
         End Try
     End Sub
 
+    ' Mono's nameless window-control items (Next Ctrl+F6 while a child window is maximized) are
+    ' neither saved nor matched: unnamed commands get no key, so the next OK is taken too.
+    <Fact>
+    Public Sub Shortcut_keys_leave_out_items_with_no_name()
+        ProgramDb.StartProgram()
+        Dim ms As New MenuStrip
+        Dim file As New ToolStripMenuItem("&File") With {.Name = "menfile"}
+        Dim create As New ToolStripMenuItem("&Create") With {.Name = "mencreate"}
+        create.DropDownItems.Add(New ToolStripMenuItem("Create Table"))
+        create.DropDownItems.Add(New ToolStripMenuItem("Create Index"))
+        file.DropDownItems.Add(create)
+        Dim sys As New ToolStripMenuItem()
+        sys.DropDownItems.Add(New ToolStripMenuItem("Next") With {.ShortcutKeys = Keys.Control Or Keys.F6})
+        ms.Items.AddRange({file, sys})
+        For i = 1 To 2
+            Dim f As New dbaShortcutKeys With {.menuname = "T19", .tsCol = ms.Items}
+            f.Show()
+            f.btnOK.PerformClick()
+            Assert.True(f.IsDisposed, "OK " & i & " was refused")
+        Next
+        Assert.DoesNotContain(",:", "," & Get_Setting("Menu", "T19"))
+        ApplyMenuShortCutKeys(ms.Items, ":" & CInt(Keys.Control Or Keys.F6) & ",") ' as saved before
+        Assert.Equal(Keys.None, CType(create.DropDownItems(0), ToolStripMenuItem).ShortcutKeys)
+    End Sub
+
 End Class
