@@ -505,7 +505,7 @@ ErrorHandler:
         If CType(xgMenu1.DataRows(0), Xceed.Grid.CellRow).Cells(0).Value Is Nothing Then Exit Sub
         If xgMenu1.CurrentRow Is Nothing Then Exit Sub
 
-        txtqueryno.Text = CType(xgMenu1.DataRows(xgMenu1.DataRows.IndexOf(xgMenu1.CurrentRow)), Xceed.Grid.CellRow).Cells(2).Value.ToString
+        txtqueryno.Text = CType(xgMenu1.DataRows(xgMenu1.DataRows.IndexOf(xgMenu1.CurrentRow)), Xceed.Grid.CellRow).Cells(1).Value.ToString
 
         ' changeconfig is saved here and put back at the end, so refilling the panes for a new row
         ' leaves the changed state as it was before.
