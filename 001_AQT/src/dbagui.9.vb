@@ -462,7 +462,7 @@ err_nmsg:
 		If gui_setting_up Or lstcols_loading Then Exit Sub
 		index = e.Index
 		If index < 0 Then Exit Sub
-		li = sender.items(index)
+		li = lstcols.Items(index)
 		qc = li.Data
 		statmsg.Text = set_col_msg(qc, " ")
 		If lstcols.GetItemChecked(index) = False And qc.insql = False Then
