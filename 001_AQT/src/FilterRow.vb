@@ -36,6 +36,13 @@ Friend Class FilterRow
         Next
     End Sub
 
+    ' A filter row that leaves the grid ends its filter: the rows it hid are shown again.
+    Protected Overrides Sub OnRemovedFromGrid(ByVal grid As GridControl)
+        For Each r As Xceed.Grid.DataRow In grid.DataRows
+            r.Visible = True
+        Next
+    End Sub
+
     Private Sub FilterCell_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
         ApplyFilters()
     End Sub

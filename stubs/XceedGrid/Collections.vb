@@ -221,7 +221,7 @@ Namespace Xceed.Grid.Collections
             Dim g = r.GridControl
             MyBase.RemoveItem(index)
             r.m_list = Nothing
-            If g IsNot Nothing Then g.OnRowRemoved(r)
+            If g IsNot Nothing Then g.OnRowRemoved(r) : r.OnRemovedFromGrid(g)
             r.m_grid = Nothing
             r.m_group = Nothing
             If g IsNot Nothing Then g.UpdateLayout()

@@ -138,6 +138,10 @@ Namespace Xceed.Grid
             If m_list IsNot Nothing Then m_list.Remove(Me)
         End Sub
 
+        ''' <summary>Called when the row has been taken out of the grid's rows.</summary>
+        Protected Friend Overridable Sub OnRemovedFromGrid(ByVal grid As GridControl)
+        End Sub
+
         Protected Friend Overrides Sub CopyFrom(ByVal t As GridElement)
             MyBase.CopyFrom(t)
             Dim r = TryCast(t, Row)
