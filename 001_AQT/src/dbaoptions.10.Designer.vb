@@ -761,6 +761,7 @@ Partial Class dbaoptions
             "ions. " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "See the Help for fuller details."
         xgprof.DataRowTemplate = drtp
         xgprof.FixedHeaderRows.Add(cmrP)
+        xgprof.FixedFooterRows.Add(New Xceed.Grid.InsertionRow)
         xgprof.Location = New System.Drawing.Point(13, 45)
         xgprof.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         xgprof.Name = "xgprof"

@@ -45,6 +45,7 @@ Partial Class dbaoptions
         Me.composave.UseVisualStyleBackColor = True
         Me.xgprofopt.DataRowTemplate = Me.drtO
         Me.xgprofopt.FixedHeaderRows.Add(Me.cmrO)
+        Me.xgprofopt.FixedFooterRows.Add(New Xceed.Grid.InsertionRow)
         Me.xgprofopt.Location = New System.Drawing.Point(13, 37)
         Me.xgprofopt.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         Me.xgprofopt.Name = "xgprofopt"
