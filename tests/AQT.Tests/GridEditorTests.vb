@@ -1,5 +1,6 @@
 ' Grid cells edited the way a user edits them, through the program's own windows: Tools >
-' Parameters' new-row line (J8) and the Customize Shortcut keys window with its key combo (J38).
+' Parameters' new-row line (J8), the Customize Shortcut keys window with its key combo (J38) and
+' the Database Profiles page's new-row line (J35).
 Imports AQT
 
 Public Class GridEditorTests
@@ -17,16 +18,21 @@ Public Class GridEditorTests
         Press(area, k)
     End Sub
 
+    ' Shows the form and gives its grid NAME and the grid's new-row line.
+    Private Shared Function NewRowLine(f As Form, name As String, ByRef xg As Xceed.Grid.GridControl) As Xceed.Grid.InsertionRow
+        f.Show()
+        xg = CType(f.Controls.Find(name, True)(0), Xceed.Grid.GridControl)
+        Return xg.HeaderRows.Concat(xg.FixedFooterRows).OfType(Of Xceed.Grid.InsertionRow)().First()
+    End Function
+
     ' A name, Tab, a value and Return in the new-row line add the parameter (the dialog's accept
     ' button must not take Return, nor its next control Tab); Shift+Tab goes back a cell.
     <Fact>
     Public Sub Parameters_new_row_typed_with_Tab_and_Return_is_added()
         ProgramDb.StartProgram()
-        Dim f As New dbaparameters
-        f.Show()
+        Dim f As New dbaparameters, xg As Xceed.Grid.GridControl = Nothing
         Try
-            Dim xg = CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl)
-            Dim ins = xg.HeaderRows.OfType(Of Xceed.Grid.InsertionRow)().First()
+            Dim ins = NewRowLine(f, "xg", xg)
             Dim n = xg.DataRows.Count
             TypeIn(ins.Cells(0), "p14", Keys.Tab)
             Assert.Same(ins.Cells(3), xg.CurrentCell)
@@ -86,6 +92,24 @@ Public Class GridEditorTests
         Assert.DoesNotContain(",:", "," & Get_Setting("Menu", "T19"))
         ApplyMenuShortCutKeys(ms.Items, ":" & CInt(Keys.Control Or Keys.F6) & ",") ' as saved before
         Assert.Equal(Keys.None, CType(create.DropDownItems(0), ToolStripMenuItem).ShortcutKeys)
+    End Sub
+
+    ' Options > Database Profiles: a profile typed in the grid's new-row line becomes a row for Save.
+    <Fact>
+    Public Sub Profiles_new_row_typed_is_added()
+        ProgramDb.StartProgram()
+        Dim f As New dbaoptions, xg As Xceed.Grid.GridControl = Nothing
+        Try
+            Dim ins = NewRowLine(f, "xgprof", xg)
+            TypeIn(ins.Cells(0), "p19", Keys.Tab)
+            TypeIn(ins.Cells(1), "PostgreSQL Unicode", Keys.Return)
+            Dim r = xg.DataRows(xg.DataRows.Count - 1)
+            Assert.Equal("p19", CStr(r.Cells(0).Value))
+            Assert.Equal("PostgreSQL Unicode", CStr(r.Cells(1).Value))
+            Assert.True(f.Controls.Find("comprofsave", True)(0).Enabled)
+        Finally
+            f.Close()
+        End Try
     End Sub
 
 End Class
