@@ -129,7 +129,8 @@ Friend Module ModGrid
 
     ''' <summary>
     ''' Puts the text s into the cell as a value of the column's type; text that is not a value of
-    ''' that type (or is empty for a non-text column) leaves the cell null.
+    ''' that type (or is empty for a non-text column) leaves the cell null. A date is read in its
+    ''' column's format (the date option the library wrote it in) before the current culture's.
     ''' </summary>
     Public Sub grid_set_cell_value(ByVal c As Cell, ByVal s As Object, ByVal tcode As String)
         If c Is Nothing Then Exit Sub
@@ -147,7 +148,14 @@ Friend Module ModGrid
                 Case "b"
                     c.Value = is_yes(t) Or t = "1" Or LCase(t) = "true"
                 Case "d"
-                    If IsDate(t) Then c.Value = CDate(t) Else c.Value = Nothing
+                    Dim d As Date
+                    If c.ParentColumn IsNot Nothing AndAlso Date.TryParseExact(t, c.ParentColumn.FormatSpecifier, Nothing, Globalization.DateTimeStyles.None, d) Then
+                        c.Value = d
+                    ElseIf IsDate(t) Then
+                        c.Value = CDate(t)
+                    Else
+                        c.Value = Nothing
+                    End If
                 Case Else
                     c.Value = t
             End Select

@@ -576,6 +576,7 @@ Partial Friend Class dbadata
                             f.xgData.Columns(c - 1).Title = words(c)
                             f.xgData.Columns(c - 1).Width = col_widths(c)
                             f.xgData.Columns(c - 1).NullText = opt.null_display(db)
+                            If word = "d" Then f.xgData.Columns(c - 1).FormatSpecifier = opt.date_format(db)
 
                                 Tagaq = CType(querycols.Item(c), aqtdbinterface.aqtcolinfo)
                             Tagaq.colname = words(c)
