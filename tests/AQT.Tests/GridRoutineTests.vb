@@ -58,4 +58,23 @@ Public Class GridRoutineTests
         End Try
     End Sub
 
+    ' A query's dates show in the date option's format with their own day and month (J6, J35).
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub A_result_grid_shows_dates_in_the_date_option(envvar As String)
+        ProgramDb.StartProgram()
+        Dim old = opt.date_format.value
+        opt.date_format.value = "dd.MM.yyyy"
+        Try
+            Dim db = ProgramDb.Open(envvar), xg As New Xceed.Grid.GridControl
+            Dim ok As Boolean, result As String = "", numcols As Integer
+            do_sql_new(db, "select date '2024-03-05' as a, date '2024-03-25' as b", 100, 1000, xg, "Y", ok, result, numcols, s:=New ToolStripStatusLabel)
+            Assert.True(ok, result)
+            Assert.Equal({"05.03.2024", "25.03.2024"}, xg.DataRows(0).Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) c.GetDisplayText()).ToArray())
+            db.dbobj.Disconnect()
+        Finally
+            opt.date_format.value = old
+        End Try
+    End Sub
+
 End Class
