@@ -72,7 +72,7 @@ Partial Friend Module ModGrid
 
     ''' <summary>
     ''' Colours the cells that the highlight rules (aqtcellhigh) match; with onlyshow the rows
-    ''' with no match are hidden. Returns the number of rows matched.
+    ''' with no match are hidden. Returns the number of cells matched.
     ''' </summary>
     Public Function GridHighlightCells(ByVal xg As GridControl, ByVal highlights As Collection, ByVal onlyshow As Boolean) As Long
         Dim n As Long = 0
@@ -82,16 +82,16 @@ Partial Friend Module ModGrid
             If h.colindex >= 0 Then h.isnumeric = GridColIsNumeric(xg.Columns(h.colindex))
         Next
         For Each r As DataRow In xg.DataRows
-            Dim matched As Boolean = False
+            Dim matched As New List(Of Short)
             For Each c As Cell In r.Cells
                 c.ResetBackColor()
                 c.ResetForeColor()
             Next
             For Each h As aqtcellhigh In highlights
-                If h.HighlightCell(r) Then matched = True
+                If h.HighlightCell(r) AndAlso Not matched.Contains(h.colindex) Then matched.Add(h.colindex)
             Next
-            If matched Then n += 1
-            If onlyshow Then r.Visible = matched Else r.Visible = True
+            n += matched.Count
+            If onlyshow Then r.Visible = matched.Count > 0 Else r.Visible = True
         Next
         Return n
     End Function
