@@ -132,8 +132,8 @@ Partial Friend Module ModGrid
 
     ''' <summary>
     ''' The layout of a data grid as text, one "key=value" line each: columns (order, width,
-    ''' visibility, sort, fixed), grouping, group calculations, style, the shown parts and the cell
-    ''' highlights. grid_set_state_net puts it back.
+    ''' visibility, sort, fixed, format), grouping, group calculations, style, the shown parts and
+    ''' the cell highlights. grid_set_state_net puts it back.
     ''' </summary>
     Public Function grid_save_state_net(ByVal xg As GridControl, ByVal groupcals As Collection, ByVal groupcalsTxtRow As Boolean, ByVal groupcalsText As String, ByVal stylesheet As String, ByVal groupby_vis As Boolean, ByVal rowselect_vis As Boolean, ByVal fixed_height As Boolean, ByVal groupcalsShowWhenCollapsed As Boolean, ByVal cellhighlights As Collection, ByVal cellhighlight_onlyshow As Boolean) As String
         Dim sb As New System.Text.StringBuilder
@@ -150,7 +150,7 @@ Partial Friend Module ModGrid
             Dim sortc As String = "N"
             If col.SortDirection = SortDirection.Ascending Then sortc = "A"
             If col.SortDirection = SortDirection.Descending Then sortc = "D"
-            sb.Append("col=" & col.FieldName & Chr(9) & set_yn(col.Visible, False) & Chr(9) & col.Width & Chr(9) & col.VisibleIndex & Chr(9) & sortc & Chr(9) & set_yn(col.Fixed, False) & vbCrLf)
+            sb.Append("col=" & col.FieldName & Chr(9) & set_yn(col.Visible, False) & Chr(9) & col.Width & Chr(9) & col.VisibleIndex & Chr(9) & sortc & Chr(9) & set_yn(col.Fixed, False) & Chr(9) & col.FormatSpecifier & vbCrLf)
         Next
         For Each g As Group In xg.GroupTemplates
             sb.Append("group=" & g.GroupBy & vbCrLf)
@@ -170,8 +170,9 @@ Partial Friend Module ModGrid
 
     ''' <summary>
     ''' Puts back a layout written by grid_save_state_net: the columns it names get their place,
-    ''' width, visibility, sort and fixing; grouping, group calculations, style and highlights are
-    ''' returned through the ByRef arguments. reapply_colwidths False keeps the present widths.
+    ''' width, visibility, sort, fixing and format (a layout saved without formats keeps the present
+    ''' ones); grouping, group calculations, style and highlights are returned through the ByRef
+    ''' arguments. reapply_colwidths False keeps the present widths.
     ''' </summary>
     Public Sub grid_set_state_net(ByVal xg As GridControl, ByVal state As String, ByVal groupbyrow As GroupByRow, ByRef groupcals As Collection, ByRef groupcalsText As String, ByRef groupcalsTxtRow As Boolean, ByRef show_tots As Boolean, ByRef showGridFilter As Boolean, ByRef stylesheet As String, ByVal need_init As Boolean, ByRef grid_varh As Boolean, ByVal db As AQTDatabase, ByVal oldformat As Boolean, ByVal reapply_colwidths As Boolean, ByRef groupcalsShowWhenCollapsed As Boolean, ByRef cellhighlights As Collection, ByRef cellhighlight_onlyshow As Boolean)
         Dim key, value As String
@@ -206,6 +207,7 @@ Partial Friend Module ModGrid
                         Case "D" : col.SortDirection = SortDirection.Descending
                     End Select
                     col.Fixed = is_yes(f(5))
+                    If UBound(f) > 5 Then col.FormatSpecifier = f(6)
                 Case "group"
                     If grid_get_colno_from_name_xg(xg, value, False) >= 0 Then groups.Add(value)
                 Case "calc"
