@@ -77,4 +77,26 @@ Public Class GridRoutineTests
         End Try
     End Sub
 
+    ' A saved layout keeps each column's format (J11, J13); a layout saved without formats still
+    ' loads and keeps the present one.
+    <Fact>
+    Public Sub A_saved_layout_keeps_column_formats()
+        ProgramDb.StartProgram()
+        Dim grids = Enumerable.Range(0, 2).Select(Function(i) New Xceed.Grid.GridControl).ToArray()
+        For Each xg In grids
+            xg.Columns.Add(New Xceed.Grid.Column("cost", GetType(Double)))
+            grid_add_row(xg, 2.5)
+        Next
+        grids(0).Columns(0).FormatSpecifier = "#,##0.00"
+        grids(0).Columns(0).Visible = False
+        Dim state = grid_save_state_net(grids(0), Nothing, False, "", "", False, True, False, False, Nothing, False)
+        For Each st In {state, state.Replace(vbTab & "#,##0.00", "")}
+            Dim gc As Collection = Nothing, txt = "", b As Boolean, hl As Collection = Nothing
+            grids(1).Columns(0).Visible = True
+            grid_set_state_net(grids(1), st, Nothing, gc, txt, b, b, b, txt, False, b, Nothing, False, True, b, hl, b)
+            Assert.False(grids(1).Columns(0).Visible)
+            Assert.Equal("2.50", grids(1).DataRows(0).Cells(0).GetDisplayText())
+        Next
+    End Sub
+
 End Class
