@@ -58,4 +58,45 @@ Public Class GridRoutineTests
         End Try
     End Sub
 
+    ' A query's dates show in the date option's format with their own day and month (J6, J35).
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub A_result_grid_shows_dates_in_the_date_option(envvar As String)
+        ProgramDb.StartProgram()
+        Dim old = opt.date_format.value
+        opt.date_format.value = "dd.MM.yyyy"
+        Try
+            Dim db = ProgramDb.Open(envvar), xg As New Xceed.Grid.GridControl
+            Dim ok As Boolean, result As String = "", numcols As Integer
+            do_sql_new(db, "select date '2024-03-05' as a, date '2024-03-25' as b", 100, 1000, xg, "Y", ok, result, numcols, s:=New ToolStripStatusLabel)
+            Assert.True(ok, result)
+            Assert.Equal({"05.03.2024", "25.03.2024"}, xg.DataRows(0).Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) c.GetDisplayText()).ToArray())
+            db.dbobj.Disconnect()
+        Finally
+            opt.date_format.value = old
+        End Try
+    End Sub
+
+    ' A saved layout keeps each column's format (J11, J13); a layout saved without formats still
+    ' loads and keeps the present one.
+    <Fact>
+    Public Sub A_saved_layout_keeps_column_formats()
+        ProgramDb.StartProgram()
+        Dim grids = Enumerable.Range(0, 2).Select(Function(i) New Xceed.Grid.GridControl).ToArray()
+        For Each xg In grids
+            xg.Columns.Add(New Xceed.Grid.Column("cost", GetType(Double)))
+            grid_add_row(xg, 2.5)
+        Next
+        grids(0).Columns(0).FormatSpecifier = "#,##0.00"
+        grids(0).Columns(0).Visible = False
+        Dim state = grid_save_state_net(grids(0), Nothing, False, "", "", False, True, False, False, Nothing, False)
+        For Each st In {state, state.Replace(vbTab & "#,##0.00", "")}
+            Dim gc As Collection = Nothing, txt = "", b As Boolean, hl As Collection = Nothing
+            grids(1).Columns(0).Visible = True
+            grid_set_state_net(grids(1), st, Nothing, gc, txt, b, b, b, txt, False, b, Nothing, False, True, b, hl, b)
+            Assert.False(grids(1).Columns(0).Visible)
+            Assert.Equal("2.50", grids(1).DataRows(0).Cells(0).GetDisplayText())
+        Next
+    End Sub
+
 End Class
