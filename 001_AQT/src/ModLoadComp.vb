@@ -147,7 +147,7 @@ Partial Module ModComp
     ''' by key and compared column by column (compare_row); differences go to the grids xg0/xg1
     ''' when given, the report file, the difference file and the resync script. With two-pass,
     ''' the differing rows are read again by key (compare_data_two_pass). compare_rc returns 0
-    ''' when the data is the same, 4 when it differs, 8 when the compare stopped, 12 when it
+    ''' when the compare completed (the data the same or not), 8 when it stopped, 12 when it
     ''' could not start; datacomp_options.comp_rc is 1 when aborted and 4 when no key was found.
     ''' </summary>
     Public Function compare_data(ByVal bat_mode As Boolean, ByRef compare_rc As Short, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, _
@@ -476,7 +476,7 @@ exit_now:
                 If .gen_sql_flag <> 0 Then s &= ". Resync statements=" & .num_script_statements
                 If msg = "" Then
                     msg = "Compare complete. " & s
-                    compare_rc = IIf(numdiff = 0, 0, 4)
+                    compare_rc = 0
                 Else
                     msg = msg & ". " & s
                     compare_rc = 8

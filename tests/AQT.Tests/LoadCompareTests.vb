@@ -109,8 +109,8 @@ Public Class LoadCompareTests
             Dim res As String = ""
             Dim err = interpret_aqtcomm("--aqt datacomp,dbs1=" & db.Name & ",tab1=" & t & "a,dbs2=" & db.Name & ",tab2=" & t & "b" &
                 ",genscript=1,genfile=" & script & ",rptfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
-            ' Differences make the command fail (the batch exit code), and the script makes table 1 as table 2.
-            Assert.StartsWith("***ERROR", err)
+            ' Differences are a result, not an error, and the script makes table 1 as table 2.
+            Assert.True(err = "", err & " / " & res)
             Assert.Contains("Same=1, different=1, only in table1=1, only in table2=1", res)
             Assert.Equal("update " & t & "a set name='new' where id=2;" & vbLf & "delete from " & t & "a where id=3;" & vbLf &
                 "insert into " & t & "a (id, name) values(4, 'added');", File.ReadAllText(script).Replace(vbCr, "").Trim())
