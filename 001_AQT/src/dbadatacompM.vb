@@ -632,7 +632,7 @@ err_handler:
             LoadOptionGridOne(xgopts, "Maximum rows to compare (0=all)", base_compopt.maxrows, 9)
             LoadOptionGridOne(xgopts, "Stop after number of differences (0=no limit)", base_compopt.maxdiffs, 10)
             LoadOptionGridOne(xgopts, "Compare full LOB value?", base_compopt.compare_blobs, 6, enc)
-            LoadOptionGridOne(xgopts, "Ignore case?", base_compopt.matchcase, 7, enc)
+            LoadOptionGridOne(xgopts, "Ignore case?", Not base_compopt.matchcase, 7, enc)
             LoadOptionGridOne(xgopts, "Treat zero-length strings as nulls?", base_compopt.matchnulls, 8, enc)
             LoadOptionGridOne(xgopts, "Ignore difference in timestamp scale?", base_compopt.ignore_diff_in_tstamp_scale, 11, enc)
             LoadOptionGridOne(xgopts, "Numeric compare option", base_compopt.numeric_compare, 12)
@@ -801,7 +801,7 @@ err_handler:
                     Case 4 : base_compopt.do_report = sval
                     Case 5 : base_compopt.report_filename = sval
                     Case 6 : base_compopt.compare_blobs = sval
-                    Case 7 : base_compopt.matchcase = sval
+                    Case 7 : base_compopt.matchcase = Not CBool(sval)
                     Case 8 : base_compopt.matchnulls = sval
                     Case 9 : base_compopt.maxrows = sval
                     ' Val turns unparsable text into 0 and stops at the first non-numeric

@@ -122,4 +122,47 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
+    ' Compare all Tables in Schema (J23), "Ignore case?" True, each table against its name with
+    ' "_b" (Match tables): Red against RED is the same, a row that differs is a difference.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Schema_compare_ignores_case_when_asked_and_reports_differences(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim t = "jtc_m" & Guid.NewGuid().ToString("N").Substring(0, 8), sch = If(envvar = "AQT_TEST_PG", "public", "")
+        For Each s In {"c", "c_b", "i", "i_b"}
+            Exec(db, "create table " & t & s & " (id integer not null primary key, name varchar(20))")
+        Next
+        Dim w As New dbadatacompM
+        Try
+            Exec(db, "insert into " & t & "c values (1, 'Red')")
+            Exec(db, "insert into " & t & "c_b values (1, 'RED')")
+            Exec(db, "insert into " & t & "i values (1, 'x'), (2, 'y')")
+            Exec(db, "insert into " & t & "i_b values (1, 'x'), (2, 'z')")
+            datacomp_options_mult = New AQTCompOptionsM With {.dbs2 = db, .dbname2 = db.Name, .schema2 = sch, .match_tables = "<name>_b"}
+            Dim tm As New Timer With {.Interval = 200}
+            AddHandler tm.Tick, Sub()
+                                    Dim x = Application.OpenForms.OfType(Of dbaregx)().FirstOrDefault()
+                                    If x IsNot Nothing Then tm.Stop() : x.comok.PerformClick()
+                                End Sub
+            tm.Start()
+            w.Show()
+            tm.Dispose()
+            w.setvars(db, sch, "", Nothing, "")
+            Dim grid = Function(n As String) CType(w.Controls.Find(n, True)(0), Xceed.Grid.GridControl)
+            grid("xgopts").DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) r.Cells(0).Value = "Ignore case?").Cells(1).Value = "True"
+            Dim row = Function(n As String) grid("xg").DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) r.Cells(1).Value = t & n)
+            For Each r In grid("xg").DataRows.Cast(Of Xceed.Grid.DataRow)
+                r.Cells(0).Value = r.Cells(1).Value = t & "c" Or r.Cells(1).Value = t & "i"
+            Next
+            w.btncomp.PerformClick()
+            Assert.Equal("Compared OK|Compared with differences", row("c").Cells(3).Value & "|" & row("i").Cells(3).Value)
+        Finally
+            w.Close()
+            For Each s In {"c", "c_b", "i", "i_b"}
+                Exec(db, "drop table " & t & s)
+            Next
+            CloseDb(db)
+        End Try
+    End Sub
+
 End Class
