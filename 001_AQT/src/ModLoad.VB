@@ -1163,7 +1163,7 @@ Exiting:
                 If abort Then Exit Do
             End If
             If load_options.source_type = "F" Then
-                numrows = splitup_line_simple(inputline, delim, numcols, data_values, False, False, False, False, sdelim, False, False, False)
+                numrows = splitup_line_simple(inputline, delim, numcols, data_values, True, False, False, False, sdelim, False, False, False)
                 If linecount = 1 Then numcols = numrows
                 If linecount > numrows_to_test And numrows_to_test <> 0 Then gotdata = False : Exit Do
             Else

@@ -70,7 +70,8 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
-    ' The load reads the file while the create-table option scans it for the column types.
+    ' The load reads the file while the create-table option scans it for the column types; an
+    ' empty last field (the line ends in the delimiter) is an empty value.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Load_creates_the_table_from_the_file_it_loads(envvar As String)
@@ -79,13 +80,13 @@ Public Class LoadCompareTests
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)
         Dim fn = Path.Combine(dir, "in.csv")
-        File.WriteAllText(fn, "id,name,amount" & vbCrLf & "1,abc,1.5" & vbCrLf & "22,defgh,-3.25" & vbCrLf)
+        File.WriteAllText(fn, "id,name,amount" & vbCrLf & "1,abc,1.5" & vbCrLf & "22,defgh,-3.25" & vbCrLf & "3,x," & vbCrLf)
         Try
             Dim res As String = ""
             Dim err = interpret_aqtcomm("--aqt load,dbs=" & db.Name & ",tab=" & t & ",tabcols=(id,name,amount),source=file,filename=" & fn &
                 ",fileheader=y,delim=comma,tabcreate=y,reportfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
             Assert.True(err = "", err & " / " & res)
-            Assert.Equal("1" & vbTab & "abc" & vbTab & "1.50|22" & vbTab & "defgh" & vbTab & "-3.25", Rows(db, "select id, name, amount from " & t & " order by id"))
+            Assert.Equal("1" & vbTab & "abc" & vbTab & "1.50|3" & vbTab & "x" & vbTab & "|22" & vbTab & "defgh" & vbTab & "-3.25", Rows(db, "select id, name, amount from " & t & " order by id"))
         Finally
             SQLExecD(db, "drop table " & t, False, "", True, False)
             CloseDb(db)
