@@ -388,15 +388,15 @@ nextrel:
 
         Try
             init_array(line)
-            ' s holds tab-separated entries, each split by LF into fields: 1 parameter, 2 and 3
+            ' s holds records ended by Chr(3), each split by Chr(4) into fields: 1 parameter, 2 and 3
             ' the two values, 5 the status. At most 1000 entries are read.
-            words_count = splitup_line_simple(s, vbTab, 1000, words, True, False, False, False, "", False, False)
+            words_count = splitup_line_simple(s, Chr(3), 1000, words, True, False, False, False, "", False, False)
             xgdetail.DataRows.Clear()
             ' The grid is hidden while rows are added and shown again after the loop.
             xgdetail.Visible = False
 
             For j = 1 To words_count
-                splitup_line_simple(words(j), vbLf, 5, line, True, True, False, False, "", False, False)
+                splitup_line_simple(words(j), Chr(4), 5, line, True, True, False, False, "", False, False)
                 rowx = xgdetail.DataRows.AddNew
                 gridLoading = True
                 CType(rowx, CellRow).Cells(0).Value = line(1)
