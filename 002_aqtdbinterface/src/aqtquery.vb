@@ -472,7 +472,8 @@ End Enum
     End Sub
 
     ''' <summary>
-    ''' A value starting with "&lt;aqtfile&gt;" sends the contents of that file; "(null)" sends NULL.
+    ''' A value starting with "&lt;aqtfile&gt;" sends the contents of that file; "(null)" or NULL in
+    ''' any case (the program's null marks) sends NULL.
     ''' </summary>
     Public Function SetParmValue(ByVal i As Integer, ByVal value As String) As Short
         Dim p As aqtparminfo
@@ -580,7 +581,7 @@ End Enum
                 Marshal.WriteInt16(parmbuf(i), bytes.Length, 0)
                 colsize = p.parmprec
                 If colsize <= 0 Or is_char_type(sqltype) Then colsize = Math.Max(colsize, Math.Max(Len(p.parmvalue), 1))
-                If p.parmvalue = AQTNULLB Or (ptype = SQL_PARAM_OUTPUT) Then
+                If p.parmvalue = AQTNULLB Or UCase(p.parmvalue) = "NULL" Or (ptype = SQL_PARAM_OUTPUT) Then
                     ind = SQL_NULL_DATA
                 Else
                     ind = bytes.Length

@@ -232,6 +232,30 @@ Public Class LibraryTests
         Assert.Equal("second", Assert.Single(r)(1))
     End Sub
 
+    ' Run Procedure (J16) sends a parameter typed as NULL as NULL, and its call copied to an SQL
+    ' window as value=Null: the library binds both as NULL, as it does "(null)".
+    <Theory, MemberData(NameOf(Dbs))>
+    Public Sub Null_marked_procedure_parameter_is_bound_as_null(envvar As String)
+        Dim db = Open(envvar)
+        Dim pg = envvar = "AQT_TEST_PG"
+        Exec(db, If(pg, "DROP FUNCTION IF EXISTS aqt_nullarg(integer)", "DROP PROCEDURE IF EXISTS aqt_nullarg"))
+        Exec(db, If(pg, "CREATE FUNCTION aqt_nullarg(p integer) RETURNS integer LANGUAGE sql AS 'SELECT COALESCE(p, -1)'",
+                    "CREATE PROCEDURE aqt_nullarg(p integer) SELECT COALESCE(p, -1)"))
+        For Each v In {"NULL", "Null"}
+            Dim q = db.CreateQuery(-1)
+            Assert.Equal(0, CInt(q.Prepare("{ call aqt_nullarg(?) }")))
+            q.ClearParms()
+            q.AddParm("p", 4, 10, 0, True, 1)
+            q.SetParmValue(1, v)
+            Dim rc As Integer = q.BindParms(True)
+            Assert.True(rc = 0 Or rc = 1, q.GetError())
+            rc = q.Execute(False)
+            Assert.True(rc = 0 Or rc = 1, v & ": " & q.GetError())
+            Assert.Equal("-1", Assert.Single(Rows(q))(1))
+            q.CloseQuery("test", True)
+        Next
+    End Sub
+
     <Theory, MemberData(NameOf(Dbs))>
     Public Sub Rollback_undoes_an_insert_in_a_transaction(envvar As String)
         Dim db = MakeTables(envvar)
