@@ -24,7 +24,7 @@ Public Class GridRoutineTests
         ProgramDb.StartProgram()
         If load_options_mult Is Nothing Then load_options_mult = New AQTLoadOptionsMult
         For Each w In {New Object() {New dbaloadM, "SaveOptions", 14S, "base_loadopt", "identity_insert"},
-                       New Object() {New dbadatacompM, "SaveOptionsFromGrid", 7S, "base_compopt", "matchcase"}}
+                       New Object() {New dbadatacompM, "SaveOptionsFromGrid", 6S, "base_compopt", "compare_blobs"}}
             Invoke(w(0), "LoadOptions", "")
             Dim xg As Xceed.Grid.GridControl = Member(w(0), "xgopts")
             Dim r = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(x) CShort(x.Tag) = w(2))
