@@ -70,7 +70,8 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
-    ' The load reads the file while the create-table option scans it for the column types.
+    ' The load reads the file while the create-table option scans it for the column types; an
+    ' empty last field (the line ends in the delimiter) is an empty value.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Load_creates_the_table_from_the_file_it_loads(envvar As String)
@@ -79,13 +80,13 @@ Public Class LoadCompareTests
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)
         Dim fn = Path.Combine(dir, "in.csv")
-        File.WriteAllText(fn, "id,name,amount" & vbCrLf & "1,abc,1.5" & vbCrLf & "22,defgh,-3.25" & vbCrLf)
+        File.WriteAllText(fn, "id,name,amount" & vbCrLf & "1,abc,1.5" & vbCrLf & "22,defgh,-3.25" & vbCrLf & "3,x," & vbCrLf)
         Try
             Dim res As String = ""
             Dim err = interpret_aqtcomm("--aqt load,dbs=" & db.Name & ",tab=" & t & ",tabcols=(id,name,amount),source=file,filename=" & fn &
                 ",fileheader=y,delim=comma,tabcreate=y,reportfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
             Assert.True(err = "", err & " / " & res)
-            Assert.Equal("1" & vbTab & "abc" & vbTab & "1.50|22" & vbTab & "defgh" & vbTab & "-3.25", Rows(db, "select id, name, amount from " & t & " order by id"))
+            Assert.Equal("1" & vbTab & "abc" & vbTab & "1.50|3" & vbTab & "x" & vbTab & "|22" & vbTab & "defgh" & vbTab & "-3.25", Rows(db, "select id, name, amount from " & t & " order by id"))
         Finally
             SQLExecD(db, "drop table " & t, False, "", True, False)
             CloseDb(db)
@@ -109,8 +110,8 @@ Public Class LoadCompareTests
             Dim res As String = ""
             Dim err = interpret_aqtcomm("--aqt datacomp,dbs1=" & db.Name & ",tab1=" & t & "a,dbs2=" & db.Name & ",tab2=" & t & "b" &
                 ",genscript=1,genfile=" & script & ",rptfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
-            ' Differences make the command fail (the batch exit code), and the script makes table 1 as table 2.
-            Assert.StartsWith("***ERROR", err)
+            ' Differences are a result, not an error, and the script makes table 1 as table 2.
+            Assert.True(err = "", err & " / " & res)
             Assert.Contains("Same=1, different=1, only in table1=1, only in table2=1", res)
             Assert.Equal("update " & t & "a set name='new' where id=2;" & vbLf & "delete from " & t & "a where id=3;" & vbLf &
                 "insert into " & t & "a (id, name) values(4, 'added');", File.ReadAllText(script).Replace(vbCr, "").Trim())
@@ -119,6 +120,49 @@ Public Class LoadCompareTests
             Exec(db, "drop table " & t & "b")
             CloseDb(db)
             Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Compare all Tables in Schema (J23), "Ignore case?" True, each table against its name with
+    ' "_b" (Match tables): Red against RED is the same, a row that differs is a difference.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Schema_compare_ignores_case_when_asked_and_reports_differences(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim t = "jtc_m" & Guid.NewGuid().ToString("N").Substring(0, 8), sch = If(envvar = "AQT_TEST_PG", "public", "")
+        For Each s In {"c", "c_b", "i", "i_b"}
+            Exec(db, "create table " & t & s & " (id integer not null primary key, name varchar(20))")
+        Next
+        Dim w As New dbadatacompM
+        Try
+            Exec(db, "insert into " & t & "c values (1, 'Red')")
+            Exec(db, "insert into " & t & "c_b values (1, 'RED')")
+            Exec(db, "insert into " & t & "i values (1, 'x'), (2, 'y')")
+            Exec(db, "insert into " & t & "i_b values (1, 'x'), (2, 'z')")
+            datacomp_options_mult = New AQTCompOptionsM With {.dbs2 = db, .dbname2 = db.Name, .schema2 = sch, .match_tables = "<name>_b"}
+            Dim tm As New Timer With {.Interval = 200}
+            AddHandler tm.Tick, Sub()
+                                    Dim x = Application.OpenForms.OfType(Of dbaregx)().FirstOrDefault()
+                                    If x IsNot Nothing Then tm.Stop() : x.comok.PerformClick()
+                                End Sub
+            tm.Start()
+            w.Show()
+            tm.Dispose()
+            w.setvars(db, sch, "", Nothing, "")
+            Dim grid = Function(n As String) CType(w.Controls.Find(n, True)(0), Xceed.Grid.GridControl)
+            grid("xgopts").DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) r.Cells(0).Value = "Ignore case?").Cells(1).Value = "True"
+            Dim row = Function(n As String) grid("xg").DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) r.Cells(1).Value = t & n)
+            For Each r In grid("xg").DataRows.Cast(Of Xceed.Grid.DataRow)
+                r.Cells(0).Value = r.Cells(1).Value = t & "c" Or r.Cells(1).Value = t & "i"
+            Next
+            w.btncomp.PerformClick()
+            Assert.Equal("Compared OK|Compared with differences", row("c").Cells(3).Value & "|" & row("i").Cells(3).Value)
+        Finally
+            w.Close()
+            For Each s In {"c", "c_b", "i", "i_b"}
+                Exec(db, "drop table " & t & s)
+            Next
+            CloseDb(db)
         End Try
     End Sub
 
