@@ -65,6 +65,9 @@ Public Class CfgTests
             Assert.Equal("id", Trim(Grid(db, 3, Detail(db, "T", "Primary Key"), s, "a", "T").DataRows(0).Cells(0).Value))
             Assert.Equal("a", Grid(db, 3, Detail(db, "T", "Referenced Tables (foreign keys)"), s, "b", "T").DataRows(0).Cells(1).Value)
             Assert.Equal({"a", "b", "v"}, get_schemaobj(db, s)(100).Cast(Of schematab).Select(Function(t) t.tabname))
+            ' The Simple DDL Generator's view query (the W type) gives the view's CREATE.
+            get_system_info_xg(New Xceed.Grid.GridControl, 9, db.db_group.view_query, db, "", s, "v", "", False, New ToolStripStatusLabel, Nothing, Nothing, "", "", "T")
+            Assert.StartsWith("create view " & s & ".v as SELECT", query_results(1, 1))
             Dim contains = db.db_group.datafind_types.Cast(Of AQTDBGroup.datafind_column_type).First(Function(t) StrComp(t.searchtype, "contains", CompareMethod.Text) = 0)
             Assert.True(contains.CanDoCaseIndependentSearch)
             Dim where = Replace(Replace(contains.searchstring, "<colname>", Replace(db.db_group.datafind_lower, "<colname>", "name")), "<value>", "ada")
