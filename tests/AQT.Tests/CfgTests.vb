@@ -163,23 +163,31 @@ Public Class CfgTests
         db.dbobj.Disconnect()
     End Sub
 
-    ' A script's --aqt genddl line (J27) writes the table's CREATE from the Table object.
+    ' A script's --aqt genddl line (J27) writes the table's CREATE from the Table object, with
+    ' MariaDB's columns of this database only (a same-named table in another database is left
+    ' out).
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Genddl_writes_the_create_table(envvar As String)
         Dim sch = "", db = OpenAdmin(envvar, sch)
         Dim t = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim f = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Dim gen = Function(o As String)
+                      Assert.Equal("", interpret_aqtcomm_ddlgen("--aqt genddl,db=" & db.Name & ",schema=" & sch & ",objname=" & o & ",filter=" & t & ",output=file,fname=" & f, Nothing, Nothing, "", Nothing))
+                      Return IO.File.ReadAllText(f)
+                  End Function
+        Dim other = If(db.aqt_type = "P", "", Column1(db, "select database()")(0) & "o")
         Exec(db, "create table " & t & " (id int not null, name varchar(20), amt decimal(9,2))")
         Try
-            Assert.Equal("", interpret_aqtcomm_ddlgen("--aqt genddl,db=" & db.Name & ",schema=" & sch & ",objname=Table,filter=" & t & ",output=file,fname=" & f, Nothing, Nothing, "", Nothing))
-            Dim ddl = IO.File.ReadAllText(f)
             If db.aqt_type = "P" Then
-                Assert.Contains("create table public." & t & " (id integer not null, name character varying(20), amt numeric(9,2))", ddl)
+                Assert.Contains("create table public." & t & " (id integer not null, name character varying(20), amt numeric(9,2))", gen("Table"))
             Else
-                Assert.Contains("create table " & t & " (id int not null, name varchar(20), amt decimal(9,2))", ddl)
+                Exec(db, "create database " & other)
+                Exec(db, "create table " & other & "." & t & " (id int, extra int)")
+                Assert.Contains("create table " & t & " (id int not null, name varchar(20), amt decimal(9,2))", gen("Table"))
             End If
         Finally
+            If other <> "" Then SQLExecD(db, "drop database " & other, False, "")
             Exec(db, "drop table " & t)
             IO.File.Delete(f)
             db.dbobj.Disconnect()
