@@ -165,7 +165,7 @@ Public Class CfgTests
 
     ' A script's --aqt genddl line (J27) writes the table's CREATE from the Table object, with
     ' MariaDB's columns of this database only (a same-named table in another database is left
-    ' out).
+    ' out), and on PostgreSQL a view's and an index's CREATE from the View and Index objects.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Genddl_writes_the_create_table(envvar As String)
@@ -181,6 +181,10 @@ Public Class CfgTests
         Try
             If db.aqt_type = "P" Then
                 Assert.Contains("create table public." & t & " (id integer not null, name character varying(20), amt numeric(9,2))", gen("Table"))
+                Exec(db, "create view " & t & "v as select id from " & t)
+                Exec(db, "create index " & t & "i on " & t & " (name)")
+                Assert.Contains("create view public." & t & "v as SELECT ", gen("View"))
+                Assert.Contains("CREATE INDEX " & t & "i ON public." & t & " USING btree (name);", gen("Index"))
             Else
                 Exec(db, "create database " & other)
                 Exec(db, "create table " & other & "." & t & " (id int, extra int)")
@@ -188,7 +192,7 @@ Public Class CfgTests
             End If
         Finally
             If other <> "" Then SQLExecD(db, "drop database " & other, False, "")
-            Exec(db, "drop table " & t)
+            SQLExecD(db, "drop table " & t & If(db.aqt_type = "P", " cascade", ""), False, "")
             IO.File.Delete(f)
             db.dbobj.Disconnect()
         End Try
