@@ -18,6 +18,7 @@ Partial Friend Class admtab
             End If
 
             populate_data(adm, Mode, modeindex, do_not_change_name)
+            If Mode <> "new" Or copy_data Then adm_populate_subobjects_obj(db, adm, Mode)
 
             If do_secobj Then
                 reset_relobjlist_loaded()
