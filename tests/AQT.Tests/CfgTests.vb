@@ -131,20 +131,53 @@ Public Class CfgTests
         End Try
     End Sub
 
-    ' Security > Grant and Revoke (J29): PUBLIC gets SELECT and loses it again.
+    ' Administer > Alter Table, Tools > Drop Tables and Security > Grant / Revoke (J28, J29): each
+    ' opens its window (admtab, admmult, admauth, set up as admin_show_object does) with the table's
+    ' columns and indexes, the schema's tables and the table's grantees; the SQL each generates
+    ' drops the index, revokes and grants the owner's privileges, and drops the table.
     <Fact>
-    Public Sub Admin_grant_and_revoke_on_a_table()
+    Public Sub Admin_windows_alter_table_drop_tables_and_grant_revoke()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
-        Dim t = "g" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim q = "select grantee from information_schema.role_table_grants where table_name = '" & t & "' and grantee = 'PUBLIC'"
-        Exec(db, "create table " & t & " (id int)")
+        Dim t = "w" & Guid.NewGuid().ToString("N").Substring(0, 8), pass(8) As String
+        Dim fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim act = Function(title As String) db.db_group.actions.admactions.Cast(Of admactionobj).First(Function(a) a.title = title).actionno
+        Dim run = Sub()
+                      For i = 1 To adm_sql_count : Exec(db, adm_sql(i).sql) : Next
+                  End Sub
+        Dim privs = Function() Column1(db, "select privilege_type || is_grantable from information_schema.table_privileges where table_name = '" & t & "' and privilege_type in ('SELECT', 'DELETE') order by 1")
+        adm_set_passparms(pass, sch, t, "public." & t)
+        Exec(db, "create table " & t & " (id int primary key, n int)")
+        Exec(db, "create index " & t & "_ix on " & t & " (n)")
         Try
-            Exec(db, ActionSql(db, "Grant", sch, t, "grantee", "public"))
-            Assert.Equal({"PUBLIC"}, Column1(db, q))
-            Exec(db, ActionSql(db, "Revoke", sch, t, "grantee", "public"))
-            Assert.Empty(Column1(db, q))
+            Dim tab As New admtab
+            tab.setvars(db, act("Alter Table"), pass, "alt", "T", "False")
+            Assert.Equal({"id", "n"}, tab.xgcol_0.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            tab.ss.SelectedTab = tab.ss.TabPages("_ss_TabPage4")
+            tab.xglist1.CurrentRow = tab.xglist1.DataRows(0)
+            tab.comdel1.PerformClick()
+            GetType(admtab).GetMethod("gen_sql", fl).Invoke(tab, {False})
+            Assert.Equal("drop index public." & t & "_ix", adm_sql(1).sql)
+            run()
+            tab.Close()
+            Dim auth As New admauth
+            auth.setvars(db, act("Grant / Revoke"), pass, Nothing, "T", "False")
+            Assert.Equal("aqt", auth.xg.DataRows(0).Cells(0).Value)
+            For Each m In {2, 1}
+                GetType(admauth).GetMethod("gen_sql", fl).Invoke(auth, {CShort(m)})
+                run()
+                Assert.Equal(If(m = 2, {}, {"DELETEYES", "SELECTYES"}), privs())
+            Next
+            auth.Close()
+            Dim sel As New Collection From {t}
+            Dim mult As New admmult
+            mult.setvars(db, act("Drop Tables"), pass, "T", False, Nothing, "", "False", "False", sel, "False")
+            mult.gen_sql(False)
+            Assert.Equal("drop table public." & t & Chr(1), GetType(admmult).GetField("outsql", fl).GetValue(mult))
+            Exec(db, "drop table public." & t)
+            mult.Close()
+            Assert.Empty(Columns(db, t))
         Finally
-            Exec(db, "drop table " & t)
+            SQLExecD(db, "drop table if exists " & t, False, "")
             db.dbobj.Disconnect()
         End Try
     End Sub
@@ -184,7 +217,7 @@ Public Class CfgTests
                 Exec(db, "create view " & t & "v as select id from " & t)
                 Exec(db, "create index " & t & "i on " & t & " (name)")
                 Assert.Contains("create view public." & t & "v as SELECT ", gen("View"))
-                Assert.Contains("CREATE INDEX " & t & "i ON public." & t & " USING btree (name);", gen("Index"))
+                Assert.Contains("CREATE INDEX " & t & "i ON public." & t & " USING btree (name);", gen("Index Definition"))
             Else
                 Exec(db, "create database " & other)
                 Exec(db, "create table " & other & "." & t & " (id int, extra int)")
