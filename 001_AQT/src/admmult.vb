@@ -191,7 +191,7 @@ erh:
 Exit_gen_sql:
         ToolStripStatusLabel1.Text = ""
         comabort.Enabled = False
-        comrun.Enabled = True
+        comrun.Enabled = (regtype = "X")
         Cursor.Current = Cursors.Default
     End Sub
     Sub populate_grid(ByRef show_selected_item As Boolean, ByRef filter_Renamed As String)
