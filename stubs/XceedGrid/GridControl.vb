@@ -1291,6 +1291,13 @@ Namespace Xceed.Grid
             Return MyBase.IsInputKey(keyData)
         End Function
 
+        ''' <summary>A typed character is the grid's while its current cell can be edited, so it starts the edit
+        ''' (OnKeyPress) before the form takes it as a mnemonic; Alt+letter (WM_SYSCHAR) still opens menus.</summary>
+        Protected Overrides Function IsInputChar(ByVal charCode As Char) As Boolean
+            Dim c = CurrentCell
+            Return (c IsNot Nothing AndAlso Not c.ReadOnly AndAlso c.CellEditorManager IsNot Nothing AndAlso Not Char.IsControl(charCode)) OrElse MyBase.IsInputChar(charCode)
+        End Function
+
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
             MyBase.OnKeyDown(e)
             If e.Handled Then Return
