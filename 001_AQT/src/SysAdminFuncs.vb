@@ -2,6 +2,7 @@ Partial Module sysadmin
 
     Public adm_link_cols As String
     Public adm_link_return As String
+    Public adm_link_parent As admobj
     Public adm_numitems As Short
     Public Const NUMENTRYSQL As Short = 10
     Public Const NUMOBJXREF As Short = 8

@@ -348,6 +348,7 @@ err_handler:
         End If
 
         adm_get_passparms(adm, pass_parms, right_grid) 'populate from passed parmss
+        If lmode Then adm.ParentObj = adm_link_parent
         'set global vars
 
         Mode = passed_mode

@@ -46,6 +46,7 @@ Partial Friend Class admtab
         Dim old_value As String = ""
         Dim sparms As String = ""
         adm_set_passparms(parms, schema, tname, fullname, parmno, parmname, new_value, old_value, sparms)
+        adm_link_parent = adm
         ' In redef mode the key of the selected row is put in adm_link_return before the dialog
         ' opens. In new mode it is not cleared here.
         If passmode = "redef" And Not (xg.CurrentRow Is Nothing) Then
