@@ -883,7 +883,7 @@ errh:
     ''' Sets every editable cell in the current selection to newtype, which is "Y", "G" or "N".
     ''' </summary>
     Private Sub ChangeAccess(ByVal newtype As String)
-        Dim i, j As Integer
+        Dim i, j, c As Integer
         Dim _parmvalue As String
         Dim row As Xceed.Grid.DataRow
         Dim rows As Xceed.Grid.Collections.ReadOnlyDataRowList
@@ -899,11 +899,12 @@ errh:
             For i = gridsel.GetStartRow To gridsel.GetEndRow
                 For j = gridsel.GetStartCol To gridsel.GetEndCol
                     row = rows.Item(i)
+                    c = xg.Columns.GetColumnAtDisplayableIndex(j).Index
 
                     'This is only used for changing authorities
-                    If Not row.Cells(j).ReadOnly Then
-                        row.Cells(j).Value = newtype
-                        _parmvalue = CStr(row.Cells(j).Tag)
+                    If Not row.Cells(c).ReadOnly Then
+                        row.Cells(c).Value = newtype
+                        _parmvalue = CStr(row.Cells(c).Tag)
                         If _parmvalue = "" Or _parmvalue Is Nothing Then
                             _parmvalue = "N"
                         End If
