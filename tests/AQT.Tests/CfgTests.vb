@@ -134,7 +134,8 @@ Public Class CfgTests
     ' Administer > Alter Table, Tools > Drop Tables and Security > Grant / Revoke (J28, J29): each
     ' opens its window (admtab, admmult, admauth, set up as admin_show_object does) with the table's
     ' columns and indexes, the schema's tables and the table's grantees; the SQL each generates
-    ' drops the index, revokes and grants the owner's privileges, and drops the table.
+    ' drops the index, revokes and grants the owner's privileges (and select to a user the Users
+    ' button adds), and drops the table.
     <Fact>
     Public Sub Admin_windows_alter_table_drop_tables_and_grant_revoke()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
@@ -167,6 +168,14 @@ Public Class CfgTests
                 run()
                 Assert.Equal(If(m = 2, {}, {"DELETEYES", "SELECTYES"}), privs())
             Next
+            ' Users adds the server's login roles; Grant access on the Select cell clicked grants select
+            auth._comshow_0.PerformClick()
+            Dim pg = auth.xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "postgres")
+            auth.xg.CurrentCell = pg.Cells(2)
+            auth._comgrant_0.PerformClick()
+            Assert.Equal("Y", pg.Cells(2).Value)
+            GetType(admauth).GetMethod("gen_sql", fl).Invoke(auth, {CShort(0)})
+            Assert.Equal("grant select on public." & t & " to postgres", adm_sql(1).sql)
             auth.Close()
             Dim sel As New Collection From {t}
             Dim mult As New admmult
