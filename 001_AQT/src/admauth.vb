@@ -805,7 +805,7 @@ errh:
             xg.SelectedRows.Clear()
             gridsel.ResetSelection()
             ' A header click selects the whole current column.
-            gridsel.SetSelection(0, xg.DataRows.Count - 1, xg.CurrentColumn.Index, xg.CurrentColumn.Index)
+            gridsel.SetSelection(0, xg.DataRows.Count - 1, xg.CurrentColumn.DisplayableIndex, xg.CurrentColumn.DisplayableIndex)
         Catch ex As Exception
             Call err_msg_simple("admauth > ColumnManagerRow1_Click: ", ex.Message, "")
         End Try
