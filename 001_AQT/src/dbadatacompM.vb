@@ -161,7 +161,7 @@ Partial Friend Class dbadatacompM
         SetRowSelectorWidth(xg)
         ' "Filter objects" is the placeholder text from txtfilter_Leave and counts as no filter.
         If Len(filterstr) > 0 And filterstr <> "Filter objects" Then
-            do_filter_xg(filterstr, xg, statmsg)
+            do_filter_xg(filterstr, xg, statmsg, 1, 0, "object", -1)
         End If
         ' Target names are filled only after all rows exist.
         SetSourceTableNamesFromMask()
@@ -496,7 +496,7 @@ err_handler:
     Private Sub txtfilter_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtfilter.TextChanged
         If loading_grid Then Exit Sub
         datacomp_options_mult.filter = Me.txtfilter.Text
-        do_filter_xg(Me.txtfilter.Text, Me.xg, Me.statmsg)
+        do_filter_xg(Me.txtfilter.Text, Me.xg, Me.statmsg, 1, 0, "object", -1)
         If Me.chkshowsel.Checked Then ShowSelected(True)
         GridSelectedMsg(statmsg, xg)
     End Sub

@@ -124,7 +124,8 @@ Public Class LoadCompareTests
     End Sub
 
     ' Compare all Tables in Schema (J23), "Ignore case?" True, each table against its name with
-    ' "_b" (Match tables): Red against RED is the same, a row that differs is a difference.
+    ' "_b" (Match tables): Red against RED is the same, a row that differs is a difference. The
+    ' filter box then keeps just the tables whose name holds the text typed.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Schema_compare_ignores_case_when_asked_and_reports_differences(envvar As String)
@@ -157,6 +158,8 @@ Public Class LoadCompareTests
             Next
             w.btncomp.PerformClick()
             Assert.Equal("Compared OK|Compared with differences", row("c").Cells(3).Value & "|" & row("i").Cells(3).Value)
+            w.txtfilter.Text = t.Substring(5) & "c"
+            Assert.Equal(t & "c|" & t & "c_b", String.Join("|", grid("xg").DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) r.Visible).Select(Function(r) r.Cells(1).Value)))
         Finally
             w.Close()
             For Each s In {"c", "c_b", "i", "i_b"}
