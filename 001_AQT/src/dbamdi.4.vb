@@ -447,7 +447,21 @@ Err_Handler:
   End Sub
 
   Private Sub dbamdi_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
+    ' Mono fires a menu item's shortcut for any MDI child, the first made winning; an item in a
+    ' disabled drop-down does not fire. The active child's items are merged into MainMenu1 by now.
+    For Each f As Form In Me.MdiChildren
+      If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is Me.ActiveMdiChild)
+    Next
+    enable_dropdowns(MainMenu1.Items, True)
+  End Sub
 
+  Private Sub enable_dropdowns(ByVal items As ToolStripItemCollection, ByVal enab As Boolean)
+    For Each t As ToolStripItem In items
+      If TypeOf t Is ToolStripDropDownItem AndAlso CType(t, ToolStripDropDownItem).HasDropDownItems Then
+        CType(t, ToolStripDropDownItem).DropDown.Enabled = enab
+        enable_dropdowns(CType(t, ToolStripDropDownItem).DropDownItems, enab)
+      End If
+    Next
   End Sub
 
   Private Sub ts_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked

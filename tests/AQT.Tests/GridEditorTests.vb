@@ -1,6 +1,7 @@
 ' Grid cells edited the way a user edits them, through the program's own windows: Tools >
 ' Parameters' new-row line (J8), the Customize Shortcut keys window with its key combo (J38) and
-' the Database Profiles page's new-row line (J35).
+' the Database Profiles page's new-row line (J35); and a menu key pressed in an MDI window
+' (issue 27).
 Imports AQT
 
 Public Class GridEditorTests
@@ -92,6 +93,28 @@ Public Class GridEditorTests
         Assert.DoesNotContain(",:", "," & Get_Setting("Menu", "T19"))
         ApplyMenuShortCutKeys(ms.Items, ":" & CInt(Keys.Control Or Keys.F6) & ",") ' as saved before
         Assert.Equal(Keys.None, CType(create.DropDownItems(0), ToolStripMenuItem).ShortcutKeys)
+    End Sub
+
+    ' Mono fires the first-made item with the key among all MDI windows (their items' top-level form
+    ' is the main window): Ctrl+A in the active Details window must run its own Select All.
+    <Fact>
+    Public Sub Menu_key_runs_the_active_MDI_windows_item()
+        ProgramDb.StartProgram()
+        Dim m As New dbamdi
+        RemoveHandler m.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), m, "dbamdi_Load"), EventHandler) ' the start is not under test
+        Dim w1 As New dbadetail With {.MdiParent = m}, w2 As New dbadetail With {.MdiParent = m}, hit As Form = Nothing
+        AddHandler w1.mensall.Click, Sub() hit = w1
+        AddHandler w2.mensall.Click, Sub() hit = w2
+        Try
+            m.Show() : w1.Show() : w2.Show()
+            For Each w In {w2, w1}
+                w.Activate()
+                Press(w, Keys.Control Or Keys.A)
+                Assert.Same(w, hit)
+            Next
+        Finally
+            w1.Dispose() : w2.Dispose() : m.Dispose()
+        End Try
     End Sub
 
     ' Options > Database Profiles: a profile typed in the grid's new-row line becomes a row for Save.
