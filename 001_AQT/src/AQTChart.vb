@@ -225,9 +225,9 @@ labelcol_found:
                 Return msg
 zaxiscol_found:
             End If
-            ' The z-axis stays on only when the matched grid index is above 0. A z column at grid
-            ' index 0 therefore turns it off here.
-            ZAxisUsed = ZAxisUsed And ZAxisColNum > 0
+            ' The z-axis stays on for any matched grid index, including 0. A z column that is not
+            ' found has already returned above.
+            ZAxisUsed = ZAxisUsed And ZAxisColNum >= 0
 
             'datacolnumber = labelcol + num series cols (+ zaxis)
             If ZAxisUsed Then
@@ -650,7 +650,7 @@ err_exit:
                 series.Name = ser.SeriesTitle
             End If
             SetLegend(xc.Legends(0), ser)
-            If ser.ShowOnRightAxis Then
+            If ser.ShowOnRightAxis AndAlso Not series Is Nothing Then
                 series.DisplayOnAxis(StandardAxis.PrimaryY, False)
                 series.DisplayOnAxis(StandardAxis.SecondaryY, True)
             End If
@@ -1002,8 +1002,9 @@ skiprow:
             ' Sorting descending before the ChartNumVals cut-off makes the first rows the highest.
             ' This sort replaces the ascending label sort set for scaling.
             If ChartHighest Then
-                If Not dataview.Table.Columns.Item(series.Name) Is Nothing Then
-                    dataview.Sort = String.Format("{0} {1}", dataview.Table.Columns.Item(series.Name), "DESC")
+                chartseries = CType(allseries(allseries.Count), AQTChartSeries)
+                If chartseries.DataTableIndex > 0 And chartseries.DataTableIndex < dataview.Table.Columns.Count Then
+                    dataview.Sort = String.Format("{0} {1}", dataview.Table.Columns(chartseries.DataTableIndex).ColumnName, "DESC")
                 End If
             End If
 
@@ -1103,6 +1104,9 @@ skiprow:
                             If ZAxisUsed Then
                                 If TypeOf series Is Xceed.Chart.Core.PointSeries Then
                                     value = row.Item(ZAxisDataColNum)
+                                    If TypeOf value Is DBNull Then
+                                        value = "NULL"
+                                    End If
                                     ZAxisValue = get_series_value_as_double(ZAxisColType, CStr(value))
                                     pointseries = CType(series, Xceed.Chart.Core.PointSeries)
                                     pointseries.ZValues.Add(ZAxisValue)
@@ -1251,9 +1255,31 @@ skiprow:
                         include = sval <> xval.ExcludeVal
                 End Select
 
+            ElseIf TypeOf dataval Is DateTime Then
+                ' A non-date exclusion value never excludes a date cell.
+                If Not IsDate(xval.ExcludeVal) Then
+                    Exit Function
+                End If
+                Dim cdate_val As DateTime = CDate(dataval)
+                Dim xdate_val As DateTime = CDate(xval.ExcludeVal)
+                Select Case xval.ExcludeOp
+                    Case "<"
+                        include = (cdate_val < xdate_val)
+                    Case "<="
+                        include = (cdate_val <= xdate_val)
+                    Case ">"
+                        include = (cdate_val > xdate_val)
+                    Case ">="
+                        include = (cdate_val >= xdate_val)
+                    Case "="
+                        include = (cdate_val = xdate_val)
+                    Case "<>"
+                        include = (cdate_val <> xdate_val)
+                End Select
+
             Else
-                ' Non-string data goes through CDbl. A value it cannot convert, such as a
-                ' DateTime, ends in the Catch, and the row is not excluded.
+                ' Other non-string data goes through CDbl. A value it cannot convert ends in the
+                ' Catch, and the row is not excluded.
                 nval = CDbl(dataval)
                 ' A non-numeric exclusion value never excludes a numeric cell.
                 If Not IsNumeric(xval.ExcludeVal) Then
@@ -1405,7 +1431,7 @@ skiprow:
             Next
             series1.Appearance.FillMode = AppearanceFillMode.Cycle
 
-            series1.DataLabels.VertAlign = chartseries.pie_DataLabelsAlignment
+            series1.LabelMode = chartseries.pie_DataLabelsAlignment
             series1.DataLabels.Format = chartseries.pie_DatalabelsFormat
             series1.DataLabels.Mode = chartseries.pie_DataLabelsMode
             series1.DataLabels.DrawEvery = chartseries.pie_DataLabelsDrawEvery
@@ -1595,6 +1621,8 @@ skiprow:
             LabelColumnName = ""
             ChartAll = True
             ChartHighest = False
+            Cummulative = False
+            ZAxisColName = ""
             ' Keys absent from the script leave these defaults in place. autolabel is always off
             ' after loading, and ExcludeUseOther comes back on only through an "other" key.
             autolabel = False
@@ -1852,8 +1880,13 @@ skiprow:
                 Case Else
                     Return "Unknown file type " & ext
             End Select
-            ' The image is written at the control's current width and height.
-            chartsize = New Size(xc.Width, xc.Height)
+            ' The image is written at the requested size, or at the control's current width and
+            ' height when no size is given.
+            If imagesize.IsEmpty Then
+                chartsize = New Size(xc.Width, xc.Height)
+            Else
+                chartsize = imagesize
+            End If
             exp.SaveToImageFile(filename, chartsize, System.Drawing.Imaging.PixelFormat.Format32bppArgb, imageformat, 100, False)
 
             Return ""
