@@ -322,8 +322,8 @@ Friend Class AQTChartSeries
             IsLineSeries = True
         ElseIf (TypeOf Series Is PieSeries) Then
             pie = CType(Series, PieSeries)
-            'UPGRADE_WARNING: Couldn't resolve default property of object pie.DataLabels.VertAlign. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            pie_DataLabelsAlignment = pie.DataLabels.VertAlign
+            'UPGRADE_WARNING: Couldn't resolve default property of object pie.LabelMode. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
+            pie_DataLabelsAlignment = pie.LabelMode
             'UPGRADE_WARNING: Couldn't resolve default property of object pie.DataLabels.Format. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             pie_DatalabelsFormat = pie.DataLabels.Format
             'UPGRADE_WARNING: Couldn't resolve default property of object pie.DataLabels.Mode. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
