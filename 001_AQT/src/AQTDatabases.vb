@@ -82,7 +82,7 @@ getcomboitem_exit:
     Public Function GetComboItemForDB(ByVal cmb As ComboBox, ByVal db As AQTDatabase) As Integer
         Dim _i As Short
         Dim _li As ListItemObj
-        Dim _item As Integer
+        Dim _item As Integer = -1
         Try
             For _i = 0 To cmb.Items.Count - 1
                 If TypeOf cmb.Items(_i) Is ListItemObj Then
