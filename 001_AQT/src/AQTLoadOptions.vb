@@ -178,7 +178,7 @@ Friend Class AQTLoadOptions
         colfunctions = New Collection
         create_scan_rows = -1
         fixed_format = False
-        fixed_format_control_file = "Q:\AQTDev\dataloader\oracle1.txt"
+        fixed_format_control_file = ""
         fixed_format_style = "O" 'oracle SQL loader
         fixed_format_positions = Nothing
         fixed_format_positions_file = ""
@@ -283,7 +283,7 @@ Friend Class AQTLoadOptions
         ' defaults differ from them and so are always written.
         If dupfile <> opt.defdir.value & "\load_dups.csv" Then a = a & ",dupfile=" & dupfile
         If errorfile <> opt.defdir.value & "\load_errors.csv" Then a = a & ",errorfile=" & errorfile
-        If reportfile <> opt.defdir.value & "\load_report.csv" Then a = a & ",reportfile=" & reportfile
+        If reportfile <> opt.defdir.value & "\load_report.txt" Then a = a & ",reportfile=" & reportfile
         If Not dup_continue Then a = a & ",dupcont=" & set_yn(dup_continue, False)
         If dup_stopafter <> 20 Then a = a & ",dupstopafter=" & dup_stopafter
         If Not dup_commit Then a = a & ",dupcommit=" & set_yn(dup_commit, False)
