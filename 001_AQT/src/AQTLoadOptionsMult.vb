@@ -43,7 +43,7 @@ Public Class AQTMultObjects
                     End If
                 Next
             End If
-            If Not IsNothing(exclude_tables) Then
+            If ShowTable AndAlso Not IsNothing(exclude_tables) Then
                 ShowTable = True
                 For Each tabname_in_map In exclude_tables
                     tabname_in_map = removechar(tabname_in_map, """", False)
