@@ -88,19 +88,23 @@ Friend Class AQTOptionProfile
         End If
         If regKey Is Nothing Then Exit Sub
         Dim NumOfValues As Short = regKey.ValueCount
-        If NumOfValues <= 0 Then Exit Sub
+        If NumOfValues <= 0 Then
+            regKey.Close()
+            Exit Sub
+        End If
         Dim ValueNames(NumOfValues) As String
         ValueNames = regKey.GetValueNames
         For loop1 = 0 To NumOfValues - 1
             Value = regKey.GetValue(ValueNames(loop1))
             AddOption(ValueNames(loop1), Value)
         Next
+        regKey.Close()
         Exit Sub
     End Sub
     Private Sub LoadProfileDetails(ByVal keyvalue As String)
-        Dim line_array(5) As String
+        Dim line_array(6) As String
         Dim c_string As String = ";"
-        Dim c_num As Short = 5
+        Dim c_num As Short = 6
         Dim c_clean_up_extras As Boolean = True
         Dim c_remove_trailing_blanks As Boolean = True
         Dim c_autocreate_extra_array_bounds As Boolean = True
@@ -124,7 +128,7 @@ Friend Class AQTOptionProfile
         Try
             Dim Profiles_Key As String
             Dim regKey As Microsoft.Win32.RegistryKey
-            Profiles_Key = RegKeyHighLevelName & "\" & ProfileName
+            Profiles_Key = RegKeyHighLevelName
             If LocalMachine = False Then
                 regKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Profiles_Key)
                 If Not (regKey.GetValue(ProfileName) Is Nothing) Then
