@@ -46,6 +46,7 @@ Friend Class dbabase64
         Dim a1 As String
         Dim a2 As String
         Dim src As Short
+        Dim fileopened As Boolean = False
         a1 = ""
         a2 = ""
         ' src picks the input box and 1 - src is the output box, so src must stay 0 or 1.
@@ -96,14 +97,21 @@ Friend Class dbabase64
         statmsg.Text = "writing file"
         x = FreeFile()
         FileOpen(x, txtfile(1 - src).Text, OpenMode.Output)
+        fileopened = True
         ' PrintLine adds a line break, so the written file ends with one more newline than a2.
         PrintLine(x, a2)
         FileClose(x)
+        fileopened = False
         statmsg.Text = a1 & "complete"
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 
 err_Renamed:
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        If fileopened Then
+            fileopened = False
+            FileClose(x)
+        End If
         err_msg_simple("comfileenc_Click", Err.Description, "")
     End Sub
     Private Sub comsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comsel.Click
@@ -131,9 +139,9 @@ err_Renamed:
                 act = file_name(txtfile(index).Text)
                 Select Case index
                     Case 0
-                        txtfile(1).Text = act & ".txt"
+                        txtfile(1).Text = act & ".enc"
                     Case 1
-                        txtfile(0).Text = act & ".enc"
+                        txtfile(0).Text = act & ".txt"
                 End Select
             End If
         End If
