@@ -644,9 +644,9 @@ err_handler:
 			menrownumbers.Checked = xgData.RowSelectorPane.Visible
 			'UPGRADE_ISSUE: MenuItem property dbadata.mengby.Checked was not upgraded. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
 			mengby.Checked = GroupByRow1.Visible
-			' The height mode is read from the first row only, and only when there are at least
-			' two rows. Otherwise varwidth stays False and grid_varh keeps its previous value.
-			If xgData.DataRows.Count > 1 Then
+			' The height mode is read from the first row only, and only when there is at least
+			' one row. Otherwise varwidth stays False and grid_varh keeps its previous value.
+			If xgData.DataRows.Count > 0 Then
 				'UPGRADE_WARNING: Couldn't resolve default property of object xgData.DataRows().AutoHeightMode. Click for more: 'ms-help://MS.MSDNQTR.v90.en/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 				varwidth = xgData.DataRows(0).AutoHeightMode = Xceed.Grid.AutoHeightMode.AllContent
 				' grid_varh is stored as the inverse of varwidth.
