@@ -556,7 +556,9 @@ PROC_ERR:
             ' be visited. Page 1 is always kept. Example: 4 pages gives RemoveAt(3), RemoveAt(2),
             ' RemoveAt(1).
             For i = tc.TabPages.Count To 2 Step -1
+                Dim tp As System.Windows.Forms.TabPage = tc.TabPages(i - 1)
                 tc.TabPages.RemoveAt(i - 1)
+                tp.Dispose()
             Next
         Catch ex As Exception
             'do nothing for now
