@@ -49,6 +49,7 @@ Partial Friend Class dbarownew
         Else
             If TypeOf xgdata.CurrentRow Is Xceed.Grid.DataRow = False Then
                 MsgBox("Cannot display a Group-by header")
+                formload = "n"
                 Exit Sub
             End If
 
