@@ -381,6 +381,7 @@ L_abort:
             rownum = rownum + 1
             ' Only the first 500 parameters are stored, matching the 500 rows of the ReDim above.
             If rownum > 500 Then
+                rownum = 500
                 Exit For
             End If
             query_results(rownum, 1) = procparm_primary.ParmName
@@ -1073,6 +1074,7 @@ E_handler:
             Return sstream
 
         Catch ex As Exception
+            errmsg = ex.Message
             Return Nothing
         End Try
     End Function
