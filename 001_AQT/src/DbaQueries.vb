@@ -37,7 +37,7 @@ Friend Class dbaqueries
         Dim r As DataRow
         Dim td As Thread
 
-        ' Any error while listing ends the fill silently, leaving only the rows added so far and
+        ' Any error while listing ends the fill with a message, leaving only the rows added so far and
         ' the Cancel button disabled.
         On Error GoTo L0
         xg.DataRows.Clear()
@@ -81,6 +81,7 @@ Friend Class dbaqueries
 
         Exit Sub
 L0:
+        MsgBox("Error listing queries: " & Err.Description)
 
     End Sub
 
