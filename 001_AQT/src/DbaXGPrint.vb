@@ -21,6 +21,7 @@ Public Class dbaxgprint
             oPrintDoc.Print()
             Me.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -31,6 +32,7 @@ Public Class dbaxgprint
             set_printer_options()
             pro.Document = oPrintDoc
             pro.ShowDialog()
+            pro.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
