@@ -214,6 +214,7 @@ Class DiskCache
 		Dim fif As System.IO.FileInfo
 		Dim i As Int32
 
+		If Not dirinfo.Exists Then Exit Sub
 		fifs = dirinfo.GetFiles(file_fname(Base_File_Name) & "*.*")
 		For i = 0 To fifs.Length - 1
 			fif = fifs(i)
