@@ -118,12 +118,16 @@ Friend Class FilterKey
         Dim key As FilterKey = DirectCast(IIf(TypeOf obj Is FilterKey, obj, Nothing), FilterKey)
         If key Is Nothing Then
             Throw New ArgumentException("Compared value must be a FilterKey.", "obj")
-        ElseIf ((Me.FilterKeyType <> key.FilterKeyType) OrElse (Me.FilterKeyType = FilterKeyType.TrueValue)) Then
+        ElseIf ((Me.FilterKeyType = key.FilterKeyType) AndAlso (Me.FilterKeyType <> FilterKeyType.TrueValue)) Then
             Return 0
         ElseIf Me.FilterKeyType = FilterKeyType.AnyValue Then
             Return 1
         ElseIf Me.FilterKeyType = FilterKeyType.NullValue Then
             Return -1
+        ElseIf key.FilterKeyType = FilterKeyType.AnyValue Then
+            Return -1
+        ElseIf key.FilterKeyType = FilterKeyType.NullValue Then
+            Return 1
 
             ' Otherwise, check for the value.
         Else
