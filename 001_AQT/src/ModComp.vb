@@ -45,7 +45,7 @@ Module ModComp
             'yes, now change the canonical value if needed
             If Left(s, 1) = "." Then s = "0" & s
             If Left(s, 2) = "-." Then s = "-0" & Mid(s, 2)
-            If InStr(s, ".") > 0 Then
+            If InStr(s, ".") > 0 And InStr(1, s, "E", CompareMethod.Text) = 0 Then
                 Do While True
                     If Right(s, 1) = "0" Then
                         s = Left(s, Len(s) - 1)
@@ -614,6 +614,9 @@ exit_loop:
             End If
         End If
 
+        numdiff = CInt(numdifferent)
+
+exit_now:
         If Not (dbasql1 Is Nothing) Then
             dbasql1.CloseQuery("CompData3", True) : dbasql1 = Nothing
         End If
@@ -623,10 +626,6 @@ exit_loop:
         If ca IsNot Nothing Then
             ca.Enabled = False
         End If
-
-        numdiff = CInt(numdifferent)
-
-exit_now:
         If datacomp_options.gen_sql_flag <> 0 Then
             For fwbi = 0 To 3
                 file_close(fwb(fwbi))
@@ -643,8 +642,8 @@ abort_now:
         GoTo exit_loop
 
 L0:
-        ' An error here goes to exit_now, which closes the output files but skips closing the two
-        ' queries and disabling the cancel button.
+        ' An error here goes to exit_now, which closes the output files and the two queries and
+        ' disables the cancel button.
         Call err_msg_simple(procname, Err, "")
         compare_data_two_pass = Err.Description
         GoTo exit_now
@@ -718,12 +717,12 @@ L0:
                 numx1 = fs1.Read(bytes1, 0, file1size)
                 numx2 = fs2.Read(bytes2, 0, file1size)
                 If numx1 > 0 Then
-                    s1 = Left(System.Text.Encoding.Unicode.GetString(bytes1), numx1)
+                    s1 = Left(System.Text.Encoding.GetEncoding("iso-8859-1").GetString(bytes1), numx1)
                 Else
                     gotdata = True : s1 = ""
                 End If
                 If numx2 > 0 Then
-                    s2 = Left(System.Text.Encoding.Unicode.GetString(bytes2), numx2)
+                    s2 = Left(System.Text.Encoding.GetEncoding("iso-8859-1").GetString(bytes2), numx2)
                 Else
                     gotdata = True : s2 = ""
                 End If
@@ -733,7 +732,7 @@ L0:
                             Exit For
                         End If
                     Next
-                    compare_files = "Files are different at byte " & bytepos & chardiff
+                    compare_files = "Files are different at byte " & (bytepos + chardiff)
                     gotdata = True
                 End If
                 bytepos = bytepos + numx1
@@ -1316,7 +1315,10 @@ exit_now:
         status_word = tablistnum & " tables compared. " & diffnum & _
         " differences found."
 
-        If bat_mode Then
+        If bat_mode And fnum = 0 Then
+            'no output file is open
+            Call err_msg(errmsg)
+        ElseIf bat_mode Then
             statmsg = StrDup(60, "-")
             PrintLine(fnum, statmsg)
             PrintLine(fnum, status_word)
@@ -1339,7 +1341,7 @@ exit_now:
         End If
 
         ' The prompt to view the file appears only for a batch-style run started interactively.
-        If bat_mode And Not batchmode Then
+        If bat_mode And Not batchmode And fnum > 0 Then
             If errtext = "" Then
                 errtext = "Schema Compare complete"
             End If
@@ -1698,7 +1700,9 @@ exit_now:
         Exit Function
 
 L1:
+        If Not gridmode Then do_tables_compare_Net = "Error comparing columns: " & Err.Description
         Call err_msg_simple("do_compare", Err.Description, "")
+        If Not gridmode Then Exit Function
         GoTo exit_now
 
     End Function
@@ -1798,7 +1802,7 @@ L1:
             If insert_col_list(tabno) = "" Then
                 For collit = 1 To numcols
                     col = compcols(tabno, collit)
-                    If col > 0 Then
+                    If col > 0 And compcols(1 - tabno, collit) > 0 Then
                         coldata = tabinfo(slotno(tabno)).cols.Item(col)
                         setstring = format_col_name(db(tabno), coldata.name, False, False)
                         collist = concat(collist, setstring, ", ")
@@ -2775,11 +2779,12 @@ exit_now:
 
             Dim schema_table As String
 
-            ' Errors are swallowed, so a failure returns whatever tables were collected so far,
-            ' possibly none.
+            ' Errors are passed on to the caller.
             If compmult.dbs1.schemalist.Count = 0 Then Call get_schemalist(compmult.dbs1)
 
+            errmsg = ""
             objbag = GetTableCollection2(compmult.dbs1, compmult.schema1, False, True)
+            If errmsg <> "" Then Throw New Exception(errmsg)
 
             For Each schema_table In objbag
                 If matches_filter(compmult.filter, schema_table) Then
@@ -2790,7 +2795,7 @@ exit_now:
             Next
 
         Catch ex As Exception
-            'swallow up
+            Throw
         End Try
 
         Return tablist
