@@ -135,10 +135,14 @@ Module ModDocLoc
 					.InitialPath = ""
 					.UsePreviousFolder = True
 					ret = .ShowFolderBrowser
-					If .cancel Then Return ""
+					If .cancel Then
+						DLDestroyObject(dlgsh)
+						Return ""
+					End If
 					' Turns the shell path into the "(DL)" prefix form that IsDLFile and
 					' DLInterpretFilename recognise.
 					ret = Replace(ret, "Document Locator\", "(DL)")
+					DLDestroyObject(dlgsh)
 					Return ret
 				End With
 			Else
@@ -240,6 +244,7 @@ Module ModDocLoc
 				End If
 			End With
 		Catch ex As Exception
+			err_msg("DLShowSaveDialog " & ex.Message)
 		Finally
 			DLDestroyObject(dlgsh)
 		End Try
