@@ -781,8 +781,17 @@ menformat_err:
 
         If sqls.Count = 0 Then Exit Sub
 
-        Dim sql_last_char As Boolean
+        ' The selection is used only when get_sql_text used it too; a short selection inside one
+        ' line counts as none there.
+        Dim sel_used As Boolean = False
+        Dim sel_startl As Integer, sel_endl As Integer, sel_startc As Integer, sel_endc As Integer
         If ec.SelectedText <> "" Then
+            ec_get_selected_rowcol(ec, sel_startl, sel_endl, sel_startc, sel_endc)
+            sel_used = Not (sel_startl = sel_endl And sel_endc - sel_startc < 6)
+        End If
+
+        Dim sql_last_char As Boolean
+        If sel_used Then
             ' Statements are joined with ";" only between them. Whether the source ended in ";" is
             ' therefore read from its last 20 characters and restored at the end.
             sql_last_char = Microsoft.VisualBasic.Right(clean_text(Microsoft.VisualBasic.Right(ec.SelectedText, 20), 200).Trim, 1) = ";"
@@ -837,7 +846,7 @@ menformat_err:
         If sql_last_char Then words2 = words2 & ";"
 
         ' When there is a selection, only the selection is replaced.
-        If ec.SelectedText <> "" Then
+        If sel_used Then
             ec.SelectedText = words2
         Else
             ec.Text = words2
