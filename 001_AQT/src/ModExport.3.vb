@@ -949,7 +949,8 @@ Partial Module ModExport
             ' repeatedly, and the pieces are kept in words(1..words_count). For insert output,
             ' words no longer holds the column names after this point. The last piece begins
             ' each row's statement.
-            colpos = InStrRev(tempstr1, ",", export_options.insert_maxlen, CompareMethod.Binary)
+            colpos = 0
+            If export_options.insert_maxlen > 0 Then colpos = InStrRev(tempstr1, ",", export_options.insert_maxlen, CompareMethod.Binary)
             Do Until Len(tempstr1) < export_options.insert_maxlen Or colpos = 0
                 words_count = words_count + 1
                 words(words_count) = Left(tempstr1, colpos)
@@ -993,6 +994,7 @@ Partial Module ModExport
         If from_grid Then
             sorted_rows = xg.GetSortedDataRows(True)
             procmode2 = 0
+            If CType(xg.DataRows, Xceed.Utils.Collections.ListBase).Count = 0 Then procmode2 = 1
         Else
             procmode2 = q.FetchOne(tdata, opt.maxcol(db), Nothing, Not export_options.user_defined_dates, False, blobs_as_files, _
                     using_lob_files, False, right_trim, lob_path, export_options.lob_filetype, ilobdir, opt.ebcdic.value, False)
@@ -2020,8 +2022,8 @@ export_done:
                 If batchmode Then
                     batch_message(xt3, "")
                 End If
-                ' Delete the local export file
-                DeleteFile(sextra)
+                ' Delete the local export file once it is uploaded
+                If errmsg = "" Then DeleteFile(sextra)
             End If
         End If
         clock_end = Now.TimeOfDay
