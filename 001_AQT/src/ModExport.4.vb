@@ -107,7 +107,7 @@ Partial Module ModExport
 
         ' When appending to a non-empty file, write_unicode comes from get_file_encoding for that
         ' file, not from the options, so appended rows match the existing encoding.
-        If startwrite Then write_unicode = export_options.write_as_unicode Else get_file_encoding(filename, write_unicode)
+        If startwrite Then write_unicode = export_options.write_as_unicode Else write_unicode = System.Text.Encoding.Unicode.Equals(get_file_encoding(filename))
 
         If startwrite Then
             expfile = New IO.FileStream(filename, IO.FileMode.OpenOrCreate)
@@ -318,7 +318,7 @@ aborted:
         abort = False
         errmsg = "Export aborted after writing " & format_word("row", rowcount, False) & " to " & filename
         procok = False
-        If show_doevents Then s.Text = Msg
+        If show_doevents Then s.Text = errmsg
         GoTo procexit
 
 ' If no error text was collected, the runtime error description is used.
@@ -516,6 +516,7 @@ diderror:
 
             ElseIf AscW(smchar) < 30 Or AscW(smchar) > 126 Then
                 unicdval = AscW(smchar)
+                If Char.IsSurrogatePair(s, i - 1) Then unicdval = Char.ConvertToUtf32(s, i - 1) : i = i + 1
                 ' AscW is negative above 32767, so 65536 is added. For example, -1 becomes 65535
                 ' and is written as "&#65535;".
                 If unicdval < 0 Then unicdval = unicdval + 65536
@@ -665,11 +666,11 @@ procfailed:
         Select Case xml_export_type
             Case 2
 
-                myline = "<table name=" & Chr(34) & query_caption & Chr(34) & ">"
+                myline = "<table name=" & Chr(34) & replace_xml_chars(query_caption, False) & Chr(34) & ">"
                 export_file.WriteLine(myline)
 
                 For i = 1 To numcols
-                    myline = "<column>" & words(i) & "</column>"
+                    myline = "<column>" & replace_xml_chars(words(i), False) & "</column>"
                     export_file.WriteLine(myline)
                 Next
         End Select
