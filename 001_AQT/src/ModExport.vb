@@ -57,6 +57,7 @@ Partial Module ModExport
         Dim xlapp As IApplication
         Dim wb As IWorkbook
         Dim xlerr As String
+        Dim xlwb_open As Boolean
         Dim excel_app As Microsoft.Office.Interop.Excel.Application
         Dim excel_wb As Microsoft.Office.Interop.Excel.Workbook
         Try
@@ -111,13 +112,16 @@ Partial Module ModExport
                             ' If the workbook cannot be opened, exists keeps its True value from
                             ' the file check, so the worksheet message is still produced.
                             If errtext = "" Then exists = xl_sheet_exists(wb, export_options.sheetname)
+                            If wb IsNot Nothing Then wb.Close()
+                            engine.Dispose()
                         Else
                             excel_wb = Nothing
                             xlerr = ""
                             excel_app = get_excel_application(xlerr, False)
                             If xlerr = "" Then
-                                errtext = excel_open_workbook(fname, excel_app, excel_wb, False, False)
+                                errtext = excel_open_workbook(fname, excel_app, excel_wb, xlwb_open, False)
                                 If errtext = "" Then exists = xl_sheet_exists(excel_wb, export_options.sheetname)
+                                If excel_wb IsNot Nothing And Not xlwb_open Then excel_wb.Close()
                             End If
                         End If
                         If exists Then
@@ -369,6 +373,7 @@ Partial Module ModExport
         Exit Sub
 err_trap:
         'just bug out
+        If fn <> 0 Then FileClose(fn)
     End Sub
 
     ''' <summary>
@@ -391,6 +396,7 @@ err_trap:
         s = "<meta name=""Author"" content=""" & regname & """>"
         export_file.WriteLine(s)
         s = "<meta name=""GENERATOR"" content=""Advanced Query Tool (www.sqlvendor.example)"">"
+        export_file.WriteLine(s)
         ' styletype 0 puts the rules inline, 1 links to the style file and rewrites it, and 2 or
         ' more links to the existing file only.
         If (output_html_options.styletype < 2) Then
