@@ -41,16 +41,16 @@ Module ModFile
         If fileexists(opt.EditorProgram.value) Then
             Dim starti As New ProcessStartInfo
             starti.FileName = opt.EditorProgram.value
-            starti.Arguments = tfile
+            starti.Arguments = """" & tfile & """"
 
             fsetting = opt.EditorProgramArgs.value
             If fsetting <> "" Then
                 ' <1> marks where the temp file path goes; without it the path is appended after
                 ' the arguments.
                 If InStr(fsetting, "<1>") > 0 Then
-                    starti.Arguments = Replace(fsetting, "<1>", tfile)
+                    starti.Arguments = Replace(fsetting, "<1>", """" & tfile & """")
                 Else
-                    starti.Arguments = fsetting & " " & tfile
+                    starti.Arguments = fsetting & " " & """" & tfile & """"
                 End If
             End If
             Dim MyEditorProcess As Process = System.Diagnostics.Process.Start(starti)
@@ -116,16 +116,16 @@ oops:
         command = opt.EditorProgram.value & " "
         Dim v As String = opt.EditorProgramArgs.value
         ' Quotes the program path so spaces in it survive Shell. Example: program C:\Ed\ed.exe,
-        ' args -n <1>, file a.sql gives "C:\Ed\ed.exe" -n a.sql.
+        ' args -n <1>, file a.sql gives "C:\Ed\ed.exe" -n "a.sql".
         command = """" & Trim(command) & """ "
         If v <> "" Then
             If InStr(v, "<1>") > 0 Then
-                Return command & Replace(v, "<1>", filename)
+                Return command & Replace(v, "<1>", """" & filename & """")
             Else
-                Return command & v & " " & filename
+                Return command & v & " " & """" & filename & """"
             End If
         Else
-            Return command & filename
+            Return command & """" & filename & """"
         End If
     End Function
     ''' <summary>
@@ -187,9 +187,8 @@ oops:
     Public Sub CopyFile(sourcefile As String, targetfile As String, FailIfExists As Boolean)
         Try
             If FailIfExists Then If fileexists(targetfile) Then Exit Sub
-            ' Without the overwrite flag this call throws when the target exists and the error is
-            ' swallowed, so an existing target is never replaced whatever FailIfExists says.
-            My.Computer.FileSystem.CopyFile(sourcefile, targetfile)
+            ' An existing target is replaced unless FailIfExists made the sub exit above.
+            My.Computer.FileSystem.CopyFile(sourcefile, targetfile, True)
         Catch ex As Exception
 
         End Try
@@ -283,7 +282,7 @@ oops:
         Try
             msg = file_open(fw, filename, append, unicode)
             If fw IsNot Nothing Then
-                Call file_write(fw, outline)
+                msg = file_write(fw, outline)
                 Call file_close(fw)
             End If
         Catch ex As Exception
@@ -412,6 +411,8 @@ oops:
         ' FileSize gives 0 for missing or empty files, so these count as moved with nothing
         ' copied.
         If FileSize(fromfile) = 0 Then Return True
+        ' A same-named file in todir is never replaced; the move fails and the source stays.
+        If fileexists(tofile) Then Return False
         Call CopyFile(fromfile, tofile, True)
         ' Success is judged only by the target having content.
         If FileSize(tofile) > 0 Then
@@ -538,6 +539,7 @@ oops:
         ' gives.
         If maxbytes = 0 Then
             Dim enc1 As System.Text.Encoding = get_file_encoding(ff, is_unicode)
+            If enc1 Is Nothing Then enc1 = enc_8bit_Ascii
             read_file = My.Computer.FileSystem.ReadAllText(ff, enc1)
             readok = True
             Exit Function
@@ -555,7 +557,7 @@ oops:
         Dim ts As New System.IO.FileStream(ff, IO.FileMode.Open, IO.FileAccess.Read)
         If ts Is Nothing Then Exit Function
         fsize = FileSize(ff)
-        If fsize = 0 Then readok = True : Exit Function
+        If fsize = 0 Then ts.Close() : readok = True : Exit Function
         ' Chunks are at most 100000 bytes, smaller when maxbytes is smaller. With maxbytes 100000
         ' on a 250000-byte file, one read of 100000 bytes ends the loop and sets
         ' not_all_file_read.
@@ -740,13 +742,19 @@ oops:
                 fs.Close()
                 Return enc
             End If
-            ' Any of these byte-order marks counts as Unicode, and the encoding returned for every
-            ' one of them is UTF-16 little-endian. Files without a mark get the 8-bit encoding.
-            If (q(0) = 239 AndAlso q(1) = 187 AndAlso q(2) = 191) _
-              OrElse (q(0) = 255 AndAlso q(1) = 254) _
-              OrElse (q(0) = 254 AndAlso q(1) = 255) _
-              OrElse (q(0) = 0 AndAlso q(1) = 0 AndAlso q(2) = 254 AndAlso q(3) = 255) Then
+            ' Any of these byte-order marks counts as Unicode, and the encoding returned matches
+            ' the mark. Files without a mark get the 8-bit encoding.
+            If (q(0) = 239 AndAlso q(1) = 187 AndAlso q(2) = 191) Then
+                enc = System.Text.Encoding.UTF8
+                is_unicode = True
+            ElseIf (q(0) = 255 AndAlso q(1) = 254) Then
                 enc = System.Text.Encoding.Unicode
+                is_unicode = True
+            ElseIf (q(0) = 254 AndAlso q(1) = 255) Then
+                enc = System.Text.Encoding.BigEndianUnicode
+                is_unicode = True
+            ElseIf (q(0) = 0 AndAlso q(1) = 0 AndAlso q(2) = 254 AndAlso q(3) = 255) Then
+                enc = New System.Text.UTF32Encoding(True, True)
                 is_unicode = True
             Else
                 enc = enc_8bit_Ascii
@@ -827,8 +835,8 @@ L5:     If Not fs Is Nothing Then fs.Close()
         msg = file_open(tstream, f, True, True)
         If msg <> "" Then Return msg
         msg = file_write(tstream, s)
-        If msg <> "" Then Return msg
         Call file_close(tstream)
+        If msg <> "" Then Return msg
         Return msg2
 oops:
         Return msg
@@ -858,6 +866,7 @@ oops:
                 tstream.WriteLine(ss)
             Next ss
         Catch ex As Exception
+            Call file_close(tstream)
             Return "Error writing to " & filename & " " & ex.Message
         End Try
         Try
