@@ -255,9 +255,9 @@ Module ModMenuToolBar
         Public rcItem As New RECT
         Public rcButton As New RECT
         Public stateButton As Int32 = 0
-        Public hwndCombo As Int32 = 0
-        Public hwndEdit As Int32 = 0
-        Public hwndList As Int32 = 0
+        Public hwndCombo As IntPtr = IntPtr.Zero
+        Public hwndEdit As IntPtr = IntPtr.Zero
+        Public hwndList As IntPtr = IntPtr.Zero
     End Class 'COMBOBOXINFO 
 
     <StructLayoutAttribute(LayoutKind.Sequential)> Private Class EDITBALLOONTIP
@@ -276,7 +276,7 @@ Module ModMenuToolBar
     End Class 'RECT
 
     'Declare for the combobox
-    Private Declare Function GetComboBoxInfo Lib "user32" (ByVal hwndCombo As Int32, ByRef CBInfo As COMBOBOXINFO) As Int32
+    Private Declare Function GetComboBoxInfo Lib "user32" (ByVal hwndCombo As Int32, <[In](), Out()> ByVal CBInfo As COMBOBOXINFO) As Int32
 
     ''' <summary>
     ''' Returns the tool list for toolbar_id and sets showcaption. The ini value has the form
@@ -1657,7 +1657,7 @@ keep_word:
 
             Case SM_Up
                 tooltip = "Previous row"
-                Caption = "Down"
+                Caption = "Up"
             Case SM_VarHeight
                 tooltip = "Variable row height"
                 Caption = "Height"
@@ -1785,9 +1785,9 @@ L1:
         Dim CBInfo As New COMBOBOXINFO
 
         ' The API reads cbSize to check the structure, so it is set before the call.
-        CBInfo.cbSize = Len(CBInfo)
+        CBInfo.cbSize = Marshal.SizeOf(CBInfo)
         GetComboBoxInfo(ctl.Handle.ToInt32, CBInfo)
-        GetComboEditHandle = CBInfo.hwndEdit
+        GetComboEditHandle = CBInfo.hwndEdit.ToInt32
     End Function
 
     ''' <summary>
@@ -1850,9 +1850,16 @@ L1:
         grBrush = New System.Drawing.Drawing2D.LinearGradientBrush _
                  (grRect, l_forecolor, Color.White, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
 
-        dummy = f.CreateGraphics
-        dummy.FillRectangle(grBrush, New RectangleF(0, 0, f.Width, f.Height))
-        dummy.Dispose()
+        Try
+            dummy = f.CreateGraphics
+            Try
+                dummy.FillRectangle(grBrush, New RectangleF(0, 0, f.Width, f.Height))
+            Finally
+                dummy.Dispose()
+            End Try
+        Finally
+            grBrush.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -1881,15 +1888,14 @@ L1:
     End Sub
 
     ''' <summary>
-    ''' Counts the visible dropdown entries. A non-menu entry such as a separator fails the cast,
-    ''' and the count reached so far is returned.
+    ''' Counts the visible dropdown entries. Non-menu entries such as separators are skipped.
     ''' </summary>
     Public Function get_dropdown_items_vis(ByVal tb As ToolStripMenuItem) As Short
-        Dim tmi As ToolStripMenuItem
+        Dim tmi As ToolStripItem
         get_dropdown_items_vis = 0
         Try
             For Each tmi In tb.DropDownItems
-                If tmi.Visible Then get_dropdown_items_vis = get_dropdown_items_vis + 1
+                If TypeOf tmi Is ToolStripMenuItem AndAlso tmi.Visible Then get_dropdown_items_vis = get_dropdown_items_vis + 1
             Next
         Catch ex As Exception
         End Try
@@ -2039,13 +2045,19 @@ L1:
             ' text.
             If e.Index = tcgrid.SelectedIndex Or If_appbtn Then
                 ti_fore = New SolidBrush(System.Drawing.Color.Black)
-                e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.White), il_rect)
+                Using bg_brush As New SolidBrush(System.Drawing.Color.White)
+                    e.Graphics.FillRectangle(bg_brush, il_rect)
+                End Using
             Else
                 ti_fore = New SolidBrush(System.Drawing.Color.DarkGray)
             End If
 
-            e.Graphics.DrawString(ts_text, il_font _
-                                  , ti_fore, New PointF(il_rect.X + 2, il_rect.Y + 2))
+            Try
+                e.Graphics.DrawString(ts_text, il_font _
+                                      , ti_fore, New PointF(il_rect.X + 2, il_rect.Y + 2))
+            Finally
+                ti_fore.Dispose()
+            End Try
 
             If If_appbtn Then Exit Sub
 
