@@ -704,7 +704,7 @@ err_num:
 
 err_num:
         err_msg_simple("remove_comments_from_start_of_sql", Err.Description, "")
-        remove_comments_from_start_of_sql = outline
+        remove_comments_from_start_of_sql = sql
     End Function
     ''' <summary>
     ''' Returns the 1-based position of delim outside quotes and comments, or 0. in_dquote,
@@ -880,15 +880,16 @@ err_num:
         spos = 1
         epos = 1
         Do While spos > 0 And epos > 0
-            epos = InStr(spos, s, delim)
+            epos = InStr(spos, replace_outside_quotes, delim)
             If epos = 0 Then
-                replace_outside_quotes = Left(replace_outside_quotes, spos) & _
-                 Replace(Mid(replace_outside_quotes, spos + 1), _
+                replace_outside_quotes = Left(replace_outside_quotes, spos - 1) & _
+                 Replace(Mid(replace_outside_quotes, spos), _
                  from_string, to_string)
             Else
                 replace_outside_quotes = replace_range(replace_outside_quotes, _
                  from_string, to_string, spos, epos, epos)
                 spos = InStr(epos + 1, replace_outside_quotes, delim, vbTextCompare)
+                If spos > 0 Then spos = spos + Len(delim)
             End If
         Loop
     End Function
@@ -1189,9 +1190,10 @@ err_num:
      ByVal spos As Integer, ByRef sstring As String) _
      As Integer
         Dim p As Integer
+        Dim searchpos As Integer = spos
 
         Do While True
-            p = InStr(spos, fstring, sstring, vbTextCompare)
+            p = InStr(searchpos, fstring, sstring, vbTextCompare)
             If p = 0 Then Exit Do
             Dim s, sch As String
             Dim count As Integer
@@ -1206,7 +1208,7 @@ err_num:
                     Exit Do
                 End If
             End If
-            spos = p + 1
+            searchpos = p + 1
         Loop
     End Function
     Function findstring_rev(ByRef fstring As String, _
@@ -1936,7 +1938,7 @@ next_char:
                 insquare_brak = Not insquare_brak
             End If
             If thischar = "]" Then
-                insquare_brak = Not s_brak
+                insquare_brak = Not insquare_brak
             End If
         Next
         findb = temppos
@@ -2444,8 +2446,7 @@ dtfv:
     Function format_html_color(ByRef c As Integer) As String
         Dim s As String
         s = Hex(c)
-        If Len(s) = 4 Then s = "00" & s
-        If Len(s) = 2 Then s = "0000" & s
+        If Len(s) < 6 Then s = New String("0", 6 - Len(s)) & s
         format_html_color = Mid(s, 5, 2) & Mid(s, 3, 2) & Mid(s, 1, 2)
     End Function
     Function instr_name(ByRef db As AQTDatabase, ByRef s As String) As Short
@@ -2461,8 +2462,10 @@ dtfv:
             ElseIf firstchar = """" Then
                 inbrak = Not inbrak
             ElseIf firstchar = "." Then
-                If Not inbrak Then instr_name = CShort(i)
-                Exit Function
+                If Not inbrak Then
+                    instr_name = CShort(i)
+                    Exit Function
+                End If
             End If
         Next i
     End Function
@@ -2813,12 +2816,20 @@ dtfv:
     Function text_after(ByRef t As String, ByRef D As String) As String
         Dim p As Integer
         p = InStrRev(t, D, -1, vbTextCompare)
-        text_after = Mid(t, p + Len(D))
+        If p = 0 Then
+            text_after = t
+        Else
+            text_after = Mid(t, p + Len(D))
+        End If
     End Function
     Function text_after_first(ByRef t As String, ByRef D As String) As String
         Dim p As Integer
         p = InStr(1, t, D, vbTextCompare)
-        text_after_first = Mid(t, p + Len(D))
+        If p = 0 Then
+            text_after_first = t
+        Else
+            text_after_first = Mid(t, p + Len(D))
+        End If
     End Function
     ''' <summary>
     ''' Characters 1 to 10 are the date and 12 to 19 the time, with dots read as colons. So
@@ -2901,7 +2912,7 @@ dtfv:
             ' i runs 1, 4, 7 and so on, so i + 2 is the number of input bytes consumed so far. It
             ' reaches 57 after 19 groups, which is 76 output characters, and a CR LF follows each
             ' such line.
-            If (i + 2) Mod 57 = 0 Then
+            If (i + 2) Mod 57 = 0 And i + 2 <= Len(inData) Then
                 pad = vbCrLf
                 addstring(outdata, pad, strpos)
             End If
@@ -3813,6 +3824,7 @@ err_num:
                 cw = mysize.Width
             End If
         Next
+        gr.Dispose()
         cmb.Width = cw + 20
 
     End Sub
