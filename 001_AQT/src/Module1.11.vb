@@ -237,10 +237,10 @@ Partial Module Module1
 
                         ec.Text = querytext
                         ec.MoveToBeginning()
-                        gsi_result = "SQL Text"
+                        If errmsg = "" Then errmsg = "SQL Text"
                     Case 2
                         disp_savedquery_info_xg(xg, tname_id)
-                        gsi_result = "Details"
+                        If errmsg = "" Then errmsg = "Details"
                     Case 3
                 End Select
 
@@ -505,7 +505,7 @@ Partial Module Module1
                         sys_colinfo = get_system_info_coll(db, sys_qry, stmtno, cols, stat, ca, schemaname, labeltxt, maintitle, get_from_cache, errmsg, read_from_cache, db.CacheA)
 
                         If errmsg <> "" Then
-                            Exit Function
+                            GoTo done
 
                         End If
 
