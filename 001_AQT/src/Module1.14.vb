@@ -288,7 +288,7 @@ ReDoIt:
                 Else
                     rowcount_options = maxrows
                 End If
-                If opt.allow_more_rows(db) And maxrows <> SQL_MAX_COLUMN_NAME_LEN Then
+                If opt.allow_more_rows(db) And maxrows <> MAXROWSLIMIT Then
                     rowcount_options = 0
                 End If
                 If db.last_rowcount <> rowcount_options Then
@@ -350,7 +350,7 @@ ReDoIt:
                         result = do_audit_start(db, sqlline, True)
                         If result <> "" Then
                             result = "SQL not run as failed to write to audit file" & vbNewLine & result
-                            procok = True
+                            procok = False
                             GoTo exit_sub
                         End If
                     End If
