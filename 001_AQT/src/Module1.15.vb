@@ -35,7 +35,7 @@ Partial Module Module1
       imgl = dbamdi.imglAQT
       ix = imgl.Images.IndexOfKey(image)
       If men Is Nothing Then Exit Sub
-      If ix > 0 Then
+      If ix >= 0 Then
          men.Image = imgl.Images(ix)
       End If
       men.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
@@ -48,7 +48,7 @@ Partial Module Module1
       Dim imgl As ImageList
       imgl = dbamdi.imglAQT
       ix = imgl.Images.IndexOfKey(image)
-      If ix > 0 Then
+      If ix >= 0 Then
          butt.Image = imgl.Images(ix)
       End If
       butt.ImageAlign = ContentAlignment.MiddleLeft
