@@ -120,13 +120,13 @@ Partial Module Module1
                 tempsql = VB.Trim(Mid(tempsql, 2))
             End If
             tempsql = VB.Trim(tempsql)
-            ' Mid(,6) skips "EXEC " or "CALL ". 20 is used when no blank or "(" follows the name.
+            ' Mid(,6) skips "EXEC " or "CALL ". The end of the name is used when no blank or "(" follows it.
             ' For example, "EXEC p1 5" gives "p1 5", x = 3 and procname "p1".
             tempcmd_se = VB.Trim(Mid(tempsql, 6))
             x = InStr(tempcmd_se, " ")
-            If x = 0 Then x = 20
+            If x = 0 Then x = Len(tempcmd_se) + 1
             X1 = InStr(tempcmd_se, "(")
-            If X1 = 0 Then X1 = 20
+            If X1 = 0 Then X1 = Len(tempcmd_se) + 1
             If X1 < x Then x = X1
             q.procname = VB.Left(tempcmd_se, x - 1)
             q.ReadOnly_Renamed = True
@@ -162,6 +162,7 @@ Partial Module Module1
         If Not db Is Nothing Then
             If q.pos_sel = 0 And db.aqt_type = "R" Then
                 q.pos_sel = findstring(tempc, 1, outlen, "SEL ", False, "", False, "", quotestatus, False)
+                sellen = 5
             End If
         End If
 
@@ -180,7 +181,7 @@ Partial Module Module1
                 If Mid(tempc, x, 1) = "(" Then
                     tmppos = findstring(tempc, x, outlen, ")", True, "", False, "", quotestatus, False)
                     If tmppos > 1 Then
-                        q.wrapper = VB.Left(tempsql, q.pos_sel - 1) & "$sql" & Mid(sql, tmppos)
+                        q.wrapper = VB.Left(tempsql, q.pos_sel - 1) & "$sql" & Mid(tempsql, tmppos)
                         tempc = Mid(tempc, 1, tmppos - 1)
                         tempsql = Mid(tempsql, 1, tmppos - 1)
                     End If
@@ -208,7 +209,7 @@ Partial Module Module1
                                     fnd = (get_next_word(tempc, x) = myloc.word2)
                             End Select
                             If fnd Then
-                                q.EndBit = Mid(sql, x)
+                                q.EndBit = Mid(tempsql, x)
                                 tempc = Mid(tempc, 1, x - 1)
                                 tempsql = Mid(tempsql, 1, x - 1)
                                 Exit For
