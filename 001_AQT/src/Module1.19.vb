@@ -228,6 +228,11 @@ err_handler:
 			ix_list = New Collection
 		End If
 		ix_list.Clear()
+		If errmsg <> "" Then
+			ix_dbname = ""
+			err_msg_simple(function_name, errmsg, "")
+			GoTo sub_exit
+		End If
 		
 		Dim r As aqtdb_Index
 		Dim collist As String
