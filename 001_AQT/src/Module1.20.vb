@@ -399,7 +399,7 @@ local_error:
     Public Function amend_sqlmx_system_query(ByVal db As AQTDatabase, ByVal sql As String) As String
         amend_sqlmx_system_query = Replace(sql, "<defschema>", db.sqlmx_catschema)
         amend_sqlmx_system_query = Replace(amend_sqlmx_system_query, "<nodecatalog>", db.sqlmx_node_catalog)
-        If ralmevel And Left(db.Name, 7) = "HPSQLMX" Then
+        If ralmevel And Left(db.Name, 7) = "HPSQLMX" And db.sqlmx_node_catalog <> "" Then
             ' In this mode the node catalog prefix is removed, so system tables are named without
             ' a catalog.
             amend_sqlmx_system_query = Replace(amend_sqlmx_system_query, db.sqlmx_node_catalog & ".", "")
