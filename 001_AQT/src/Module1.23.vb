@@ -19,11 +19,12 @@ Partial Module Module1
         Dim i, u1, u2 As Integer
         Dim quote, tmparr() As String
         ' At most nine markers are replaced, and any "?" after the ninth is left in the text.
+        u2 = 1
         For i = 1 To 9
             '       Search for first parameter
-            u1 = InStr(sql, "?")
-            ' Each pass searches from the start of the current text, because earlier markers have
-            ' already been replaced.
+            u1 = InStr(u2, sql, "?")
+            ' Each pass searches from just after the previously substituted value, because earlier
+            ' markers have already been replaced.
             If u1 = 0 Then Exit For
 
             'Otherwize, replace the parameter with quotes
@@ -33,7 +34,7 @@ Partial Module Module1
             End If
 
             '   Is the parameter is numeric or already quoted?
-            If IsNumeric(Parms(i)) Or Left(Parms(i), 1) = "'" Or Mid(sql, u1 - 1, 1) = "'" Or noquote Then
+            If IsNumeric(Parms(i)) Or Left(Parms(i), 1) = "'" Or (u1 > 1 AndAlso Mid(sql, u1 - 1, 1) = "'") Or noquote Then
                 quote = ""
             Else
                 quote = "'"
@@ -47,6 +48,7 @@ Partial Module Module1
                 tmparr = New String() {Left(sql, u1 - 1), quote, Parms(i), quote, Mid(sql, u1 + 1)}
             End If
             sql = String.Concat(tmparr)
+            u2 = Len(sql) - Len(tmparr(4)) + 1
         Next
 
         ' Counts the markers filled: an early exit at pass i gives i - 1, and finishing all nine
@@ -366,7 +368,7 @@ ERROR_set_options_from_v8:
         is_int = (typecompare = "dec" Or typecompare = "num" Or typecompare = "cur" Or typecompare = "big" _
             Or InStr(1, coltype, "numeric", CompareMethod.Text) > 0 _
             Or InStr(1, coltype, "decimal", CompareMethod.Text) > 0 _
-            Or InStr(1, coltype, "int", CompareMethod.Text) > 0)
+            Or InStr(1, coltype, "int", CompareMethod.Text) > 0) And typecompare3 <> "interv"
         '      numeric(10, 10)
         If is_int Then
             col_type2_string = "N"      'Numeric
