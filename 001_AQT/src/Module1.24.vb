@@ -266,8 +266,8 @@ disp_colinfo_tv_new_return:
         ' Each item is itself a Collection: item 1 is the schema name and the optional item 2 is
         ' its id.
         For Each coll In incoll
-            ' The limit is tested before counting, so up to DLIM + 1 items are added.
-            If istart > DLIM Then Exit For
+            ' The limit is tested before counting, so up to DLIM items are added.
+            If istart >= DLIM Then Exit For
             istart = istart + 1
             creator = RTrim(coll(1))
             If coll.Count > 1 Then
@@ -445,7 +445,7 @@ disp_colinfo_tv_coll_return:
                     Next selcol
                     grid_coltype_info(xg, colnums)
                 End If
-                For selcol = 1 To cn
+                For selcol = 1 To Math.Min(CInt(cn), eq.cols.Count)
                     Dim eccol As ExSysQueryCol = eq.cols(selcol)
                     If eccol.visible Then
                         If selcol <= .Columns.Count Then
@@ -483,7 +483,7 @@ disp_colinfo_tv_coll_return:
             '
             ' apply any display formatting
             '
-            For selcol = 1 To cn
+            For selcol = 1 To Math.Min(CInt(cn), eq.cols.Count)
                 ec = eq.cols(selcol)
                 ' Functions run on the whole row before any cell is set, and only on values that
                 ' are not Nothing.
