@@ -126,7 +126,7 @@ Partial Module Module1
         If ncolumns = -1 Then GoTo WrapUp
         num_xfered = 0
         If numcols = 0 Then
-            Exit Function
+            GoTo WrapUp
         End If
         ' Sized numcols + 1 so the row buffer can be indexed from 1.
         ReDim rrest(numcols)
