@@ -128,8 +128,8 @@ Partial Module Module1
                 file_error_msg = DLGetFileFromRepository(fname, errmsg, False)
                 If errmsg <> "" Then
                     err_msg(errmsg)
+                    Return
                 End If
-                Return
             Else
                 file_error_msg = fname
             End If
@@ -683,12 +683,14 @@ schemalist_line:
 
                 'look through list of sys-defined queries for this one
                 exsysquery = Nothing
+                foundid = False
                 For Each exsysquery In dbg.sysqueries
                     If exsysquery.querynum = temp_query_num Then
+                        foundid = True
                         Exit For
                     End If
                 Next
-                If Not exsysquery Is Nothing Then exsysquery.schemalist_query = words(3)
+                If foundid Then exsysquery.schemalist_query = words(3)
 
                 Continue Do
 
@@ -792,6 +794,7 @@ datafind_line:
                         dbg.datafind_types.Add(tmp_coltypeinfo)
 
                 End Select
+                Continue Do
 
 typeconv_line:
                 ' typeconvs is likewise created only when the first line that adds to it is read.
