@@ -189,7 +189,7 @@ err_label:
         [ctype].searchtype = "Contains"
         [ctype].CanDoCaseIndependentSearch = True
         [ctype].searchstring = "<colname> like '%<value>%'"
-        dbg.datafind_types.Add([type])
+        dbg.datafind_types.Add([ctype])
         [type] = [ctype].Clone
         'equals
         [type].searchtype = "Equals"
