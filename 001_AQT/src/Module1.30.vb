@@ -471,6 +471,7 @@ init_err:
 		On Error GoTo show_file_err
 		
 		Dim result As String
+		Dim readok As Boolean
 		
 		If dbug Then mod_trace("show_file", showfname)
 		
@@ -483,7 +484,8 @@ init_err:
 			Exit Sub
 		End If
 		If Not fileexists(showfname, True) Then Exit Sub
-		result = read_file(showfname, MAXCOLSLIMIT, False, True, flag1, True, True, "")
+		result = read_file(showfname, MAXCOLSLIMIT, False, True, flag1, readok, True, "", True)
+		If Not readok Then Exit Sub
 		If flag1 Then
 			msg_box(result, frm, "Sample of " & showfname & " (first 100K bytes shown)", False, False, False, False, Nothing, False, Nothing, show_mono, 0, False, False, "", False)
 		Else
@@ -491,8 +493,9 @@ init_err:
 		End If
 		Exit Sub
 		
-' On any error the routine closes file number x and ends without a message.
+' On any error the routine reports the error and closes file number x.
 show_file_err: 
+		err_msg_simple("show_file", Err.Description)
 		FileClose(x)
 		
 	End Sub
