@@ -65,7 +65,7 @@ Partial Module Module1
         ' The constant's value, 25, is used here as a character count. A " with " is split off
         ' only when it starts in the last 25 characters. For example, with a 200-character
         ' statement, a match at 180 is split off and a match at 120 stays in the statement.
-        If frompos < Len(strSql) - SQL_DATA_SOURCE_READ_ONLY Then
+        If frompos = 0 Or frompos < Len(strSql) - SQL_DATA_SOURCE_READ_ONLY Then
             'skip
         Else
             withclause = Trim(Mid(strSql, frompos + 1))
