@@ -337,7 +337,7 @@ clean_up:
             System.Windows.Forms.Application.DoEvents()
         Loop
 
-        If stat Is Nothing Then Exit Sub
+        If stat Is Nothing Then GoTo clean_up
 
         If Len(erm) > 0 Then
             stat.Text = erm
