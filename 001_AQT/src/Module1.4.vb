@@ -420,9 +420,11 @@ Partial Module Module1
 
                 End Select
 
-                ' Keywords match without regard to case, and only when followed by a space. Text
-                ' inside quotes never reaches this test.
-                If StrComp(Mid(string2, cnt1, 5), "case ", CompareMethod.Text) = 0 Then
+                ' Keywords match without regard to case, only at the start of a word and only
+                ' when followed by a space. Text inside quotes never reaches this test.
+                If cnt1 > 1 AndAlso (Char.IsLetterOrDigit(string2, cnt1 - 2) OrElse Mid(string2, cnt1 - 1, 1) = "_") Then
+
+                ElseIf StrComp(Mid(string2, cnt1, 5), "case ", CompareMethod.Text) = 0 Then
 
                     caseind = caseind + 1
 
@@ -436,7 +438,7 @@ Partial Module Module1
 
                     ' Until the first CASE, fromstr is empty, so an earlier WHEN gets only 5
                     ' spaces.
-                    fromstr = vbNewLine & Space(indent_no(caseind))
+                    fromstr = vbNewLine & Space(indent_no(Math.Max(0, Math.Min(5, caseind))))
 
                 ElseIf StrComp(Mid(string2, cnt1, 5), "when ", CompareMethod.Text) = 0 Then
                     indstr = indstr & fromstr & Space(5)
