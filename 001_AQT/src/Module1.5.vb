@@ -127,7 +127,7 @@ Partial Module Module1
             End If
             If qinfo.having <> "" Then
                 sphaving = splitup_andor(qinfo.having)
-                format_sql_select_one = format_sql_select_one & vbCrLf & "HAVING   " & sphaving(1)
+                format_sql_select_one = format_sql_select_one & vbCrLf & indent_space & "HAVING   " & sphaving(1)
                 For posn = 2 To sphaving.Count
                     Call split_two(sphaving(posn), " ", found, endsql, True)
                     format_sql_select_one = format_sql_select_one & vbCrLf & indent_space & UCase(found) & Space(9 - Len(found)) & endsql
@@ -339,7 +339,7 @@ err_proc:
         Exit Function
 err_proc:
         err_msg_simple("format_sql_view", Err.Description, "")
-        Return viewtext
+        Return sql
     End Function
 
     Public Function get_column_typeno(ByRef dbg As AQTDBGroup, ByRef coltype As String) As ODBC_ColType
