@@ -421,8 +421,8 @@ skip1:
             For i = 0 To 35
 
                 Temp = Get_Setting(INIFILES, "dbs" & i, "", False, False)
-                If Temp.StartsWith("*") Then
-                    match_anywhere = True
+                match_anywhere = Temp.StartsWith("*")
+                If match_anywhere Then
                     Temp = Mid(Temp, 2)
                 End If
                 dblen = Len(Temp)
@@ -777,9 +777,9 @@ skip1:
 
             db.useodbc = (db.inifile = "") Or opt.use_odbc_functions(db)
 
-            rc = SQLGetFunctions(htemp, 65, fn_supported)
-            db.supports_SQLForeignKeys = (fn_supported = SQL_TRUE)
             rc = SQLGetFunctions(htemp, 60, fn_supported)
+            db.supports_SQLForeignKeys = (fn_supported = SQL_TRUE)
+            rc = SQLGetFunctions(htemp, 65, fn_supported)
             db.supports_SQLPrimaryKey = (fn_supported = SQL_TRUE)
             rc = SQLGetFunctions(htemp, 53, fn_supported)
             db.supports_SQLStatistics = (fn_supported = SQL_TRUE)
@@ -816,7 +816,7 @@ skip1:
                 End If
             End If
 
-            temp1 = IIf(opt.inidir.value = "", My.Application.Info.DirectoryPath, opt.defdir.value)
+            temp1 = IIf(opt.defdir.value = "", My.Application.Info.DirectoryPath, opt.defdir.value)
             If Right(temp1, 1) <> "\" Then temp1 = temp1 & "\"
             db.udr_filename = temp1 & LCase(db.dsn_name) & ".udr"
 
@@ -916,10 +916,10 @@ skip1:
                         Case "showts"
                             db.showts = temp1
                         Case "binstart"
-                            dbobj.format_binstart = temp1
+                            binstart = temp1
                             dbobj.format_binstart = temp1
                         Case "binend"
-                            dbobj.format_binend = temp1
+                            binend = temp1
                             dbobj.format_binend = temp1
                         Case "casenames"
                             db.casenames = Val(temp1)
