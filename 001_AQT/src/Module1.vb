@@ -567,7 +567,7 @@ Partial Module Module1
     ''' <summary>
     ''' Looks up ODBC installer errors; iError counts from 1.
     ''' </summary>
-    Declare Function SQLInstallerError Lib "ODBCCP32.DLL" (ByVal iError As Integer, ByVal pfErrorCode As Integer, ByVal lpszErrorMsg As String, ByVal cbErrorMsgMax As Integer, ByRef pcbErrorMsg As Integer) As Integer
+    Declare Function SQLInstallerError Lib "ODBCCP32.DLL" (ByVal iError As Integer, ByRef pfErrorCode As Integer, ByVal lpszErrorMsg As String, ByVal cbErrorMsgMax As Integer, ByRef pcbErrorMsg As Integer) As Integer
     Public hostname As String
     Public cpuID As String
     Public dec_delimiter_is_comma As Boolean
