@@ -448,8 +448,9 @@ errhandler:
         End If
         Exit Sub
 
-' Errors end the routine without a message.
+' Errors end the routine with a message.
 errhandler:
+        MsgBox("Copy to " & fname & " failed" & vbCrLf & Err.Description, MsgBoxStyle.Exclamation)
 
     End Sub
 
