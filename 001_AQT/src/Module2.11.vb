@@ -131,7 +131,7 @@ Partial Module Module2
             If is_valid_regex Then
                 Try
                     ' Matching ignores case.
-                    res = System.Text.RegularExpressions.Regex.IsMatch(val1, fstring, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                    res = System.Text.RegularExpressions.Regex.IsMatch(If(val1, ""), fstring, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                 Catch exp As Exception
                     ' isvalidregex is passed by reference, so after the first pattern error every
                     ' later row skips the regex and counts as a match, or as a miss when negated.
@@ -143,9 +143,9 @@ Partial Module Module2
             If findstart Then
                 res = (i = 1)
             ElseIf endswith Then
-                ' For a 6-character value and a 3-character pattern, the hit must be at position 4
-                ' (6 - 3 + 1).
-                res = i > 0 And i = Microsoft.VisualBasic.Len(val1) - Microsoft.VisualBasic.Len(fstring) + 1
+                ' The pattern must be found at the start of the value's last characters, as many
+                ' as the pattern has.
+                res = i > 0 And AQTInstr(Microsoft.VisualBasic.Right(val1, Microsoft.VisualBasic.Len(fstring)), fstring) = 1
             Else
                 res = i > 0
             End If
@@ -413,7 +413,7 @@ Partial Module Module2
             End If
         Next i
         ' The newest query goes to position 1.
-        savequerys.Add(f, , 1)
+        If savequerys.Count = 0 Then savequerys.Add(f) Else savequerys.Add(f, , 1)
         ' With a limit of 10 and 11 entries, one is dropped from the end. A zero or negative
         ' difference removes nothing.
         maxitems = savequerys.Count - opt.SQLNumRecentEntries.value
