@@ -253,6 +253,7 @@ database_history_Error:
 
         End If
         If VB.Left(xx, 5) = "fmt80" Then
+            outval = ""
 
 
             For i = 1 To Len(dataval) Step 80
@@ -280,8 +281,8 @@ database_history_Error:
         If s = "" Then Return ""
 
         If VB.Left(s, 1) = Chr(39) Then
-            have_quotes = True
             s = Mid(s, 2, Len(s) - 2)
+            have_quotes = True
         End If
 
         ' The positions of the tokens in from_type are used as offsets into s, so s must follow
@@ -318,6 +319,7 @@ database_history_Error:
 ' On any failure, e is set and the value comes back without reformatting.
 format_date_change_error:
         f = s
+        If have_quotes Then f = Chr(39) & s & Chr(39)
         e = True
         Return f
 
@@ -334,8 +336,8 @@ format_date_change_error:
         If s = "" Then Return ""
 
         If VB.Left(s, 1) = Chr(39) Then
-            have_quotes = True
             s = Mid(s, 2, Len(s) - 2)
+            have_quotes = True
         End If
 
         slen = Len(s)
@@ -380,6 +382,7 @@ format_date_change_error:
 
 format_time_change_error:
         e = True
+        If have_quotes Then Return Chr(39) & s & Chr(39)
         Return s
 
     End Function
@@ -399,6 +402,7 @@ format_time_change_error:
         Dim vf As String
         Dim have_quotes As Boolean
         Dim have_quotestring As String = ""
+        Dim orig_s As String = s
 
         On Error GoTo format_tstamp_change_error
 
@@ -412,7 +416,7 @@ format_time_change_error:
             s = Mid(s, 2, Len(s) - 2)
         End If
 
-        If isnullstring(s) Then Return s
+        If isnullstring(s) Then s = orig_s : Return s
 
         ' The layout is the date part, one separator, the time part, one separator, then the
         ' fraction. With fd "yyyy-MM-dd" and ft "HH:mm:ss", the date is characters 1-10, the time
@@ -451,6 +455,7 @@ format_time_change_error:
             End If
         End If
 
+        s = orig_s
         If have_quotes Then
             Return have_quotestring & v & have_quotestring
         Else
@@ -458,6 +463,7 @@ format_time_change_error:
         End If
 
 format_tstamp_change_error:
+        s = orig_s
         Return s
 
     End Function
