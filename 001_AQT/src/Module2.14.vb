@@ -66,6 +66,7 @@ Partial Module Module2
 
                 ' scan for delim
                 delpos = ScanForDelim(db, sqltext, delim, spos)
+                If (delpos = -1) Then delpos = 0
 
                 ' With no further delimiter, the rest of the text is the last statement.
                 If (delpos = 0) Then
@@ -75,7 +76,7 @@ Partial Module Module2
                     ' For a one-character delimiter this takes the text just before it. For
                     ' example, with "a;b" and ";" the delimiter is found at 2, and Mid(…, 1, 1)
                     ' gives "a".
-                    stmt_str = Mid(sqltext, spos, delpos - spos - Len(delim) + 1)
+                    stmt_str = Mid(sqltext, spos, delpos - spos)
                 End If
 
 
@@ -199,16 +200,15 @@ Partial Module Module2
                     Else
                         'See if newline ahead of slash     (or onlyspace or tab). This is valid for Transact SQL '/'
                         If (Mid(inline, spos - 1, 1) = vbLf) Then
-                            ScanForDelim = True
-                            Exit Function
+                            first_space = True
                         End If
                     End If
 
-                    If (spos = Len(inline)) Then
+                    If (spos + dlen - 1 = Len(inline)) Then
                         second_space = True
                     Else
                         'A slash is valid for Transact SQL only with a return or a space behind it. 
-                        onech = Mid(inline, spos + 1, 1)
+                        onech = Mid(inline, spos + dlen, 1)
                         If (onech = vbLf Or onech = vbCr Or onech = " ") Then
                             second_space = True
                         End If
@@ -223,7 +223,7 @@ Partial Module Module2
                     ScanForDelim = spos
                     Exit Function
                 End If
-            ElseIf (nextch = "'") Then
+            ElseIf (Left(nextch, 1) = "'") Then
                 ' Look for matching quote.  Actually now look for close quote not preceded by a slash.
 
                 newline_required = False
@@ -248,14 +248,14 @@ Partial Module Module2
                         Exit Function
                     End If
                 End If
-            ElseIf nextch = """" Then
+            ElseIf Left(nextch, 1) = """" Then
                 spos = InStr(spos + 1, inline, """")
 
                 If (spos = 0) Then
                     ScanForDelim = 0
                     Exit Function
                 End If
-            ElseIf nextch = "/" Then 'If comment in a multiline comment block, act like it isn't there
+            ElseIf Left(nextch, 1) = "/" Then 'If comment in a multiline comment block, act like it isn't there
                 If (Mid(inline, spos + 1, 1) = "*") Then
                     spos = InStr(spos + 1, inline, "*/")
                     If (spos = 0) Then
@@ -263,7 +263,7 @@ Partial Module Module2
                         Exit Function
                     End If
                 End If
-            ElseIf nextch = "-" Then
+            ElseIf Left(nextch, 1) = "-" Then
                 If (Mid(inline, spos + 1, 1) = "-") Then
                     'We've got a line comment, look for end of line.
                     tstr = Mid(inline, spos, 20)
