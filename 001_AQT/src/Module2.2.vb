@@ -82,8 +82,15 @@ err_section:
         ' Two passes let a value that itself contains a parameter reference be resolved: if $a
         ' holds "$b" and $b holds "5", then "$a" becomes "$b" on the first pass and "5" on the
         ' second. A third level of nesting is left unresolved.
+        ' Longer names are replaced first so that a name which is a prefix of another cannot
+        ' replace part of the longer reference.
+        Dim plist As New System.Collections.Generic.List(Of aqt_batch_parms)
+        For Each ar In batch_parms
+            plist.Add(ar)
+        Next ar
+        plist.Sort(Function(a, b) Len(b.Name).CompareTo(Len(a.Name)))
         For i = 1 To 2
-            For Each ar In batch_parms
+            For Each ar In plist
                 If ar.Name <> "" Then
                     s = Replace(s, opt_parms_char & ar.Name, ar.Value)
                 End If
