@@ -179,7 +179,7 @@ Partial Module Module2
 
                 If substat Then 'append a number and try again
                     For j As Short = 1% To 100%
-                        coln = coln + j.ToString
+                        coln = origcoln + j.ToString
                         substat = xg.Columns(coln) Is Nothing
                         If substat Then
                             Exit For
@@ -336,7 +336,7 @@ Partial Module Module2
             If f <> CDate(qtime).ToString Then
                 If MsgBox("Query '" & qname & "' has changed." & vbCrLf & _
                     "Do you wish to load the latest version?", _
-                    vbQuestion + vbYesNo + vbCritical) = vbYes Then
+                    vbQuestion + vbYesNo) = vbYes Then
                     query_check_changed = True
                 End If
             End If
@@ -348,7 +348,7 @@ lost_file:
         If Err.Number = 53 Then
             MsgBox("Note: query '" & qname & "' has been deleted.", vbExclamation)
         Else
-            MsgBox(Err.Description & " " & Err.Description)
+            MsgBox(Err.Number & " " & Err.Description)
         End If
     End Function
     Sub save_wordlist(ByRef l() As String, ByRef t As String)
