@@ -147,6 +147,9 @@ Partial Module Module2
             If reason = "" Then
                 err_msg = "Cannot get file from repository " & localfname
                 ok = False
+                batch_message(err_msg, "")
+                ExitCode = 8
+                res = False
                 Return res
             End If
         End If
@@ -401,7 +404,6 @@ get_line:
         Dim HasTag As Boolean
         Dim saved As Boolean = False
 
-        qtime = ""
         dir = ""
         ext = ""
         HasBeenUpLoadedToRepository = False
@@ -454,7 +456,8 @@ get_line:
         If res <> "" Then GoTo savequeyerr
         If save_msg Then MsgBox("Query saved to file " & fname)
         saved = True
-        ' qtime is read from the saved file, so it is only set after a successful save.
+        ' qtime is read from the saved file, so it is only set after a successful save; a failed
+        ' save leaves the caller's time as it was.
         qtime = FileDateTimeS(fname)
         set_save_history(ext, fname)
         Return saved
@@ -481,9 +484,9 @@ savequeyerr:
             ' A zero slot or column number leaves the status bar unchanged.
             If slotno = 0 Or cnum = 0 Then Exit Sub
             c = tabinfo(slotno).cols(cnum)
-            sb.Items.Item(1).Text = c.Name
-            sb.Items.Item(2).Text = c.typefull
-            sb.Items.Item(3).Text = clean_text(c.Desc, 200)
+            sb.Items.Item(0).Text = c.Name
+            sb.Items.Item(1).Text = c.typefull
+            sb.Items.Item(2).Text = clean_text(c.Desc, 200)
         Else
             sb.Items.Item(0).Text = tcol.Colname
             sb.Items.Item(1).Text = tcol.coltypefull
