@@ -51,7 +51,11 @@ Friend Class NumberedRowSelector
         Else
             ' IndexOf is 0-based, so the first row shows 1. A row that is not found gives -1 and
             ' shows 0.
-            index = (CType(gridRow.ParentGrid, GroupBase).GetSortedDataRows(True).IndexOf(gridRow) + 1)
+            Dim container As GroupBase = gridRow.ParentGroup
+            If Me.m_indexType <> IndexTypeEnum.GroupIndex OrElse container Is Nothing Then
+                container = CType(gridRow.ParentGrid, GroupBase)
+            End If
+            index = (container.GetSortedDataRows(True).IndexOf(gridRow) + 1)
             Dim solidBrush As New SolidBrush(Me.ForeColor)
             e.Graphics.DrawString(index.ToString(), Me.Font, solidBrush, Me.ClientRectangle)
             solidBrush.Dispose()
