@@ -156,7 +156,7 @@ Module ODBCCode
                 format_timestamp = format_date_low(format_timestamp, dformat, ts.yy)
             End If
         Else
-            If t = Date.FromOADate(0) And ts.fraction = 0 And Not showtime Then
+            If t = #12:00:00 AM# And ts.fraction = 0 And Not showtime Then
                 format_timestamp = VB6.Format(d, opt.date_format(db))
             Else
                 'want to see the time in this case?
