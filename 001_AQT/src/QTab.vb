@@ -419,6 +419,8 @@ Friend Class QTab
             End If
             ' Set even when no columns come back.
             vgot_cols = True ' We got the columns info
+            havedonecolnohidden = False
+            vnumcolsnothidden = 0
 
             ' vnumcols is not set properly for select * from tables
             vnumcols = tabinfo(newtabno).cols.Count
@@ -716,10 +718,10 @@ Error_Handler:
             '           higher), then it is ignored.
 
             blnResult = udr_check_match(db, TabName, udr_row, reverse_match, udr_row.tabfrom, udr_row.tabto)
-            ' A UDR row is accepted when the connection has no dbsysowner, or when the row's
-            ' database equals the logon database.
+            ' A UDR row is accepted when the connection has no dbsysowner, when the row names no
+            ' database, or when the row's database equals the logon database.
             If blnResult _
-                    And (Len(db.dbsysowner) = 0 Or udr_row.database = db.logon_database) Then
+                    And (Len(db.dbsysowner) = 0 Or Len(udr_row.database) = 0 Or udr_row.database = db.logon_database) Then
                 tabjoin = New QTabJoin(db)
                 'check for opposite direction join
                 If reverse_match Then
@@ -1005,8 +1007,8 @@ gen_sql_tabname:
         'the number not counting the hidden cols.
         'this sets the column numbers (not including the hidden cols) if not set
         Dim colno As Short
-        ' Columns are numbered only once. Hidden columns get 0 and the rest count up from 1; for
-        ' example, visible, hidden, visible gives 1, 0, 2. Columns added later are not renumbered.
+        ' Columns are numbered once per load of the columns. Hidden columns get 0 and the rest count up from 1; for
+        ' example, visible, hidden, visible gives 1, 0, 2.
         If Not havedonecolnohidden Then
             For Each col As QTabCol In Me.Cols
                 If col.HiddenCol Then
@@ -1022,7 +1024,7 @@ gen_sql_tabname:
 
     Friend Function NumColsNotHidden() As Short
         ' Zero doubles as "not yet counted", so a table whose columns are all hidden is recounted
-        ' on every call. A non-zero count is never refreshed after the columns change.
+        ' on every call. A non-zero count is kept until the columns are loaded again.
         If vnumcolsnothidden = 0 Then
             For Each col As QTabCol In Me.Cols
                 If Not col.HiddenCol Then vnumcolsnothidden += 1
