@@ -73,7 +73,8 @@ Friend Class schemaobj
 aftertables:
                 tablist = vtablist
             Catch e As Exception
-                ' Any failure returns Nothing. Rows added before the failure stay in the cache.
+                ' Any failure returns Nothing. Rows added before the failure are dropped from the cache.
+                vtablist.Clear()
                 Return Nothing
             End Try
         End Get
@@ -110,6 +111,16 @@ Class SingleOccuranceFilterInfoList
     End Property
 
     Private m_containsImage As Boolean
+
+    Private Sub UpdateContainsImage()
+        m_containsImage = False
+        For Each info As Object In Me.Values
+            If TypeOf info Is FilterInfo AndAlso CType(info, FilterInfo).Image IsNot Nothing Then
+                m_containsImage = True
+                Return
+            End If
+        Next
+    End Sub
 
     Public Function GetFilterInfoArray() As FilterInfo()
 
@@ -169,6 +180,10 @@ Class SingleOccuranceFilterInfoList
     End Sub
 
     Public Overloads Overrides Sub Remove(ByVal key As Object)
+
+        If Not Me.ContainsKey(key) Then
+            Return
+        End If
 
         Dim imageAllowed As Boolean = (CType(Me(key), FilterInfo).Image IsNot Nothing) AndAlso _
                    m_containsImage
@@ -238,6 +253,7 @@ Class SingleOccuranceFilterInfoList
             End If
 
             MyBase.Item(key) = Value
+            UpdateContainsImage()
 
         End Set
     End Property
@@ -251,6 +267,7 @@ Class SingleOccuranceFilterInfoList
 
         Set(ByVal Value As FilterInfo)
             MyBase.Item(filterKey) = Value
+            UpdateContainsImage()
 
         End Set
     End Property
