@@ -369,14 +369,14 @@ errh:
         Me.Show()
         Call adm_setup_grid_mult_xg(db, xg, adm, modeindex, Me.ToolStripStatusLabel1, Me.comabort, True, False, Nothing, True, False)
         p = 0
-        first_authcol = 0
+        first_authcol = -1
         For Each xcol As Xceed.Grid.Column In xg.Columns
-            ' p counts only columns whose Tag is an admparm. first_authcol is reassigned for every
-            ' column with Special_Type "a", so it ends at the position of the last one found.
+            ' p counts only columns whose Tag is an admparm. first_authcol is set at the first
+            ' column with Special_Type "a", or 0 when there is none.
             ' xg_CurrentCellChanged colours cells from that index onward.
             If TypeOf (xcol.Tag) Is admparm Then
                 If DirectCast(xcol.Tag, admparm).Special_Type = "a" Then
-                    first_authcol = p
+                    If first_authcol < 0 Then first_authcol = p
                     xcol.CanBeSorted = False
                 Else
                     xcol.CanBeSorted = True
@@ -384,6 +384,7 @@ errh:
                 p = p + 1
             End If
         Next
+        If first_authcol < 0 Then first_authcol = 0
         ColumnManagerRow1.AllowSort = True
 
         ' The SQLID box is shown only for aqt_type "3" or "I", and for "I" it is titled "Grantor".
@@ -755,8 +756,8 @@ errh:
         If adm Is Nothing Then Exit Sub
         If xg.CurrentColumn Is Nothing Then Exit Sub
         If xg.CurrentRow Is Nothing Then Exit Sub
-        If adm.ParmOK(CShort(xg.CurrentColumn.Index)) Then
-            If adm.Parameters(xg.CurrentColumn.Index).Special_Type <> "a" Then
+        If adm.ParmOK(CShort(xg.CurrentColumn.Index + 1)) Then
+            If adm.Parameters(xg.CurrentColumn.Index + 1).Special_Type <> "a" Then
                 'This column is not an "authority" column
                 If DirectCast(sender, Xceed.Grid.DataRow).Cells(0).Value <> "" Then
                     'we mark it as changed.
