@@ -60,6 +60,7 @@ Partial Class admcompare
                 ' items it already had.
                 If Not adm(1).get_parms(dbg(1), db(1), action_number(1), True, False, True, True, 0, True) Then
                     MsgBox("AQT admin component cannot find the definition of object " & objname & """ in " & db(1).Name)
+                    old_dbg = Nothing
                     Exit Sub
                 End If
             End If
