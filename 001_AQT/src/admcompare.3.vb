@@ -40,6 +40,7 @@ Partial Friend Class admcompare
                 old_dbg = dbg(1)
                 adm(1) = New admobj
                 If Not adm(1).get_parms(dbg(1), db(1), action_number(1), True, False, True, True, 0, True) Then
+                    adm(1) = Nothing : old_dbg = Nothing
                     MsgBox("AQT admin component cannot find the definition of object " & objname & """ in " & db(1).Name) : Exit Sub
                 End If
             End If
