@@ -138,6 +138,11 @@ Partial Friend Class admcompare
             End If
         Catch ex As Exception
             err_msg_simple("admcompare > comcomp_Click: ", ex.Message, "")
+            comabort.Enabled = False
+            btnpause.Enabled = False
+            doing_compare = False
+            comclose.Enabled = True
+            Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try
     End Sub
 	
