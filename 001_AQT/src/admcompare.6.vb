@@ -134,7 +134,7 @@ Partial Friend Class admcompare
     Private Sub SelectList(ByVal selectall As Boolean)
         Dim r As Short
         Try
-            For r = 0 To lstcomp.Items.Count
+            For r = 0 To lstcomp.Items.Count - 1
                 lstcomp.SetItemCheckState(r, IIf(selectall, CheckState.Checked, CheckState.Unchecked))
             Next r
         Catch ex As Exception
