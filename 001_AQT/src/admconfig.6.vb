@@ -20,8 +20,8 @@ Partial Friend Class admconfig
 		' rejects that. A number beyond the Short range raises an overflow and jumps to
 		' err_handler.
 		entid = Val(InputBox("Enter entry-id to copy from"))
-		' Entry ids are taken to run from 1 to the number of configured actions.
-		If entid < 1 Or entid > dbg.actions.admactions.Count Then
+		' Entry ids start at 1; an id with no configured action is not copied.
+		If entid < 1 Then
 			MsgBox("Invalid entry id")
 			Exit Sub
 		End If
@@ -32,6 +32,7 @@ Partial Friend Class admconfig
 		If myaction Is Nothing Or copyaction Is Nothing Then
 			Exit Sub
 		End If
+		If myaction Is copyaction Then Exit Sub
 
 		Dim entry_obj As Object
 		Dim eobj As admobj
@@ -129,7 +130,7 @@ err_handler:
 		' FilterIndex is 1-based, so 2 preselects the *.cfg filter.
 		dlgSave.FilterIndex = 2
 
-		dlgSave.ShowDialog()
+		If dlgSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		dlgfile = dlgSave.FileName
 
 		If fileexists(dlgfile, True) = True Then
@@ -149,7 +150,7 @@ err_handler:
 		Exit Sub
 
 err_handler:
-
+		err_msg_simple("mensaveas", Err.Description, "")
 	End Sub
 
 	Private Sub load_parms(ByRef admact As admactionobj)
@@ -374,7 +375,7 @@ err_handler:
 				' here.
 				Case "xgquery", "xgddl", "xgmon", "xgparm", "xgcols"
 					currentrow.Remove()
-					somethingchanged = False
+					something_changed()
 			End Select
 		Catch e1 As Exception
 			err_msg_simple("admconfig > comdel_Click: ", e1.Message, "")
