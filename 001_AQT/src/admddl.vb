@@ -175,6 +175,7 @@ get_next_item:
         Dim admrel_l2 As admrelobj
         Dim nd2 As TreeNode
         For Each admrel_l2 In admrel.relobj.RelObjects
+            If admrel_l2.relobj Is Nothing Then Continue For
             If admrel_l2.is_parent = admrel.is_parent Then
                 nd2 = New TreeNode
                 nd2.Text = admrel_l2.relobj.objname
@@ -992,12 +993,12 @@ tvas_err:
         For Each nd In get_all_nodes(tv)
             If TypeOf nd.Tag Is admrelobj Then
                 admr = DirectCast(nd.Tag, admrelobj)
-                ' After a run, node text switches from objname to title plus a count; saved
+                ' After a run, node text stays the objname and gains a count; saved
                 ' checked state is keyed on that text.
                 If admr.num_genned > 0 Then
-                    nd.Text = admr.relobj.title & " (" & admr.num_genned & ")"
+                    nd.Text = admr.relobj.objname & " (" & admr.num_genned & ")"
                 Else
-                    nd.Text = admr.relobj.title
+                    nd.Text = admr.relobj.objname
                 End If
             End If
         Next
