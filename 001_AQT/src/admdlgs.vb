@@ -375,6 +375,7 @@ Class aqtcellhigh
             If MatchesVal(celltext) Then
                 c.BackColor = highlight_color_back
                 c.ForeColor = highlight_color_fore
+                result = True
             End If
         End If
         Return result
