@@ -259,6 +259,7 @@ Partial Module sysadmin
                             If dbug Then
                                 Call mod_trace("adm_gen_ddl", outmsg, "", "", "", "", "", "", "")
                             End If
+                            If comabort IsNot Nothing Then comabort.Enabled = False
                             Return outmsg
                     End Select
 
@@ -356,7 +357,7 @@ err:    Call err_msg_simple("comgen_click", Err.Description, "")
 
 ' errmsg holds the reason from the failed write.
 inner_error:    'output file locked
-        MsgBox(errmsg & vbCrLf & "DDL Generation aborted", vbInformation)
+        If batchmode Then batch_message(errmsg & " DDL Generation aborted") Else MsgBox(errmsg & vbCrLf & "DDL Generation aborted", vbInformation)
         GoTo outer_error
 
     End Function
