@@ -37,6 +37,7 @@ Partial Class admmon
         If admdet Is Nothing Then Exit Sub
         get_data_sub(xgDet, admo, setupgrid, admdet, trow, Nothing)
         For Each tcol In ModGrid.grid_get_column_manager_row(xgDet).Cells
+            RemoveHandler tcol.MouseDown, AddressOf xgdet_colmgr_MouseDown
             AddHandler tcol.MouseDown, AddressOf xgdet_colmgr_MouseDown
         Next
         ModGrid.grid_set_colmgr_mousedown_event(xgDet, AddressOf xgdet_colmgr_MouseDown)
