@@ -17,7 +17,7 @@ Partial Friend Class admmon
         actno_being_displayed = actno
 
         'uncheck the previously selected menu item and check the new one
-        If Not previtem Is Nothing Then
+        If Not previtem Is Nothing AndAlso Not Item Is Nothing Then
             If TypeOf previtem Is System.Windows.Forms.ToolStripMenuItem Then
                 CType(previtem, System.Windows.Forms.ToolStripMenuItem).Checked = False
             End If
