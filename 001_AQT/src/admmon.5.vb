@@ -534,9 +534,9 @@ L1:
             refresh_interval = refresh_interval
         Else
             refresh_interval2 = Int(refresh_interval / 30) + 1
-            refresh_interval = refresh_interval / refresh_interval2
         End If
-        Timer1.Interval = refresh_interval * 1000
+        Timer1.Interval = refresh_interval * 1000 / Math.Max(refresh_interval2, 1)
+        refresh_tick_count = 0
         menauto.Text = "Auto Refresh (" & refresh_interval & " secs)"
         If menauto.Checked Then
             statauto.Text = "Auto-refresh (" & refresh_interval & " secs)"
@@ -574,8 +574,14 @@ L0:
 
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private refresh_tick_count As Integer = 0
 
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If refresh_interval2 > 0 Then
+            refresh_tick_count += 1
+            If refresh_tick_count < refresh_interval2 Then Exit Sub
+            refresh_tick_count = 0
+        End If
         menref_Click(Nothing, Nothing)
     End Sub
 
