@@ -48,14 +48,15 @@ Friend Class admmoncust
 				nobj = Nothing
 			End If
 		End If
-		' Clearing the custom SQL makes get_sql return the default query text.
+		' The default query text is shown; save_sql removes the custom SQL when it is saved.
 		b = CShort(adm.queries(1).query)
-		qobj = sysadmin.adm_get_query(dbg, b, True)
-		If Not qobj Is Nothing Then
-			qobj.sql = ""
-		End If
+		qobj = sysadmin.adm_get_query(dbg, b, False)
 		q2obj = adm.queries(1)
-		txtsql.Text = q2obj.get_sql(db, db.db_group, True)
+		If Not qobj Is Nothing Then
+			txtsql.Text = qobj.sql
+		Else
+			txtsql.Text = q2obj.get_sql(db, db.db_group, True)
+		End If
 		Call Me.setup_window()
 		has_reverted_to_default = True
 		Exit Sub
@@ -111,7 +112,7 @@ err_do_revert:
 					If sd.Substring(0, 1) = "<" And sd.Substring(sd.Length - 1, 1) = ">" Then
 						sd = Mid(sd, 2, Len(sd) - 2)
 						Call ModString.split_two(sd, ":", nm, db1, True)
-						If nm.Substring(0, 3) = "Q1." Then
+						If VB.Left(nm, 3) = "Q1." Then
 							'20/10/2017
 							nm = Mid(nm, 4)
 						End If
@@ -260,6 +261,7 @@ err_do_revert:
         If sysadmin.adm_compare_action_obj(cad, cad.system_entry, False) Then
             Call dbg.actions.RemoveAction(cad)
             If sa = cad.actionno Then
+                adm.ActionNo = cad.system_entry.actionno
                 parms_have_changed = True
             End If
         Else
