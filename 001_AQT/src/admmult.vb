@@ -257,6 +257,8 @@ Exit_gen_sql:
         ' Typing into the last column's editor ticks or unticks the current row. The handler is
         ' only attached for grids with more than two columns.
         If xg.Columns.Count > 2 Then
+            RemoveHandler xg.Columns(xg.Columns.Count - 1).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
+            RemoveHandler xg.Columns(xg.Columns.Count - 1).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
             AddHandler xg.Columns(xg.Columns.Count - 1).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
             AddHandler xg.Columns(xg.Columns.Count - 1).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
         End If
@@ -264,6 +266,7 @@ Exit_gen_sql:
         Exit Sub
 erh:
         Cursor.Current = Cursors.Default
+        comref.Enabled = True
         err_msg_simple("pop_grid", Err.Description, "")
     End Sub
 
