@@ -254,7 +254,7 @@ Friend Class admparm
 	Public Sub set_dataval_array_dispval(ByVal index As Short, ByVal Value As String)
 			If index >= 1 And index <= 20 Then
 				mvardataval_array_dispval(index) = Value
-			Else
+			ElseIf index = 0 Then
 				mvardataval_array_dispval(index) = ""
 			End If
 	End Sub
@@ -271,7 +271,7 @@ Friend Class admparm
 	Public Sub set_dataval_array_passval(ByVal index As Short, ByVal Value As String)
 			If index >= 1 And index <= 20 Then
 				mvardataval_array_passval(index) = Value
-			Else
+			ElseIf index = 0 Then
 				mvardataval_array_passval(index) = ""
 			End If
 	End Sub
@@ -289,7 +289,7 @@ Friend Class admparm
 		Set(ByVal Value As String)
 			If index >= 1 And index <= 20 Then
 				mvardataval_array_dbsval(index) = Value
-			Else
+			ElseIf index = 0 Then
 				mvardataval_array_dbsval(index) = ""
 			End If
 		End Set
