@@ -232,6 +232,7 @@ errhand:
 		check_grid_ok = ""
 		sectno = 0
 		For Each s In adm.SubObjects
+			If check_grid_ok <> "" Then Exit For
 			sectno = sectno + 1
 			' Sub-objects and sections are paired by position, counted from 1; sub-objects beyond
 			' the section count are not checked.
