@@ -186,8 +186,8 @@ L0:
                         row = adm_sql(i).source_num2
                         col = adm_sql(i).source_num3
                         gr = getxg(gridno)
-                        ' Rows outside 1 to DataRows.Count are ignored.
-                        If row > 0 And row <= gr.DataRows.Count Then
+                        ' row is the 0-based DataRows index and col the 1-based column.
+                        If row >= 0 And row < gr.DataRows.Count Then
                             dr = gr.DataRows(row)
                             ' A new row becomes "existing" and gets the read-only rules, a deleted
                             ' row is hidden, and any other row has only the applied cell reset.
@@ -202,8 +202,8 @@ L0:
                             ElseIf dr.Tag = "deleted" Then
                                 dr.Visible = False
                             Else
-                                dr.Cells(col).BackColor = System.Drawing.Color.White
-                                dr.Cells(col).Tag = "existing"
+                                dr.Cells(col - 1).BackColor = System.Drawing.Color.White
+                                dr.Cells(col - 1).Tag = "existing"
                             End If
                         End If
                     End If
