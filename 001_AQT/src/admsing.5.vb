@@ -193,7 +193,7 @@ Partial Friend Class admsing
                     ' tabind keeps counting across sections, so the tab order follows the order in
                     ' which editable controls are created.
                     tabind = CShort(tabind + 1)
-                    ctl.Enabled = True
+                    If Not (TypeOf ctl Is TextBox And Not parm.combutton Is Nothing) Then ctl.Enabled = True
                     ctl.TabIndex = tabind
                 End If
                 If parm.Desc <> "" Then ToolTip1.SetToolTip(ctl, parm.Desc)
