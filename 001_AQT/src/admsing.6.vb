@@ -456,7 +456,7 @@ err_handler:
         Call populate_window_data(False)
         ' Sections are indexed from 1. A new view that already has text gets its column list
         ' filled at once.
-        If adm.sections.Count > 1 Then
+        If adm.sections.Count > 0 Then
             sect = adm.sections.Item(1)
             If Mode = "new" And sect.style = "view" Then
                 If ec.Text <> "" Then
