@@ -167,7 +167,7 @@ vbe_error:
         ' If the first generated statement starts with "db2 ", the whole batch runs as a command
         ' instead of as SQL statements.
         If strLeft(adm_sql(1).sql, 4) = "db2 " Then
-            adm_sql_from_array(db, True)
+            query_sql = adm_sql_from_array(db, True)
             run_db2_command(db, query_sql, statm, True, "", False)
         Else
 
@@ -243,7 +243,7 @@ vbe_error:
                                     ' Parameter errors switch to tab 1 and select the matching row
                                     ' in xg0.
                                     ss.SelectedIndex = 1
-                                    If sql_parm >= 0 And sql_parm <= xg0.DataRows.Count Then
+                                    If sql_parm >= 0 And sql_parm < xg0.DataRows.Count Then
                                         xg0.CurrentRow = xg0.DataRows(sql_parm)
                                     End If
                                 Else
