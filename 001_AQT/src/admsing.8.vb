@@ -153,6 +153,7 @@ Partial Friend Class admsing
 
         If constraint_display Or trigger_display Then
             lt = ec.CurrentLineText
+            lci = ec.CurrentColumn - 1
             ls2 = ""
             If lci > 0 Then
                 ls1 = Mid(lt, lci, 1)
@@ -406,18 +407,18 @@ err:
         If xg1.CurrentRow Is Nothing Then Exit Sub
 
 
-        ' Row deletion and undeletion are offered only in new mode.
-        If Mode <> "new" Then Exit Sub
+        ' Row deletion and undeletion are offered only in new and alt modes.
+        If Mode <> "new" And Mode <> "alt" Then Exit Sub
 
         Dim s As String
 
         s = ""
 
-        ' Rows with any other tag keep the previous button text. The button is hidden when the
-        ' grid has no rows.
+        ' Rows with any other tag keep the previous button text. In new mode the button is hidden
+        ' when the grid has no rows; in alt mode setup decides it.
         If xg1.CurrentRow.Tag = "existing" Or xg1.CurrentRow.Tag = "alt" Then s = "Del Row" Else If xg1.CurrentRow.Tag = "deleted" Then s = "UnDel"
         If s <> "" Then comdelcol.Text = s
-        If xg1.DataRows.Count > 0 Then comdelcol.Visible = True Else comdelcol.Visible = False
+        If Mode = "new" Then comdelcol.Visible = xg1.DataRows.Count > 0
 
     End Sub
     Private Sub xg1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles xg1.Enter
