@@ -42,11 +42,14 @@ Partial Friend Class admsing
     End Sub
 
 
+    Private saveParmsFailed As Boolean
+
     ''' <summary>
     ''' Each object keeps one line in the file, e.g. object "emp" with saved parameters a=1 and b=x
     ''' gives: emp,a="1",b="x".
     ''' </summary>
     Sub SaveParms()
+        saveParmsFailed = False
         Try
             'first get the parms to write out
             Dim fullname As String = adm.fullname
@@ -82,11 +85,12 @@ Partial Friend Class admsing
             newsavestring = newsavestring & stmp
 
             'Now save the file
-            save_file(outfilename, newsavestring, False, False, False, True, False, False)
+            saveParmsFailed = save_file(outfilename, newsavestring, False, False, False, True, False, False) <> ""
 
 
         Catch ex As Exception
             err_msg_debug("admsing>SaveParms", ex.Message, "")
+            saveParmsFailed = True
         End Try
     End Sub
     ''' <summary>
@@ -166,9 +170,11 @@ Partial Friend Class admsing
 
     Private Sub mensaveparm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensaveparm.Click
         ' SaveParms reports its own errors and does not rethrow, so the message below appears
-        ' either way.
+        ' only when the save succeeded.
         SaveParms()
-        MsgBox("Parameters saved to " & GetSaveFileName())
+        If Not saveParmsFailed Then
+            MsgBox("Parameters saved to " & GetSaveFileName())
+        End If
     End Sub
 
 
