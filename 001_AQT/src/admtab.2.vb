@@ -298,7 +298,6 @@ errout:
         End If
 
         If Len(subobj.DelSQL) > 0 Then
-            dr.Tag = "deleted"
             fn2 = New Font(dr.Font, FontStyle.Strikeout)
             dr.BackColor = Color.Yellow
             dr.Font = fn2
@@ -307,6 +306,7 @@ errout:
                 dr.Tag = "alt"
                 cell.BackColor = Color.Yellow
             Next cell
+            dr.Tag = "deleted"
         End If
 
         Exit Sub
