@@ -29,8 +29,8 @@ Partial Friend Class admtab
         If xg Is Nothing Then Exit Sub
         relobject = xg.Tag
         If relobject Is Nothing Then Exit Sub
-        ' Column 0's Tag is a busy flag, so a nested call for the same grid returns at once
-        ' instead of reloading the list.
+        ' Column 0's Tag marks the list as loaded, so a later call keeps the rows as edited;
+        ' reset_relobjlist_loaded or a failed load clears it.
         If xg.Columns(0).Tag = True Then Exit Sub
 
         xg.Columns(0).Tag = True 'so dont try this procedure until this execution has finished
@@ -115,6 +115,7 @@ Partial Friend Class admtab
 err_trap:
         err_msg_simple(ADM_TAB & "pop_relobj_list", Err.Description, "")
         loading_relobj_list = False
+        If xg IsNot Nothing AndAlso xg.Columns.Count > 0 Then xg.Columns(0).Tag = False
         Exit Sub
         Resume Next
     End Sub
@@ -158,11 +159,11 @@ err_trap:
             src_type = adm_sql(i).source_type
             If src_type = "p" Then
                 If success Then
-                    ' source_num1 is a 1-based parameter number, so the Parameters index is one
-                    ' less.
+                    ' source_num1 is a 1-based parameter number, used directly as the Parameters
+                    ' index.
                     src_col = adm_sql(i).source_num1
                     If adm.ParmOK(src_col) Then
-                        p = adm.Parameters(src_col - 1)
+                        p = adm.Parameters(src_col)
                         p.changed = False
                         ' The committed value becomes the new baseline, so the parameter no longer
                         ' counts as changed.
