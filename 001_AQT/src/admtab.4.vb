@@ -74,7 +74,7 @@ Partial Friend Class admtab
             get_relobject_data(xg, row, False, Nothing)
             ' Display column i, counted from 1, is written into cell i - 1. Each is filled from
             ' the first parameter whose name matches case-insensitively.
-            For i = 1 To xg.Columns.Count - 1
+            For i = 1 To xg.Columns.Count
                 dispcol = relobj.get_disp_col(i)
                 If dispcol <> "" Then
                     For Each fkparm As admparm In fkobj.Parameters
