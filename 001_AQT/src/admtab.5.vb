@@ -515,7 +515,7 @@ err_handler:
                 ' Names match case-insensitively; relational objects with no match in copy_adm are
                 ' not populated.
                 If StrComp(objname, relo_find.obj_name, CompareMethod.Text) = 0 Then
-                    relo_c = relo
+                    relo_c = relo_find
                     Exit For
                 End If
             Next
