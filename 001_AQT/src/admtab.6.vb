@@ -35,7 +35,7 @@ Partial Friend Class admtab
         change_value(ap, NewVal)
 
         cmb.Width = setwidth(cmb.Text, maxtxtwidth, 120)
-        If (ap Is adm.Schema_Parm) Or (ap Is adm.Schema_Parm) Then resize_title()
+        If (ap Is adm.Schema_Parm) Or (ap Is adm.Name_Parm) Then resize_title()
         '10.4 Feb 2016 - scroll combobox backto beginning so key field name is visible
         cmb.SelectionStart = 0
         cmb.SelectionStart = Len(cmb.Text)
@@ -230,7 +230,7 @@ err_handler:
                     tcont.TabStop = False
                 Else
                     tabindex = tabindex + 1
-                    tcont.Enabled = True
+                    tcont.Enabled = Not (Mode <> "prop" And strLeft(ap.ParmType, 3) = "obj")
                     tcont.TabIndex = CInt(tabindex)
                 End If
                 If ap.Desc <> "" Then Me.ToolTip1.SetToolTip(tcont, ap.Desc)
