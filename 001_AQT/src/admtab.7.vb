@@ -83,7 +83,6 @@ Partial Friend Class admtab
         Dim idx As Short = 0
         Dim ctl As Control
         Dim enabled As Boolean
-        Dim combut_index As Short
         Dim idx2 As Short
         Dim temp_ok As Boolean
         Dim admp As admparm
@@ -115,9 +114,8 @@ Partial Friend Class admtab
                             ctl.BackColor = adm_control_colour(enabled)
                         Case Else
                             ctl.Enabled = enabled
-                            combut_index = admp.combutton_index
-                            If combut_index >= 0 Then
-                                com.Enabled = False
+                            If admp.combutton IsNot Nothing Then
+                                admp.combutton.Enabled = enabled
                             End If
                             ctl.BackColor = adm_control_colour(enabled)
                     End Select
