@@ -692,9 +692,9 @@ L0:
                 Else
                   CType(inrow, Xceed.Grid.CellRow).Cells(i - 1).Value = False
                 End If
+              Else
+                CType(inrow, Xceed.Grid.CellRow).Cells(i - 1).Value = adm_gen_sql_obj(db, defaultdval.DefaultVal, colobj(0), blank_parms, unchanged_parms, 0, Nothing, Nothing, False, False, 1, Nothing, Nothing, 0, False)
               End If
-            Else
-              CType(inrow, Xceed.Grid.CellRow).Cells(i - 1).Value = adm_gen_sql_obj(db, defaultdval.DefaultVal, colobj(0), blank_parms, unchanged_parms, 0, Nothing, Nothing, False, False, 1, Nothing, Nothing, 0, False)
             End If
           Next 'defaultdval
         Else
