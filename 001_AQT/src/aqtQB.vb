@@ -717,6 +717,9 @@ err_handler:
 
         Next
 
+        If inner_join_detected > 0 Then sql_inner_jtype_used = inner_join_detected
+        If outer_join_detected > 0 Then sql_outer_jtype_used = outer_join_detected
+
         Exit Sub
 err_handler:
         err_msg_simple(proc, Err.Description, "")
@@ -915,7 +918,7 @@ err_handler:
                             GoTo nextcol
                         End If
                         If UCase(mycol.asname) = UCase(cfunc) And Len(cfunc) > 0 Then
-                            mycol.ColOrder = CShort(pos)
+                            mycol.SortOrder = CShort(pos)
                             mycol.SortAsc = asc
                             mycol.ShowCol = True
                             Qopt.ordnames = 2
@@ -1168,6 +1171,7 @@ err_handler:
                     If pos = 0 Then Exit Do
                     quipos = pos + Len(cname)
                     If quipos > Len(colstring) + 1 Then Exit Do
+                    endpos = 0
                     If pos > 1 Then
                         ' A name opened by a delimiter must fill the whole delimited name, so
                         ' a longer delimited name that only contains the column name is not
@@ -1805,7 +1809,7 @@ err_handler:
                             colop = "<"
                         Case "<="
                             colop = ">="
-                        Case ">= "
+                        Case ">="
                             colop = "<="
                         ' An operator not listed here stops the search with no join chosen, so
                         ' a new join is created.
@@ -1931,7 +1935,7 @@ err_handler:
                     colop = "<"
                 Case "<="
                     colop = ">="
-                Case ">= "
+                Case ">="
                     colop = "<="
             End Select
         End If
@@ -2854,11 +2858,13 @@ err_handler:
             gensql_msg = gensql_msg & "--Note: your SQL is not valid as some tables are not joined" & vbCrLf
         End If
 
-        ' With no joins at all, only the first table is written.
+        ' With no joins at all, the tables are written comma-separated.
         If QJoins.Count = 0 Then
             If QTabs.Count > 0 Then
-                tab = QTabs.Item(1)
-                tabpart = tab.SQLName
+                tabpart = ""
+                For Each tab In QTabs
+                    tabpart = tabpart & If(Len(tabpart) > 0, ", " & tdelim, "") & tab.SQLName
+                Next
                 Exit Function
             End If
         End If
@@ -3195,7 +3201,7 @@ err_handler:
                     correl = Chr(96 + cnt) & Chr(96 + num)
                 End If
             Case 4
-                If Qopt.tabid_numchars = 0 Then Qopt.tabid_numchars_end = 3
+                If Qopt.tabid_numchars_end = 0 Then Qopt.tabid_numchars_end = 3
                 If IsExpression Then
                     correl = "exp"
                 Else
