@@ -74,6 +74,9 @@ Partial Friend Class aqtline
         line_colour = col
         ' A two-point polygon draws one segment, since its closing edge lies on the same line.
         gdraw.DrawPolygon(pen1, PointsToDraw)
+        gdraw.Dispose()
+        pen1.Dispose()
+        pen2.Dispose()
     End Sub
 
     ''' <summary>
@@ -136,9 +139,9 @@ Partial Friend Class aqtline
                     ' the perpendicular offset and y is the distance along the line.
                     theta = Math.Atan(dis_y / dis_x)
                     height_dis = dis_y / Math.Sin(theta)
-                    m = Math.Atan((p1.Y - FromY) / (p1.X - FromX))
+                    m = Math.Atan2(p1.Y - FromY, p1.X - FromX)
                     theta = theta - m
-                    x = (p1.X - FromX) / Math.Cos(m)
+                    x = Math.Sqrt((p1.X - FromX) ^ 2 + (p1.Y - FromY) ^ 2)
                     DistanceFromLine = Math.Sin(theta) * x
                     y = (Math.Cos(theta)) * x
                 End If
