@@ -179,6 +179,7 @@ trap:
             settings &= "dbs1=" & dbname(0) & ",dbs2=" & dbname(1) & ",schema1=" & schema(0) & ",schema2=" & schema(1) & _
        ",objname=" & objname
             If filt <> "" Then settings &= ",filter=" & filt
+            If database(0) <> "" Then settings &= ",dbname1=" & database(0)
             If database(1) <> "" Then settings &= ",dbname2=" & database(1)
             ' The trailing comma lets the report keys follow directly.
             settings &= ","
