@@ -149,11 +149,13 @@ Friend Class datacomp_options_type
                 s = s & ",cols2=(" & cols(1) & ")"
             End If
         End If
-        ' Filters are written only when the first side is a table, not a query.
+        ' Each filter is written only when its own side is a table, not a query.
         If comp_table(0) Then
             If whereclause(0) <> "" Then
                 s = s & ",filter1=(" & whereclause(0) & ")"
             End If
+        End If
+        If comp_table(1) Then
             If whereclause(1) <> "" Then
                 s = s & ",filter2=(" & whereclause(1) & ")"
             End If
@@ -239,9 +241,7 @@ Friend Class datacomp_options_type
         If orderby_mask(1) <> "" Then
             s = s & ",orderby2=" & Chr(34) & Me.orderby_mask(1) & Chr(34)
         End If
-        If numeric_compare <> 1 Then
-            s = s & ",numcomp=" & numeric_compare
-        End If
+        s = s & ",numcomp=" & numeric_compare
 
         ' These flags default to True, so only a False value is written, and only when a script is
         ' generated. FromString accepts them whether or not genscript is present.
@@ -501,7 +501,7 @@ ErrHand:
         ignore_diff_in_tstamp_scale = False
         orderby_mask(0) = ""
         orderby_mask(1) = ""
-        ' Only a value other than 1 is written by To_String.
+        ' To_String always writes this value, so 1 reads back as 1.
         numeric_compare = 2
         actual_reportfile = ""
         actual_diff_file = ""
