@@ -350,6 +350,7 @@ Partial Friend Class dbachart
             HaveLoadedCols = False
             xc.Visible = True
         Catch ex As Exception
+            err_msg_simple("dbachart > open_chart_for_viewing: ", ex.Message, "")
         End Try
     End Sub
 
