@@ -145,10 +145,12 @@ Friend Class dbaShortcutKeys
                 menuPathNew = ""
                 If tsmItemRef.DropDownItems.Count > 0 Then
                     For i As Int16 = 0 To tsmItemRef.DropDownItems.Count - 1
-                        Dim tsMenuItemRef As ToolStripMenuItem = DirectCast(tsmItemRef.DropDownItems(i), ToolStripMenuItem)
-                        gridShortcutKeyName = tsMenuItemRef.Name
-                        menuPathNew = menuText
-                        AddShortCut(tsMenuItemRef, menuPathNew)
+                        Dim tsMenuItemRef As ToolStripMenuItem = TryCast(tsmItemRef.DropDownItems(i), ToolStripMenuItem)
+                        If tsMenuItemRef IsNot Nothing Then
+                            gridShortcutKeyName = tsMenuItemRef.Name
+                            menuPathNew = menuText
+                            AddShortCut(tsMenuItemRef, menuPathNew)
+                        End If
                     Next
                 Else
                     menuPathNew = ""
