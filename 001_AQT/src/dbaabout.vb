@@ -57,7 +57,13 @@ Friend Class dbaabout
         ' A missing or unreadable background picture just leaves the form without one.
         On Error Resume Next
         Me.BackgroundImageLayout = ImageLayout.None
-        Me.BackgroundImage = System.Drawing.Bitmap.FromFile(background_picture)
+        Dim bgimg As System.Drawing.Image = System.Drawing.Bitmap.FromFile(background_picture)
+        Me.BackgroundImage = New System.Drawing.Bitmap(bgimg)
+        bgimg.Dispose()
+	End Sub
+	
+	Private Sub dbaabout_Disposed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Disposed
+		If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
 	End Sub
 	
 	Public Sub StartSysInfo()
