@@ -180,12 +180,16 @@ nodata:
                 End If
                 mess = mess & "By default, only the highest 10 values will be included in the Pie Chart. This can be changed on the Data tab"
                 lblChartTypeMess.Text = mess
-                chart.ChartAll = False
-                chart.ChartHighest = True
-                chart.ChartNumVals = 10
+                If Not TabLoading Then
+                    chart.ChartAll = False
+                    chart.ChartHighest = True
+                    chart.ChartNumVals = 10
+                End If
             Else
-                chart.ChartAll = True
-                chart.ChartHighest = False
+                If Not TabLoading Then
+                    chart.ChartAll = True
+                    chart.ChartHighest = False
+                End If
                 lblChartTypeMess.Text = ""
             End If
             SetTbSeriesChk(stype)
