@@ -345,6 +345,8 @@ Partial Friend Class dbachart
 
         Catch ex As Exception
 
+            err_msg_simple("dbachart > setcols: ", ex.Message, "")
+
         End Try
 
         settingListBoxes = False
