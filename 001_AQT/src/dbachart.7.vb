@@ -429,8 +429,8 @@ Partial Class dbachart
 
     ''' <summary>
     ''' Moves the selected series between the primary and secondary Y axis. Titles are cleared
-    ''' first. Then each series name is set as the title of the axis it is shown on, so with several
-    ''' series on one axis the last one in the list wins.
+    ''' first. Then, while any series is on the secondary axis, each series name is set as the title
+    ''' of the axis it is shown on, so with several series on one axis the last one in the list wins.
     ''' </summary>
     Private Sub chkSecondAxis_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkSecondAxis.CheckedChanged
         Dim s As Series
@@ -467,11 +467,10 @@ Partial Class dbachart
                 For Each s In xc.Charts(0).Series
                     If s.IsDisplayedOnAxis(StandardAxis.SecondaryY) Then visible_flag = True
                     'show axis label if axis
-                    If chkSecondAxis.Checked Then
-                        If s.IsDisplayedOnAxis(StandardAxis.PrimaryY) Then ax0.Title = s.Name
-                        If s.IsDisplayedOnAxis(StandardAxis.SecondaryY) Then ax1.Title = s.Name
-                    End If
+                    If s.IsDisplayedOnAxis(StandardAxis.PrimaryY) Then ax0.Title = s.Name
+                    If s.IsDisplayedOnAxis(StandardAxis.SecondaryY) Then ax1.Title = s.Name
                 Next
+                If Not visible_flag Then ax0.Title = ""
                 ' The secondary axis is shown only while at least one series is displayed on it.
                 ax1.Visible = visible_flag
                 Load_Series_Info()
