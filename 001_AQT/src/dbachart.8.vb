@@ -69,7 +69,7 @@ Partial Friend Class dbachart
                     Case Xceed.Chart.Core.AxisPredefinedPosition.Left
                         If Math.Abs(selected_axis.TitleText.Offset.X) < hsbtitlepos.Minimum Or Math.Abs(selected_axis.TitleText.Offset.X) > hsbtitlepos.Maximum Then
                             hsbtitlepos.Value = hsbtitlepos.Minimum
-                            selected_axis.TitleText.Offset = New Point((Math.Abs(hsbtitlepos.Value)), selected_axis.TitleText.Offset.Y)
+                            selected_axis.TitleText.Offset = New Point((Math.Abs(hsbtitlepos.Value)) * -1, selected_axis.TitleText.Offset.Y)
                         Else
                             hsbtitlepos.Value = Math.Abs(selected_axis.TitleText.Offset.X)
                         End If
@@ -134,8 +134,8 @@ Partial Friend Class dbachart
                     Else
                         txtMin.Text = ""
                     End If
-                    txtMonthStep.Value = selected_axis.DateTimeScale.MonthsStep
-                    txtTickCount.Value = selected_axis.DateTimeScale.MaxTickCount
+                    txtMonthStep.Value = Math.Min(Math.Max(CDec(selected_axis.DateTimeScale.MonthsStep), CDec(txtMonthStep.Minimum)), CDec(txtMonthStep.Maximum))
+                    txtTickCount.Value = Math.Min(Math.Max(CDec(selected_axis.DateTimeScale.MaxTickCount), CDec(txtTickCount.Minimum)), CDec(txtTickCount.Maximum))
                     ' Only these three formats map to combo entries 0-2. Any other format shows
                     ' entry 0 without changing the axis.
                     Select Case selected_axis.ValueFormatting.Format
