@@ -29,10 +29,11 @@ Friend Class dbacomp
             Call do_tables_compare_Net(comp.db1, comp.schema1, comp.db2, comp.schema2, _
                     comp.tabname1, comp.tabname2, comp.dbname2, CBool(comp.compareby = 0), _
                     xgcomp, comabort, ToolStripStatusLabel1, False, "")
-            Cursor.Current = Cursors.Default
-            loading_grid = False
         Catch ex As Exception
             err_msg_simple("dbacomp > Do_Compare: ", ex.Message, "")
+        Finally
+            Cursor.Current = Cursors.Default
+            loading_grid = False
         End Try
     End Sub
 
@@ -107,6 +108,7 @@ Friend Class dbacomp
         Exit Sub
 err_renamed:
         err_msg_simple("get_cols", Err.Description, "")
+        getting_cols = False
     End Sub
 
     Private Sub reset_sort(ByRef slotno As Short, ByRef order() As Short)
@@ -175,6 +177,7 @@ err_renamed:
             comp.db2 = newdb
             ' The old database name belongs to the previous database, so it is cleared.
             comp.dbname2 = ""
+            set_caption()
 
             get_cols()
             Do_Compare()
