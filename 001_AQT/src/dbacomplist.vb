@@ -211,7 +211,7 @@ err_handler:
                 dbacomp.ShowDialog()
             End If
         Catch ex As Exception
-            ' do nothing...
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub comview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comview.Click
@@ -373,6 +373,7 @@ err_handler:
     Private Sub xgcomp_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcomp.CurrentRowChanged
         If xgcomp.CurrentRow Is Nothing Then Exit Sub
         If xgcomp.DataRows.Count < 1 Then Exit Sub
+        If Not TypeOf xgcomp.CurrentRow Is DataRow Then Exit Sub
         If xgcomp.DataRows.Item(xgcomp.DataRows.IndexOf(xgcomp.CurrentRow)).Cells(0).Value = "" Or _
            xgcomp.DataRows.Item(xgcomp.DataRows.IndexOf(xgcomp.CurrentRow)).Cells(2).Value = "" Then
             comthis.Enabled = False
