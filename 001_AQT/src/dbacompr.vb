@@ -304,9 +304,9 @@ End Sub
         'irowdatalines are the number of lines to skip to get to next row - should always be 1 for Net datasets
         'irow is just the Row # we print in Results grid (counter) values are back to front!!!!!
         If dbug Then mod_trace("grid_compare", "", "", "", "", "", "", "", "")
-        ' numcols is reset to this grid's full column count, not the smaller count worked out in
-        ' setup. bypasscol must cover every one of these columns.
-        numcols = xg.Columns.Count
+        ' numcols is the smaller count worked out in setup, one list item per column. bypasscol
+        ' covers every one of these columns.
+        numcols = lstcols.Items.Count
         Try
             e = False : irow = 0 : idata = 0 : compstop = False
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -428,8 +428,10 @@ End Sub
             ToolStripStatusLabel1.Text = Temp.ToString
             MsgBox(Temp)
         Catch ex As Exception
-            ' Any failure, grid or file, is reported with this file message. Button states are not
-            ' set here.
+            ' Any failure, grid or file, is reported with this file message. Button states and the
+            ' cursor are restored here.
+            Windows.Forms.Cursor.Current = Cursors.Default
+            comstop.Enabled = False : comok.Enabled = True : comcomp.Enabled = True 'set button states
             Temp = "Error while reading file " + f + vbCrLf + ex.Message
             MsgBox(Temp)
             Exit Sub
@@ -437,6 +439,10 @@ End Sub
     End Sub
 	
 	
+	Private Sub dbacompr_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+		If Not comcomp.Enabled Then e.Cancel = True 'compare is running
+	End Sub
+
 	Sub menexit_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles menexit.Click
 		Me.Close()
 	End Sub
@@ -463,5 +469,10 @@ End Sub
     Private Sub lstcols_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstcols.SelectedValueChanged
         do_caption()
 
+    End Sub
+
+    Private Sub lstcols_ItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs) Handles lstcols.ItemCheck
+        ' The check state changes after this event, so the caption is refreshed afterwards.
+        If Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf do_caption))
     End Sub
 End Class
