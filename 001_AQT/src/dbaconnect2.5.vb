@@ -189,7 +189,7 @@ Partial Friend Class dbaconnect2
             For Each k In coll
                 If fname <> k Then
                     i = i + 1
-                    If i < 20 Then
+                    If i <= 20 Then
                         Save_Setting("Save", "Access" & i, k, False, False, False)
 
                     End If
@@ -220,7 +220,7 @@ Partial Friend Class dbaconnect2
         Try
             coll = GetRecentAccessDB()
             'clear list
-            For i = 1 To coll.Count
+            For i = 1 To 20
                 Delete_Setting("Zalvitra", "Save", "Access" & i, False)
             Next
             good = 0
@@ -233,7 +233,7 @@ Partial Friend Class dbaconnect2
                     bad = bad + 1
                 End If
             Next
-            GetRecentAccessDB()
+            GetRecentAccess()
 
             MsgBox("Purged " & bad & " entries")
         Catch ex As Exception
@@ -318,8 +318,10 @@ Partial Friend Class dbaconnect2
             Else
                 rc = SQLConfigDataSource(Me.Handle, 3, dbt, strarg)
             End If
+            If rc = 0 Then MsgBox("Unable to delete data source " & dbs, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly)
             load_datasources()
         Catch ex As Exception
+            err_msg_simple("lbldeldb_Click", ex, "")
         End Try
 
     End Sub
