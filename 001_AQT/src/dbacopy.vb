@@ -34,13 +34,13 @@ Friend Class dbacopy
     Public gridsel As GridSelection
 
     ''' <summary>
-    ''' Maps a combo entry to its delimiter for entries 1 to 4; any other text, such as a value the
+    ''' Maps a combo entry to its delimiter for entries 1 to 5; any other text, such as a value the
     ''' user typed, is used as the delimiter unchanged.
     ''' </summary>
     Function copydelim(ByRef s As String) As String
         Dim i As Short
 
-        For i = 1 To 4
+        For i = 1 To 5
             If s = val_list(i).longname Then
                 copydelim = val_list(i).shortname
                 Exit Function
@@ -306,13 +306,14 @@ err_Renamed:
             End If
         End If
         statlab.Text = format_word("object", ival, False) & " displayed"
-        copy_msg = format_word("cell", ival, False) & " copied to the clipboard"
+        copy_msg = ""
 
         statlab.Text = gridsel.GetSelectionMessage()
 
         chkquote.CheckState = copyquote
-        ' The column delimiter only matters when more than one column is selected.
-        cmbcols.Enabled = (ecol > scol)
+        ' The column delimiter only matters when more than one column is selected or the output is
+        ' transposed.
+        cmbcols.Enabled = (ecol > scol) Or copyoptions_transpose
         chktrans.Checked = copyoptions_transpose
         formload = False
         Exit Sub
@@ -382,6 +383,11 @@ err_Renamed:
                             If tr Then sbrow.Append(copycoldelim) Else tr = True
                             'write out the column record
                             scell = get_cell_value(CType(row.Cells(col), Xceed.Grid.Cell), c)
+                            If remove_crlf Then
+                                If scell IsNot Nothing Then scell = Replace(scell, Chr(13) & Chr(10), " ")
+                                If scell IsNot Nothing Then scell = Replace(scell, Chr(13), " ")
+                                If scell IsNot Nothing Then scell = Replace(scell, Chr(10), " ")
+                            End If
                             sbrow.Append(quoteval & scell & quoteval)
                             numcopied = numcopied + 1
                         End If
@@ -419,5 +425,6 @@ err_Renamed:
     End Function
     Private Sub chktrans_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chktrans.CheckedChanged
         copyoptions_transpose = chktrans.Checked
+        cmbcols.Enabled = (ecol > scol) Or chktrans.Checked
     End Sub
 End Class
