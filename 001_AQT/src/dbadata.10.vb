@@ -129,6 +129,7 @@ Skip:
 		
 err_Renamed: 
 		p = "Error while writing to file " & locfilename & vbCrLf & Str(Err.Number) & Err.Description
+		file_close(fp)
 		GoTo Skip
 		
 	End Sub
@@ -422,7 +423,7 @@ err_Renamed:
             Return True
 			
 		Catch ex As Exception
-			
+			err_msg_simple("IsOKToClose", ex, "")
 		End Try
 		
 	End Function
