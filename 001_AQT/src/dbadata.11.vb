@@ -55,7 +55,7 @@ Partial Friend Class dbadata
     End Sub
     Private Sub mencompare_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencompare.Click
 
-        ' The error label sits just before End Sub, so any error here ends the compare without a
+        ' The error label sits just before End Sub, so any error here ends the compare with a
         ' message.
         On Error GoTo cmp_error
 
@@ -80,8 +80,10 @@ Partial Friend Class dbadata
         Call dbacompr.do_compare_xg()
 
         dbacompr.Show(dbamdi)
+        Exit Sub
 
 cmp_error:
+        Call err_msg_simple("mencompare", Err.Description, "")
     End Sub
     Private Sub mencop2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencop2.Click
         'edit copy on a cell
@@ -261,6 +263,7 @@ cmp_error:
                     indnum(3) = 1
                     indname(3, 1) = xgData.Columns(ii).Title
                     indunique(3) = True
+                    key_is_unique = indunique(3)
                     GoTo noprimekey
                 End If
             Next
