@@ -56,6 +56,7 @@ Partial Friend Class dbadata
 		n_s_r = False
 		oldcolcount = 0
 		mode_save = False
+		rows_to_add = opt.mult_blank.value
 		ind_num_save = 0
 		setgridinsertion_mode = False
 		main_table_only = False
@@ -66,10 +67,12 @@ Partial Friend Class dbadata
 		saveFont = Me.xgData.Font
 
 		If Not check_dbs_active() Then
+			DoingGetMoreRows = False
 			Exit Sub
 		End If
 
 		If aqtq Is Nothing Then
+			DoingGetMoreRows = False
 			Exit Sub
 		End If
 
@@ -179,6 +182,7 @@ L0:
 		Exit Sub
 L1:
 		msg = "getmore"
+        If appendrows Then opt.mult_blank.value = rows_to_add
         err_msg_simple(msg, Err.Description, "")
         GoTo L0
     End Sub
