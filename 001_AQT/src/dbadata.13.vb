@@ -254,7 +254,7 @@ cont:
         Call menrempend_Click(menrempend, New System.EventArgs())
     End Sub
     Private Sub menretrieve_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menretrieve.Click
-        ' Any error ends the handler without a message.
+        ' Any error ends the handler with a message.
         On Error GoTo cont
         Dim ofilename, filetype, dir_Renamed As String
         Dim f As Font
@@ -281,7 +281,7 @@ cont:
 
         Exit Sub
 cont:
-
+        err_msg_simple("menretrieve", Err.Description, "")
     End Sub
     Private Sub menrh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrh.Click
 
@@ -303,7 +303,7 @@ cont:
         set_checked()
     End Sub
     Private Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensave.Click
-        ' Any error ends the handler without a message.
+        ' Any error ends the handler with a message.
         On Error GoTo cont
         Dim desc As String
         Dim layoutfile As String
@@ -324,6 +324,7 @@ cont:
 
         Exit Sub
 cont:
+        err_msg_simple("mensave", Err.Description, "")
     End Sub
     Private Sub menselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselall.Click
         ' Acts on the relation grid when it has focus, otherwise on the data grid.
@@ -582,7 +583,8 @@ cont:
             ' extension instead of writing the cell text.
             If aqtfile <> "" Then
                 'sendto the already existing aqt file unchanged 
-                val2 = InStr(aqtfile, ".")
+                val2 = InStrRev(aqtfile, ".")
+                If val2 < InStrRev(aqtfile, "\") Or val2 < InStrRev(aqtfile, "/") Then val2 = 0
 
                 If val2 > 0 Then
                     'change file extension 
@@ -590,9 +592,11 @@ cont:
                 Else
                     outfile = aqtfile & "." & sendto(val1).fType
                 End If
-                DeleteFile(outfile)
-                'doesn't really need to be if we are sending to a text file
-                CopyFile(aqtfile, outfile, False)
+                If StrComp(outfile, aqtfile, CompareMethod.Text) <> 0 Then
+                    DeleteFile(outfile)
+                    'doesn't really need to be if we are sending to a text file
+                    CopyFile(aqtfile, outfile, False)
+                End If
             Else
                 ' The temp name is fixed, so each send overwrites the previous file of the same
                 ' extension.
