@@ -632,6 +632,7 @@ menshowval_click:
             fname = opt.querydir.Item(db) & "\output.xml"
 
             fname = get_save_file_name(fname, "*.xml|XML Files", 1, "Export to Excel", opt.querydir.Item(db), True)
+            If fname = "" Then Exit Sub
 
 
             xlApp = New Xceed.Grid.Exporting.ExcelExporter
@@ -639,7 +640,7 @@ menshowval_click:
             xlApp.IncludeColumnHeaders = True
             xlApp.Export(xgData, fname)
         Catch ex As Exception
-
+            err_msg_simple("dbadata > menexgrid_Click: ", ex.Message, "")
         End Try
 
     End Sub
