@@ -209,6 +209,7 @@ err_Renamed:
         If opt.enable_drag_select.value Then
             ' Handlers go on the row template's cells so data row cells raise Cell_MouseMove.
             For Each c As Cell In xgData.DataRowTemplate.Cells
+                RemoveHandler c.MouseMove, AddressOf Cell_MouseMove
                 AddHandler c.MouseMove, AddressOf Cell_MouseMove
             Next
         End If
@@ -249,11 +250,12 @@ err_Renamed:
             For Each col As Xceed.Grid.Column In cc
                 ' The check runs before each column, so hiding stops at the limit and columns
                 ' already hidden stay hidden.
-                If Not grid_check_number_nohidden_cols(xgData) Then Exit Sub
+                If Not grid_check_number_nohidden_cols(xgData) Then Exit For
                 col.Visible = False
                 ' Indexes are recorded so hidden columns can be reshown later.
                 hidden_cols.Add(col.Index)
             Next
+            ColVisibleChanged()
         Catch ex As Exception
         End Try
     End Sub
@@ -368,11 +370,13 @@ err_Renamed:
                     End If
                 End If
             Next
-            cnt += 1
             ' HideColumn writes its own status text for each column; the summary below replaces
             ' it.
             HideColumn(xgData.Columns(colcnt - 1))
-            cols = concat(cols, xgData.Columns(colcnt - 1).Title, ", ")
+            If Not xgData.Columns(colcnt - 1).Visible Then
+                cnt += 1
+                cols = concat(cols, xgData.Columns(colcnt - 1).Title, ", ")
+            End If
 nextc:
         Next
         ColVisibleChanged()
