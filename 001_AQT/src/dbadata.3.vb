@@ -205,7 +205,7 @@ calc_col_totexit:
                     get_layout_filename = fname
                     GoTo Get_layout_filenameexit
                 Else
-                    file1 = queryname
+                    file1 = fname
                 End If
             End If
 
