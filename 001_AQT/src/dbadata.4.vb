@@ -196,6 +196,8 @@ Partial Friend Class dbadata
         If index = 1 Then ' fetch only 
             gridsel.StartSel()
             xgData.Visible = True
+            fetching_data = False
+            dbadata_refresh = False
             Exit Sub
         End If
 
