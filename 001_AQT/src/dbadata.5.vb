@@ -66,7 +66,7 @@ Partial Friend Class dbadata
         Activate()
         On Error GoTo err_routine
         doresize()
-        lblmsg.Text = sb2.Text
+        If sb2 IsNot Nothing Then lblmsg.Text = sb2.Text
         ToolStripStatusLabel1.Text = lblmsg.Text
         ' The grid stays hidden while rows are added. It is shown again once the loop ends.
         xgData.Visible = False
@@ -82,14 +82,13 @@ Partial Friend Class dbadata
         abort = False
         numcols = aqtq.Columns.Count
         col2 = numcols
-        ' A column count of -1 goes straight to cleanup. Zero columns returns an empty string and
-        ' displays nothing.
+        ' A column count of -1 or zero goes straight to cleanup, and an empty string is returned.
         If col2 = -1 Then
             GoTo cleanup
         End If
         row = 0
         If numcols = 0 Then
-            Exit Function
+            GoTo cleanup
         End If
         ' FetchOne fills a 1-based array, so slot 0 is unused and column i goes to grid cell i -
         ' 1.
@@ -123,8 +122,8 @@ Partial Friend Class dbadata
                         Next
                         .EndEdit()
                     End With
+                    row = row + 1
                 End If
-                row = row + 1
             End If
         End If
 
@@ -255,6 +254,7 @@ Partial Friend Class dbadata
 ' refreshed only for a fresh load, not an append.
 cleanup:
         If Not sb2 Is Nothing Then sb2.Text = get_data
+        xgData.Visible = True
         If dbug Then last_time = Now.TimeOfDay
         fetching_data = False
         total_rows = total_rows + lastend
@@ -305,6 +305,10 @@ aborted:
         Dim c As Xceed.Grid.Column
 
         For Each c In xgData.Columns
+            RemoveHandler c.SortDirectionChanged, AddressOf ResetSelection
+            RemoveHandler c.VisibleChanged, AddressOf ResetSelection
+            RemoveHandler c.VisibleIndexChanged, AddressOf ColVisibleIndexChanged
+            RemoveHandler c.FixedChanged, AddressOf FixedChanged
             AddHandler c.SortDirectionChanged, AddressOf ResetSelection
             AddHandler c.VisibleChanged, AddressOf ResetSelection
             AddHandler c.VisibleIndexChanged, AddressOf ColVisibleIndexChanged
