@@ -58,9 +58,9 @@ Partial Friend Class dbadata
                                 GoTo next_row
                             Else
                                 ' In find-next mode the scan ends at the first match. A match in a
-                                ' hidden row returns without moving the cursor or updating the
-                                ' status.
-                                If Not ro.Visible Then Return
+                                ' hidden row is passed over and the scan goes on with the next
+                                ' row.
+                                If Not ro.Visible Then GoTo next_row
 								' The highlight from the previous find is cleared before the new
 								' cell is highlighted.
 								If (Not cell Is Nothing) Then cell.ResetBackColor()
