@@ -96,7 +96,7 @@ Partial Friend Class dbadata
             ' Outside a transaction, mentranst is shown only in update mode.
             mentranst.Visible = upd_mode
         Else
-            mentrans.Visible = True
+            mentranst.Visible = True
         End If
         stattran.Visible = t
     End Sub
@@ -256,14 +256,19 @@ Partial Friend Class dbadata
         
         Dim mycell As Xceed.Grid.Cell
         For Each mycell In ColumnManagerRow1.Cells
+            RemoveHandler mycell.MouseEnter, AddressOf ColumnManagerRow1_MouseEnter
+            RemoveHandler mycell.MouseLeave, AddressOf ColumnManagerRow1_MouseLeave
+            RemoveHandler mycell.MouseDown, AddressOf ColumnManagerRow1_MouseDown
             AddHandler mycell.MouseEnter, AddressOf ColumnManagerRow1_MouseEnter
             AddHandler mycell.MouseLeave, AddressOf ColumnManagerRow1_MouseLeave
             AddHandler mycell.MouseDown, AddressOf ColumnManagerRow1_MouseDown
         Next
         Dim icell As Xceed.Grid.InsertionCell
         For Each icell In InsertionRow1.Cells
+            RemoveHandler icell.LeavingEdit, AddressOf insertionCell_LeavingEdit
             AddHandler icell.LeavingEdit, AddressOf insertionCell_LeavingEdit
         Next
+        RemoveHandler InsertionRow1.EditCanceled, AddressOf InsertionRow1_EditCanceled
         AddHandler InsertionRow1.EditCanceled, AddressOf InsertionRow1_EditCanceled
         values = New Dictionary(Of String, Object)(0)
         is_retrieved_display = False
@@ -428,6 +433,7 @@ Partial Friend Class dbadata
             fn = DLGetFileFromRepository(fname, s)
             If s <> "" Then
                 MsgBox("Unable to retrieve file " & fname & " from repository")
+                grid_read = False
                 Exit Function
             End If
         End If
@@ -484,7 +490,7 @@ Partial Friend Class dbadata
                 gridinfo.grid_dbname = words(4)
                 gridinfo.grid_sql = words(11)
                 query_db = get_db(gridinfo.grid_dbname)
-                splitsql_queryinfo(db, as_sql, tag2, False)
+                splitsql_queryinfo(query_db, as_sql, tag2, False)
                 
             End If
             
@@ -682,11 +688,13 @@ Partial Friend Class dbadata
         err_handler:
         MsgBox("Error while reading file " & fn & vbCr & vbLf & _
                     Err.Description)
+        If sfr IsNot Nothing Then sfr.Close()
         f.xgData.Visible = True
         Exit Function
         
         header_line_error:
         MsgBox("Your file is not a valid Saved Results file")
+        If sfr IsNot Nothing Then sfr.Close()
         grid_read = False
         f.xgData.Visible = True
         
