@@ -417,6 +417,7 @@ err_sd:
 
             report_form = New GenerateReportForm(xgData, report_styles_dir)
             report_form.ShowDialog()
+            report_form.Dispose()
         Catch ex As Exception
             MsgBox("Cannot run report" & vbCrLf & ex.Message)
         End Try
@@ -513,9 +514,11 @@ err_sd:
         m_filterRow.Font = New System.Drawing.Font(m_filterRow.Font, System.Drawing.FontStyle.Regular)
 
         '  handle the events for updating the filter data
+        RemoveHandler xg.DataRowTemplate.EditEnded, AddressOf DataRowTemplate_EditEnded
         AddHandler xg.DataRowTemplate.EditEnded, AddressOf DataRowTemplate_EditEnded
 
         For Each cel In xg.DataRowTemplate.Cells
+            RemoveHandler cel.ValueChanged, AddressOf cell_ValueChanged
             AddHandler cel.ValueChanged, AddressOf cell_ValueChanged
         Next
 
@@ -524,6 +527,7 @@ err_sd:
         ' The filter lists are filled after EndInit, once the row is part of the grid.
         m_filterRow.FillFilters()
 
+        RemoveHandler xg.GroupingUpdated, AddressOf GroupingUpdated
         AddHandler xg.GroupingUpdated, AddressOf GroupingUpdated
 
         m_fillingGrid = False
