@@ -247,9 +247,9 @@ err_load_sgcols:
         datacomp_options.appendmode = (chkscriptappend.CheckState = CheckState.Checked)
         datacomp_options.report_show = (chkrshow.CheckState = CheckState.Checked)
         datacomp_options.twopass = chktwopass.Checked
-        ' CInt raises on empty or non-numeric text, which jumps to the handler, so the column
-        ' lists and every later option are not stored and check_databases is not called.
-        datacomp_options.twopass_delay = CInt(txttwopassd.Text)
+        ' Val gives 0 for empty or non-numeric text, so bad input is stored as 0 rather than
+        ' raising.
+        datacomp_options.twopass_delay = CInt(Val(txttwopassd.Text))
         datacomp_options.twopass_use_parameterized_query = chk2parm.Checked
         datacomp_options.gen_diff = chkgendiff.Checked
         datacomp_options.diff_file = txtdifffile.Text
