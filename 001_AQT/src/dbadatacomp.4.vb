@@ -334,7 +334,7 @@ err_handler:
             Call window_setpos_simple(Me, 3, 25, "DataCompare", False, False, 0, 0, 0, 0, False)
             If regtype <> "X" Then txtrows.Enabled = False
             Dim col As System.Drawing.Color
-            col = opt.backcolor(db(0))
+            col = opt.backcolor(db1)
             Me.BackColor = col
             Me.frame1.BackColor = col
             ss.BackColor = col
