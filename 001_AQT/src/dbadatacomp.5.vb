@@ -22,7 +22,7 @@ Partial Friend Class dbadatacomp
 #Region "Events - dbadatacomp"
 
     Private Sub mencust_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencust.Click
-        dbasendto.Show((dbamdi))
+        dbasendto.ShowDialog(dbamdi)
         Call build_sendto()
     End Sub
 
@@ -64,7 +64,7 @@ Partial Friend Class dbadatacomp
         If TypeOf xg0.CurrentRow Is Xceed.Grid.DataRow Then
             current_num = xg0.DataRows.IndexOf(DirectCast(xg0.CurrentRow, Xceed.Grid.DataRow))
         Else
-            current_num = 0
+            current_num = -1
         End If
 
         ' The search starts on the row after the current one, so a row that differs and is already
@@ -195,11 +195,15 @@ men_open_err:
 
             aqtset = datacomp_save_settings()
             r = save_to_file(fn, aqtset, True, True, False)
+            If r = 2 Then
+                MsgBox("Saved failed")
+            End If
 
         End If
 
         Exit Sub
 menssave_err:
+        Call err_msg_simple("mensave_Click", Err.Description, "")
     End Sub
 
     Private Sub mensellall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensellall.Click
@@ -333,11 +337,11 @@ menssave_err:
         aqtfile = get_aqtfile(xgtext)
 
         If aqtfile <> "" Then
-            ' InStr finds the first dot, and Left keeps that dot. Example: "data.csv" with fType
-            ' "xls" becomes "data.xls". A dot earlier in the path cuts the name at that point.
-            dummy = InStr(aqtfile, ".")
+            ' InStrRev finds the last dot, and Left keeps that dot. Example: "data.csv" with fType
+            ' "xls" becomes "data.xls". A dot in a folder name is not taken as the extension.
+            dummy = InStrRev(aqtfile, ".")
 
-            If dummy > 0 Then
+            If dummy > 0 And dummy > InStrRev(aqtfile, "\") And dummy > InStrRev(aqtfile, "/") Then
                 sfile = Strings.Left(aqtfile, dummy) & sendto(type).fType
             Else
                 sfile = aqtfile & "." & sendto(type).fType
@@ -345,10 +349,12 @@ menssave_err:
 
 
             ' The target is deleted first so that CopyFile, called with False, does not meet an
-            ' existing file.
-            Call DeleteFile(sfile)
+            ' existing file. When the target is the results file itself, it is used as it is.
+            If String.Compare(sfile, aqtfile, True) <> 0 Then
+                Call DeleteFile(sfile)
 
-            Call CopyFile(aqtfile, sfile, False)
+                Call CopyFile(aqtfile, sfile, False)
+            End If
         Else
 
             ' Without a saved results file, the grid text is written to a fixed temp name, so each
