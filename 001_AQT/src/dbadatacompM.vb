@@ -88,8 +88,9 @@ Partial Friend Class dbadatacompM
                 End With
                 ' Load the collection of possible tables and then load the grig
                 get_schema2_coll(False)
-                ' The grid is not reloaded; only existence is re-checked against the new
-                ' collection.
+                ' The grid is not reloaded; target names are rebuilt for the new schema and
+                ' existence is re-checked against the new collection.
+                SetSourceTableNamesFromMask()
                 Me.CheckSourceTablesExist()
                 Me.SetResyncDesc()
             End If
@@ -300,7 +301,9 @@ err_handler:
             End If
         Else
             ' chktabs.Checked limits the list to tables.
+            errmsg = ""
             schema1_coll = GetTableCollection2(datacomp_options_mult.dbs1, datacomp_options_mult.schema1, False, chktabs.Checked)
+            If errmsg <> "" Then MsgBox("Error getting the table list: " & errmsg)
         End If
         ss = ""
         If Not Me.CheckDBSOK(ss) Then statmsg.Text = ss
@@ -490,8 +493,12 @@ err_handler:
         End Try
     End Sub
     Private Sub txtfilter_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtfilter.Leave
-        ' Writing the placeholder fires TextChanged, which stores it as the filter.
-        If txtfilter.Text = "" Then txtfilter.Text = "Filter objects"
+        ' Writing the placeholder fires TextChanged, which is suppressed so it is not stored as the filter.
+        If txtfilter.Text = "" Then
+            loading_grid = True
+            txtfilter.Text = "Filter objects"
+            loading_grid = False
+        End If
     End Sub
     Private Sub txtfilter_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtfilter.TextChanged
         If loading_grid Then Exit Sub
@@ -710,6 +717,17 @@ err_handler:
             Exit Sub
         End If
         set_screen_variables_from_options()
+        ' Reload the table lists and the grid for the databases and schemas in the spec
+        get_schema1_coll(False)
+        get_schema2_coll(False)
+        Me.LoadTablesGrid()
+        Me.CheckSourceTablesExist()
+        If Not (datacomp_options_mult.include_tables Is Nothing) Or _
+                Not (datacomp_options_mult.exclude_tables Is Nothing) Then
+            For Each dr As DataRow In xg.DataRows
+                dr.Cells(0).Value = datacomp_options_mult.ShowTable(dr.Cells(1).Value)
+            Next
+        End If
         statmsg.Text = "Compare spec retrieved OK"
         Exit Sub
 err_handler:
@@ -725,9 +743,10 @@ err_handler:
         If fname = "" Then Exit Sub
         datacomp_filename = fname
         ctxt = datacomp_options_mult.ToString()
-        save_to_file(fname, ctxt, True)
+        If save_to_file(fname, ctxt, True) = 2 Then MsgBox("Saved to " & fname & " failed" & vbCrLf & errmsg)
         Exit Sub
 err_handler:
+        MsgBox(Err.Description)
     End Sub
     Private Sub menviewI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menviewI.Click
         ' Views the individual compare scripts
@@ -803,7 +822,7 @@ err_handler:
                     Case 6 : base_compopt.compare_blobs = sval
                     Case 7 : base_compopt.matchcase = Not CBool(sval)
                     Case 8 : base_compopt.matchnulls = sval
-                    Case 9 : base_compopt.maxrows = sval
+                    Case 9 : base_compopt.maxrows = Val(sval)
                     ' Val turns unparsable text into 0 and stops at the first non-numeric
                     ' character, so "12x" gives 12. Cases without Val rely on implicit conversion.
                     ' Text that does not convert throws, and the remaining rows and Save_Setting
@@ -1055,6 +1074,7 @@ err_handler:
             ' Skipped while LoadOptionGrid sets the checkbox, which would otherwise rewrite the
             ' name and reload the grid recursively.
             If loading_option_grid Then Exit Sub
+            SaveOptionsFromGrid()
 
             fname = txtscript.Text
             ' Removes an existing table marker so it is never doubled. Example:
@@ -1212,6 +1232,14 @@ err_handler:
             Else : dr = xg.CurrentRow
                 ' With no current row, the items keep their previous state.
                 If dr Is Nothing Then Exit Sub
+                If dr.Tag Is Nothing Then
+                    menscript.Enabled = False
+                    menscriptU.Enabled = False
+                    menscriptI.Enabled = False
+                    menscriptD.Enabled = False
+                    mendiff.Enabled = False
+                    Exit Sub
+                End If
                 opts = dr.Tag
             End If
             menscript.Tag = opts.actual_gen_filename(0)
@@ -1283,6 +1311,7 @@ err_handler:
         Try
             ' Applies a script name typed directly into the box.
             If txtscript.Text <> base_compopt.gen_filename(0) Then
+                SaveOptionsFromGrid()
                 Change_Scipt_FileName(txtscript.Text)
             End If
         Catch ex As Exception
