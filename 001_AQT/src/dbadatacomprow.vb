@@ -114,13 +114,13 @@ Class dbadatacomprow
                 If i < CType(row1, CellRow).Cells.Count Then
                     CType(row, CellRow).Cells(0).Value = xg1.Columns(i).Title
                 Else
-                    CType(row, CellRow).Cells(0).Value = xg2.Columns(i).Title
+                    CType(row, CellRow).Cells(0).Value = xg2.Columns(i - 1).Title
                 End If
 
                 If i < CType(row1, CellRow).Cells.Count Then CType(row, CellRow).Cells(1).Value = CType(row1, CellRow).Cells(i).Value
                 ' xg2 cells sit one place earlier than xg1's, so xg1 column i pairs with xg2 cell
                 ' i-1. That is why this test uses <= where row1 uses <.
-                If i <= CType(row2, CellRow).Cells.Count Then CType(row, CellRow).Cells(2).Value = CType(row2, CellRow).Cells(i - 1).Value
+                If row2 IsNot Nothing AndAlso i <= CType(row2, CellRow).Cells.Count Then CType(row, CellRow).Cells(2).Value = CType(row2, CellRow).Cells(i - 1).Value
 
                 Dim diff As Boolean
                 ' Only row1's cells carry the "diff" tag, so both sides are highlighted from row1
@@ -144,7 +144,7 @@ Class dbadatacomprow
                 If i >= CType(row1, CellRow).Cells.Count Then
                     CType(row, CellRow).Cells(1).BackColor = System.Drawing.Color.FromArgb(&HEA, &HEA, &HEA)
                 End If
-                If i > CType(row2, CellRow).Cells.Count Then
+                If row2 Is Nothing OrElse i > CType(row2, CellRow).Cells.Count Then
                     CType(row, CellRow).Cells(2).BackColor = System.Drawing.Color.FromArgb(&HEA, &HEA, &HEA)
                 End If
 
