@@ -119,6 +119,8 @@ Friend Class dbadataformat
                 'Highlight fixed columns to show this
                 If col.Fixed And col.Visible Then
                     col.BackColor = Color.LightBlue
+                Else
+                    col.ResetBackColor()
                 End If
 
                 If IsNumeric(dr.Cells("Width").Value) Then col.Width = Integer.Parse(CStr(dr.Cells("Width").Value))
@@ -219,7 +221,7 @@ Friend Class dbadataformat
                 'fill hidden_cols collection (list of fields not shown in datagrid)
                 For Each dr In xg.DataRows
                     If dr.Cells("Hidden").Value = True Then
-                        f.hidden_cols.Add(icol)
+                        f.hidden_cols.Add(CType(dr.Tag, Xceed.Grid.Column).Index)
                     End If
                 Next
 
@@ -806,10 +808,10 @@ errhand:
 
                     Case 0 : msg = "Click on Move Up/Down/To to change column order. Click on header to sort by column name"
                     Case 1 : msg = "Set the column alignment"
-                    Case 2 : msg = "You can specify any particular formatting of a column. See Help for more info"
-                    Case 3 : msg = "Whether column is hidden in the display"
-                    Case 4 : msg = "You can customize the columns widths here"
-                    Case 5 : msg = "Specify the sort columns. You can sort by multiple columns."
+                    Case 3 : msg = "You can specify any particular formatting of a column. See Help for more info"
+                    Case 4 : msg = "Whether column is hidden in the display"
+                    Case 6 : msg = "You can customize the columns widths here"
+                    Case 7 : msg = "Specify the sort columns. You can sort by multiple columns."
 
                 End Select
             End If
