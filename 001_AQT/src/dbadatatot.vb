@@ -210,6 +210,7 @@ err_load_grid:
 
                         normuniq = curr_stat & " of " & Me.f.xgData.Columns(Integer.Parse(tcol)).Title & " is GroupCalc(" & numcalcs & ") "
 
+                        If numcalcs > UBound(calc_cols_text) Then ReDim Preserve calc_cols_text(numcalcs)
                         calc_cols_text(numcalcs) = curr_stat & " of " _
                             & Me.f.xgData.Columns(Integer.Parse(tcol)).Title & ":"
 
@@ -222,9 +223,7 @@ err_load_grid:
                 Next i
             Next row_loop
             txtfooter.Text = footer_text
-            ' The caller's settings are replaced on every tick, before OK is pressed.
-            f.groupcals = groupCalsCol
-            f.groupcalsText = txtfooter.Text
+            ' The caller's settings are replaced only when OK is pressed.
         Catch ex As Exception
             MsgBox("dbadatatot > sample_text: " & ex.Message)
         End Try
@@ -250,12 +249,14 @@ err_load_grid:
     End Sub
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
-        ' groupCalsCol is only created in sample_text, so at least one tick must change in this
-        ' dialog before OK goes on.
+        ' groupCalsCol is only created in sample_text; with no tick changed in this dialog the
+        ' saved calculations are used.
+        If groupCalsCol Is Nothing Then groupCalsCol = f.groupcals
         If groupCalsCol Is Nothing Then
             MsgBox("Could not find any groupings")
             Exit Sub
         End If
+        f.groupcals = groupCalsCol
         f.groupcalsTxtRow = ckbTextRow.Checked
         f.groupcalsText = txtfooter.Text
         f.groupcalsShowWhenCollapsed = chkscoll.Checked
@@ -344,6 +345,7 @@ skip_conversion:
         initialise_form(Me)
 
         txtfooter.Text = ""
+        groupCalsCol = Nothing
 
         ' gridLoading is True only while the grid is built and filled.
         gridLoading = True
