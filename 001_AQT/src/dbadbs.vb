@@ -72,10 +72,10 @@ Friend Class dbadbs
 		jj = InStrRev(db.adm_inifile, "\")
 		lbladmcfg.Text = Mid(db.adm_inifile, jj + 1)
 		
-		' The masked string is written back into db.dbinfo, not only shown here.
-		db.dbinfo = replace_pwd_string(db.dbinfo, ";")
+		' The masked string is only shown here; db.dbinfo keeps the original.
+		tmp = replace_pwd_string(db.dbinfo, ";")
 		' Each semicolon-separated part goes on its own line in the multiline box.
-		txtconn.Text = Replace(db.dbinfo, ";", vbCrLf)
+		txtconn.Text = Replace(tmp, ";", vbCrLf)
 		
 		txtconn.Select(0, 0)
 		
