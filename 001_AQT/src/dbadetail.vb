@@ -176,6 +176,7 @@ err_err:
             End If
 
         Catch ex As Exception
+            err_msg_simple("detail_copy", ex.Message)
 
         End Try
     End Sub
@@ -199,6 +200,7 @@ err_err:
                 Grid_Print(xgDetail)
             End If
         Catch ex As Exception
+            err_msg_simple("detail_print", ex.Message)
 
         End Try
     End Sub
