@@ -409,6 +409,19 @@ err_handler:
 		End If
 		
 		optexplq = cmbq.SelectedIndex
+		If optexplq >= 0 Then
+			Dim i As Integer
+			Dim k As Integer = -1
+			For i = 1 To db.db_group.expl_queries.Count
+				If Get_System_Query(db, db.db_group.expl_queries(i)) IsNot Nothing Then
+					k = k + 1
+					If k = cmbq.SelectedIndex Then
+						optexplq = i - 1
+						Exit For
+					End If
+				End If
+			Next i
+		End If
 		cmbexpl_SelectedIndexChanged(cmbexpl, New System.EventArgs())
 		
 	End Sub
@@ -493,7 +506,7 @@ err_handler:
             procInfo = New ProcessStartInfo
             proc = New Process()
             procInfo.FileName = opt.EditorProgram.value
-            procInfo.Arguments = fname3
+            procInfo.Arguments = """" & fname3 & """"
             procInfo.WindowStyle = ProcessWindowStyle.Normal
 
             If System.IO.File.Exists(fname3) Then
@@ -550,7 +563,7 @@ err_handler:
                     Case "O"
                         query = "delete from plan_table where statement_id like 'aqt%' and statement_id<>'" & Replace(cmbexpl.Text, "'", "''") & "' "
                     Case "3"
-                        query = "delete from plan_table where queryno in (" & opt.db2explain_queryno(db) & ", 666) and timestamp<>'" & Replace(cmbexpl.Text, "'", "''") & "'"
+                        query = "delete from " & db2390_plan_table & " where queryno in (" & opt.db2explain_queryno(db) & ", 666) and timestamp<>'" & Replace(cmbexpl.Text, "'", "''") & "'"
                     Case "D"
                         query = "delete from <schema>EXPLAIN_INSTANCE where explain_time in (select distinct explain_time from <schema>EXPLAIN_STATEMENT where queryno in (" & opt.db2explain_queryno(db) & ", 666) and explain_time <> '" & Replace(cmbexpl.Text, "'", "''") & "')"
                     Case "C"
@@ -595,8 +608,8 @@ err_handler:
             Dim err_msg As String = ""
 
             ' update remarks in explain_instanec for current explain table
-            query = "update <schema>EXPLAIN_INSTANCE set remarks='" & Replace(txtsql.Text, "'", "") & "' WHERE explain_time='" & Replace(cmbexpl.Text, "'", "''") & "'"
-            query = replace_sql_parms(db, query, "")
+            query = "update <schema>EXPLAIN_INSTANCE set remarks='<remarks>' WHERE explain_time='" & Replace(cmbexpl.Text, "'", "''") & "'"
+            query = Replace(replace_sql_parms(db, query, ""), "<remarks>", Replace(txtsql.Text, "'", ""))
             q2 = SQLExecD(db, query, True, err_msg, True, True, Nothing, 0)
             If q2 <> "" Then
                 MsgBox("Comments cannot be updated." & vbCrLf & q2)
