@@ -40,10 +40,9 @@ Friend Class dbafavorg
 
 
     ''' <summary>
-    ''' Adds one favourite under the node whose key equals its folder. The parent must already be in
-    ''' the tree: Find(...)(0) on an empty result raises, the handler runs and the entry is skipped.
-    ''' This is why folders are loaded before objects and why files list a folder before its
-    ''' contents.
+    ''' Adds one favourite under the node whose key equals its folder. An entry whose parent is not
+    ''' in the tree is added under the root, and a folder placed so is counted. This is why folders
+    ''' are loaded before objects and why files list a folder before its contents.
     ''' </summary>
     Private Sub add_entry(ByRef numnotloaded As Short, ByVal f As favobj)
         On Error GoTo ErrorHandler
@@ -58,12 +57,12 @@ Friend Class dbafavorg
             parent = file_dir(f.folder)
             parent = remove_last_char(parent, "\")
             k = file_fname(f.folder)
-            Dim missing As Boolean = False
-            nd = tv.Nodes.Find(parent, True)(0).Nodes.Add(f.folder, k, "closed", "closed")
+            Dim missing As Boolean = tv.Nodes.Find(parent, True).Length = 0
+            If Not missing Then nd = tv.Nodes.Find(parent, True)(0).Nodes.Add(f.folder, k, "closed", "closed")
             If missing Then
                 missing = False
                 nd = tv.Nodes.Find("db", True)(0).Nodes.Add(f.folder, k, "closed", "closed")
-                If missing Then numnotloaded = numnotloaded + 1
+                numnotloaded = numnotloaded + 1
             End If
             nd.Tag = f
         Else
@@ -76,9 +75,9 @@ Friend Class dbafavorg
             ' The "-1" suffix keeps an object key apart from the key of a folder named like the
             ' object in the same place.
             k = f.folder & "\" & f.ObjName & "-1"
-            Dim missing As Boolean = False
+            Dim missing As Boolean = tv.Nodes.Find(parent, True).Length = 0
 
-            nd = tv.Nodes.Find(parent, True)(0).Nodes.Add(k, f.ObjName, t, t)
+            If Not missing Then nd = tv.Nodes.Find(parent, True)(0).Nodes.Add(k, f.ObjName, t, t)
             If missing Then
                 nd = tv.Nodes.Find("db", True)(0).Nodes.Add(k, f.ObjName, t, t)
             End If
@@ -547,8 +546,10 @@ ErrorExit:
 
         If fav Is Nothing Then Exit Function
         Dim k As String
-        ' This changes the favobj held by the tree node. save_fav_entry recomputes folder from the
-        ' tree, so a later save is unaffected.
+        Dim old_folder As String = fav.folder
+        Dim old_type As String = fav.entry_type
+        ' The favobj held by the tree node is changed only while its line is built; its folder and
+        ' type are put back afterwards.
         If nd.ImageKey = "closed" Then
             ' Folder node (top-level folders are children of the root entry)
             k = get_node_key(nd)
@@ -567,6 +568,8 @@ ErrorExit:
             fav.folder = k
         End If
         export_fav_entry = favourites_to_string(fav)
+        fav.folder = old_folder
+        fav.entry_type = old_type
         Exit Function
 
 ErrorHandler:
@@ -797,13 +800,15 @@ ErrorHandler:
         tv.SelectedNode = nd
 
         If new_name = "" Then Exit Sub
+        new_name = Replace(new_name, ";", " ")
+        new_name = Replace(new_name, "\", "/")
         If new_name = old_name Or new_name = "" Then Exit Sub
 
         ' Check whether name has already been used in this branch of the tree
         Dim nk As String
         ' For a top-level folder the parent is the root, with key "db".
         nk = nd.Parent.Name & "\" & new_name
-        If node_exists(nk) Then
+        If node_exists_net(nk) Then
             Exit Sub
         End If
 
@@ -961,6 +966,12 @@ ErrorHandler:
                 If TargetNode.Level <> 0 Then
                     If TargetNode.Parent.Text = FromNode.Text Then Exit Sub
                 End If
+
+                Dim anc As TreeNode = TargetNode.Parent
+                Do Until anc Is Nothing
+                    If anc.Equals(FromNode) Then Exit Sub
+                    anc = anc.Parent
+                Loop
 
                 If Not TargetNode.Equals(FromNode) Then
 
