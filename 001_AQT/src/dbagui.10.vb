@@ -149,6 +149,8 @@ err_handler:
         If current_xg Is Nothing = False Then
             'find the new cols we added to the tab and make sure the columns process the mouse as well
             For Each c As Xceed.Grid.Cell In grid_get_column_manager_row(current_xg).Cells
+                RemoveHandler c.MouseDown, AddressOf ColumnManagerRow1_MouseDown
+                RemoveHandler c.MouseUp, AddressOf ColumnManagerRow1_MouseUp
                 AddHandler c.MouseDown, AddressOf ColumnManagerRow1_MouseDown
                 AddHandler c.MouseUp, AddressOf ColumnManagerRow1_MouseUp
             Next
@@ -354,7 +356,7 @@ err_handler:
 			query_sql = txtsql.Text
 			querytime = FileDateTimeS(queryname)
 			' The read-only flag comes from the file, so a later Save goes through Save As.
-			If FileReadOnly(queryname) Then query_read_only = True
+			query_read_only = FileReadOnly(queryname)
 			set_caption()
 		End If
 		Exit Sub
@@ -412,8 +414,8 @@ err_handler:
 				set_caption()
 				save_msg(dbasave_fname, wrote)
 			End If
+			querytime = FileDateTimeS(dbasave_fname)
 		End If
-		querytime = FileDateTimeS(dbasave_fname)
 		query_read_only = False
 		Exit Sub
 		
@@ -471,6 +473,7 @@ err_handler:
 		On Error GoTo err_handler
 		
 		If dbasql_form Is Nothing Then dbasql_form = DirectCast(dbamdi, dbamdi).getsqlform(False, True)
+		If dbasql_form.IsDisposed Then dbasql_form = DirectCast(dbamdi, dbamdi).getsqlform(False, True)
 		
 		' The SQL is pasted into the editor through the clipboard. The user's clipboard text is
 		' saved first and put back after the paste.
@@ -480,7 +483,7 @@ err_handler:
 		dbasql_form.ec.Paste()
 		
 		My.Computer.Clipboard.Clear()
-		My.Computer.Clipboard.SetText(cliptext)
+		If cliptext <> "" Then My.Computer.Clipboard.SetText(cliptext)
 		
 		dbasql_form.Show()
 		dbasql_form.Activate()
