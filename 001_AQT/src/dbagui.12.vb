@@ -630,7 +630,7 @@ L0:
         Dim query_caption As String
         Dim fdata As dbadata
         ' This local db hides the form's db. It is Nothing when the caption is built and is looked
-        ' up from the grid's database name only before setvars.
+        ' up from the grid's database name before the link check.
         Dim db As AQTDatabase
         Dim button_caption As String
         Dim qi As query_info
@@ -676,6 +676,7 @@ L0:
         fdata.num_parms = odbc_numparms
         fdata.dbadata_dbasql = Nothing
         fdata.dbadata_dbagui = Me
+        db = Databases.GetDBWithName(agi.grid_dbname)
         If opt.linkdatawindow(db) Then
             dbagui_dbadata = fdata
         End If
@@ -686,7 +687,6 @@ L0:
         fdata.aqtq = Nothing
         fdata.startrow = 1
         fdata.sqlsave_entry = agi.grid_history_key
-        db = Databases.GetDBWithName(agi.grid_dbname)
         fdata.setvars(agi.q, db, agi.grid_elap, query_caption, False, "", False, Nothing)
         ' From here a failure in Show or Activate is ignored rather than reported as a copy error.
         On Error Resume Next
