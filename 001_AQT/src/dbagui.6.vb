@@ -67,7 +67,7 @@ seqb_err:
         Dim dr As Xceed.Grid.DataRow
         dr = r
         q1 = dr.Tag
-        Dim cval As String = dr.Cells(4).Value
+        Dim cval As String = dr.Cells(6).Value
         Select Case colno
             Case 0 : the_msg = "You can change the column order by clicking on the Move Up and Move Down buttons"
             Case 1 : the_msg = set_col_msg(q1.TabCol, " ")  'But no correlation
@@ -296,7 +296,7 @@ so: err_msg_simple("so", Err.Description, "")
         Else
             save_enabled = sql_modified
         End If
-        If ts.Items("save") IsNot Nothing Then ts.Items("save").Enabled = Me.Enabled
+        If ts.Items("save") IsNot Nothing Then ts.Items("save").Enabled = save_enabled
 
         Exit Sub
 sc: err_msg_simple("set_caption", Err.Description, "")
