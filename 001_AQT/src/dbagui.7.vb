@@ -429,6 +429,7 @@ drp_err:
         Exit Sub
 
 ntab_err:
+        gui_setting_up = savegui
         err_msg_simple("gui_newtab", Err.Description, "")
     End Sub
 
