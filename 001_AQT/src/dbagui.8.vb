@@ -605,6 +605,7 @@ L1:
         Exit Sub
 
 L1:
+        formload = save_formload
         err_msg_simple("build_options", Err.Description, "")
 
     End Sub
