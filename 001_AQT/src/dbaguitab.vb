@@ -70,6 +70,15 @@ Friend Class dbaguitab
         ' Both collections are cleared with the controls; otherwise re-adding a key such as "5" on
         ' a re-sort would raise a duplicate-key error.
         Panel2.Controls.Clear()
+        Dim oldf As Font = Nothing
+        For Each oldtxt As Label In txtboxes
+            If oldf Is Nothing Then oldf = oldtxt.Font
+            oldtxt.Dispose()
+        Next
+        For Each oldcb As CheckBox In chkboxes
+            oldcb.Dispose()
+        Next
+        If Not oldf Is Nothing Then oldf.Dispose()
         txtboxes.Clear()
         chkboxes.Clear()
 
@@ -425,7 +434,9 @@ ERH:
         End If
 
 
-        fgui.statmsg.Text = "Joining " & fgui.sql_startjoin.Colname
+        If Not fgui.sql_startjoin Is Nothing Then
+            fgui.statmsg.Text = "Joining " & fgui.sql_startjoin.Colname
+        End If
 
     End Sub
     Private Sub t_GiveFeedBack(ByVal sender As Object, ByVal e As System.Windows.Forms.GiveFeedbackEventArgs)
