@@ -79,7 +79,7 @@ ErrorHandler:
         dbanewtab.showcopy = False
         dbanewtab.allow_diffdb = False
         dbanewtab_type = ""
-        dbanewtab.Show(dbamdi)
+        dbanewtab.ShowDialog(dbamdi)
         ' If no table was chosen, the grid is left unchanged.
         If Len(dbanewtab_tabname) = 0 Then Exit Sub
 
@@ -97,9 +97,9 @@ ErrorHandler:
         End If
 
         Dim column_diff_desc As String
-        If tabinfo(ret).cols.Count > xgcols.Columns.Count Then
+        If tabinfo(ret).cols.Count > xgcols.DataRows.Count Then
             column_diff_desc = "more"
-        ElseIf tabinfo(ret).cols.Count < xgcols.Columns.Count Then
+        ElseIf tabinfo(ret).cols.Count < xgcols.DataRows.Count Then
             column_diff_desc = "less"
         Else
             column_diff_desc = ""
@@ -109,12 +109,12 @@ ErrorHandler:
 
 
         Dim i As Short
-        For i = 1 To xgcols.Columns.Count
+        For i = 1 To xgcols.DataRows.Count
             If i <= tabinfo(ret).cols.Count Then
                 Dim colinfo As column_type = tabinfo(ret).cols.Item(i)
-                xgcols.DataRows(i - 1).Cells(0).Value = colinfo.Name
+                xgcols.DataRows(i - 1).Cells(1).Value = colinfo.Name
             Else
-                xgcols.DataRows(i - 1).Cells(0).Value = ""
+                xgcols.DataRows(i - 1).Cells(1).Value = ""
             End If
         Next
         Exit Sub
