@@ -101,7 +101,7 @@ aerr:
 joinok: 
         comok.Enabled = True
         ' Remember Join needs fgui, so without it only OK is offered.
-        comudj.Enabled = (fgui IsNot Nothing)
+        comudj.Enabled = (fgui IsNot Nothing) AndAlso (joinmode <> "m" OrElse passjoin.joinsource = "def")
         Exit Sub
 aerr: 
 		err_msg_simple("check_joinok", Err.Description, "")
