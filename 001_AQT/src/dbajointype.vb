@@ -34,7 +34,7 @@ Friend Class dbajointype
 				Case 2
 					Label4.Text = "Right Outer join gives all rows from the right table (even if they don't have a match in the left table), plus the matching rows in the left table." & vbCrLf & vbCrLf & "This might be a suitable query to show all revenue, and the associated customer (if any)" & vbCrLf & vbCrLf & "Customers which did not have any revenue are excluded from the result" & vbCrLf & vbCrLf & "Where there is Revenue but no Customer, the Customer columns are NULL"
 					Picture1.BackColor = System.Drawing.Color.White
-					Picture2.BackColor = System.Drawing.Color.Cyan
+					Picture2.BackColor = Picture3.BackColor
 				Case 3
 					Label4.Text = "Full Outer join gives rows from both tables (even if they don't have a match in the other table)" & vbCrLf & vbCrLf & "All rows in both tables are shown" & vbCrLf & vbCrLf & "This is generally a less useful query than the others."
 					Picture1.BackColor = Picture3.BackColor
