@@ -232,7 +232,7 @@ Partial Friend Class dbaload
 
                     'Check user has given a load spec for every column
                     If check_loadspec Then
-                        If i > xgSource.DataRows.Count Then
+                        If i >= xgSource.DataRows.Count Then
                             MsgBox("Column " & x & " does not have a Load Spec (see the Mapping tab)")
                             Return False
                         End If
@@ -432,6 +432,7 @@ set_options_err:
 
         If txtcoltype1.Text <> "" Or txtcoltype2.Text <> "" Or _
            txtcoltype3.Text <> "" Or txtcoltype4.Text <> "" Then
+            If Not extraWarning Then lblwarning.Text = ""
             lblwarning.Text = concat(lblwarning.Text, "Note: you have Column Functions defined", ". ")
             extraWarning = True
         End If
