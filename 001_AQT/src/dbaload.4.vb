@@ -27,11 +27,14 @@ Partial Friend Class dbaload
             ColumnManagerRow2.Font = New Font(ColumnManagerRow2.Font, FontStyle.Regular)
 			
             'use drtarget instead of drstaget 5/19/2005
+            RemoveHandler drtS.CellValueChanged, AddressOf drtS_CellValueChanged
             AddHandler drtS.CellValueChanged, AddressOf drtS_CellValueChanged
 			
 			' Column 2 is Load Spec, the only column whose edits drive the live sample and
 			' heading.
+			RemoveHandler xgSource.Columns(2).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
 			AddHandler xgSource.Columns(2).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
+            RemoveHandler xgSource.Columns(2).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
             AddHandler xgSource.Columns(2).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
 			
 			'Added this to support custom heading bar in the original columns row
