@@ -267,6 +267,10 @@ get_out:
 		abort = False
         SetRunButtons(False)
 
+        If lin IsNot Nothing Then
+            lin.Close()
+        End If
+
         If xl_native Then
             CultureReset()
         End If
