@@ -413,7 +413,7 @@ load_sgsource_grid_err:
 		xgSource.CurrentRow = srcrow
 		
 		'have to move up so many times to get in the right place
-		For u = 1 To xgSource.DataRows.Count - cur_index - 2
+		For u = 1 To xgSource.DataRows.Count - cur_index - 1
 			xg_moveupdown(xgSource, True)
 		Next u
 		
