@@ -436,6 +436,7 @@ Partial Friend Class dbaload
             End If
             GridSetColWidth(xgTab, 200) 'reset columns format to top row
         Catch ex As Exception
+            err_msg_simple("dbaload > btnscan: ", ex.Message, "")
         End Try
         ' Sits outside the Try so the cursor is restored even when the scan throws.
         Cursor.Current = Cursors.Default
