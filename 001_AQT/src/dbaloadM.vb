@@ -206,6 +206,7 @@ L0:
 ' way.
 Err_Lvopen:
         xg.Visible = True
+        loading_grid = False
         err_msg_simple("LoadTablesGrid", Err.Description, "")
         GoTo L0
     End Sub
@@ -493,7 +494,7 @@ Err_Lvopen:
                     ' Each selected row gets its own copy of the options. xg_CurrentRowChanged and
                     ' showfile later read it back from dr.Tag.
                     dr.Tag = lo
-                    If load_options.create_table Then
+                    If load_options_mult.create_table_mode Then
                         tname = dr.Cells(2).Value
                     Else
                         tname = dr.Cells(1).Value
@@ -506,6 +507,8 @@ Err_Lvopen:
                 End If
             Next
         Catch excp As Exception
+            err_msg_simple("dbaloadM > GenerateScript: ", excp.Message, "")
+            Return Nothing
         End Try
         Return c
     End Function
@@ -673,7 +676,7 @@ Err_Lvopen:
             Case 14
                 base_loadopt.identity_insert = s
             Case 15
-                base_loadopt.numrows = CInt(is_yes(s))
+                If IsNumeric(s) And base_loadopt.numrows = 0 Then base_loadopt.numrows = Val(s)
             Case 16
                 base_loadopt.rows_before_commit = s
             Case 17
@@ -816,6 +819,7 @@ Err_Lvopen:
                 target_coll_needs_refreshing = True
 
         Catch excp As Exception
+            err_msg_simple("dbaloadM > btnload: ", excp.Message, "")
         End Try
         ' Reached on success and after a swallowed exception, so closing the form and the buttons
         ' are always re-enabled.
@@ -1110,6 +1114,7 @@ Err_menu:
                 txtdir.Text = .directory
                 txtftype.Text = .filetype
                 txtdelim.Text = .delim
+                txtxlfile.Text = .excel_filename
 
                 chknames1.Checked = .first_line_has_colnames
                 chknames2.Checked = .first_line_has_colnames
@@ -1129,7 +1134,7 @@ Err_menu:
             If Not load_options_mult.include_tables Is Nothing Or _
                 Not load_options_mult.exclude_tables Is Nothing Then
                 For Each dr As DataRow In xg.DataRows
-                    dr.Cells(0).Value = load_options_mult.ShowTable(CStr(dr.Cells(1).Value))
+                    dr.Cells(0).Value = load_options_mult.ShowTable(CStr(dr.Cells(CInt(IIf(load_options_mult.create_table_mode, 2, 1))).Value))
                 Next
             End If
         Catch excp As Exception
@@ -1150,7 +1155,7 @@ Err_menu:
         Try
             If Not GridCheckSelected(xg) Then Exit Sub
 
-            If load_options_mult.db Is Nothing Or load_options_mult.source_db Is Nothing Then
+            If load_options_mult.db Is Nothing Or (load_options_mult.source_type = "T" And load_options_mult.source_db Is Nothing) Then
                 MsgBox("You need to specify the Source database")
                 Exit Sub
             Else
