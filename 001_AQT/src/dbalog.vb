@@ -489,7 +489,7 @@ err_handler: err_msg_simple("splitup_sql_file", Err.Description)
         For t = 0 To (Me.xgLog.DataRows.Count - 1)
             n = VB.Left(Me.xgLog.DataRows(t).Cells(0).Value, 1)
             If n = "Y" Or n = "P" Or n = "E" Then
-                ToolStripStatusLabel1.Text = "Running statement " + t.ToString + " of " + Me.xgLog.DataRows.Count.ToString() + qrqname
+                ToolStripStatusLabel1.Text = "Running statement " + (t + 1).ToString + " of " + Me.xgLog.DataRows.Count.ToString() + qrqname
                 Me.xgLog.DataRows(t).Cells(0).Value = "Running"
                 ' The pause is checked after this row is marked Running, so the statement whose
                 ' turn it was is left as "Paused" and runs first when Run is clicked again.
@@ -653,7 +653,7 @@ err_handler: err_msg_simple("splitup_sql_file", Err.Description)
                     If opt_errcodes <> "" Then
                         ' The SQLState is searched for anywhere inside the error code filter
                         ' string. A match lets the run continue.
-                        If InStr(opt_errcodes, machine_msg) > 0 Then Continue For 'Error code is in the filter - carry on
+                        If machine_msg <> "" AndAlso InStr(opt_errcodes, machine_msg) > 0 Then Continue For 'Error code is in the filter - carry on
                     End If
                     ' The row is left as "Error" so that Retry runs it again. Skip instead marks
                     ' the current row "Skipped".
@@ -1106,7 +1106,7 @@ err_handler: err_msg_simple("optcommit_Click", Err.Description)
                 Dim rowno As Integer  'Rowno in the GridView, Linenumber in the SQLedit Control
                 rowno = CInt(Val(xgLog.DataRows(r).Cells(1).Value))
                 If rowno > 0 Then
-                    dbasql_called.ec.MoveUp()
+                    dbasql_called.ec.GoTo(rowno)
                 End If
             End If
         Catch excep As System.Exception
