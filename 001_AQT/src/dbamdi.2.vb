@@ -21,12 +21,12 @@ Partial Friend Class dbamdi
             Dim serp As New Runtime.Remoting.Channels.BinaryServerFormatterSinkProvider
             Dim props As IDictionary
             Dim uri As String
-            serp.TypeFilterLevel = Runtime.Serialization.Formatters.TypeFilterLevel.Full
+            serp.TypeFilterLevel = Runtime.Serialization.Formatters.TypeFilterLevel.Low
             props = New Hashtable
             props("port") = 8080
             uri = System.Guid.NewGuid.ToString
             props("name") = uri
-            props("typeFilterLevel") = Runtime.Serialization.Formatters.TypeFilterLevel.Full
+            props("typeFilterLevel") = Runtime.Serialization.Formatters.TypeFilterLevel.Low
             httpchp = New Runtime.Remoting.Channels.Http.HttpChannel(props, clip, serp)
             Runtime.Remoting.Channels.ChannelServices.RegisterChannel(httpchp, False)
 
@@ -133,6 +133,7 @@ Partial Friend Class dbamdi
 
 
         Catch ex As Exception
+            keypress_renamed = False
             If philc Then Call err_msg_simple("add_button", ex, "")
             Return ""
         End Try
@@ -160,7 +161,7 @@ Partial Friend Class dbamdi
         i = 0
         sep_pending = False
         For Each db In Databases.Databases
-            sep_pending = added_sep
+            sep_pending = sep_pending Or added_sep
             added_sep = False
             For Each tb In ts.Items
                 If TypeOf tb.Tag Is buttontag Then
