@@ -79,12 +79,11 @@ ErrorHandler:
                     Signon_Size(dbaconnect2)
                     dbaconnect2.Show()
                 Else
-                    dbaconnect2.dbamdi_subform = False
                     ' dbaconnect2 is the same instance in both branches and may still be embedded
-                    ' from an earlier call, so it is made top-level again and detached before
-                    ' ShowDialog.
-                    dbaconnect2.TopLevel = True
-                    dbaconnect2.Parent = Nothing
+                    ' from an earlier call; that instance is closed, so ShowDialog shows a new
+                    ' top-level one.
+                    If Not dbaconnect2.TopLevel Then dbaconnect2.Close()
+                    dbaconnect2.dbamdi_subform = False
                     dbaconnect2.FormBorderStyle = FormBorderStyle.Sizable
                     dbaconnect2.ShowDialog()
                 End If
@@ -262,6 +261,7 @@ ErrorHandler:
             Next
         End If
 
+        getsqlform = Nothing
         If Not cancreatenew Then
             Exit Function
         End If
