@@ -26,7 +26,7 @@ Partial Friend Class dbamdi
                 dlgSave.AddExtension = True
                 If dlgSave.ShowDialog = DialogResult.OK Then
                     ss = dlgSave.FileName
-                    SaveSessionToFiles(ss, sessdir)
+                    SaveSessionToFiles(ss, Path.GetDirectoryName(ss))
                 End If
             End If
         Catch ex As Exception
@@ -99,9 +99,9 @@ Partial Friend Class dbamdi
     Private Sub SaveSessionToFiles(ByVal fileName As String, ByVal sessdir As String)
         'Save current session to files, to allow open session to reopen last session
 
+        Dim sf As StreamWriter = Nothing
         Try
             Dim fn As String
-            Dim sf As StreamWriter
             ' For "C:\Data\Sessions\Work.aqt" (or a path with /) this takes "Work.aqt"; the two Replace
             ' calls below reduce it to "Work", the stem for every companion file name.
             fn = file_fname(fileName)
@@ -131,8 +131,8 @@ Partial Friend Class dbamdi
                     ''''''''' Save Database Info
                     Dim tabform As dbatab = myform
                     af = tabform.db
-                    tvfilename = fn & "_db" & fg.ToString & "t.txt"
-                    dbgridfilename = fn & "_db" & fg.ToString & "g.txt"
+                    tvfilename = sessdir & "\" & fn & "_db" & fg.ToString & "t.txt"
+                    dbgridfilename = sessdir & "\" & fn & "_db" & fg.ToString & "g.txt"
                     SaveSessionDB(tabform, tvfilename, dbgridfilename)
                     Dim codedConnectstring As String
                     codedConnectstring = af.dbobj.ConnectString
@@ -144,7 +144,7 @@ Partial Friend Class dbamdi
                     ' LastIndexOf gives 6, so idstart is 10 and the value read up to the next
                     ' semicolon is "abc".
                     idstart = codedConnectstring.LastIndexOf("PWD") + 4
-                    If idstart > 0 Then
+                    If idstart > 3 Then
                         ' The password must be followed by a semicolon. Without one the length
                         ' goes negative, Substring throws, and the catch ends the save with the
                         ' remaining forms not written.
@@ -216,10 +216,11 @@ Partial Friend Class dbamdi
                     k.grid_write(k.db, k.dbadata_dbname, k.xgData, datafile, datalayoutfile)
                 End If
             Next
-            ' The writer is closed only after all forms are written, so the session file is
+            ' The writer is closed here after all forms are written, so the session file is
             ' complete only when the loop finishes.
             sf.Close()
         Catch ex As Exception
+            If sf IsNot Nothing Then sf.Close()
             err_msg_simple("dbamdi > SaveSession: ", ex.Message, "")
         End Try
 
@@ -310,7 +311,7 @@ Partial Friend Class dbamdi
             newtab = Nothing
             s = sessvalues(1)
             idstart = s.LastIndexOf("PWD") + 4
-            If idstart > 0 Then
+            If idstart > 3 Then
                 'remove any encoding of PWD in connectstring
                 idend = s.IndexOf(";", idstart)
                 id = s.Substring(idstart, idend - idstart)
@@ -322,7 +323,7 @@ Partial Friend Class dbamdi
             End If
             'want to open databases even though they have no password
             ''''''''' Open Database 
-            rval = do_connect(sessvalues(1), sessvalues(2), "", "", "", 0, Nothing, Nothing, False, False, "", False, "", "", "", Nothing, "", Nothing)
+            rval = do_connect(s, sessvalues(2), "", "", "", 0, Nothing, Nothing, False, False, "", False, "", "", "", Nothing, "", Nothing)
             If newtab Is Nothing Then
                 Exit Sub
             End If
@@ -401,10 +402,10 @@ Partial Friend Class dbamdi
             Dim Dbname As String
             Dim QBtxt As String
             Dim f As dbagui
-            ' This field holds the full path of the query builder text file. It is used both as
-            ' the query name and as the file to read.
-            Dim QBLastEdit As String = sessvalues(2)
-            Dim QBtime As String = sessvalues(3)
+            ' This field holds the saved query name; the full path of the query builder text
+            ' file is in sessvalues(2) and is used as the file to read.
+            Dim QBLastEdit As String = sessvalues(3)
+            Dim QBtime As String = sessvalues(4)
             Dbname = sessvalues(1)
             f = getguiform(True, True)
             f.db = Databases.GetDBWithName(Dbname)
@@ -482,6 +483,7 @@ Partial Friend Class dbamdi
                 CType(n, dbadata).mengotosql_click()
             End If
         Catch ex As Exception
+            err_msg_simple("dbamdi > mengoto_Click: ", ex.Message, "")
         End Try
     End Sub
 
