@@ -54,14 +54,14 @@ Friend Class dbamsgbox
         Dim ilen As Integer
         Dim i, firstchar As Integer
         ilen = Len(s)
-        firstchar = ilen / 20 + 1
+        firstchar = (ilen - 1) \ 20
         Dim ipos As Short
         Dim scurr As String
 
         Dim r As Xceed.Grid.DataRow
 		' The upper bound is read once when the loop starts, so reusing firstchar inside the loop
-		' does not change the row count. The count is ilen / 20 + 1 rounded to an Integer, e.g. 45
-		' gives 3, so i runs 0 to 3.
+		' does not change the row count. The last index is (ilen - 1) \ 20, e.g. 45 gives 2, so i
+		' runs 0 to 2.
 		For i = 0 To firstchar
             r = xgHex.DataRows.AddNew
 
@@ -674,7 +674,7 @@ mensave2_Click_err:
 	
 	Private Sub mensendanother_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensendanother.Click
 
-		dbasendto.Show(dbamdi)
+		dbasendto.ShowDialog(dbamdi)
         build_sendto()
 	End Sub
 	Private Sub mensetfont_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensetfont.Click
@@ -718,16 +718,18 @@ mensetfont_Click_err:
         If sendto(i).fType = "" Then sendto(i).fType = "txt"
         If fname <> "" Then
             Dim pos As Short
-            ' Everything up to and including the first dot is kept, e.g. "x.bin" becomes "x.txt".
-            pos = InStr(fname, ".")
-            If pos > 0 Then
+            ' Everything up to and including the last dot of the name is kept, e.g. "x.bin" becomes "x.txt".
+            pos = InStrRev(fname, ".")
+            If pos > Math.Max(InStrRev(fname, "\"), InStrRev(fname, "/")) Then
                 s = VB.Left(fname, pos) & sendto(i).fType
             Else
                 s = fname & "." & sendto(i).fType
             End If
             ' Any earlier copy is deleted first so the copy can be written.
-            DeleteFile(s)
-            CopyFile(fname, s, False)
+            If StrComp(s, fname, CompareMethod.Text) <> 0 Then
+                DeleteFile(s)
+                CopyFile(fname, s, False)
+            End If
         Else
 
             ' Every launch without a file reuses the same temp name, overwriting the previous one.
