@@ -124,7 +124,7 @@ Partial Module Module1
                 ' Reread so that max_col_widths covers the added columns.
                 grid_coltype_info(xg, max_col_widths)
 			End If
-			For j = 1 To col
+			For j = 1 To Math.Min(CInt(col), sysqtmp.cols.Count)
 				sysqtmpcol = sysqtmp.cols.Item(j)
 				If sysqtmpcol.visible = True And j <= xg.Columns.Count Then
 					xg.Columns.Item(j - 1).Visible = True
@@ -146,8 +146,8 @@ Partial Module Module1
                 ReDim RowData_local(vcollitem.Count)
             End If
 
-            ' Loading stops once icnt passes DLIM, so with DLIM = 500 at most 501 rows are added.
-            If icnt > DLIM Then Exit For
+            ' Loading stops once icnt reaches DLIM, so with DLIM = 500 at most 500 rows are added.
+            If icnt >= DLIM Then Exit For
             thisobjtype = ""
             q_loop_limit = col
 
@@ -160,6 +160,7 @@ Partial Module Module1
                 RowData_local(j) = removeChar(vcollitem.Item(j), Chr(34), False)
 
                 ' Perform local functions
+                If j > sysqtmp.cols.Count Then Continue For
                 sysqtmpcol = sysqtmp.cols(j)
                 If sysqtmpcol.func <> "" And Not RowData_local(j) Is Nothing Then
                     RowData_local(j) = do_func(db, RowData_local(j), sysqtmpcol.func)
