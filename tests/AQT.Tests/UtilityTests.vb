@@ -73,4 +73,12 @@ Public Class UtilityTests
         Assert.Equal("SQL not formatted, as not a SELECT, INSERT or CREATE VIEW statement", msg)
     End Sub
 
+    ' A CASE keyword is matched at the start of a word only, so a column whose name ends in
+    ' "end" stays whole.
+    <Fact>
+    Public Sub Format_sql_keeps_a_column_name_ending_in_end_inside_a_case()
+        StartWithInit()
+        Assert.Contains(" legend", format_sql(Nothing, "select case when a = 1 then legend else 0 end as x from t"))
+    End Sub
+
 End Class
