@@ -19,4 +19,25 @@ Public Class SqlTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' With auditing on, a statement whose audit line cannot be written is not run and is
+    ' reported as failed.
+    <Fact>
+    Public Sub A_statement_not_run_for_want_of_its_audit_line_is_reported_as_failed()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim f = IO.Path.GetTempFileName(), dir = opt.audit_dir.value
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        opt.audit_on.value = True
+        opt.audit_dir.value = f & "\audit"
+        Try
+            do_sql_new(db, "create table audit_not_run (id int)", 100, 1000, Nothing, "P", ok, result, numcols)
+            Assert.False(ok)
+            Assert.StartsWith("SQL not run", result)
+        Finally
+            opt.audit_on.value = False
+            opt.audit_dir.value = dir
+            IO.File.Delete(f)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
 End Class
