@@ -297,7 +297,7 @@ Partial Module Module2
                 If oldest > 0 Then listcoll.Remove(oldest)
                 ' Before 1 puts t first, and any existing copy was removed just above, so the list
                 ' holds no duplicate.
-                listcoll.Add(t, , 1) 'put on the top
+                If listcoll.Count = 0 Then listcoll.Add(t) Else listcoll.Add(t, , 1) 'put on the top
                 If listcoll.Count > collsize Then
                     oldest = listcoll.Count
                     listcoll.Remove(oldest)
@@ -325,7 +325,7 @@ Partial Module Module2
             ' set_list_value swallows its errors, so when fdir did not reach the top it is
             ' inserted here, still capping the list at 10.
             If Not ontop Then
-                savedirs.Add(fdir, , 1)
+                If savedirs.Count = 0 Then savedirs.Add(fdir) Else savedirs.Add(fdir, , 1)
                 If savedirs.Count > 10 Then savedirs.Remove(savedirs.Count)
             End If
         End If
