@@ -71,6 +71,9 @@ Public Class GridParmTests
         sql_gotsomeparms = False
         Assert.Equal("", interpret_aqtcomm("--aqt setparm,parm=outer,value=$inner", db, db) & interpret_aqtcomm("--aqt setparm,parm=inner,value=7", db, db))
         Assert.Equal("select 7", parms_replace("select $outer"))
+        ' A name that begins another, longer name leaves the longer reference whole.
+        Assert.Equal("", interpret_aqtcomm("--aqt setparm,parm=lim,value=1", db, db) & interpret_aqtcomm("--aqt setparm,parm=limit,value=9", db, db))
+        Assert.Equal("select 9, 1", parms_replace("select $limit, $lim"))
         db.dbobj.Disconnect()
     End Sub
 
