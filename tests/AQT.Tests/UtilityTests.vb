@@ -25,6 +25,10 @@ Public Class UtilityTests
             f.txtenc(0).Text = ""
             f.comencode(1).PerformClick()
             Assert.Equal("AQT 1", f.txtenc(0).Text)
+            ' 55 bytes end in a part group just before the 57-byte line break.
+            f.txtenc(0).Text = New String("q"c, 55)
+            f.comencode(0).PerformClick()
+            Assert.Equal(New String("q"c, 55), Text.Encoding.ASCII.GetString(Convert.FromBase64String(f.txtenc(1).Text)))
         Finally
             f.Close()
         End Try
