@@ -76,6 +76,25 @@ Public Class BrowseDdlTests
         End Try
     End Sub
 
+    ' A display column type's function with a quoted literal before its last ":" still gets the
+    ' column name there, so the table's select (J10) runs.
+    <Fact>
+    Public Sub A_display_type_function_fills_the_column_after_a_quoted_literal()
+        Dim db = OpenDb("AQT_TEST_PG")
+        Dim t = "jta" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dt As New display_coltype With {.coltype = "date", .func = "case when : is null then 'none' else cast(: as varchar(10)) end"}
+        Exec(db, "create table " & t & " (d date)")
+        db.db_group.display_coltypes.Add(dt)
+        Try
+            Dim slot = get_colinfo(db, "", "public", t, alwaysget:=True)
+            Exec(db, tabinfo(slot).sql)
+        Finally
+            db.db_group.display_coltypes.Remove(1)
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
     ' SQL window Create > Generate query table DDL: a repeated name gets a number, a name with a
     ' space is quoted, and the statement creates the table.
     <Theory>
