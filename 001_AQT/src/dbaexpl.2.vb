@@ -32,7 +32,7 @@ Partial Class dbaexpl
             doneadv = True
             Process.Start(New ProcessStartInfo(fname)).WaitForExit()
             If System.IO.File.Exists(fname3) Then
-                Process.Start(New ProcessStartInfo(opt.EditorProgram.value, fname3))
+                Process.Start(New ProcessStartInfo(opt.EditorProgram.value, """" & fname3 & """"))
             Else
                 MessageBox.Show(fname3 & " does not exist.")
             End If
