@@ -898,6 +898,7 @@ err_handler:
         If is_unicode(s) Then
             For cnt = 1 To Len(s)
                 chunicode = AscW(Mid(s, cnt, 1))
+                If Char.IsSurrogatePair(s, cnt - 1) Then chunicode = Char.ConvertToUtf32(s, cnt - 1) : cnt = cnt + 1
                 If chunicode < 0 Then
                     chunicode = chunicode + 65536
                 End If
