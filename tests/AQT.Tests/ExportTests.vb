@@ -54,4 +54,16 @@ Public Class ExportTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' Appended rows keep the encoding of the file they are added to, here UTF-8 with its mark.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Export_appended_to_a_utf8_file_stays_utf8(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim f = Path.Combine(TempDir(), "out.csv")
+        File.WriteAllText(f, "n,t" & vbCrLf, New System.Text.UTF8Encoding(True))
+        RunLine(db, "--aqt export,file=out.csv,type=csv,header=no,filemode=append")
+        Assert.StartsWith("1 row written", RunLine(db, "select 1 as n, 'b' as t"))
+        Assert.Equal({"n,t", "1,""b"""}, File.ReadAllLines(f, System.Text.Encoding.UTF8))
+        db.dbobj.Disconnect()
+    End Sub
 End Class
