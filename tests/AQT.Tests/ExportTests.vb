@@ -66,4 +66,16 @@ Public Class ExportTests
         Assert.Equal({"n,t", "1,""b"""}, File.ReadAllLines(f, System.Text.Encoding.UTF8))
         db.dbobj.Disconnect()
     End Sub
+
+    ' The xmldataset format writes the column names as element text, escaped.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Export_as_xml_dataset_escapes_the_column_names(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim f = Path.Combine(TempDir(), "out.xml")
+        RunLine(db, "--aqt export,file=out.xml,type=xml,xmlformat=xmldataset")
+        Assert.StartsWith("1 row written", RunLine(db, "select 1 as ""a&b"""))
+        Assert.Equal("a&b", System.Xml.Linq.XDocument.Load(f).Descendants("column").Single().Value)
+        db.dbobj.Disconnect()
+    End Sub
 End Class
