@@ -1,5 +1,6 @@
 ' The data window's filter row (J10): a value picked in a column's drop-down hides the rows that
-' hold another value, on a grid filled by the program's own do_sql_new, behind the licence check.
+' hold another value, on a grid filled by the program's own do_sql_new, behind the licence check;
+' and its Find Next.
 Imports AQT
 
 Public Class DataFilterTests
@@ -25,6 +26,24 @@ Public Class DataFilterTests
         Assert.False(xg.DataRows(1).Visible)
         f.Close()
         db.dbobj.Disconnect()
+    End Sub
+
+    ' Find next (findit) passes over a match in a row a filter has hidden and stops at the next
+    ' visible match.
+    <Fact>
+    Public Sub Find_next_passes_over_a_match_in_a_hidden_row()
+        Dim w = ProgramDb.DataWindow()
+        w.xgData.Columns.Add(New Xceed.Grid.Column("txt", GetType(String)))
+        For Each v In {"x", "abc", "abc"}
+            Dim r = w.xgData.DataRows.AddNew()
+            r.Cells(0).Value = v
+            r.EndEdit()
+        Next
+        w.xgData.DataRows(1).Visible = False
+        datasearch_string = "abc"
+        GetType(dbadata).GetMethod("findit", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(w, New Object() {0, 0S, False, False})
+        Assert.Same(w.xgData.DataRows(2), w.xgData.CurrentRow)
+        w.Close()
     End Sub
 
 End Class

@@ -31,6 +31,15 @@ Friend Module ProgramDb
         started = True
     End Sub
 
+    ' A data window (dbadata) in the main window, whose start (the licence and trial dialogs) is
+    ' not run.
+    Function DataWindow() As dbadata
+        StartProgram()
+        Dim m = AQT.My.MyProject.Forms.dbamdi
+        RemoveHandler m.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), m, "dbamdi_Load"), EventHandler)
+        Return New dbadata
+    End Function
+
     ' With asconnect, the database is also configured as do_connect does it (Module1.9.vb): the cfg
     ' and adm files of its Inifiles entry in the cfg folder, its DBMS type, ODBC-catalogue mode
     ' only without a cfg file, and load_system_info with the file.
