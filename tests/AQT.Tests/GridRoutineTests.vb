@@ -1,7 +1,6 @@
 ' The grid routines' callers that a test can build: the option grids of Load / Compare all Tables
-' in Schema (J22, J23) and the explorer's history buffer (J27). The data window (J11 layouts and
-' highlights, J26 compare) opens the main window, whose start runs the licence and trial dialogs,
-' so it is not built here.
+' in Schema (J22, J23), the explorer's history buffer (J27) and Group Calculations on a data window
+' (J11) whose main window's start (the licence and trial dialogs) is not run.
 Imports System.Reflection
 Imports AQT
 
@@ -75,6 +74,22 @@ Public Class GridRoutineTests
         Finally
             opt.date_format.value = old
         End Try
+    End Sub
+
+    ' Group Calculations: a tick taken back with Cancel leaves the data window's calculations.
+    <Fact>
+    Public Sub Group_calculations_cancelled_leave_the_windows_own()
+        Dim w = ProgramDb.DataWindow()
+        w.xgData.Columns.Add(New Xceed.Grid.Column("n", GetType(Integer)))
+        Dim d As New dbadatatot With {.f = w}
+        d.Show()
+        Dim cell = d.xg.DataRows(0).Cells(1)
+        cell.EnterEdit()
+        CType(cell.CellEditorControl, Xceed.Editors.WinCheckBox).Checked = True
+        Assert.NotEqual("", d.txtfooter.Text)
+        d.comcan.PerformClick()
+        Assert.Null(w.groupcals)
+        w.Close()
     End Sub
 
     ' A saved layout keeps each column's format (J11, J13); a layout saved without formats still
