@@ -101,16 +101,17 @@ Public Class LoadCompareTests
         Dim t = "jtc_comp_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dir = Path.Combine(Path.GetTempPath(), t)
         Directory.CreateDirectory(dir)
-        Exec(db, "create table " & t & "a (id integer not null primary key, name varchar(20))")
+        Exec(db, "create table " & t & "a (id integer not null primary key, name varchar(20), extra varchar(5))")
         Exec(db, "create table " & t & "b (id integer not null primary key, name varchar(20))")
         Try
-            Exec(db, "insert into " & t & "a values (1, 'same'), (2, 'old'), (3, 'gone')")
+            Exec(db, "insert into " & t & "a (id, name) values (1, 'same'), (2, 'old'), (3, 'gone')")
             Exec(db, "insert into " & t & "b values (1, 'same'), (2, 'new'), (4, 'added')")
             Dim script = Path.Combine(dir, "sync.sql")
             Dim res As String = ""
             Dim err = interpret_aqtcomm("--aqt datacomp,dbs1=" & db.Name & ",tab1=" & t & "a,dbs2=" & db.Name & ",tab2=" & t & "b" &
                 ",genscript=1,genfile=" & script & ",rptfile=" & Path.Combine(dir, "r.txt"), db, Nothing, res)
-            ' Differences are a result, not an error, and the script makes table 1 as table 2.
+            ' Differences are a result, not an error, and the script makes table 1 as table 2; the
+            ' insert names only the columns both tables have.
             Assert.True(err = "", err & " / " & res)
             Assert.Contains("Same=1, different=1, only in table1=1, only in table2=1", res)
             Assert.Equal("update " & t & "a set name='new' where id=2;" & vbLf & "delete from " & t & "a where id=3;" & vbLf &
@@ -120,6 +121,26 @@ Public Class LoadCompareTests
             Exec(db, "drop table " & t & "b")
             CloseDb(db)
             Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Floats in exponent form that differ only in the exponent are different rows.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Datacomp_tells_floats_apart_by_their_exponent(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim t = "jtc_exp_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        For Each s In {"a values (1, 1.5e20)", "b values (1, 1.5e200)"}
+            Exec(db, "create table " & t & s.Substring(0, 1) & " (id integer not null primary key, v double precision)")
+            Exec(db, "insert into " & t & s)
+        Next
+        Try
+            Dim res As String = ""
+            interpret_aqtcomm("--aqt datacomp,dbs1=" & db.Name & ",tab1=" & t & "a,dbs2=" & db.Name & ",tab2=" & t & "b", db, Nothing, res)
+            Assert.Contains("Same=0, different=1", res)
+        Finally
+            For Each s In {"a", "b"} : Exec(db, "drop table " & t & s) : Next
+            CloseDb(db)
         End Try
     End Sub
 
