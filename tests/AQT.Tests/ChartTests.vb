@@ -43,4 +43,22 @@ Public Class ChartTests
         Assert.False(File.Exists(f))
     End Sub
 
+    ' Top values of a series titled apart from its column (charthighest, numvals=1): the highest
+    ' row is the one charted.
+    <Fact>
+    Public Sub Chart_of_the_top_values_keeps_the_highest_row_when_the_series_has_a_title()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim xcf = Path.Combine(Path.GetTempPath(), "aqtchart" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".xcf")
+        Dim ok As Boolean, result As String = "", numcols As Integer
+        do_sql_new(db, "--aqt chart,dbs=" & db.name & ",sql=""select 'a' as l, 3 as n union all select 'b', 5"",labelcol=l,series=(col=n,title=Total)" &
+                   ",charthighest=y,numvals=1,saveas=" & xcf, 100, 1000, Nothing, "S", ok, result, numcols)
+        db.dbobj.Disconnect()
+        Assert.Equal("Command Processed OK", result)
+        Dim cc As New Xceed.Chart.ChartControl
+        Call New AQTChart(cc).LoadLayoutFile(cc, xcf)
+        File.Delete(xcf)
+        Dim ser = CType(cc.Charts(0).Series(0), Xceed.Chart.Core.Series)
+        Assert.Equal("b=5", ser.Labels(0) & "=" & ser.Values(0))
+    End Sub
+
 End Class
