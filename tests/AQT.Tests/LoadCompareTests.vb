@@ -190,4 +190,14 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
+    ' A compare-all-tables script (J23) with both an include and an exclude list: a table in
+    ' neither list is left out, as the include list asks.
+    <Fact>
+    Public Sub Schema_compare_script_with_include_and_exclude_lists_leaves_out_other_tables()
+        ProgramDb.StartProgram()
+        Dim cm As New AQTCompOptionsM
+        Assert.Equal("", cm.FromString("--aqt datacompmult,include=(customer),exclude=(audit)"))
+        Assert.Equal("True|False", cm.ShowTable("customer") & "|" & cm.ShowTable("orders"))
+    End Sub
+
 End Class
