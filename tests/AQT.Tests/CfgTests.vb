@@ -160,6 +160,19 @@ Public Class CfgTests
             Assert.Equal("drop index public." & t & "_ix", adm_sql(1).sql)
             run()
             tab.Close()
+            ' The Table object in alter mode (admsing): dropping the first column hides that row
+            Dim sing As New admsing
+            sing.setvars(db, act("Table"), pass, "alt", "T", "sing", False, "False") : sing.Show()
+            Dim xg0 = CType(GetType(admsing).GetProperty("xg0", fl).GetValue(sing), Xceed.Grid.GridControl)
+            xg0.CurrentRow = xg0.DataRows(0)
+            sing.comdelcol.PerformClick()
+            sing.gen_sql(False)
+            Assert.Equal("alter table public." & t & " drop column id", adm_sql(1).sql)
+            run()
+            adm_sql(1).result = "OK"
+            sing.process_results()
+            Assert.Equal({False, True}, xg0.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) r.Visible))
+            sing.Close()
             Dim auth As New admauth
             auth.setvars(db, act("Grant / Revoke"), pass, Nothing, "T", "False")
             Assert.Equal("aqt", auth.xg.DataRows(0).Cells(0).Value)
