@@ -33,4 +33,23 @@ Public Class FavOrgTests
         End Try
     End Sub
 
+    ' A folder whose parent folder is not in the file is loaded under the top entry, so OK keeps
+    ' it and its object in the file.
+    <Fact>
+    Public Sub Organize_favorites_keeps_a_folder_whose_parent_is_missing()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        Dim fn = Path.GetTempFileName()
+        File.WriteAllText(fn, "type=node;folder=gone\f2;" & vbCrLf & "type=obj;folder=gone\f2;name=s.a;objtype=T;")
+        db.fav_fname = fn
+        Using w As New dbafavorg With {.db = db, .dbname = ""}
+            w.Show()
+            w.comok.PerformClick()
+        End Using
+        Dim kept = File.ReadAllText(fn)
+        File.Delete(fn)
+        db.dbobj.Disconnect()
+        Databases.Remove(db)
+        Assert.Contains("name=s.a;", kept)
+    End Sub
+
 End Class
