@@ -38,6 +38,21 @@ Public Class FaultTests12
         Assert.InRange(o.tabid_numchars_end, 1S, 20S)
     End Sub
 
+    ' The Query Builder (J9) writes back a query on two tables with no join between them with
+    ' both tables in FROM.
+    <Fact>
+    Public Sub Query_builder_keeps_both_tables_of_a_query_without_joins()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        SQLExecD(db, "drop table if exists aqt_qb_a, aqt_qb_b", False, "", True, False)
+        Exec(db, "create table aqt_qb_a (id integer)")
+        Exec(db, "create table aqt_qb_b (x integer)")
+        Dim qb As New aqtQB
+        qb.InterpretSQL(db, "select aqt_qb_a.id, aqt_qb_b.x from aqt_qb_a, aqt_qb_b")
+        Dim sql = qb.GenSQL(db)
+        db.dbobj.Disconnect()
+        Assert.Matches("(?is)\bfrom\b.*aqt_qb_a.*aqt_qb_b", sql)
+    End Sub
+
     Private Shared Sub Exec(db As AQTDatabase, sql As String)
         Assert.Equal("", SQLExecD(db, sql, False, ""))
     End Sub
