@@ -193,6 +193,27 @@ oops:
 
         End Try
     End Sub
+    ''' <summary>
+    ''' Copies fname to the name it gets with extension ext and returns that name: the text after
+    ''' the last dot of the file name is replaced, e.g. "data.csv" with "xls" gives "data.xls", and
+    ''' a name without a dot gets "." and ext added. A dot in a folder name is not taken as the
+    ''' extension. An earlier copy is deleted first; when fname already has ext (in any case),
+    ''' nothing is copied and the name returned is fname's own.
+    ''' </summary>
+    Public Function copy_file_with_ext(ByVal fname As String, ByVal ext As String) As String
+        Dim target As String
+        Dim pos As Integer = InStrRev(fname, ".")
+        If pos > Math.Max(InStrRev(fname, "\"), InStrRev(fname, "/")) Then
+            target = Left(fname, pos) & ext
+        Else
+            target = fname & "." & ext
+        End If
+        If StrComp(target, fname, CompareMethod.Text) <> 0 Then
+            DeleteFile(target)
+            CopyFile(fname, target, False)
+        End If
+        Return target
+    End Function
     Public Sub Create_Dir_If_Doesnt_Exist(ByRef fdir As String)
         On Error GoTo oops
         If Not direxists(fdir) Then

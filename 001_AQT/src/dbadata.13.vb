@@ -583,20 +583,7 @@ cont:
             ' extension instead of writing the cell text.
             If aqtfile <> "" Then
                 'sendto the already existing aqt file unchanged 
-                val2 = InStrRev(aqtfile, ".")
-                If val2 < InStrRev(aqtfile, "\") Or val2 < InStrRev(aqtfile, "/") Then val2 = 0
-
-                If val2 > 0 Then
-                    'change file extension 
-                    outfile = strLeft(aqtfile, val2) & sendto(val1).fType
-                Else
-                    outfile = aqtfile & "." & sendto(val1).fType
-                End If
-                If StrComp(outfile, aqtfile, CompareMethod.Text) <> 0 Then
-                    DeleteFile(outfile)
-                    'doesn't really need to be if we are sending to a text file
-                    CopyFile(aqtfile, outfile, False)
-                End If
+                outfile = copy_file_with_ext(aqtfile, sendto(val1).fType)
             Else
                 ' The temp name is fixed, so each send overwrites the previous file of the same
                 ' extension.

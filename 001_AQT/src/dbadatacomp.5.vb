@@ -337,24 +337,9 @@ menssave_err:
         aqtfile = get_aqtfile(xgtext)
 
         If aqtfile <> "" Then
-            ' InStrRev finds the last dot, and Left keeps that dot. Example: "data.csv" with fType
-            ' "xls" becomes "data.xls". A dot in a folder name is not taken as the extension.
-            dummy = InStrRev(aqtfile, ".")
-
-            If dummy > 0 And dummy > InStrRev(aqtfile, "\") And dummy > InStrRev(aqtfile, "/") Then
-                sfile = Strings.Left(aqtfile, dummy) & sendto(type).fType
-            Else
-                sfile = aqtfile & "." & sendto(type).fType
-            End If
-
-
-            ' The target is deleted first so that CopyFile, called with False, does not meet an
-            ' existing file. When the target is the results file itself, it is used as it is.
-            If String.Compare(sfile, aqtfile, True) <> 0 Then
-                Call DeleteFile(sfile)
-
-                Call CopyFile(aqtfile, sfile, False)
-            End If
+            ' The results file is copied under the entry's file type; with that type already, it is
+            ' used as it is.
+            sfile = copy_file_with_ext(aqtfile, sendto(type).fType)
         Else
 
             ' Without a saved results file, the grid text is written to a fixed temp name, so each

@@ -717,19 +717,8 @@ mensetfont_Click_err:
         If i = 0 Then Exit Sub
         If sendto(i).fType = "" Then sendto(i).fType = "txt"
         If fname <> "" Then
-            Dim pos As Short
-            ' Everything up to and including the last dot of the name is kept, e.g. "x.bin" becomes "x.txt".
-            pos = InStrRev(fname, ".")
-            If pos > Math.Max(InStrRev(fname, "\"), InStrRev(fname, "/")) Then
-                s = VB.Left(fname, pos) & sendto(i).fType
-            Else
-                s = fname & "." & sendto(i).fType
-            End If
-            ' Any earlier copy is deleted first so the copy can be written.
-            If StrComp(s, fname, CompareMethod.Text) <> 0 Then
-                DeleteFile(s)
-                CopyFile(fname, s, False)
-            End If
+            ' The file is copied under the entry's file type, e.g. "x.bin" becomes "x.txt".
+            s = copy_file_with_ext(fname, sendto(i).fType)
         Else
 
             ' Every launch without a file reuses the same temp name, overwriting the previous one.
