@@ -193,13 +193,7 @@ Friend Class dbacopy
                                 End If
                                 cd = row.Cells(col)
                                 val_txt = get_cell_value(cd, c)
-                                If remove_crlf Then
-                                    ' CRLF is replaced first so a pair becomes one space rather
-                                    ' than two.
-                                    If val_txt IsNot Nothing Then val_txt = Replace(val_txt, Chr(13) & Chr(10), " ")
-                                    If val_txt IsNot Nothing Then val_txt = Replace(val_txt, Chr(13), " ")
-                                    If val_txt IsNot Nothing Then val_txt = Replace(val_txt, Chr(10), " ")
-                                End If
+                                If remove_crlf Then val_txt = crlf_to_space(val_txt)
                                 sbrow.Append(quoteval & val_txt & quoteval)
                                 numcopied = numcopied + 1
                             End If
@@ -383,11 +377,7 @@ err_Renamed:
                             If tr Then sbrow.Append(copycoldelim) Else tr = True
                             'write out the column record
                             scell = get_cell_value(CType(row.Cells(col), Xceed.Grid.Cell), c)
-                            If remove_crlf Then
-                                If scell IsNot Nothing Then scell = Replace(scell, Chr(13) & Chr(10), " ")
-                                If scell IsNot Nothing Then scell = Replace(scell, Chr(13), " ")
-                                If scell IsNot Nothing Then scell = Replace(scell, Chr(10), " ")
-                            End If
+                            If remove_crlf Then scell = crlf_to_space(scell)
                             sbrow.Append(quoteval & scell & quoteval)
                             numcopied = numcopied + 1
                         End If
@@ -422,6 +412,13 @@ err_Renamed:
             End If
         End If
         Return val_txt
+    End Function
+    ''' <summary>
+    ''' CRLF is replaced first so a pair becomes one space rather than two.
+    ''' </summary>
+    Private Function crlf_to_space(ByVal s As String) As String
+        If s Is Nothing Then Return s
+        Return Replace(Replace(Replace(s, Chr(13) & Chr(10), " "), Chr(13), " "), Chr(10), " ")
     End Function
     Private Sub chktrans_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chktrans.CheckedChanged
         copyoptions_transpose = chktrans.Checked
