@@ -1232,14 +1232,8 @@ err_handler:
             Else : dr = xg.CurrentRow
                 ' With no current row, the items keep their previous state.
                 If dr Is Nothing Then Exit Sub
-                If dr.Tag Is Nothing Then
-                    menscript.Enabled = False
-                    menscriptU.Enabled = False
-                    menscriptI.Enabled = False
-                    menscriptD.Enabled = False
-                    mendiff.Enabled = False
-                    Exit Sub
-                End If
+                ' A row without compare options enables none of the items.
+                If dr.Tag Is Nothing Then GoTo set_enabled
                 opts = dr.Tag
             End If
             menscript.Tag = opts.actual_gen_filename(0)
@@ -1258,6 +1252,7 @@ err_handler:
                 End If
             End If
             If opts.gen_diff Then isenabled(4) = fileok(opts.actual_diff_file)
+set_enabled:
             menscript.Enabled = isenabled(0)
             menscriptU.Enabled = isenabled(1)
             menscriptI.Enabled = isenabled(2)
