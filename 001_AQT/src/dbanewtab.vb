@@ -75,7 +75,7 @@ Partial Friend Class dbanewtab
                     ' "&" marks a menu access key in the configured titles and is stripped for
                     ' display.
                     tname = Replace(tname, "&", "")
-                    cmbtab.Items.Add(tname)
+                    cmbtab.Items.Add(New ListItemObj(tname, obj))
                 End If
             End If
 endfor:
@@ -671,8 +671,7 @@ show_dbs_list_err:
 
         If cmbtab.Items.Count = 0 Then Exit Sub
 
-        ' Only items carrying an AQTCfgObjListEntry refetch the grid. Plain string items, as added
-        ' by menu2_setup, do not.
+        ' Items carrying an AQTCfgObjListEntry, as added by menu2_setup, refetch the grid.
         If Not cmbtab.SelectedItem Is Nothing Then
             If TypeOf cmbtab.SelectedItem Is ListItemObj Then
                 pt = CType(cmbtab.SelectedItem, ListItemObj)
