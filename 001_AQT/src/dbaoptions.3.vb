@@ -159,6 +159,7 @@ Partial Friend Class dbaoptions
                     Call Delete_Setting("Zalvitra", "Inifiles", "type" & rowcount - 1 & "", False)
                     Call Delete_Setting("Zalvitra", "Inifiles", "ini" & rowcount - 1 & "", False)
                     Call Delete_Setting("Zalvitra", "Inifiles", "adm" & rowcount - 1 & "", False)
+                    On Error GoTo errorhandler
                 End If
             Next
         End If
