@@ -314,7 +314,7 @@ Partial Friend Class dbaoptions
     End Sub
 
     Private Sub set_checkbox_value(ByVal chk As System.Windows.Forms.CheckBox, ByVal opt As AQTOptionBoolean)
-        chk.Text = CStr(opt.value)
+        chk.Checked = opt.value
         chk.Enabled = Not opt.locked
     End Sub
     Private Sub set_combo_value(ByVal cmb As System.Windows.Forms.ComboBox, ByVal opt As AQTOptionBoolean)
@@ -389,7 +389,7 @@ Partial Friend Class dbaoptions
         ' The panel number is whatever follows the first four characters of its name. For example,
         ' a name of four letters followed by 7 gives current_opt = 7. If the rest is not numeric,
         ' current_opt stays at 30.
-        num_part = Mid(panel_disp.Name, 5)
+        If Not (panel_disp Is Nothing) Then num_part = Mid(panel_disp.Name, 5)
         If IsNumeric(num_part) Then
             current_opt = CShort(Val(num_part))
         End If
