@@ -169,6 +169,13 @@ Partial Friend Class dbaoptions
                     chkallow = chkmon
             End Select
 
+            ' Locking the driver option needs at least one driver selected; with none, nothing
+            ' is locked or saved.
+            If Index = 1 AndAlso get_driverlist() = "" Then
+                MsgBox("Select some Drivers from the list first")
+                Exit Sub
+            End If
+
             Dim temp_state As AQTOptionBoolean = chkallow.Tag
 
             If Not temp_state Is Nothing Then
@@ -184,12 +191,6 @@ Partial Friend Class dbaoptions
                 If Index = 1 Then
 
                     Dim drvlist As String = get_driverlist()
-                    ' Locking the driver option needs at least one driver selected; with none, the
-                    ' list is not saved and the controls stay enabled.
-                    If drvlist = "" Then
-                        MsgBox("Select some Drivers from the list first")
-                        Exit Sub
-                    End If
 
                     opt.driverlist.value = get_driverlist()
                     rc = opt.driverlist.SaveLockedValue("Options")
