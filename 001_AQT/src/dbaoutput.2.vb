@@ -159,6 +159,7 @@ Partial Friend Class dbaoutput
 						Else
 							tmpdelim = txtdelim.Text
 							If tmpdelim.Trim = "" Then
+								tmpdelim = "@"
 								txtdelim.Text = "@"
 							End If
 						End If
@@ -323,10 +324,10 @@ nodeclick_Error:
 		
 		Dim p As Short
 		
-		' Replaces everything after the last dot. For example, "out\data.csv" with "xml" becomes
+		' Replaces everything after the last dot in the file name. For example, "out\data.csv" with "xml" becomes
 		' "out\data.xml", and "data" becomes "data.xml".
 		p = InStrRev(cmbfile.Text, ".")
-		If p > 0 Then
+		If p > InStrRev(cmbfile.Text, "\") Then
 			cmbfile.Text = VB.Left(cmbfile.Text, p) & fType
 		Else
 			cmbfile.Text = cmbfile.Text & "." & fType
