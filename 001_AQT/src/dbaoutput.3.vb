@@ -488,7 +488,9 @@ err_:
 		On Error GoTo err_
 		
 		dlgColor.FullOpen = True
-		dlgColor.ShowDialog()
+		If dlgColor.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+			Exit Sub
+		End If
 		txthcolor(Index).Text = format_html_color(System.Drawing.ColorTranslator.ToOle(dlgColor.Color))
 		' Button 0 sets the foreground color and any other index sets the background.
 		If Index = 0 Then
