@@ -299,13 +299,13 @@ Partial Friend Class dbaoutput
                 If cmbfile.Text <> "" Then
                     ' A name without an Excel extension first gets ".xls". For example, "out"
                     ' becomes "out.xls", and then "out.xlsx" below for any type except 2003.
-                    If Not cmbfile.Text.Trim.EndsWith(".xlsx") And Not cmbfile.Text.Trim.EndsWith(".xls") Then
+                    If Not cmbfile.Text.Trim.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) And Not cmbfile.Text.Trim.EndsWith(".xls", StringComparison.OrdinalIgnoreCase) Then
                         cmbfile.Text = cmbfile.Text.Trim + ".xls"
                     End If
                     ' For 2003, the trailing "x" is dropped, so "data.xlsx" becomes "data.xls".
-                    If export_options.xl_native_filetype = "2003" And cmbfile.Text.Trim.EndsWith("xlsx") Then
+                    If export_options.xl_native_filetype = "2003" And cmbfile.Text.Trim.EndsWith("xlsx", StringComparison.OrdinalIgnoreCase) Then
                         cmbfile.Text = cmbfile.Text.Remove(cmbfile.Text.Trim.Length - 1, 1)
-                    ElseIf export_options.xl_native_filetype <> "2003" And cmbfile.Text.Trim.EndsWith("xls") Then
+                    ElseIf export_options.xl_native_filetype <> "2003" And cmbfile.Text.Trim.EndsWith("xls", StringComparison.OrdinalIgnoreCase) Then
                         cmbfile.Text = cmbfile.Text.Trim + "x"
                     End If
                 End If
