@@ -34,7 +34,7 @@ Friend Class dbaparameters
         grid_setcols_xg(xg, "Parameter,Desc,Pwd,Value", _
                              "100,1,1,300", False, _
                                 , "t,f,f,t")
-        set_font_xg(xg, Module1.opt.dbadata_fontname.defaultval, Module1.opt.dbadata_fontsize.defaultval, True, True, _
+        set_font_xg(xg, Module1.opt.dbadata_fontname.value, Module1.opt.dbadata_fontsize.value, True, True, _
                                     Module1.opt.dbadata_fontscript.value)
         xg.RowSelectorPane.Visible = True
         Me.InsertionRow1.ReadOnly = False
@@ -72,12 +72,14 @@ ERR_RTN:
         Dim newr As Xceed.Grid.DataRow
         Dim newparm As aqt_batch_parms
 
-        ' batch_parms is rebuilt from the grid, copying only Name and Value, so cell order must
+        ' batch_parms is rebuilt from the grid, copying Name, Desc, Pwd and Value, so cell order must
         ' match setup_grid's columns.
         For Each newr In xg.DataRows
 
             newparm = New aqt_batch_parms
             newparm.Name = newr.Cells(0).Value
+            newparm.Desc = newr.Cells(1).Value
+            newparm.pwd = newr.Cells(2).Value
             newparm.Value = newr.Cells(3).Value
 
             batch_parms.Add(newparm)
