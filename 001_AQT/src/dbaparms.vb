@@ -156,7 +156,7 @@ Friend Class dbaparms
         If (leng > parms_len(parmnum)) And checklen Then
             ' Example: a 5000-byte file for a parameter whose parms_len is 4000 asks before
             ' continuing. A file of equal size passes without a prompt.
-            If MsgBox("File " & f & " (" & leng & " bytes) is larger than your parameter (" & parms_len(parmnum) & " bytes) - do you want to proceed?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            If MsgBox("File " & f & " (" & leng & " bytes) is larger than your parameter (" & parms_len(parmnum) & " bytes) - do you want to proceed?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
                 check_file = False
                 Return False
             End If
