@@ -184,12 +184,17 @@ Partial Friend Class dbapiv
                     End If
                 End If
             Next
-            true_list = Strings.Left(true_list, Len(true_list) - 1)
+            Dim other_cond As String
+            If true_list = "" Then
+                other_cond = pivcol & " is not null"
+            Else
+                other_cond = pivcol & " not in (" & Strings.Left(true_list, Len(true_list) - 1) & ")"
+            End If
             Select Case aqttype
                 Case "A"
-                    r = r & "iif(" & pivcol & " not in (" & true_list & ")," & ncell_t & ",0) as col" & nfalse_list + 1 & vbCrLf
+                    r = r & "iif(" & other_cond & "," & ncell_t & ",0) as col" & nfalse_list + 1 & vbCrLf
                 Case Else
-                    r = r & "case when " & pivcol & " not in (" & true_list & ") then " & ncell_t & " else 0 end as other" & vbCrLf
+                    r = r & "case when " & other_cond & " then " & ncell_t & " else 0 end as other" & vbCrLf
             End Select
         End If
         r = r & "from " & Tname & ") A " & vbCrLf
@@ -391,9 +396,9 @@ err_:
         show_help(75)
     End Sub
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
-        ' The flag is set before validation; set_options does not touch it.
-        pivot_options.do_pivot = True
+        ' The flag is set only after validation; set_options does not touch it.
         If Not set_options() Then Exit Sub
+        pivot_options.do_pivot = True
         Me.Close()
     End Sub
     Private Sub comprev_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comprev.Click
