@@ -241,6 +241,9 @@ Err_Handler:
         gridsel.StartSel()
     End Sub
     Private Sub Cell_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgHist.DoubleClick
+        If xgHist.DataRows.Count < 1 Then Exit Sub
+        If xgHist.CurrentCell Is Nothing Then Exit Sub
+        If Not TypeOf (xgHist.CurrentRow) Is Xceed.Grid.DataRow Then Exit Sub
         ProcHistReturn()
     End Sub
     Private Sub dataRowTemplate1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dataRowTemplate1.DoubleClick
@@ -285,15 +288,23 @@ Err_Handler:
             End If
             ' CInt rounds half to even, e.g. "2.5" keeps 2 and "3.5" keeps 4; values too large for
             ' Integer raise an error caught below.
-            numwrite = CInt(Val(s))
+            numwrite = CInt(CDbl(s))
             ' Zero or a negative number empties the file.
             If numwrite < 0 Then
                 numwrite = 0
             End If
             write_history(history_file, numwrite, False)
-            ' Reloads through GridSetup, which shows the default history file, not necessarily the
-            ' file just purged.
+            ' Reloads through GridSetup, which shows the default history file, so the file just
+            ' purged is read back in afterwards.
+            Dim purged As String = history_file
             Call GridSetup()
+            If history_file <> purged Then
+                history_file = purged
+                gridloading = True
+                xgHist.DataRows.Clear()
+                history_read_proc_xg(history_file, xgHist)
+                gridloading = False
+            End If
         Catch ex As Exception
             err_msg_simple("dbaprochist > menpurge_Click: ", ex.Message, "")
 
