@@ -465,8 +465,6 @@ err_handler:
                                     tmp_s = Mid(tmp_s, 11)
                                     dr.Cells(4).Value = "0x" & Strings.Left(tmp_s, Len(tmp_s) - 2)
                                 End If
-                            Case CharTypes.CHAR_T
-
                             Case Else
                                 If Strings.Left(tmp_s, 1) = "'" Then
                                     ' Drops the first and last characters, then turns doubled
@@ -492,6 +490,7 @@ err_handler:
         Exit Sub
 
 err_handler:
+        formload = "n"
         err_msg_simple("do_quote_strings", Err.Description, "")
     End Sub
 End Class
