@@ -164,7 +164,7 @@ Partial Friend Class dbarownew
 				Exit Sub
 			End If
 			If xg.CurrentCell.CellEditorControl IsNot Nothing Then
-				edit_cell = CType(xg.CurrentCell.CellEditorControl, WinTextBox)
+				edit_cell = TryCast(xg.CurrentCell.CellEditorControl, WinTextBox)
 			End If
 			' While a cell is being edited only its selected text is copied; otherwise the whole
 			' cell value is.
@@ -195,7 +195,8 @@ Partial Friend Class dbarownew
 		Dim edit_cell As WinTextBox
 		Try
 
-			edit_cell = CType(xg.CurrentCell.CellEditorControl, WinTextBox)
+			If xg.CurrentCell Is Nothing Then Exit Sub
+			edit_cell = TryCast(xg.CurrentCell.CellEditorControl, WinTextBox)
 			If edit_cell IsNot Nothing Then
 				str_selected = edit_cell.TextBoxArea.SelectedText
 				If str_selected = "" Then Exit Sub
