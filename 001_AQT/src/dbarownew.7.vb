@@ -321,6 +321,7 @@ err_Renamed:
             End Select
             show_listvals()
         Catch ex As Exception
+            err_msg_simple("dbarow2 > GetVals: ", ex.Message, "")
         End Try
     End Sub
     Private Sub xg_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xg.CurrentCellChanged
