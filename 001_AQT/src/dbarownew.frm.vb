@@ -25,7 +25,7 @@ Partial Friend Class dbarownew
             quotestrings = False
             haverowid = -1
             has_made_changes = False
-            set_backcolor(Me, db)
+            set_backcolor(Me, dbref)
 
             'remember the grid the ptr is bound to
             xgdata = xgrid
@@ -335,7 +335,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         Dim wherestr As String
         Dim tstr As String
-        Dim ti As Short
+        Dim ti As Long
 
         wherestr = do_where()
         ' No count is run without a WHERE clause, so the count never covers the whole table.
@@ -348,7 +348,7 @@ ErrorHandler:
         disp_colinfo_array_new(db, tstr, statupd, comabort, True, "", "", "", Nothing, Nothing, -1, "")
         If query_results_rows > 0 And query_results_cols > 0 Then
             ' Results are 1-based, so (1,1) is the first value of the first row. The count goes
-            ' into a Short, so a count above 32767 overflows and goes to the error handler.
+            ' into a Long.
             ti = Val(query_results(1, 1))
             MsgBox(ti & IIf(ti = 1, " row", " rows") & " will be affected by this statement")
         Else
