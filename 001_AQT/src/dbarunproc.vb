@@ -589,16 +589,16 @@ err_Renamed:
 			Me.xgParms.Columns(0).Fixed = True
 			Me.xgParms.Columns(0).BackColor = System.Drawing.Color.LightBlue
 			Me.xgParms.Columns(0).ReadOnly = True
-			Me.xgParms.Columns(3).ReadOnly = True
+			Me.xgParms.Columns(2).ReadOnly = True
 
 			Dim cb As New Xceed.Grid.Editors.ComboBoxEditor()
 
 			cb.Items.Add("IN")
 			cb.Items.Add("INOUT")
 			cb.Items.Add("OUT")
-			Me.xgParms.Columns(2).CellEditorManager = cb
+			Me.xgParms.Columns(3).CellEditorManager = cb
 			cb.TemplateControl.DropDownSize = New System.Drawing.Size(100, 150)
-			Me.xgParms.Columns(2).ReadOnly = False
+			Me.xgParms.Columns(3).ReadOnly = False
 
 			' ActivatingControl and DeactivatingControl reach the "..." button as Controls(1) of
 			' this editor, so it must remain its second child control.
@@ -1124,7 +1124,7 @@ err_Renamed:
 
 			dr = CType(xgParms.CurrentRow, Xceed.Grid.DataRow)
 			If dr Is Nothing Then Exit Sub
-			valu = dr.Cells(3).GetDisplayText()
+			valu = dr.Cells(1).GetDisplayText()
 			msg_box(valu, Me, "Detail of Parameter", True, True, False, True, xgParms, False, Nothing, False, 0, False, False, "", False)
 		Catch ex As Exception
 			err_msg_simple("dbarunproc > CellButtonClick: ", ex.Message, "")
