@@ -431,8 +431,8 @@ load_recent_err:
             item.SubItems.Insert(6, New ListViewItem.ListViewSubItem(Nothing, CStr(IIf(rd.connect_on_start, "Y", ""))))
         End If
 
-        If item.SubItems.Count > 7 Then
-            If lvrecent.Columns(7).Width = 0 And rd.connect_on_start Then lvrecent.Columns(7).Width = 20
+        If item.SubItems.Count > 6 Then
+            If lvrecent.Columns(6).Width = 0 And rd.connect_on_start Then lvrecent.Columns(6).Width = 95
         End If
     End Sub
 
@@ -478,13 +478,13 @@ load_recent_err:
         Dim item As ListViewItem
         Dim dsn, driver As String
         If config_index > 1 Then
-            If lvrecent.SelectedItems Is Nothing Then Exit Sub
+            If lvrecent.SelectedItems.Count = 0 Then MsgBox("Select a Database") : Exit Sub
 
             item = lvrecent.SelectedItems(0)
             dsn = item.Text
             driver = ""
         Else
-            If lvdbs.SelectedItems Is Nothing Then Exit Sub
+            If lvdbs.SelectedItems.Count = 0 Then MsgBox("Select a Database") : Exit Sub
 
             item = lvdbs.SelectedItems(0)
             dsn = item.Text
