@@ -205,7 +205,7 @@ vb_hyp_err:
             ' built, so the forced prompt is not saved.
             If have_had_pwd_locked Then chkprompt.CheckState = System.Windows.Forms.CheckState.Unchecked
             Dim sdircon As Short
-            sdircon = IIf(optstype(0).Checked, 0, 1)
+            sdircon = IIf(optstype(0).Checked, 0, IIf(optstype(2).Checked, 2, 1))
             ' Builds the seven-digit Flags setting that dbasign_Load reads back by position: 1 no
             ' password, 2 prompt, 3 prompt2, 4 data source option index, 5 remember password, 6
             ' advanced panel shown, 7 set password. Changing the order or length breaks loading.
@@ -259,7 +259,7 @@ vb_hyp_err:
             End If
         Next
         'check if informix and the pwd is blank
-        If InStr(1, dsn_name, "informix", VB.CompareMethod.Text) > 0 And signon_pwd = "" Then
+        If InStr(1, dsn_name, "informix", VB.CompareMethod.Text) > 0 And pwd = "" Then
             MsgBox("For Informix you must specify a userid and password")
             Exit Sub
         End If
@@ -553,6 +553,7 @@ vb_hyp_err:
     Private Sub lvdbs_BeforeLabelEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.LabelEditEventArgs) Handles lvdbs.BeforeLabelEdit
         Dim Cancel As Boolean = eventArgs.CancelEdit
         Cancel = True
+        eventArgs.CancelEdit = Cancel
     End Sub
     Private Sub lvdbs_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles lvdbs.ColumnClick
         Dim ColumnHeader As Integer = eventArgs.Column
@@ -573,5 +574,6 @@ vb_hyp_err:
     Private Sub lvrecent_BeforeLabelEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.LabelEditEventArgs) Handles lvrecent.BeforeLabelEdit
         Dim Cancel As Boolean = eventArgs.CancelEdit
         Cancel = True
+        eventArgs.CancelEdit = Cancel
     End Sub
 End Class
