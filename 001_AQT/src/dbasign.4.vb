@@ -192,10 +192,10 @@ err_handler:
             End If
             Select Case Index
                 Case 0 'dbs
-                    ' With no selection this exits before the resize call at the end, so the
-                    ' layout is not recalculated for this switch.
-                    If lvdbs.SelectedItems.Count = 0 Then Exit Sub
-                    Dim lti As ListViewItem = lvdbs.SelectedItems.Item(0)
+                    ' With no selection the first item is selected instead, and the layout is
+                    ' still recalculated for this switch.
+                    Dim lti As ListViewItem = Nothing
+                    If lvdbs.SelectedItems.Count > 0 Then lti = lvdbs.SelectedItems.Item(0)
                     If lti Is Nothing Then
                         If lvdbs.Items.Count > 0 Then lvdbs.Items(0).Selected = True
                     End If
@@ -204,8 +204,8 @@ err_handler:
                         lti.EnsureVisible()
                     End If
                 Case 1 'rec
-                    If lvrecent.SelectedItems.Count = 0 Then Exit Sub
-                    Dim lti As ListViewItem = lvrecent.SelectedItems.Item(0)
+                    Dim lti As ListViewItem = Nothing
+                    If lvrecent.SelectedItems.Count > 0 Then lti = lvrecent.SelectedItems.Item(0)
                     If lti Is Nothing Then
                         If lvrecent.Items.Count > 0 Then lvrecent.Items(0).Selected = True
                     End If
