@@ -57,10 +57,12 @@ Friend Class dbasource
                         End While
                         newi = new1 & IIf(idx = f.getxgtab.DataRows.Count - 1, "", delim)
 
-                        ' The buffer doubles when the next piece would pass its end. With 1000
+                        ' The buffer doubles until the next piece fits. With 1000
                         ' characters and newi1 = 995, a 10-character piece makes it 2000 before
                         ' writing.
-                        If newi1 + Len(newi) > Len(holdnew1) Then holdnew1 = holdnew1 & Space$(Len(holdnew1))
+                        While newi1 + Len(newi) > Len(holdnew1)
+                            holdnew1 = holdnew1 & Space$(Len(holdnew1))
+                        End While
                         Mid(holdnew1, newi1) = newi
                         newi1 = newi1 + Len(newi)
                     End If
@@ -93,8 +95,8 @@ Friend Class dbasource
                 For newi1 = 1 To f.getxgdata.DataRows.Count
                     new1 = otext
                     ' Data columns 0 to maxdatacol fill gen3(1) onward, so column 0 goes to $3,
-                    ' column 1 to $4 and so on. maxdatacol is at most 7, so only gen3(1) to
-                    ' gen3(8) are used here.
+                    ' column 1 to $4 and so on. maxdatacol is at most 6, so only gen3(1) to
+                    ' gen3(7) are used here.
                     For i1 = 0 To maxdatacol
                         new1 = Replace(new1, gen3(i1 + 1), f.getxgdata.DataRows(newi1 - 1).Cells.Item(i1).Value)
                     Next i1
@@ -326,8 +328,8 @@ err_change_line_function:
         newt = txtsource.Text
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         maxdatacol = f.getxgdata.Columns.Count - 1
-        ' Capped at 7 because only eight column placeholders exist in gen3.
-        If maxdatacol > 7 Then maxdatacol = 7
+        ' Capped at 6 because only seven numbered column placeholders, $3 to $9, exist in gen3.
+        If maxdatacol > 6 Then maxdatacol = 6
         abort = False
         comabort.Enabled = True
 
@@ -343,7 +345,7 @@ err_change_line_function:
             ' Any column placeholder in the template switches every line to column mode.
             If InStr(newt, gen3(thisRow)) > 0 Then
                 genflag = 3
-                numitems = f.getxgtab.DataRows.Count - 1
+                numitems = f.getxgdata.DataRows.Count
                 Exit For
             End If
         Next
