@@ -382,8 +382,11 @@ errhandl:
                 If db.schemalist.Count = 0 Then
                     sqlsav = statsql.Text
                     statsql.Text = "Getting schema-list - please wait"
-                    get_schemalist(db)
-                    statsql.Text = sqlsav
+                    Try
+                        get_schemalist(db)
+                    Finally
+                        statsql.Text = sqlsav
+                    End Try
                 End If
                 sclist = db.schemalist
                 ' Every schema entry uses the "closed" image.
@@ -478,12 +481,8 @@ errhandl:
     Private Sub LoadIntellCollectionsRunThread()
 
         Try
-            Dim thrIntelLoad As System.Threading.Thread
-            thrIntelLoad = New Thread(AddressOf LoadIntellMethods)
-
-            ' Background thread, so it does not keep the process alive on exit.
-            thrIntelLoad.IsBackground = True
-            thrIntelLoad.Start()
+            ' The editor settings are changed on the UI thread, where the editor uses them.
+            LoadIntellMethods()
         Catch
             Dim X As ErrObject = Err()
 
