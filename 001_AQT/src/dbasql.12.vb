@@ -151,6 +151,7 @@ Partial Friend Class dbasql
                 ' The running query to abort is named by abortbutton.Tag.
                 Database.AbortQuery(db, CStr(abortbutton.Tag))
                 pause = True
+                sysadmin.abortddl = True
 
             Case "pasteall"
                 Call menpasteall_Click(menpasteall, New System.EventArgs())
@@ -160,10 +161,6 @@ Partial Friend Class dbasql
 
             Case "convertlf"
                 Call mencr_Click(mencr, New System.EventArgs())
-
-            Case "abort"
-                Database.AbortQuery(db, CStr(abortbutton.Tag))
-                sysadmin.abortddl = True
 
             Case "dbslist"
                 ' The database is found by the name shown in the dbslist combo.
@@ -502,7 +499,7 @@ err_handler:
 
             For rowcounter = rowstart To rowend
                 For colcounter = CInt(colstart) To CInt(colend)
-                    coltype = CShort(Val(CType(current_xg.Columns(colcounter).Tag, aqtdbinterface.aqtcolinfo).coltype))
+                    coltype = CShort(Val(CType(current_xg.Columns.GetColumnAtDisplayableIndex(colcounter).Tag, aqtdbinterface.aqtcolinfo).coltype))
                     Dim row As Xceed.Grid.DataRow = drows.Item(CInt(rowcounter))
 
                     ' Selection columns are display positions and are mapped to the underlying
