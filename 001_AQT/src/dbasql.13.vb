@@ -82,7 +82,7 @@ Partial Friend Class dbasql
 
         ' Links this data window to the query window only when the option allows it, so the next
         ' copy can reuse it.
-        If (opt.linkdatawindow.item(new_db) = True) Then
+        If (opt.linkdatawindow.item(Databases.GetDBWithName(myInfo.grid_dbname)) = True) Then
             dbasql_dbadata = fDataWin
         End If
 
@@ -649,7 +649,7 @@ L0:
             ' The connect target is taken from the DBQ= part of the connection info.
             DBasedir = text_between(db.dbinfo, "DBQ=", ";")
 
-            SID = "sqlplus " & db.uid & "/" & db.pwd & "@" & DBasedir & " @" & sqlplusfile
+            SID = "sqlplus " & db.uid & "@" & DBasedir & " @" & sqlplusfile
             Shell(SID, AppWinStyle.NormalFocus)
         Else
             MsgBox("Unable to save text " & retval, MsgBoxStyle.Exclamation)
