@@ -215,7 +215,6 @@ Partial Friend Class dbasql
 
 
     Private Sub menintvals_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menintvals.Click
-        ContextUserList = "val"
         ContextType = ShowContextType.Vals
         Dim s As String
         Dim markercol, pos As Integer
@@ -228,6 +227,7 @@ Partial Friend Class dbasql
             Exit Sub
         End If
 
+        ContextUserList = "val"
         ' True only while the list is open, so handlers can tell a menu open from one caused by
         ' typing.
         doing_manual_context_open = True
