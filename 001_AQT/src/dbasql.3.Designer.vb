@@ -1027,7 +1027,7 @@ Partial Class dbasql
         'menrewrite
         '
         Me.menrewrite.Name = "menrewrite"
-        Me.menrewrite.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.W), System.Windows.Forms.Keys)
+        Me.menrewrite.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.menrewrite.Size = New System.Drawing.Size(272, 22)
         Me.menrewrite.Tag = "rewrite"
         Me.menrewrite.Text = "ReWrite SQL"
