@@ -275,7 +275,7 @@ err_:
             qual_col_delimiter = strLeft(Mid(line_text, keyw_this_poss), 1)
             If Len(Temp) = 0 Then
                 If keyw_above_line_num > 0 Then
-                    If keyw_above_line_num - 1 > UBound(ec.Lines) Then
+                    If keyw_above_line_num - 1 <= UBound(ec.Lines) Then
                         Temp = UCase(ec.GetLineText(keyw_above_line_num - 1))
                     Else
                         Temp = ""
