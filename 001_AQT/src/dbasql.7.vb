@@ -99,7 +99,7 @@ Partial Friend Class dbasql
 		mendb2.Visible = show_db2
 		butt_setvis(ts, "db2", show_db2)
 
-		mensqlmp.Visible = (db.aqt_type = "MP")
+		mensqlmp.Visible = (db IsNot Nothing AndAlso db.aqt_type = "MP")
 
 		set_queryinfo()
 
@@ -176,7 +176,7 @@ err_:
 			statcol2.Text = ""
 		End If
 
-		If Len(queryname) > 0 Then statcol2.Text = get_short_queryname(queryname) Else statcol2.Text = ""
+		If Len(queryname) > 0 Then statcol2.Text = get_short_queryname(queryname)
 
 		Exit Sub
 err_:
@@ -352,7 +352,7 @@ err_:
 		ec.WordWrap = wrapmode
 
 		If Not db Is Nothing Then
-			menoraout.Visible = db.aqt_type = "O" Or sysadmin.adm_showif(db, db.db_group.oradbms)
+			menoraout.Visible = db.aqt_type = "O" OrElse (db.db_group IsNot Nothing AndAlso sysadmin.adm_showif(db, db.db_group.oradbms))
 		End If
 		x = x + 1
 		setup_window()
@@ -591,7 +591,7 @@ err_:
 
 			chktdate.Visible = set_chktdate_visible(ctype_Renamed)
 		Catch ex As Exception
-
+			err_msg_simple("dbasql>comex_Click", ex, "")
 		End Try
 	End Sub
 
@@ -666,7 +666,7 @@ err_:
 
 			chktdate.Visible = set_chktdate_visible(ctype_Renamed)
 		Catch ex As Exception
-
+			err_msg_simple("dbasql>comvals_Click", ex, "")
 		End Try
 	End Sub
 
