@@ -515,7 +515,7 @@ error_handler:
                     If db.dbobj.InTransaction And db.dbobj.NumRowsUpdated > 0 Then
                         response = do_msg(4, db)
                         ' Answering No cancels the close.
-                        If MsgBox(response & vbCrLf & "Do you still want to exit?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+                        If MsgBox(response & vbCrLf & "Do you still want to exit?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                             eventArgs.Cancel = True
                             Exit Sub
                         End If
