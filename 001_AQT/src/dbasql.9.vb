@@ -74,6 +74,10 @@ Partial Friend Class dbasql
             num_sel_cols = lstcol.SelectedItems.Count
 
             get_tlist(False)
+            If tlist = "" Then
+                MsgBox("Select a column first")
+                Exit Sub
+            End If
             countline = "Select " & tlist & ", count(*) as " & db.dbms_char_left & "count" & db.dbms_char_right & " from " & dbasql_tab.tabname_quoted
             ' The count column sits right after the selected columns, so its ordinal is
             ' num_sel_cols + 1; with two columns picked this becomes "order by 3 desc". This
