@@ -9,6 +9,7 @@ Partial Friend Class dbasql
     Inherits System.Windows.Forms.Form
 
     Public WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Private ec_colguide_font As Font
 
 
     Private Sub menwrap60_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menwrap60.Click
@@ -289,7 +290,14 @@ wrap_done:
 
     Private Sub menClearGrids(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearAllGridsToolStripMenuItem.Click
         Try
+            Dim pages As New System.Collections.Generic.List(Of TabPage)
+            For Each tp As TabPage In tcgrid.TabPages
+                pages.Add(tp)
+            Next
             tcgrid.TabPages.Clear()
+            For Each tp As TabPage In pages
+                tp.Dispose()
+            Next
         Catch ex As Exception
         End Try
     End Sub
@@ -392,7 +400,10 @@ wrap_done:
                 ec_apply_column_guides(ec)
                 ' The guides are measured with the editor's own font so that they line up with its
                 ' character columns.
-                ec.ColumnGuidesMeasuringFont = New Font(ec.Font.Name, ec.Font.Size, ec.Font.Style)
+                Dim oldguidefont As Font = ec_colguide_font
+                ec_colguide_font = New Font(ec.Font.Name, ec.Font.Size, ec.Font.Style)
+                ec.ColumnGuidesMeasuringFont = ec_colguide_font
+                If oldguidefont IsNot Nothing Then oldguidefont.Dispose()
 
             Else
                 ec.ShowColumnGuides = False
