@@ -21,8 +21,9 @@ Partial Friend Class dbasql
 			query_save_warning()
 			Exit Sub
 		End If
-		sql_query_save(queryname, ec.Text, True, True)
-		ResetChanges()
+		If sql_query_save(queryname, ec.Text, True, True) Then
+			ResetChanges()
+		End If
 		' From here on errors are ignored, so a failing Focus call cannot reach local_error and
 		' open Save As after a successful save.
 		On Error Resume Next
@@ -101,8 +102,9 @@ local_error:
 		ec.Focus()
 		Exit Sub
 		
-' Errors in Save As end the command without a message.
+' Errors in Save As end the command with a message.
 local_error: 
+		err_msg_simple("mensaveas_Click", Err.Description, "")
 	End Sub
 	Private Sub mensynt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensynt.Click
 		' The flag is set before do_sql, so the "S" run checks syntax without running the query.
@@ -211,7 +213,7 @@ local_error:
 			panops.Left = pancol.Left + pancol.Width + 5
 			lstop.Width = panops.Width - 5
 			panvals.Left = panops.Left + panops.Width + 5
-			If Picture1.Width - lstval.Left - 10 > 10 Then
+			If Picture1.Width - panvals.Left - 10 > 10 Then
 				panvals.Width = Picture1.Width - panvals.Left - 10
 			End If
 			lstval.Width = panvals.Width - 5
@@ -367,6 +369,16 @@ local_error:
 		mtext = DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Text
 		For itag = 0 To menedit.DropDownItems.Count - 1
 			If TypeOf menedit.DropDownItems(itag) Is System.Windows.Forms.ToolStripSeparator Then GoTo next_item
+			If menedit.DropDownItems(itag).Name = "mencaset" Then
+				Dim submenu As System.Windows.Forms.ToolStripMenuItem = DirectCast(menedit.DropDownItems(itag), System.Windows.Forms.ToolStripMenuItem)
+				Dim jtag As Integer
+				For jtag = 0 To submenu.DropDownItems.Count - 1
+					If mtext = submenu.DropDownItems(jtag).Text Then
+						item_clicked(submenu.DropDownItems(jtag).Tag, "")
+						Exit Sub
+					End If
+				Next
+			End If
 			If mtext = menedit.DropDownItems(itag).Text Then
 				item_clicked(menedit.DropDownItems(itag).Tag, "")
 				Exit Sub
