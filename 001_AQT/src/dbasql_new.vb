@@ -150,7 +150,7 @@ Partial Friend Class dbasql
 		' The table button is enabled even when no columns are found.
 		ModMenuToolBar.butt_setenabled(ts, "table", True)
 		If tab.Cols.Count = 0 Then
-			If Len(colinfo_err) > 0 Then
+			If Len(tab.ColinfoErr) > 0 Then
 				statsql.Text = tab.ColinfoErr
 			Else
 				statsql.Text = "Could not find the columns for table " & tab.tabname_quoted
@@ -224,6 +224,7 @@ Partial Friend Class dbasql
 			Call do_sql(sql_text, "S", "", "", True, True, "")
 			
 		Catch ex As Exception
+			err_msg_simple("dbasql_new > menanal_Click: ", ex.Message)
 			
 		End Try
 	End Sub
@@ -514,6 +515,7 @@ copyerr:
 			temp_admobj = Nothing
 			
 		Catch ex As Exception
+			err_msg_simple("dbasql_new > adm_do_action: ", ex.Message)
 			
 		End Try
 	End Sub
