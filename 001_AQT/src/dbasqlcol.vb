@@ -400,7 +400,8 @@ err_handler:
 		' that grows as the user scrolls up. For example, a value of -3 gives "3".
 		txtgby.Text = CStr(newScrollValue * -1)
 		col.GroupOrder = CShort(Val(txtgby.Text))
-		Module2.build_func_combobox(db, cmbfuncs, selected_tabcol.coltype, groupquery And col.GroupOrder = 0, "", False)
+		If optqtype(0).Checked And Not (selected_tabcol Is Nothing) Then Module2.build_func_combobox(db, cmbfuncs, selected_tabcol.coltype, groupquery And col.GroupOrder = 0, "", False)
+		changed = True
 	End Sub
 	
 	Private Sub VScroll2_Change(ByVal newScrollValue As Integer)
