@@ -525,6 +525,8 @@ Friend Class dbasumm
     Private Sub xgstat_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xgstat.GotFocus
 
         If Not (xgstat.CurrentRow Is Nothing) Then
+            RemoveHandler xgstat.DataRows.Item(xgstat.DataRows.IndexOf(xgstat.CurrentRow)).Cells("Function").CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
+            RemoveHandler xgstat.DataRows.Item(xgstat.DataRows.IndexOf(xgstat.CurrentRow)).Cells("Function").CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
             AddHandler xgstat.DataRows.Item(xgstat.DataRows.IndexOf(xgstat.CurrentRow)).Cells("Function").CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
             AddHandler xgstat.DataRows.Item(xgstat.DataRows.IndexOf(xgstat.CurrentRow)).Cells("Function").CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
         End If
@@ -816,7 +818,7 @@ Friend Class dbasumm
             build_func_xg(db, combsumm, tp, False, "", True)
             dr.cells(2).cellEditorManager = New Xceed.Grid.Editors.ComboBoxEditor(combsumm)
             AddHandler xgsumm.DataRows.Item(xgsumm.DataRows.IndexOf(xgsumm.CurrentRow)).Cells("Function").CellEditorManager.ActivatingControl, AddressOf OpenDropDown
-            AddHandler xgsumm.DataRows.Item(xgsumm.DataRows.IndexOf(xgsumm.CurrentRow)).Cells("Function").CellEditorManager.ActivatingControl, AddressOf xgsumm_CellEditorManager_DeactivatingControl
+            AddHandler xgsumm.DataRows.Item(xgsumm.DataRows.IndexOf(xgsumm.CurrentRow)).Cells("Function").CellEditorManager.DeactivatingControl, AddressOf xgsumm_CellEditorManager_DeactivatingControl
         Catch ex As Exception
             err_msg_simple("dbasumm > xgsumm_CurrentRowChanged: ", ex.Message, "")
         End Try
