@@ -377,10 +377,9 @@ ByVal eventArgs As System.EventArgs) Handles mentabfilt.Click
 wegot:
         Dim errmsg As String
         errmsg = VB.Err.Description
-        Const isopen As Short = 400
-        ' An error whose description is "400" is reported as the search dialog being open
-        ' elsewhere. Every other error goes to the generic handler.
-        If errmsg = isopen.ToString Then
+        ' An error while the search dialog is still shown (ShowDialog of a form already open
+        ' elsewhere) is reported as such. Every other error goes to the generic handler.
+        If frmquery.Visible Then
             MsgBox("Search table window is open elsewhere. Please close this", MsgBoxStyle.Exclamation)
         Else
             Call err_msg_simple("data_filt", Err.Description, "")
