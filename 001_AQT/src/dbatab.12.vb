@@ -611,6 +611,9 @@ entry_found:
 
 list_files_err: 
 		loading_grid = False
+		xg.Visible = True
+		ToolStripStatusLabel1.Text = ""
+		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		Call err_msg_simple("queries_show_queries_in_dir", Err.Description, "")
 	End Sub
 	
@@ -652,6 +655,7 @@ list_files_err:
 			menfavmult.Enabled = False '(only if root node selected)
 			Call butt_setenabled(ts, "favaddm", False)
 		Catch ex As Exception
+			Call err_msg_simple("tvQueryNodeClick", ex.Message, "")
 		End Try
 	End Sub
 	
