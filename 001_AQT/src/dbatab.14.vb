@@ -150,8 +150,9 @@ Partial Friend Class dbatab
             Exit Sub
 
         Catch ex As Exception
-            ' Any exception is dropped without a message, and only tv_refreshing is reset.
+            ' Any exception is reported, and tv_refreshing is reset.
             tv_refreshing = False
+            err_msg_simple("dbatab>tstv_ItemClicked", ex, "")
         End Try
 
     End Sub
