@@ -97,6 +97,7 @@ Partial Friend Class dbatab
             newchart.SetHeader(caption)
             newchart.Show()
         Catch ex As Exception
+            Call err_msg_simple("do_chart", ex.Message, "")
         End Try
     End Sub
     ''' <summary>
@@ -441,7 +442,7 @@ Partial Friend Class dbatab
             If KeyCode = Keys.OemQuestion Then Exit Sub
 
             'cycle through each row of the grid control until find one with 1st char of col 1 = letter entered
-            letter = KeyCode.ToString.ToUpper
+            letter = ChrW(CInt(KeyCode)).ToString.ToUpper
             For i = 0 To xg.DataRows.Count - 1
                 ' An empty cell makes Substring(0, 1) throw. The catch below reports it, and the
                 ' search stops at that row.
