@@ -456,7 +456,7 @@ Partial Friend Class dbatab
             Dim obn As aqt_objtree
             obn = CType(n.Tag, aqt_objtree)
             obn.nodefilter = txtfilters.Text
-            do_filter_schema(txtfilters.Text, selectedobjtype_node, creator)
+            do_filter_schema(txtfilters.Text, n, creator)
         Catch
         End Try
     End Sub
