@@ -102,7 +102,7 @@ Partial Friend Class dbatab
         ' history, so the dropdown lists the most recently shown entry first. Removing it first
         ' also keeps the key from being added twice to the collection.
         ExplorerHistory.Remove(h.itemkey)
-        ExplorerHistory.Add(h, h.itemkey, 1)
+        If ExplorerHistory.Count = 0 Then ExplorerHistory.Add(h, h.itemkey) Else ExplorerHistory.Add(h, h.itemkey, 1)
         Exit Sub
 showerror:
         err_msg_simple("histshow", Err.Description, "")
@@ -279,7 +279,7 @@ showerror:
             ' and can have gaps where entries are skipped.
             c = c + 1
             ' Only entries whose system query has columns and text become nodes.
-            If Not AQTSysQuery Is Nothing AndAlso AQTSysQuery.cols.Count > 0 And AQTSysQuery.text <> "" Then
+            If Not AQTSysQuery Is Nothing AndAlso AQTSysQuery.cols.Count > 0 AndAlso AQTSysQuery.text <> "" Then
                 If cx.ShowIf <> "" Then
                     If Not adm_showif(db, cx.ShowIf) Then Continue For
                 End If
@@ -316,6 +316,7 @@ showerror:
         setting_up = "N"
         Exit Sub
 showerror:
+        setting_up = "N"
         err_msg_simple("build_tv", Err.Description, "")
         Exit Sub
         Resume Next

@@ -365,7 +365,7 @@ err_hand:
             newhist.nd = nd
             ' Newest entry goes in at position 1, so the oldest entry is always the last one in
             ' the collection.
-            ExplorerHistory.Add(newhist, newhist.itemkey, 1) ' key is qno.menu2_item.creator
+            If ExplorerHistory.Count = 0 Then ExplorerHistory.Add(newhist, newhist.itemkey) Else ExplorerHistory.Add(newhist, newhist.itemkey, 1) ' key is qno.menu2_item.creator
             'If the current history entry is a history entry, then it moves to the front of the list.
             '(regardless of whether he loaded it from history or not)
             'If he creates a new one, then if the entries exceed the number of entries allowed
