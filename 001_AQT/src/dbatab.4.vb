@@ -152,6 +152,7 @@ err_hand:
             sc1.Width = (Me.Width - 30)
             already_doing_resize = False
         Catch ex As Exception
+            already_doing_resize = False
             err_msg_simple("dbatnew > form_resize: ", ex.Message, "")
         End Try
 
