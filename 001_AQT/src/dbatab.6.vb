@@ -497,6 +497,7 @@ bye:
 		Exit Sub
 bye:
 
+		setting_up = "N"
 		Call err_msg_simple("dbs_change", Err.Description, "")
 		ToolStripStatusLabel1.Text = errmsg
 
