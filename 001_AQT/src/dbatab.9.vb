@@ -37,7 +37,7 @@ Partial Friend Class dbatab
 		
 		' Timer counts seconds since midnight, so settings are saved at most once per second. When
 		' several windows close together, only the first one writes them.
-		If Not (Microsoft.VisualBasic.DateAndTime.Timer - last_save_time < 1) Then
+		If Not (Microsoft.VisualBasic.DateAndTime.Timer - last_save_time >= 0 And Microsoft.VisualBasic.DateAndTime.Timer - last_save_time < 1) Then
             last_save_time = Microsoft.VisualBasic.DateAndTime.Timer
 		
             For i = 1 To savedirs.Count
