@@ -74,7 +74,7 @@ Partial Class dbatoolbar
         '
         Me.comhelp.BackColor = System.Drawing.SystemColors.Control
         Me.comhelp.Cursor = System.Windows.Forms.Cursors.Default
-        Me.comhelp.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.comhelp.DialogResult = System.Windows.Forms.DialogResult.None
         Me.comhelp.ForeColor = System.Drawing.SystemColors.ControlText
         Me.comhelp.Location = New System.Drawing.Point(440, 432)
         Me.comhelp.Name = "comhelp"
