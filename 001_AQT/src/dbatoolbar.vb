@@ -123,11 +123,13 @@ Friend Class dbatoolbar
 
         '     add an 's' if it is blank
         For curr_row = 1 To words_count
-            If words(curr_row) = "" Then words(curr_row) = "s"
+            If a(curr_row) = "" Then a(curr_row) = "s"
         Next
 
         For curr_row = 1 To words_count
             r = xg.DataRows.AddNew()
+            lne = ""
+            comm = ""
             toolbar_split_line(a(curr_row), scutype, linetype, caption, desc, Bolsep, grid_exists)
 
             r.Cells(0).Value = caption
