@@ -229,6 +229,8 @@ err_handler:
         AddHandler dataRowTemplate1.CellValueChanged, AddressOf dataRowTemplate1_CellValueChanged
         Exit Sub
 err_handler:
+        RemoveHandler dataRowTemplate1.CellValueChanged, AddressOf dataRowTemplate1_CellValueChanged
+        AddHandler dataRowTemplate1.CellValueChanged, AddressOf dataRowTemplate1_CellValueChanged
         err_msg_simple("load_udrs", Err.Description)
         Exit Sub
     End Sub
@@ -296,6 +298,8 @@ err_handler:
 
         Exit Sub
 err_handler:
+        FileClose(fn)
+        comok.Enabled = True
         err_msg_simple("udr_write", Err.Description)
         Exit Sub
     End Sub
@@ -395,8 +399,8 @@ err_handler:
     End Sub
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
-        udr_write_from_grid()
         comok.Enabled = False
+        udr_write_from_grid()
     End Sub
 	
 	Private Sub dbaudr_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -479,6 +483,7 @@ err_handler:
     ''' </summary>
     Private Sub CellEditorManager_ActivatingControl(ByVal sender As Object, ByVal e As Xceed.Grid.Editors.CellEditorEventArgs)
         CType(CType(e.Control, Xceed.Editors.WinTextBox).Controls(1), Button).Visible = True
+        RemoveHandler CType(CType(e.Control, Xceed.Editors.WinTextBox).Controls(1), Button).Click, AddressOf xgjoins_ButtonClick
         AddHandler CType(CType(e.Control, Xceed.Editors.WinTextBox).Controls(1), Button).Click, AddressOf xgjoins_ButtonClick
     End Sub
 
@@ -550,7 +555,7 @@ err_handler:
             Case 0
                 get_table(cell)
             Case 1
-                get_table(cell, CType(cell.Value, String))
+                get_table(cell, CType(cell.ParentRow.Cells(0).Value, String))
             Case 2, 3
                 get_joins(currentrowidx)
             Case 10
