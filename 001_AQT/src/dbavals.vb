@@ -230,10 +230,10 @@ LOCAL_ERROR:
 
             End If
             Dim ci As Short
+            chktdate.Visible = ( db.aqt_type = "O" )
             ci = load_collist("")
             set_col(ci)
             cmbcol.Text = colname
-            chktdate.Visible = ( db.aqt_type = "O" )
         End If
 
 		
