@@ -734,12 +734,12 @@ load_tables_err:
             Case "IN"
                 optin.Checked = True
             Case "LIKE"
-                ' A LIKE value beginning with "%" is shown as starts with; any other LIKE value is
-                ' shown as contains.
+                ' A LIKE value beginning with "%" is shown as contains; any other LIKE value is
+                ' shown as starts with.
                 If strLeft(wc.value1, 1) = "%" Then
-                    optstarts.Checked = True
-                Else
                     optcontains.Checked = True
+                Else
+                    optstarts.Checked = True
                 End If
             Case Else
                 optother.Checked = True
@@ -1167,12 +1167,10 @@ valt_err:
 		
 		On Error GoTo having_err
 		
-		' The function list is rebuilt only when HAVING is switched on.
-		If sender.checked Then
-			wc.having = chkhaving.Checked
-			Call build_func_combobox(db, cmbfunc, selected_coltype, wc.having, "", False)
-			changed = True
-		End If
+		' The function list is rebuilt whenever HAVING is switched on or off.
+		wc.having = chkhaving.Checked
+		Call build_func_combobox(db, cmbfunc, selected_coltype, wc.having, "", False)
+		changed = True
 		Exit Sub
 		
 having_err: 
@@ -1212,7 +1210,7 @@ having_err:
             statmsg1.Text = ""
         End If
 		' Entering free-text mode drops any structured values.
-		If Not (en) Then
+		If Not (en) And Not dbawhere_setting_up Then
 			wc.value1 = ""
 			wc.value2 = ""
 		End If
