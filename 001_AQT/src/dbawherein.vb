@@ -55,8 +55,10 @@ Friend Class dbawherein
 
     Private Sub comsave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comsave.Click
         ' 1 tells the caller to take pass_sql, which now holds the new list.
+        Dim clause As String = set_clause()
+        If clause Is Nothing Then Exit Sub
         f.pass_rc = 1
-        f.pass_sql = set_clause()
+        f.pass_sql = clause
         Me.Close()
     End Sub
 
@@ -144,7 +146,7 @@ err_handler:
         str = ""
         For Each dr In drs
             q = dr.Cells(0).Value
-            If q Is Nothing Then Continue For
+            If String.IsNullOrEmpty(q) Then Continue For
             q = format_val(q)
             If str <> "" Then str = str & ","
             str = str & q
@@ -173,14 +175,15 @@ err_handler:
         Dim indx As Integer
 
         ' This replaces the grid contents. The incoming clause is split on commas, with words
-        ' being 1-based. Single quotes are stripped because format_val quotes the values again on
-        ' OK.
+        ' being 1-based. Enclosing single quotes are stripped and doubled ones are undone because
+        ' format_val quotes the values again on OK.
         xg.DataRows.Clear()
         inval = removebrak(inval)
         words_count = splitup_line_simple(inval, ",", 1000, words)
         For indx = 1 To words_count
             With xg.DataRows.AddNew
                 s = removechar(words(indx), "'")
+                s = Replace(s, "''", "'")
                 .Cells(0).Value = s
                 .EndEdit()
             End With
