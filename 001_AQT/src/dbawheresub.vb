@@ -26,6 +26,7 @@ Friend Class dbawheresub
             Dim fjoin As QTabJoin = seljoins.Item(1)
             Dim tempstr As String = ""
             For Each oj As QJoinCol In fjoin.JoinCols
+                If tempstr <> "" Then tempstr = tempstr & " and "
                 tempstr = tempstr & "a." & oj.TabCol1.Colname & " = " & oj.TabCol2.Colname
             Next
             txtsw.Text = tempstr
