@@ -198,6 +198,8 @@ Class ddl_options
 						appendmode = is_yes(rhs)
 					Case "mask"
 						mask = removechar(rhs, """")
+					Case "typemapping"
+						typemapping = removebrak(rhs)
 					Case "formatview"
 						format_view_defn = is_yes(rhs)
 					Case "includecommit"
