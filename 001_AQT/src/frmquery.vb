@@ -135,7 +135,7 @@ ErrorHandler:
             testaand = words(wordno)
             exact_match = False
             ' eg "not test"
-            If VB.Left(testaand, 3) = "not" Then
+            If VB.Left(testaand, 3) = "not" AndAlso Not Char.IsLetter(Mid(testaand & " ", 4, 1), 0) Then
                 colop = "not "
                 testaand = Trim(Mid(testaand, 4))
             Else
@@ -217,6 +217,13 @@ ErrorHandler:
             Select Case LCase(xg.DataRows(rowno).Tag)
 
                 Case "c" ' Character
+                    ' A value typed in quotes is already an SQL literal; only an unquoted one
+                    ' has its apostrophes doubled.
+                    If Not boo Then
+                        testname = Replace(testname, "'", "''")
+                        testtoint = Replace(testtoint, "'", "''")
+                        testaand = Replace(testaand, "'", "''")
+                    End If
                     If exact_match Then
                         temp3 = colop & " between '" & testname & "' and '" & testtoint & "'"
                     Else
@@ -976,7 +983,7 @@ ErrorHandler:
     Private Sub _menclear_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menclear_0.Click
         Try
             ' Clear all searching values
-            If xg.CurrentCell.IsBeingEdited Then
+            If xg.CurrentCell IsNot Nothing AndAlso xg.CurrentCell.IsBeingEdited Then
                 xg.CurrentCell.LeaveEdit(False)
             End If
 
