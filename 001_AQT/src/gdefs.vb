@@ -86,9 +86,8 @@ startsel_fail:
         endrow = startrow
         startcol = 0
         endcol = xg.Columns.DisplayableColumnCount - 1
-        ' With only one displayable column this counts as single-cell, and painting then uses
-        ' cell_selected rather than this row.
-        single_cell_selected = (endcol = startcol)
+        ' A row is always painted as a range, even with only one displayable column.
+        single_cell_selected = False
         SetSelectionColour()
     End Sub
     Public Sub EndSelection()
@@ -162,7 +161,11 @@ startsel_fail:
                             ' cell_selected.
                             If (Not cell_selected Is Nothing) Then
                                 dr.Cells(cc.Index).BackColor = SelectionColorBack
-                                dr.Cells(cc.Index).ForeColor = SelectionColorFore
+                                If SelectionColorFore = Color.Black Then
+                                    dr.Cells(cc.Index).ResetForeColor()
+                                Else
+                                    dr.Cells(cc.Index).ForeColor = SelectionColorFore
+                                End If
                             End If
                         End If
                     Next c
@@ -365,7 +368,7 @@ startsel_fail:
                     dr = drc(r)
                     If dr.Visible Then
                         For c = GetStartCol() To GetEndCol()
-                            If xg.Columns(c).Visible Then
+                            If xg.Columns.GetColumnAtDisplayableIndex(c).Visible Then
                                 a = xg.Columns.GetColumnAtDisplayableIndex(c).Index
                                 If xg.Columns(a).Visible Then
                                     If Not (dr.Cells(a).Value Is Nothing) Then
@@ -375,7 +378,7 @@ startsel_fail:
                                         ' hasvals stays False only if no cell was numeric. Any
                                         ' error returns 0 with hasvals False.
                                         If IsNumeric(s) Then
-                                            total = total + CDbl(Val(s))
+                                            total = total + CDbl(s)
                                             hasvals = True
                                         End If
                                     End If
@@ -446,7 +449,7 @@ SumEnd:
         For Each dr In GetRows()
             ' colno is a column collection index, not a displayable index. Errors are not caught
             ' here.
-            s = CStr(dr.Cells(colno).Value)
+            s = Convert.ToString(dr.Cells(colno).Value)
             sql.Add(s.Trim)
         Next dr
         GetSelectedItems = sql
@@ -499,8 +502,8 @@ SumEnd:
 
             Dim col_visible As Int32
             For x = rr To cc
-                ' Visibility here is read by collection index x, not by displayable index.
-                If xg.Columns(x).Visible Then col_visible += 1
+                ' Visibility here is read by displayable index x.
+                If xg.Columns.GetColumnAtDisplayableIndex(x).Visible Then col_visible += 1
             Next
 
             Return row_visible * col_visible
