@@ -20,7 +20,7 @@ Partial Module Module1
         Dim dbline, admline, iniline As String
         ' Free slot numbers are kept at indices 1 to 10 in the order they were found. Index 0 is
         ' never used, and an index holding 0 means no free slot was recorded there.
-        Dim slot(SQL_ODBC_VER) As Short
+        Dim slot(40) As Short
         Dim slotcnt As Short
         Dim adap, iq, gupta, informix, pervasive, db2400, postgres, access As Boolean
         Dim maxdb, ibase, idms, netezza, db2390, redbrick As Boolean
@@ -245,6 +245,9 @@ Partial Module Module1
                     Save_Setting(INIFILES, "adm" & CStr(x), dbline, False, False, False)
                     Save_Setting(INIFILES, "type" & CStr(x), stypename, False, False, False)
                 End If
+            Next
+            For x = slotcnt + 1 To UBound(slot) Step 1
+                If slot(x) > 0 Then slot(x) = slot(x) + 1
             Next
             pos = 0
             config_add_entry(pos, "DB2/4", "db2400", "db2400_adm", "4")
