@@ -88,9 +88,8 @@ Partial Module Module1
         If StrComp(Left(tabstring, 6), AQT_SELECT, CompareMethod.Text) = 0 Then
             Tname = "(expression)"
             fullname = Tname
-            ' Line breaks are dropped, not replaced by spaces, so text split across lines is
-            ' joined directly.
-            quotedname = "(" & Replace(tabstring, vbCrLf, "") & ")"
+            ' Line breaks are replaced by spaces, so words split across lines stay separate.
+            quotedname = "(" & Replace(tabstring, vbCrLf, " ") & ")"
             correl = unformat_col_name(db, Trim(correl))
 
         Else
