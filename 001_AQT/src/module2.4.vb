@@ -271,6 +271,11 @@ Partial Module Module2
             End If
           Else
 
+            ' An empty date goes to the Null column when nulls are bucketed, else to no column.
+            If isnullstring(id) Or id = "" Then
+              If pivot_options.buckets_inc_null Then temp_col_no = pivot_val_cnt
+              GoTo bucket_found
+            End If
             If CDate(id) <= CDate(pivot_options.bucket_vals(pivot_val)) Then
               temp_col_no = pivot_val
               GoTo bucket_found
@@ -354,8 +359,8 @@ bucket_found:
       colno = (temp_col_no + pivot_options.group_cols_num) - 1
 
 
-      ' analysiscolno stays 0 when no analysis column is named, so each row counts as 1.
-      If analysiscolno = 0 And Not tabulation Then
+      ' When no analysis column is named, each row counts as 1.
+      If pivot_options.analysis_col = "" And Not tabulation Then
         cellval = 1
       Else
         cellval = pivot_currow.Cells(analysiscolno).Value
@@ -403,12 +408,12 @@ get_next_row:
     Next
 
 
-    If Not tabulation Then
+    If Not tabulation And Not pivot_newrow Is Nothing Then
 
       If fld = "i" Then
         pivot_newrow.Cells(lastcolno - 1).Value = CInt(analysisval)
       Else
-        pivot_newrow.Cells(lastcolno - 1).Value = Decimal.Parse(Math.Round(analysisval, 8))
+        pivot_newrow.Cells(lastcolno - 1).Value = CDec(Math.Round(analysisval, 8))
       End If
     End If
 
