@@ -526,7 +526,7 @@ err_:
                     If parmbit > 1 Then
                         batchmode = False
                     End If
-                    startupmode = parmbit
+                    If parmbit > 0 Then startupmode = parmbit
 
                 Case 2 'RETURNAPP
                     batchapp = parmvalue(parmind)
