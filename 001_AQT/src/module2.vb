@@ -293,7 +293,7 @@ err_handler:
                         End If
                     Case "S", "T"
                         If IsDate(pivot_options.bucket_vals(i - 1)) Then
-                            pivot_slots(i) = pivot_options.bucket_vals(1) & " to " & pivot_options.bucket_vals(i)
+                            pivot_slots(i) = pivot_options.bucket_vals(i - 1) & " to " & pivot_options.bucket_vals(i)
                         End If
                 End Select
             Next
