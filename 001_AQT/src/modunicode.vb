@@ -80,9 +80,9 @@ Module modunicode
         convfilename = keywords1_file
 
         filenum = FreeFile()
-        convfile = FreeFile()
-
         FileOpen(filenum, fullfile, OpenMode.Input, OpenAccess.Default)
+
+        convfile = FreeFile()
         FileOpen(convfile, convfilename, OpenMode.Output, OpenAccess.Default)
         eofFlag = False
         Do While eofFlag = False
@@ -180,6 +180,7 @@ exit_here:
         Dim command As String
         Dim ecl1 As ConfigLexem
         Dim ecl2 As ConfigLexem
+        Dim is_new As Boolean
 
         split_bits = splitup_line_coll(commands_str, ",", True, False, False, "", False, False, False, False)
         For Each obj In split_bits
@@ -193,7 +194,8 @@ exit_here:
                     Exit For
                 End If
             Next
-            If ecl1 Is Nothing Then
+            is_new = ecl1 Is Nothing
+            If is_new Then
                 ecl1 = New ConfigLexem
             End If
             ecl1.BeginBlock = command
@@ -206,15 +208,17 @@ exit_here:
             ecl1.OnlyLocalSublexems = True
             ecl1.IsCollapsable = True
             ecl1.AllowTriggers = False
-            ecl0 = New ConfigLexem
-            ecl0.BeginBlock = command
-            ecl0.Type = FormatType.Chars
-            ecl1.SubLexems.Add(ecl0)
-            ecl0 = New ConfigLexem
-            ecl0.BeginBlock = "\n"
-            ecl0.IsBeginRegex = True
-            ecl1.SubLexems.Add(ecl0)
-            ec.Language.Lexems.Add(ecl1)
+            If is_new Then
+                ecl0 = New ConfigLexem
+                ecl0.BeginBlock = command
+                ecl0.Type = FormatType.Chars
+                ecl1.SubLexems.Add(ecl0)
+                ecl0 = New ConfigLexem
+                ecl0.BeginBlock = "\n"
+                ecl0.IsBeginRegex = True
+                ecl1.SubLexems.Add(ecl0)
+                ec.Language.Lexems.Add(ecl1)
+            End If
         Next
         DoEvents()
         ' The cached lexer state must be reset for the changed lexems to take effect.
@@ -375,6 +379,9 @@ exit_here:
             End If
             If Left(tempstr, 1) = "@" Then
                 p = InStr(tempstr, vbLf)
+                If p = 0 Then
+                    p = Len(tempstr) + 1
+                End If
                 ' A value line that comes before any name is consumed and dropped.
                 If np > 0 Then
                     pv_Renamed(np) = remove_last_char(Mid(tempstr, 2, p - 2), vbCr)
@@ -384,6 +391,9 @@ exit_here:
             End If
             If Left(tempstr, 3) = "--@" Then
                 p = InStr(tempstr, vbLf)
+                If p = 0 Then
+                    p = Len(tempstr) + 1
+                End If
                 If np > 0 Then
                     pv_Renamed(np) = remove_last_char(Mid(tempstr, 4, p - 4), vbCr)
                 End If
@@ -664,7 +674,7 @@ err_handler:
     Public Function unicode_sybase_to_unichar(ByRef s As String) As String
         Dim cnt As Integer
         Dim resstring As String
-        Dim unichar As Short
+        Dim unichar As Integer
 
         resstring = ""
         For cnt = 1 To Len(s)
@@ -832,7 +842,7 @@ err_handler:
             smax = 100
             ' Prefix only when the literal is not already written as N'...'. Only the first 100
             ' characters decide whether the literal counts as Unicode.
-            If is_unicode(sval, smax) And Mid(s, spos - 1, 1) <> "N" Then
+            If is_unicode(sval, smax) AndAlso (spos = 1 OrElse Mid(s, spos - 1, 1) <> "N") Then
                 ' Inserting "N" shifts the rest of the string right by one, so the closing quote
                 ' now sits at pos_2nd_quote + 1 and scanning resumes just after it.
                 s = Left(s, spos - 1) + "N" + Mid(s, spos)
@@ -971,9 +981,9 @@ err_handler:
 
         l = Len(s)
         res = New String(" "c, l / 2.0#)
-        For Rspl = 0 To l - 1
-            BytesData = Asc(Mid(s, (Rspl * 2) + 1, 1))
-            OtherBytes = Asc(Mid(s, (Rspl * 2), 1))
+        For Rspl = 0 To (l \ 2) - 1
+            BytesData = Asc(Mid(s, (Rspl * 2) + 2, 1))
+            OtherBytes = Asc(Mid(s, (Rspl * 2) + 1, 1))
             ZeroCharCodeNum = BytesData * 256 + OtherBytes
             Mid(res, Rspl + 1) = ChrW(ZeroCharCodeNum)
         Next Rspl
