@@ -329,7 +329,7 @@ Friend Class QTabJoin
     End Property
     ReadOnly Property fullname() As String
         Get
-            fullname = get_tabname(v_db, v_schema, v_tabname, False, "", False, False, "")
+            fullname = get_tabname(v_db, v_schema, v_tname, False, "", False, False, "")
         End Get
     End Property
     Property upd_rule() As String
@@ -802,7 +802,12 @@ Friend Class QWhere
             ' front of the mapped one, so CONTAINS becomes "not LIKE".
             If vopnot Then
                 Select Case UCase(vop)
-                    Case "=" : where_op = "<>" 'not =
+                    Case "="
+                        If where_op = "IS" Then
+                            where_op = "IS NOT"
+                        Else
+                            where_op = "<>" 'not =
+                        End If
                     Case "IS" : where_op = "IS NOT"
                     Case Else : where_op = "not " & where_op
                 End Select
