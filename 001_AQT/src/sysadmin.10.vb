@@ -224,13 +224,17 @@ oops:
                     End If
                     Call GridSetColWidth(xg, opt.maxwidthSys.value, False)
                     For Each row1 In xg.DataRows
-                        xg.Tag = "new"
+                        row1.Tag = "new"
                     Next row1
                 End If
             Else
                 ' Without grid population the raw field is kept on the subobject instead of being
                 ' imported.
-                adm.SubObjects(ctr3).flattened_object = text(ctr3 + 1)
+                If ctr3 < 5 Then
+                    adm.SubObjects(ctr3).flattened_object = text(ctr3 + 1)
+                Else
+                    adm.SubObjects(ctr3).flattened_object = ""
+                End If
             End If
         Next ctr3
 
