@@ -178,7 +178,6 @@ Partial Module sysadmin
                                 grant_exists = False
                                 skel_gen = skelsql_grant
                                 skel_gen = Replace(skel_gen, "<auth>", grantname)
-                                If db.aqt_type = "I" And sqlid <> "" Then skel_gen = skel_gen & " as " & sqlid
 
                                 Select Case p1
                                     Case "G"
@@ -201,6 +200,7 @@ Partial Module sysadmin
                                     Else
                                         skel_gen = Replace(skel_gen, "<grant>", "n")
                                     End If
+                                    If db.aqt_type = "I" And sqlid <> "" Then skel_gen = skel_gen & " as " & sqlid
                                     sql3 = adm_gen_sql_obj(db, skel_gen, adm, blank_flag, unchanged_flag, 0, Nothing, Nothing, False, False, 1)
 
                                     If db.aqt_type = "3" Then
