@@ -86,6 +86,7 @@ Partial Module sysadmin
         adm_cnt = 0
         For Each adm_q In adm.queries
             adm_cnt = adm_cnt + 1
+            query_num = adm_cnt
 
             ' In case there is no sql in subsequent queries!!
             ' 9/30/2004
@@ -119,7 +120,7 @@ Partial Module sysadmin
                 ' Trimming is turned off only when query_flag is "notrim", compared without regard
                 ' to case.
                 trim_data = Not (StrComp(adm_q.query_flag, "notrim", CompareMethod.Text) = 0)
-                stat.Text = basemsg & "Getting data for the " & LCase$(adm.title)
+                If Not (stat Is Nothing) Then stat.Text = basemsg & "Getting data for the " & LCase$(adm.title)
                 DoEvents()
                 disp_colinfo_array_new(db, sql, stat, ca, trim_data, adm_q.concat, adm_q.concat_delim, adm_q.query_flag)
             End If
