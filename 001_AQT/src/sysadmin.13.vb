@@ -154,7 +154,7 @@ Partial Module sysadmin
                         If splitval = 0 Then splitval = 1
                         For ii = 1 To qcnt Step splitval
                             For ctr = 0 To splitval - 1
-                                fldval = values(ii + ctr)
+                                fldval = If(ii + ctr <= qcnt, values(ii + ctr), "")
                                 If isnullstring(fldval) Then
                                     fldval = ""
                                 End If
