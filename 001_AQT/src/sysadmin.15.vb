@@ -127,7 +127,7 @@ Partial Module sysadmin
 
 138:            s2 = removechar(sparm(3), Chr(34), False)
 
-140:            f_value = adm_gen_sql_obj(db, s4, adm, blank_parms, unchanged_parms, queryno, admp, , , True, depth + 1)
+140:            f_value = adm_gen_sql_obj(db, s4, adm, blank_parms, unchanged_parms, queryno, admp, , , True, depth + 1, sqldata, colnames, sqldata_size, replace_ctl_chars)
 142:            adm_check_condition_not_found = False
 
 144:            Select Case LCase(fname)
@@ -150,7 +150,7 @@ Partial Module sysadmin
                     ' field replaces the block when adm_check_condition rejects it.
                     Case Else
 
-154:                    fname = adm_gen_sql_obj(db, fname, adm, blank_parms, unchanged_parms, queryno, admp, , , True, depth + 1)
+154:                    fname = adm_gen_sql_obj(db, fname, adm, blank_parms, unchanged_parms, queryno, admp, , , True, depth + 1, sqldata, colnames, sqldata_size, replace_ctl_chars)
 
 156:                    If Not adm_check_condition(fname) Then f_value = s2
 
