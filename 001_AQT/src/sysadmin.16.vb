@@ -212,7 +212,7 @@ defaultp:
         ' copied into the parameters first.
         If have_enabler Then
             For MustDo = 1 To adm.Parameters.Count
-                If MustDo < dr.Cells.Count Then
+                If MustDo <= dr.Cells.Count Then
                     CType(adm.Parameters.Item(MustDo), admparm).Value = dr.Cells(MustDo - 1).Value
                 End If
             Next
