@@ -172,7 +172,7 @@ Partial Module sysadmin
                     End If
 
                     'Now need to deal with the image on the main menu...
-                    parm = words(7)
+                    parm = words(info_pos)
                     ' The image may be written with or without an "image=" prefix; both give the
                     ' same value.
                     If VB.Left(parm, 6) = "image=" Then
@@ -180,7 +180,7 @@ Partial Module sysadmin
                     End If
                     action.image = parm
 
-                    info_pos = 8
+                    info_pos = info_pos + 1
                     'clear out any parms that were in there before
                     action.ActionParms.Clear()
                     For queryno = info_pos To words_count
