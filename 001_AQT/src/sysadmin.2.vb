@@ -514,6 +514,7 @@ err_handler:
         For j = 1 To numrelobjsdb2
             If Not relobjmatched(j) Then
                 'We have a record in DB2 with no match in DB1
+                adm_clear_parms_obj(relobject(0))
                 generatemod = False 'We have insufficient info to generate modify code with out creation code
                 'Load the properties of the unmatched object
                 For k = 1 To numparms2
