@@ -30,13 +30,13 @@ Partial Module sysadmin
             Next
             Dim optionname As String
 
+            If adm(0) Is Nothing Then Return compare_objects_list
+            If adm(1) Is Nothing Then Return compare_objects_list
+
             optionname = LCase(adm(0).title)
             ' The text comparison restores the upper case after LCase, e.g. "My Sql Table" becomes
             ' "my SQL table".
             optionname = Replace(optionname, "sql", "SQL", 1, -1, CompareMethod.Text)
-
-            If adm(0) Is Nothing Then Return compare_objects_list
-            If adm(1) Is Nothing Then Return compare_objects_list
 
             Dim co As compare_obj_type
             Dim aso As admsubobj, aro As admrelobj
@@ -317,7 +317,7 @@ ContinueNextEntry:
         End If
         rel_objlist = adm_get_relobject_list2_obj(db, adm, admr, numrows, rownum, stat, comabort)
 
-        Dim jjj As Integer = 1
+        Dim jjj As Integer = 0
 
         For Each rel In rel_objlist
             jjj = jjj + 1
