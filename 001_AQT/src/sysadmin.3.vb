@@ -361,12 +361,12 @@ Partial Module sysadmin
                                     admtemp = adm_resync_copy(db(0), adm(0), db(1), adm(1))
                                     adm_replace_schemaname_in_parms(admtemp, s2name, s1name)
                                     admtemp.Set_Schema_Name(db(0), s1name, t2)
-                                    adm_compare_generate_resync("c", db(1), admtemp, objcomp, Nothing, "", "", db(0))
+                                    adm_compare_generate_resync("c", db(0), admtemp, objcomp, Nothing, "", "", db(1))
                                     objcomp.genned_created += 1
                                 End If
                             Else
                                 If objcomp.resync_drop Then
-                                    adm(1).Set_Schema_Name(db(0), s2name, t2)
+                                    adm(1).Set_Schema_Name(db(1), s2name, t2)
                                     adm_compare_generate_resync("d", db(1), adm(1), objcomp, Nothing, "", "", db(1))
                                     objcomp.genned_drops += 1
                                 End If
