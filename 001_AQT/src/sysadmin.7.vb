@@ -424,7 +424,7 @@ err_:
                 ' "".
                 For i = 1 To 5
 154:
-                    so.genned_sql(i) = usql(i)
+                    so.genned_sql(i) = IIf(i <= subobj.sql.Count, usql(i), "")
 156:
                 Next i
 158:
