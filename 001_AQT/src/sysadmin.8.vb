@@ -133,6 +133,7 @@ err_handler:
         adm_showif = False
         n = splitup_line_simple(cond, ",", 5, pp)
         For i = 1 To n
+            adm_showif = False
             num = splitup_line_simple(pp(i), ":", 5, pp2)
             pcond1 = VB.LCase(pp2(1))
             If pcond1 = "hasschema" Then
@@ -177,7 +178,7 @@ err_handler:
                     If Int(db.ver) = ver Then adm_showif = True
                     GoTo AdmShowifNext
                 End If
-                ' An unknown comparison leaves the result unchanged.
+                ' An unknown comparison counts as False.
                 GoTo AdmShowifNext
             End If
             If pcond1 = "vd" Then
