@@ -221,7 +221,7 @@ Partial Module sysadmin
                             relobj_tmp.genned_sql = relobj_tmp.genned_sql & vbCrLf & vbCrLf
                         End If
                         relobj_tmp.genned_sql = relobj_tmp.genned_sql & sqlres
-                        If Not relobj_tmp.genned_sql = "" And ddlopt.include_commit Then
+                        If Not relobj_tmp.genned_sql = "" And dopt.include_commit Then
                             relobj_tmp.genned_sql = relobj_tmp.genned_sql & vbCrLf & vbCrLf & adm_gen_commit()
                         End If
                     Else
