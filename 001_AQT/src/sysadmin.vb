@@ -158,8 +158,9 @@ nextsubobj:    Next subobj
 
         For Each relobj In adm(0).RelObjects
             If abort Or abort2 Then GoTo errhopp
-            obj1 = relobj.relobj
             If relobj Is Nothing Then GoTo nextrelobj
+            obj1 = relobj.relobj
+            If obj1 Is Nothing Then GoTo nextrelobj
             If Not obj1.compare_this Then GoTo nextrelobj
             obj2no = relobj.compare_to_relno
             ' As for subobjects, an index outside adm(1).RelObjects counts as a difference with no
@@ -629,6 +630,7 @@ err_handler:
             End If
 
         Catch ex As Exception
+            err_msg_simple("adm_compare_do_report_title", ex.Message, "")
         End Try
     End Sub
 
