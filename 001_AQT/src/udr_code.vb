@@ -201,14 +201,14 @@ err_trap:
         Dim filehandle As Short = udr_open(db)
 
         ' A line is a duplicate when it has the same tables in either direction and the same
-        ' count. The forward check compares from columns, and the reversed check compares old from
-        ' columns with new to columns.
+        ' count. The forward check compares from and to columns, and the reversed check compares old
+        ' from columns with new to columns and old to columns with new from columns.
         Do Until udr_read_one(db, filehandle, udr_old)
 
 
             If udr_old.tabfrom = udr_new.tabfrom And udr_old.tabto = udr_new.tabto And udr_old.numcols = udr_new.numcols Then
                 For i = 1 To udr_new.numcols
-                    If udr_old.colsfrom(i) <> udr_new.colsfrom(i) Then GoTo not_join1
+                    If udr_old.colsfrom(i) <> udr_new.colsfrom(i) Or udr_old.colsto(i) <> udr_new.colsto(i) Then GoTo not_join1
                 Next i
                 GoTo join_already_defined
             End If
@@ -216,7 +216,7 @@ err_trap:
 not_join1:
             If udr_old.tabfrom = udr_new.tabto And udr_old.tabto = udr_new.tabfrom And udr_old.numcols = udr_new.numcols Then
                 For i = 1 To udr_new.numcols
-                    If udr_old.colsfrom(i) <> udr_new.colsto(i) Then GoTo not_join2
+                    If udr_old.colsfrom(i) <> udr_new.colsto(i) Or udr_old.colsto(i) <> udr_new.colsfrom(i) Then GoTo not_join2
                 Next i
                 GoTo join_already_defined
             End If
