@@ -353,6 +353,10 @@ next_iteration:
 
             'Look for phrase in input string
             ptr1 = InStr(inparm, inclause & "=", CompareMethod.Text)
+            Do While ptr1 > 1
+                If Not (Char.IsLetterOrDigit(inparm, ptr1 - 2) Or Mid(inparm, ptr1 - 1, 1) = "_") Then Exit Do
+                ptr1 = InStr(ptr1 + 1, inparm, inclause & "=", CompareMethod.Text)
+            Loop
             If ptr1 = 0 Then
                 'Phrase not found
                 RemoveParm = inparm
