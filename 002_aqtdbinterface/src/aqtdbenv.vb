@@ -222,6 +222,7 @@ err_routine:
 
         rc = SQLSetConnectAttr(0, SQL_OPT_TRACEFILE, fname, CShort(Len(fname)))
         If rc <> 0 And rc <> 1 Then msg_box(GetErrorMsg("SetODBCTraceFile"))
+        SetODBCTraceFile = rc
     End Function
 
     Private Sub Class_Init()
