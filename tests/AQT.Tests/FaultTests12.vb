@@ -53,6 +53,29 @@ Public Class FaultTests12
         Assert.Matches("(?is)\bfrom\b.*aqt_qb_a.*aqt_qb_b", sql)
     End Sub
 
+    ' A Query Builder condition "= null" with Not ticked (J9, the Where window) keeps the rows
+    ' that are not null: the query reads "is not null", not "<> null", which matches no row.
+    <Fact>
+    Public Sub Query_builder_not_equal_null_condition_keeps_the_rows_not_null()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        SQLExecD(db, "drop table if exists aqt_qb_n", False, "", True, False)
+        Exec(db, "create table aqt_qb_n (id integer)")
+        Exec(db, "insert into aqt_qb_n values (1), (null)")
+        Dim qb As New aqtQB
+        qb.InterpretSQL(db, "select aqt_qb_n.id from aqt_qb_n")
+        Dim w = qb.AddWhere()
+        w.tabcol = CType(qb.QTabs(1), QTab).Cols(1)
+        w.op = "="
+        w.value1 = "null"
+        w.opnot = True
+        Dim sql = qb.GenSQL(db)
+        Dim ok As Boolean
+        Dim coll = get_data_into_collection(db, sql, 100, Nothing, Nothing, ok, True)
+        db.dbobj.Disconnect()
+        Assert.True(ok, sql)
+        Assert.Equal({"1"}, coll.Cast(Of String)().Select(Function(v) Trim(v)).ToArray())
+    End Sub
+
     Private Shared Sub Exec(db As AQTDatabase, sql As String)
         Assert.Equal("", SQLExecD(db, sql, False, ""))
     End Sub

@@ -114,4 +114,21 @@ Public Class GridRoutineTests
         Next
     End Sub
 
+    ' Sum Cells (J11) on a range of a grid with a hidden column adds every shown cell of the range.
+    <Fact>
+    Public Sub Sum_cells_adds_the_shown_cells_beside_a_hidden_column()
+        ProgramDb.StartProgram()
+        Dim xg As New Xceed.Grid.GridControl
+        For Each n In {"a", "b", "c"}
+            xg.Columns.Add(New Xceed.Grid.Column(n, GetType(Double)))
+        Next
+        grid_add_row(xg, 1.0, 2.0, 4.0)
+        xg.Columns(0).Visible = False
+        Dim sel As New GridSelection
+        sel.SetGrid(xg)
+        sel.SetSelection(0, 0, 0, 1)
+        Dim hasvals As Boolean
+        Assert.Equal(6.0, sel.SumCells(hasvals, xg))
+    End Sub
+
 End Class
