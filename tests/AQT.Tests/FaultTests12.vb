@@ -76,6 +76,29 @@ Public Class FaultTests12
         Assert.Equal({"1"}, coll.Cast(Of String)().Select(Function(v) Trim(v)).ToArray())
     End Sub
 
+    ' In the Query Builder's column window (J9) of a group query, a group order set with the
+    ' scroll bar is kept when OK is clicked straight after.
+    <Fact>
+    Public Sub Query_builder_column_keeps_a_group_order_set_with_the_scroll_bar()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        SQLExecD(db, "drop table if exists aqt_qb_g", False, "", True, False)
+        Exec(db, "create table aqt_qb_g (id integer)")
+        Dim qb As New aqtQB
+        qb.InterpretSQL(db, "select id from aqt_qb_g")
+        Dim n = qb.QCols.Count, w As New dbasqlcol With {.QB = qb, .db = db, .groupquery = True}
+        dbasqlcol_calltype = "a"
+        Try
+            w.Show()
+            GetType(dbasqlcol).GetMethod("VScroll1_Scroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, {w.VScroll1, New ScrollEventArgs(ScrollEventType.EndScroll, -2)})
+            w.comok.PerformClick()
+            Assert.Equal(n + 1, qb.QCols.Count)
+            Assert.Equal(2S, CType(qb.QCols(n + 1), QCol).GroupOrder)
+        Finally
+            w.Dispose()
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
     Private Shared Sub Exec(db As AQTDatabase, sql As String)
         Assert.Equal("", SQLExecD(db, sql, False, ""))
     End Sub
