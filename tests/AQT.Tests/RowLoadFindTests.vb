@@ -53,6 +53,34 @@ Public Class RowLoadFindTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' Row > Quote Strings on and off again in the row window: a char column's value is quoted
+    ' and then given back as it was.
+    <Theory>
+    <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
+    Public Sub Quote_strings_off_again_gives_back_a_char_value(envvar As String)
+        Dim db = ProgramDb.Open(envvar)
+        Dim t = "jrq_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec(db, "create table " & t & " (id integer, code char(3))")
+        Try
+            Exec(db, "insert into " & t & " values (1, 'abc')")
+            Dim xg As New Xceed.Grid.GridControl
+            Dim ok As Boolean, result As String = "", numcols As Integer
+            do_sql_new(db, "select id, code from " & t, 100, 1000, xg, "Y", ok, result, numcols, s:=New ToolStripStatusLabel)
+            Assert.True(ok, result)
+            xg.CurrentRow = xg.DataRows(0)
+            Dim w As dbarownew = Nothing
+            OpenDbarowWindow(1, db, xg, w, Nothing, "")
+            w.menquotes.PerformClick()
+            Assert.Equal("1|'abc'", Values(w.xg, 4))
+            w.menquotes.PerformClick()
+            Assert.Equal("1|abc", Values(w.xg, 4))
+            w.Close()
+        Finally
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
     ' Tools > Data Loader, mode load, source Query, Preview: the rows the query gives, with no
     ' error shown on the way (the source's columns are read first).
     <Theory>
