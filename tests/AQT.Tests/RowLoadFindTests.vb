@@ -1,6 +1,7 @@
 ' The row window of a result grid (J18), the Data Loader's preview from a query (J22), Find Text
-' in Table (J33), printing a grid (J12) and an XML export's DTD (J20), through the program's own
-' windows and routines, behind the library's licence check.
+' in Table (J33), printing a grid (J12), an XML export's DTD (J20) and Generate Text over the
+' object list (J32), through the program's own windows and routines, behind the library's
+' licence check.
 Imports System.IO
 Imports AQT
 
@@ -127,6 +128,38 @@ Public Class RowLoadFindTests
         Next
         Assert.Equal({"done", "todo"}, GridGetSelected(xg, False).Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
         Assert.Equal({"todo"}, GridGetSelected(xg, True).Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+    End Sub
+
+    ' Generate Text, Entire Text, with a template longer than twice the first buffer: each table
+    ' of the object list gets the whole template.
+    <Fact>
+    Public Sub Generate_text_repeats_a_long_template_for_each_table()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        ProgramDb.DataWindow().Close()
+        Dim tab As New dbatab
+        grid_setcols_xg(tab.getxgtab, "Name", "", False, "s")
+        For Each v In {"t1", "t2"}
+            Dim r = tab.getxgtab.DataRows.AddNew()
+            r.Cells(0).Value = v
+            r.EndEdit()
+        Next
+        Dim w As New dbasource With {.f = tab, .db = db}
+        w.Show()
+        w.optrepeat(1).Checked = True
+        w.txtsource.Text = "$2" & New String("x"c, 2500)
+        Dim fname = Path.GetTempFileName()
+        Try
+            WithModals(Sub() w.generate(fname), Sub(f)
+                                                 End Sub)
+            Dim text = File.ReadAllText(fname)
+            Assert.StartsWith("t1" & New String("x"c, 2500), text)
+            Assert.EndsWith("t2" & New String("x"c, 2500), text.TrimEnd())
+        Finally
+            w.Close()
+            tab.Close()
+            File.Delete(fname)
+            db.dbobj.Disconnect()
+        End Try
     End Sub
 
     ' File > Print Data: the Print Settings window, for the grid printed.
