@@ -296,4 +296,27 @@ Public Class CfgTests
         End Try
     End Sub
 
+    ' A script's --aqt genddl line (J27) with a user adm file: a sub-object whose query is split two
+    ' columns a row over three columns gives the last row its one value, and the DDL keeps every row.
+    <Fact>
+    Public Sub Genddl_splits_an_odd_column_count_into_rows()
+        Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
+        Dim t = "s" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql"), cfg = IO.Path.Combine(IO.Path.GetTempPath(), t & "_adm.cfg")
+        IO.File.WriteAllText(cfg, "query;91;select 'a', 'b', 'c'" & vbLf & "action;obj;Split Test;sing;;;;" & vbLf & vbTab & "objname=Split Test" & vbLf & vbTab & "listq=1" & vbLf &
+            vbTab & "(n=Schema,id=schema,stype=s,s=<$1>,def=<$1>)" & vbLf & vbTab & "(n=Table,id=name,stype=n,s=<$2>,def=<$2>)" & vbLf &
+            vbTab & "subobj=(parts,(<schema>,<name>),,,y)" & vbLf & vbTab & "sql=parts {parts}" & vbLf &
+            "action;obj;parts;sing;;;;" & vbLf & vbTab & "Q1=91() flag(split2)" & vbLf & vbTab & "(n=A,id=x,s=<Q1.1>)" & vbLf & vbTab & "(n=B,id=y,s=<Q1.2>)" & vbLf & vbTab & "sql=<x>-<y>" & vbLf)
+        load_admin_info(db.db_group, cfg, db, True)
+        Exec(db, "create table " & t & " (id int)")
+        Try
+            Assert.Equal("", interpret_aqtcomm_ddlgen("--aqt genddl,db=" & db.Name & ",schema=" & sch & ",objname=Split Test,filter=" & t & ",output=file,fname=" & f, Nothing, Nothing, "", Nothing))
+            Assert.Contains("parts a-b, c-;", IO.File.ReadAllText(f))
+        Finally
+            SQLExecD(db, "drop table " & t, False, "")
+            IO.File.Delete(f) : IO.File.Delete(cfg)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
 End Class
