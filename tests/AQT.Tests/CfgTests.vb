@@ -319,4 +319,24 @@ Public Class CfgTests
         End Try
     End Sub
 
+    ' A user adm file's show-if (J28): every condition must hold, so an action whose second
+    ' condition fails is not offered for a table.
+    <Fact>
+    Public Sub Admin_actions_show_only_when_every_condition_holds()
+        Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
+        Dim cfg = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_adm.cfg")
+        IO.File.WriteAllText(cfg, "action;T;Shown;sing;action;v:ge:0,v:lt:10000;;" & vbLf & "action;T;Hidden;sing;action;v:ge:0,v:lt:0;;" & vbLf)
+        Try
+            load_admin_info(db.db_group, cfg, db, True)
+            Dim acts As New Collection
+            get_actions_for_obj(db, "T", acts)
+            Dim titles = acts.Cast(Of admactionobj).Select(Function(a) a.title).ToList()
+            Assert.Contains("Shown", titles)
+            Assert.DoesNotContain("Hidden", titles)
+        Finally
+            IO.File.Delete(cfg)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
 End Class
