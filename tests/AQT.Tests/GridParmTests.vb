@@ -113,4 +113,25 @@ Public Class GridParmTests
         End Try
     End Sub
 
+    ' OK in the Parameters dialog writes the list back, and a hidden parameter stays hidden.
+    <Fact>
+    Public Sub The_parameters_dialog_keeps_a_hidden_parameter_hidden()
+        ProgramDb.StartProgram()
+        Dim saved = batch_parms, savedfile = batch_parms_filename
+        Try
+            batch_parms_filename = IO.Path.Combine(IO.Path.GetTempPath(), "jte-parms-" & Guid.NewGuid().ToString("N") & ".txt")
+            batch_parms = New Collection From {New aqt_batch_parms With {.Name = "secret", .Value = "s3cr3t", .pwd = True}}
+            Using w As New dbaparameters
+                w.Show()
+                w.comok.PerformClick()
+            End Using
+            Dim written = IO.File.ReadAllText(batch_parms_filename)
+            IO.File.Delete(batch_parms_filename)
+            Assert.StartsWith("secret;<aqtenc>", written)
+        Finally
+            batch_parms = saved
+            batch_parms_filename = savedfile
+        End Try
+    End Sub
+
 End Class
