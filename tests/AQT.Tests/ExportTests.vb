@@ -78,4 +78,21 @@ Public Class ExportTests
         Assert.Equal("a&b", System.Xml.Linq.XDocument.Load(f).Descendants("column").Single().Value)
         db.dbobj.Disconnect()
     End Sub
+
+    ' In the Export Options window, delimited output with its own delimiter left blank falls
+    ' back to "@", not to no delimiter at all.
+    <Fact>
+    Public Sub Delimited_output_with_a_blank_own_delimiter_uses_the_default()
+        ProgramDb.StartProgram()
+        get_options_export()
+        Using w As New dbaoutput
+            w.Show()
+            export_options.delim = "H"
+            w.optdelim(2).Checked = True
+            w.txtdelim.Text = ""
+            w.nodeclick("del")
+            Assert.Equal("@", export_options.delim)
+        End Using
+        get_options_export()
+    End Sub
 End Class
