@@ -70,4 +70,23 @@ Public Class RelationshipTests
         db.dbobj.Disconnect()
     End Sub
 
+    ' Tools > Edit List of Related Tables, OK when the relationship file cannot be written (its
+    ' folder is gone): Save stays enabled, so closing still asks about the unsaved change.
+    <Fact>
+    Public Sub A_failed_save_of_user_relationships_keeps_Save_enabled()
+        Dim db = ProgramDb.Open("AQT_TEST_PG")
+        db.udr_filename = IO.Path.Combine(IO.Path.GetTempPath(), "aqt_no_dir_" & Guid.NewGuid().ToString("N"), "x.udr")
+        Dim w As New dbaudr With {.db = db, .addmode = True}
+        w.Show()
+        Dim r = w.xgJoins.DataRows.AddNew()
+        For Each c In {0, 1, 2, 3, 4, 5}
+            r.Cells(c).Value = {"public.aqt_udr_a", "public.aqt_udr_b", "id", "a", "1", "Inner"}(c)
+        Next
+        r.EndEdit()
+        w.comok.PerformClick()
+        Assert.True(w.comok.Enabled)
+        w.Close()
+        db.dbobj.Disconnect()
+    End Sub
+
 End Class
