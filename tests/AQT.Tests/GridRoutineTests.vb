@@ -92,6 +92,22 @@ Public Class GridRoutineTests
         w.Close()
     End Sub
 
+    ' A pivot on date slots (J11) sums its analysis column, here the first column, and leaves out
+    ' a row with no date when nulls get no slot.
+    <Fact>
+    Public Sub A_date_slot_pivot_sums_the_first_column_and_skips_empty_dates()
+        Dim db = ProgramDb.Open("AQT_TEST_PG"), xg As New Xceed.Grid.GridControl, pv As New Xceed.Grid.GridControl
+        Dim ok As Boolean, result As String = "", numcols As Integer, stat As New ToolStripStatusLabel, cols As Collection = Nothing
+        do_sql_new(db, "select * from (values (2, 'a', date '2024-01-05'), (3, 'a', date '2024-02-05'), (4, 'a', null)) v(amt, grp, d)", 100, 1000, xg, "Y", ok, result, numcols, s:=stat)
+        Assert.True(ok, result)
+        Dim spec = "--aqt pivot,group=(grp),pivot=d,anal=amt,pivot_coltype=D,slots=(2024-01-31,2024-02-29),incend=y"
+        Assert.Equal("", do_pivot_load_options(spec))
+        do_pivot_xg(db, xg, pv, stat, False, cols)
+        Assert.Equal("Pivot display completed", stat.Text)
+        Assert.Equal(5, CInt(pv.DataRows(0).Cells(pv.Columns.Count - 1).Value))
+        db.dbobj.Disconnect()
+    End Sub
+
     ' A saved layout keeps each column's format (J11, J13); a layout saved without formats still
     ' loads and keeps the present one.
     <Fact>
