@@ -79,6 +79,17 @@ Public Class CommandLineTests
         Assert.Contains("-----AQT terminating code 8", log)
     End Sub
 
+    ' A STARTUP line with an unknown mode is an error; the batch run still ends as a batch run.
+    <Fact>
+    Public Sub Batch_script_with_an_unknown_startup_mode_still_ends()
+        Dim dir = NewFolder()
+        Dim script = Path.Combine(dir, "job.sql")
+        File.WriteAllText(script, "--aqt startup,mode=nightly" & vbLf & "--aqt writemsg,msg=after" & vbLf)
+        Dim output = ""
+        Assert.Equal(8, RunAqt("""" & script & """", NewFolder(), output))
+        Assert.Contains("-----AQT terminating code 8", File.ReadAllText(Path.Combine(dir, "aqt_output.log")))
+    End Sub
+
     <Fact>
     Public Sub Switch_runs_one_command_and_ends_with_its_exit_code()
         Dim home = NewFolder()
