@@ -294,17 +294,11 @@ Err_Handler:
                 numwrite = 0
             End If
             write_history(history_file, numwrite, False)
-            ' Reloads through GridSetup, which shows the default history file, so the file just
-            ' purged is read back in afterwards.
-            Dim purged As String = history_file
-            Call GridSetup()
-            If history_file <> purged Then
-                history_file = purged
-                gridloading = True
-                xgHist.DataRows.Clear()
-                history_read_proc_xg(history_file, xgHist)
-                gridloading = False
-            End If
+            ' The grid is reloaded from the file just purged, which may be one chosen through Open.
+            gridloading = True
+            xgHist.DataRows.Clear()
+            history_read_proc_xg(history_file, xgHist)
+            gridloading = False
         Catch ex As Exception
             err_msg_simple("dbaprochist > menpurge_Click: ", ex.Message, "")
 
