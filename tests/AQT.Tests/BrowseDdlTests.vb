@@ -1,5 +1,5 @@
-' The DB Explorer's object browsing (J4), DDL for a query table (J27) and the table definition
-' compare (J24), through the program's own routines, behind the library's licence check.
+' The DB Explorer's object browsing, DDL for a query table and the table definition
+' compare, through the program's own routines, behind the library's licence check.
 Imports AQT
 
 ' The program keeps its state in shared globals (tabinfo, errmsg, query_results, ...), so test
@@ -77,7 +77,7 @@ Public Class BrowseDdlTests
     End Sub
 
     ' A display column type's function with a quoted literal before its last ":" still gets the
-    ' column name there, so the table's select (J10) runs.
+    ' column name there, so the table's select runs.
     <Fact>
     Public Sub A_display_type_function_fills_the_column_after_a_quoted_literal()
         Dim db = OpenDb("AQT_TEST_PG")

@@ -1,6 +1,6 @@
 ' The data files beside AQT.exe, read as do_connect reads them (ProgramDb.Open with asconnect):
-' postgresql.cfg for the DB Explorer, the SQL window's table list and Find Text (J4, J7, J16, J31,
-' J33), postgresql_adm.cfg and default_adm.cfg for the admin actions (J27-J30).
+' postgresql.cfg for the DB Explorer, the SQL window's table list and Find Text,
+' postgresql_adm.cfg and default_adm.cfg for the admin actions.
 Imports AQT
 
 Public Class CfgTests
@@ -108,7 +108,7 @@ Public Class CfgTests
         Return Column1(db, "select column_name from information_schema.columns where table_name = '" & t & "' order by ordinal_position")
     End Function
 
-    ' Administer > Add Column, Rename Table, Create Index, Drop Index and Drop Table (J28).
+    ' Administer > Add Column, Rename Table, Create Index, Drop Index and Drop Table.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub Admin_actions_alter_rename_index_and_drop_a_table(envvar As String)
@@ -131,7 +131,7 @@ Public Class CfgTests
         End Try
     End Sub
 
-    ' Administer > Alter Table, Tools > Drop Tables and Security > Grant / Revoke (J28, J29): each
+    ' Administer > Alter Table, Tools > Drop Tables and Security > Grant / Revoke: each
     ' opens its window (admtab, admmult, admauth, set up as admin_show_object does) with the table's
     ' columns and indexes, the schema's tables and the table's grantees; the SQL each generates
     ' drops the index, revokes and grants the owner's privileges (and select to a user the Users
@@ -207,7 +207,7 @@ Public Class CfgTests
         End Try
     End Sub
 
-    ' The System Monitor's Sessions (J30): the mon action's query lists this connection.
+    ' The System Monitor's Sessions: the mon action's query lists this connection.
     <Fact>
     Public Sub Monitor_sessions_list_this_connection()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
@@ -221,7 +221,7 @@ Public Class CfgTests
         db.dbobj.Disconnect()
     End Sub
 
-    ' A script's --aqt genddl line (J27) writes the table's CREATE from the Table object, with
+    ' A script's --aqt genddl line writes the table's CREATE from the Table object, with
     ' MariaDB's columns of this database only (a same-named table in another database is left
     ' out), and on PostgreSQL a view's and an index's CREATE from the View and Index objects.
     <Theory>
@@ -256,7 +256,7 @@ Public Class CfgTests
         End Try
     End Sub
 
-    ' A script's --aqt objcomp line (J25): the Table object of two schemas compared column by
+    ' A script's --aqt objcomp line: the Table object of two schemas compared column by
     ' column, by name and by position, and a resync script that makes the second table like the
     ' first and adds no blank column (each row read from the database ends in a delimiter).
     <Fact>
@@ -296,7 +296,7 @@ Public Class CfgTests
         End Try
     End Sub
 
-    ' A script's --aqt genddl line (J27) with a user adm file: a sub-object whose query is split two
+    ' A script's --aqt genddl line with a user adm file: a sub-object whose query is split two
     ' columns a row over three columns gives the last row its one value, and the DDL keeps every row.
     <Fact>
     Public Sub Genddl_splits_an_odd_column_count_into_rows()
@@ -319,7 +319,7 @@ Public Class CfgTests
         End Try
     End Sub
 
-    ' A user adm file's show-if (J28): every condition must hold, so an action whose second
+    ' A user adm file's show-if: every condition must hold, so an action whose second
     ' condition fails is not offered for a table.
     <Fact>
     Public Sub Admin_actions_show_only_when_every_condition_holds()

@@ -1,4 +1,4 @@
-' The chart window's Select Date dialog (J34, dbadate): a timestamp picked for the axis scale.
+' The chart window's Select Date dialog (dbadate): a timestamp picked for the axis scale.
 Imports AQT
 
 Public Class ChartDateTests

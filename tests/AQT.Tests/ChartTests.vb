@@ -1,4 +1,4 @@
-' Charting a query the way a batch script does (J34): a "--aqt chart" line through do_sql_new,
+' Charting a query the way a batch script does: a "--aqt chart" line through do_sql_new,
 ' behind the library's licence check, charts the query's rows, exports the chart as an image of
 ' the asked size and saves it as an .xcf that LoadLayoutFile reopens with the same series.
 Imports System.IO

@@ -1,4 +1,4 @@
-' The command line (J39 batch script, J40 -cmd switch), run as users run it: mono AQT.exe with
+' The command line (a batch script, the -cmd switch), run as users run it: mono AQT.exe with
 ' its arguments under the tests' X display, as a new user (a fresh home folder). The first run
 ' shows the licensing agreement whatever the arguments (init_AQT shows it before it reads the
 ' command line): the user clicks its OK, found with xwininfo and clicked with xdotool.

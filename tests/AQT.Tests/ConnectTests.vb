@@ -1,4 +1,4 @@
-' Connecting (J2) and the data source list of the connect panel (J3), through the program's own
+' Connecting and the data source list of the connect panel, through the program's own
 ' do_connect and dbaconnect2.GetDataSources, with the program's licence set up as init_AQT does.
 Imports System.IO
 Imports System.Windows.Forms

@@ -1,4 +1,4 @@
-' The data window's filter row (J10): a value picked in a column's drop-down hides the rows that
+' The data window's filter row: a value picked in a column's drop-down hides the rows that
 ' hold another value, on a grid filled by the program's own do_sql_new, behind the licence check;
 ' and its Find Next.
 Imports AQT

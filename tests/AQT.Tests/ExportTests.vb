@@ -1,4 +1,4 @@
-' Exporting a result set to a file the way a batch script does (J20): "--aqt export" then the
+' Exporting a result set to a file the way a batch script does: "--aqt export" then the
 ' query, both through do_sql_new, behind the library's licence check. CSV (quoted strings and a
 ' header) and INSERT statements (quotes doubled in literals, NULL for a null).
 Imports System.IO

@@ -1,4 +1,4 @@
-' Organize Favorites (J36): the window moves and deletes entries below a folder, and OK writes the
+' Organize Favorites: the window moves and deletes entries below a folder, and OK writes the
 ' favourites file in the new order.
 Imports System.IO
 Imports AQT

@@ -1,7 +1,6 @@
 ' Grid cells edited the way a user edits them, through the program's own windows: Tools >
-' Parameters' new-row line (J8), the Customize Shortcut keys window with its key combo (J38) and
-' the Database Profiles page's new-row line (J35); and a menu key pressed in an MDI window
-' (issue 27).
+' Parameters' new-row line, the Customize Shortcut keys window with its key combo and
+' the Database Profiles page's new-row line; and a menu key pressed in an MDI window.
 Imports AQT
 
 Public Class GridEditorTests

@@ -1,4 +1,4 @@
-' A query's result in a result grid (J10/J11) and query parameters filled in batch mode (J8),
+' A query's result in a result grid and query parameters filled in batch mode,
 ' through the program's own do_sql_new, get_data_xg and --aqt commands, behind the library's
 ' licence check.
 Imports AQT
@@ -77,7 +77,7 @@ Public Class GridParmTests
         db.dbobj.Disconnect()
     End Sub
 
-    ' A refresh that keeps the data window's filter (J10) hides the rows without the value.
+    ' A refresh that keeps the data window's filter hides the rows without the value.
     <Fact>
     Public Sub A_filtered_refresh_shows_only_the_matching_rows()
         Dim db = ProgramDb.Open("AQT_TEST_PG")

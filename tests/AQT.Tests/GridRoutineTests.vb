@@ -1,6 +1,6 @@
 ' The grid routines' callers that a test can build: the option grids of Load / Compare all Tables
-' in Schema (J22, J23), the explorer's history buffer (J27) and Group Calculations on a data window
-' (J11) whose main window's start (the licence and trial dialogs) is not run.
+' in Schema, the explorer's history buffer and Group Calculations on a data window
+' whose main window's start (the licence and trial dialogs) is not run.
 Imports System.Reflection
 Imports AQT
 
@@ -57,7 +57,7 @@ Public Class GridRoutineTests
         End Try
     End Sub
 
-    ' A query's dates show in the date option's format with their own day and month (J6, J35).
+    ' A query's dates show in the date option's format with their own day and month.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
     Public Sub A_result_grid_shows_dates_in_the_date_option(envvar As String)
@@ -92,7 +92,7 @@ Public Class GridRoutineTests
         w.Close()
     End Sub
 
-    ' A pivot on date slots (J11) sums its analysis column, here the first column, and leaves out
+    ' A pivot on date slots sums its analysis column, here the first column, and leaves out
     ' a row with no date when nulls get no slot.
     <Fact>
     Public Sub A_date_slot_pivot_sums_the_first_column_and_skips_empty_dates()
@@ -108,7 +108,7 @@ Public Class GridRoutineTests
         db.dbobj.Disconnect()
     End Sub
 
-    ' A saved layout keeps each column's format (J11, J13); a layout saved without formats still
+    ' A saved layout keeps each column's format; a layout saved without formats still
     ' loads and keeps the present one.
     <Fact>
     Public Sub A_saved_layout_keeps_column_formats()
@@ -130,7 +130,7 @@ Public Class GridRoutineTests
         Next
     End Sub
 
-    ' Sum Cells (J11) on a range of a grid with a hidden column adds every shown cell of the range.
+    ' Sum Cells on a range of a grid with a hidden column adds every shown cell of the range.
     <Fact>
     Public Sub Sum_cells_adds_the_shown_cells_beside_a_hidden_column()
         ProgramDb.StartProgram()

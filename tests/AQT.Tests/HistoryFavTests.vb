@@ -1,5 +1,5 @@
-' The SQL history (J37): a query run with history on is written to the history file and read back
-' by the history routines; and favourites (J36): an object and a query added to a favourites file
+' The SQL history: a query run with history on is written to the history file and read back
+' by the history routines; and favourites: an object and a query added to a favourites file
 ' are read back by modFav, as the Explorer's Favorites dialogs do, without the windows.
 Imports System.IO
 Imports AQT

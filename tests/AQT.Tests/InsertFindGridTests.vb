@@ -1,5 +1,5 @@
-' The Export window's insert-columns list (J20) and the grid Find Text in Table shows a table's
-' rows in (J33), through the program's own windows.
+' The Export window's insert-columns list and the grid Find Text in Table shows a table's
+' rows in, through the program's own windows.
 Imports AQT
 
 Public Class InsertFindGridTests

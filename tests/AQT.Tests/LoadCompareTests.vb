@@ -1,4 +1,4 @@
-' Loading a delimited file into a table (J22) and comparing the data of two tables (J23) through
+' Loading a delimited file into a table and comparing the data of two tables through
 ' the program's batch commands LOAD and DATACOMP (interpret_aqtcomm), behind the library's
 ' licence check.
 Imports System.IO
@@ -144,7 +144,7 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
-    ' Compare all Tables in Schema (J23), "Ignore case?" True, each table against its name with
+    ' Compare all Tables in Schema, "Ignore case?" True, each table against its name with
     ' "_b" (Match tables): Red against RED is the same, a row that differs is a difference. The
     ' filter box then keeps just the tables whose name holds the text typed.
     <Theory>
@@ -190,7 +190,7 @@ Public Class LoadCompareTests
         End Try
     End Sub
 
-    ' A compare-all-tables script (J23) with both an include and an exclude list: a table in
+    ' A compare-all-tables script with both an include and an exclude list: a table in
     ' neither list is left out, as the include list asks.
     <Fact>
     Public Sub Schema_compare_script_with_include_and_exclude_lists_leaves_out_other_tables()

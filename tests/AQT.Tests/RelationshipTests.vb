@@ -1,4 +1,4 @@
-' Following relationships between tables (J19), through the program's own windows.
+' Following relationships between tables, through the program's own windows.
 Imports AQT
 
 Public Class RelationshipTests

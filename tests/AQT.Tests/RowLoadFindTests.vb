@@ -1,6 +1,6 @@
-' The row window of a result grid (J18), the Data Loader's preview from a query (J22), Find Text
-' in Table (J33), printing a grid (J12), an XML export's DTD (J20) and Generate Text over the
-' object list (J32), through the program's own windows and routines, behind the library's
+' The row window of a result grid, the Data Loader's preview from a query, Find Text
+' in Table, printing a grid, an XML export's DTD and Generate Text over the
+' object list, through the program's own windows and routines, behind the library's
 ' licence check.
 Imports System.IO
 Imports AQT

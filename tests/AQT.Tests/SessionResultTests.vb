@@ -1,4 +1,4 @@
-' Save Session (J5) names the session file and its companion files after the name the user gave,
+' Save Session names the session file and its companion files after the name the user gave,
 ' whichever separator the path holds (a Unix path from the save dialog here).
 Imports System.IO
 Imports System.Reflection

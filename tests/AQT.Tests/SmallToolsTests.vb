@@ -1,5 +1,5 @@
-' Tools > Unicode Character Map and Environment Variables (J46), as their windows run them, and
-' the page the main Options menu opens the Options window on (J35).
+' Tools > Unicode Character Map and Environment Variables, as their windows run them, and
+' the page the main Options menu opens the Options window on.
 Imports AQT
 Imports System.Windows.Forms
 

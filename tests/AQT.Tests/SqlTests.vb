@@ -1,4 +1,4 @@
-' Running SQL through the program's own do_sql_new (J6), behind the library's licence check.
+' Running SQL through the program's own do_sql_new, behind the library's licence check.
 Imports AQT
 
 Public Class SqlTests

@@ -1,4 +1,4 @@
-' The program's start (J1), run as its users run it: mono AQT.exe under the X display the tests
+' The program's start, run as its users run it: mono AQT.exe under the X display the tests
 ' have (xvfb-run), as a new user (an empty home folder, so the trial path with the licensing
 ' agreement shown on the first run). The windows are read from the X server with xwininfo;
 ' the agreement's OK is clicked with xdotool.

@@ -1,5 +1,5 @@
 ' Small utilities through the program's own code: the Base64 / EBCDIC / Hex and the encrypted
-' password windows (J46) as their controls run them, and Edit > Format SQL's formatter (J7),
+' password windows as their controls run them, and Edit > Format SQL's formatter,
 ' which needs no editor window.
 Imports AQT
 

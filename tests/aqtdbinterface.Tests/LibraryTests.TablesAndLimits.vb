@@ -1,5 +1,5 @@
-' Tests of the library's row limit and query time as the program's callers use them
-' (J6, J8), on PostgreSQL and MariaDB; the helpers are LibraryTests'.
+' Tests of the library's row limit and query time as the program's callers use them,
+' on PostgreSQL and MariaDB; the helpers are LibraryTests'.
 Partial Public Class LibraryTests
 
     ' A statement run as the SQL window runs it: do_prepare sets the row limit, then Prepare and

@@ -1,4 +1,4 @@
-' Tests of the library's jobs (J43) against PostgreSQL and MariaDB through unixODBC.
+' Tests of the library's jobs against PostgreSQL and MariaDB through unixODBC.
 ' The connect strings come from AQT_TEST_PG and AQT_TEST_MARIADB (.ci/run sets both).
 Public Class LibraryTests
     Implements IDisposable
@@ -232,7 +232,7 @@ Public Class LibraryTests
         Assert.Equal("second", Assert.Single(r)(1))
     End Sub
 
-    ' Run Procedure (J16) sends a parameter typed as NULL as NULL, and its call copied to an SQL
+    ' Run Procedure sends a parameter typed as NULL as NULL, and its call copied to an SQL
     ' window as value=Null: the library binds both as NULL, as it does "(null)".
     <Theory, MemberData(NameOf(Dbs))>
     Public Sub Null_marked_procedure_parameter_is_bound_as_null(envvar As String)

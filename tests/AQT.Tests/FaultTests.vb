@@ -1,11 +1,11 @@
-' Faults seen when the jobs were run (issue 12): the error box, the Query Builder's default
+' Faults seen when the jobs were run: the error box, the Query Builder's default
 ' options, Begin Trans in the SQL window, absolute export paths and the -export switch.
 Imports System.IO
 Imports AQT
 
-Public Class FaultTests12
+Public Class FaultTests
 
-    ' A reported error shows the error box with its text (J6 and every job), not an exception.
+    ' A reported error shows the error box with its text in every job, not an exception.
     <Fact>
     Public Sub Error_box_shows_the_reported_error()
         ProgramDb.StartProgram()
@@ -26,7 +26,7 @@ Public Class FaultTests12
         Assert.Equal("Processing error at here" & vbCrLf & "went wrong", shown)
     End Sub
 
-    ' A new user's Query Builder options (J9) are values its option tab accepts: build_options
+    ' A new user's Query Builder options are values its option tab accepts: build_options
     ' sets them into the table-id scroll bars, whose Minimum is 1 (the builder's window needs the
     ' main window, so the options are read here as the window's load_options reads them).
     <Fact>
@@ -38,7 +38,7 @@ Public Class FaultTests12
         Assert.InRange(o.tabid_numchars_end, 1S, 20S)
     End Sub
 
-    ' The Query Builder (J9) writes back a query on two tables with no join between them with
+    ' The Query Builder writes back a query on two tables with no join between them with
     ' both tables in FROM.
     <Fact>
     Public Sub Query_builder_keeps_both_tables_of_a_query_without_joins()
@@ -53,7 +53,7 @@ Public Class FaultTests12
         Assert.Matches("(?is)\bfrom\b.*aqt_qb_a.*aqt_qb_b", sql)
     End Sub
 
-    ' A Query Builder condition "= null" with Not ticked (J9, the Where window) keeps the rows
+    ' A Query Builder condition "= null" with Not ticked (the Where window) keeps the rows
     ' that are not null: the query reads "is not null", not "<> null", which matches no row.
     <Fact>
     Public Sub Query_builder_not_equal_null_condition_keeps_the_rows_not_null()
@@ -76,7 +76,7 @@ Public Class FaultTests12
         Assert.Equal({"1"}, coll.Cast(Of String)().Select(Function(v) Trim(v)).ToArray())
     End Sub
 
-    ' In the Query Builder's column window (J9) of a group query, a group order set with the
+    ' In the Query Builder's column window of a group query, a group order set with the
     ' scroll bar is kept when OK is clicked straight after.
     <Fact>
     Public Sub Query_builder_column_keeps_a_group_order_set_with_the_scroll_bar()
@@ -110,7 +110,7 @@ Public Class FaultTests12
         Return String.Join(",", coll.Cast(Of String)().Select(Function(v) Trim(v)))
     End Function
 
-    ' Transaction > Begin Trans in the SQL window (J6) calls db_trans(db, True): another connection
+    ' Transaction > Begin Trans in the SQL window calls db_trans(db, True): another connection
     ' does not see an insert until Commit, and Rollback takes one back.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
@@ -135,7 +135,7 @@ Public Class FaultTests12
         End Try
     End Sub
 
-    ' A script's export to an absolute Unix path (J39, J20) writes that file, not one under the
+    ' A script's export to an absolute Unix path writes that file, not one under the
     ' current folder.
     <Fact>
     Public Sub Export_command_writes_to_an_absolute_path()
