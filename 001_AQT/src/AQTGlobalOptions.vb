@@ -425,7 +425,7 @@ Friend Class AQTGlobalOptions
         db2explain_schema = AddStringOption("DB2zOSExplainSchema")
         ' The minimum of -1 is applied because it is non-zero. The default passes through CInt in
         ' AddIntegerOption.
-        db2explain_queryno = AddIntegerOption("DB2zOSExplainQueryno", CLng("678"), -1)
+        db2explain_queryno = AddIntegerOption("DB2zOSExplainQueryno", 678, -1)
         audit_on = AddBooleanOption("AuditEnabled")
         ' This is built once, at construction, from get_default_directory. Unlike
         ' DiskCacheDirectory, SetDefaults does not re-derive it from DefDir.

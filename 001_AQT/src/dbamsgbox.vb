@@ -34,7 +34,7 @@ Friend Class dbamsgbox
 	Public view_hex As Boolean
 	Public fname As String
 	Private Sub keydown_Renamed(ByRef KeyCode As Short)
-		If KeyCode = 17 Or KeyCode = 67 Then
+		If KeyCode = Keys.ControlKey Or KeyCode = Keys.C Then
 			MsgBox(copymsg)
 		End If
 		
