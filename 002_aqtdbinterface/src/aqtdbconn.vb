@@ -130,7 +130,7 @@ Option Explicit On
     Public Function AllocHandle() As Short
         Dim rc As Short
         rc = SQLAllocConnect(mvarEnvHandle, hdbc)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             errmsg = "Unable to allocate a connection handle: " & GetErrorMsg()
         End If
         AllocHandle = rc
@@ -167,7 +167,7 @@ Option Explicit On
         outstr = Space(2048)
         rc = SQLDriverConnect(hdbc, hwnd, conn, SQL_NTS, outstr, 2047, outlen, prompt_type)
         mod_trace("Connect", "rc=" & rc)
-        If rc = 0 Or rc = 1 Then
+        If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then
             conn_in = conn
             conn_out = Left(outstr, outlen)
             mvarConnected = True
@@ -175,14 +175,14 @@ Option Explicit On
             mvarNumUpdates = 0
             mvarNumRowsUpdated = 0
             fill_properties()
-        ElseIf rc <> 100 Then
+        ElseIf rc <> SQL_NO_DATA_FOUND Then
             errmsg = GetErrorMsg()
         End If
         Connect = rc
         Exit Function
 err_routine:
         errmsg = "Processing error at Connect: " & Err.Description
-        Connect = -1
+        Connect = SQL_ERROR
     End Function
 
     ''' <summary>
@@ -205,11 +205,11 @@ err_routine:
         If Not form Is Nothing Then hwnd = form.Handle
         outstr = Space(2048)
         rc = SQLDriverConnect(hdbc, hwnd, ConnectString, SQL_NTS, outstr, 2047, outlen, SQL_DRIVER_NOPROMPT)
-        If rc <> 0 And rc <> 1 And conn_in <> ConnectString Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO And conn_in <> ConnectString Then
             rc = SQLDriverConnect(hdbc, hwnd, conn_in, SQL_NTS, outstr, 2047, outlen, SQL_DRIVER_NOPROMPT)
         End If
         mod_trace("ReConnect", "rc=" & rc, dbname)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             errmsg = GetErrorMsg()
             ReConnect = rc
             Exit Function
@@ -220,13 +220,13 @@ err_routine:
         mvarNumRowsUpdated = 0
         If dbname <> "" Then
             rc = SQLSetConnectAttr(hdbc, SQL_CURRENT_QUALIFIER, dbname, SQL_NTS)
-            If rc <> 0 And rc <> 1 Then errmsg = GetErrorMsg()
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then errmsg = GetErrorMsg()
         End If
         ReConnect = rc
         Exit Function
 err_routine:
         errmsg = "Processing error at ReConnect: " & Err.Description
-        ReConnect = -1
+        ReConnect = SQL_ERROR
     End Function
 
     ''' <summary>
@@ -245,7 +245,7 @@ err_routine:
             q.CloseQuery("Disconnect", True)
         Next
         rc = SQLDisconnect(hdbc)
-        If rc <> 0 And rc <> 1 Then errmsg = GetErrorMsg()
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then errmsg = GetErrorMsg()
         mod_trace("Disconnect", "rc=" & rc)
         mvarConnected = False
         in_trans = False
@@ -271,7 +271,7 @@ err_routine:
             errtext = Space(512)
             errstate = Space(10)
             sts = SQLError(mvarEnvHandle, hdbc, IntPtr.Zero, errstate, errnum, errtext, 511, errlen)
-            If sts <> 0 And sts <> 1 Then Exit Do
+            If sts <> SQL_SUCCESS And sts <> SQL_SUCCESS_WITH_INFO Then Exit Do
             retval = retval & IIf(Len(retval) = 0, "", vbCrLf) & Left(errstate, 5) & "(" & errnum & ")" & Left(errtext, minL(errlen, 511))
             n = n + 1
         Loop While n < 20
@@ -298,7 +298,7 @@ err_routine:
             Exit Function
         End If
         rc = SQLAllocStmt(hdbc, hstmt)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             errmsg = GetErrorMsg()
             Exit Function
         End If
@@ -338,7 +338,7 @@ err_routine:
         Else
             rc = SQLSetConnectAttrL(hdbc, SQL_AUTOCOMMIT, New IntPtr(SQL_AUTOCOMMIT_ON), 0)
         End If
-        If rc = 0 Or rc = 1 Then
+        If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then
             in_trans = seton
         Else
             errmsg = GetErrorMsg()
@@ -359,7 +359,7 @@ err_routine:
         errmsg = ""
         rc = SQLTransact(IntPtr.Zero, hdbc, ftype)
         mod_trace(IIf(ftype = SQL_COMMIT, "Commit", "Rollback"), "rc=" & rc)
-        If rc = 0 Or rc = 1 Then
+        If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then
             mvarNumUpdates = 0
             mvarNumRowsUpdated = 0
         Else
@@ -376,7 +376,7 @@ err_routine:
         Else
             rc = SQLSetConnectAttrL(hdbc, SQL_TXN_ISOLATION, New IntPtr(SQL_TXN_READ_COMMITTED), 0)
         End If
-        If rc <> 0 And rc <> 1 Then errmsg = GetErrorMsg()
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then errmsg = GetErrorMsg()
         SetIsolationMode = rc
     End Function
 
@@ -385,7 +385,7 @@ err_routine:
         Dim outlen As Integer
         Dim rc As Short
         rc = SQLGetConnectAttrL(hdbc, SQL_TXN_ISOLATION, v, 4, outlen)
-        If (rc = 0 Or rc = 1) And v = SQL_TXN_READ_UNCOMMITTED Then
+        If (rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO) And v = SQL_TXN_READ_UNCOMMITTED Then
             GetIsolationMode = TransactionIsolation.ReadUncommitted
         Else
             GetIsolationMode = TransactionIsolation.ReadCommitted
@@ -402,7 +402,7 @@ err_routine:
         Dim rc As Short
         buf = Space(512)
         rc = SQLGetInfo(hdbc, infotype, buf, 511, outlen)
-        If rc = 0 Or rc = 1 Then
+        If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then
             info_string = Left(buf, minL(outlen, 511))
         Else
             info_string = ""
@@ -413,7 +413,7 @@ err_routine:
         Dim v As Integer
         Dim outlen As Short
         v = 0
-        If SQLGetInfoL(hdbc, infotype, v, 4, outlen) = 0 Then
+        If SQLGetInfoL(hdbc, infotype, v, 4, outlen) = SQL_SUCCESS Then
             info_number = v
         Else
             info_number = 0
@@ -445,7 +445,7 @@ err_routine:
         p.Odbc_version = info_string(SQL_DRIVER_ODBC_VER)
         p.Owner_Usage = info_number(SQL_OWNER_USAGE)
         exists = 0
-        If SQLGetFunctions(hdbc, SQL_API_SQLDESCRIBEPARAM, exists) = 0 Then p.Supports_SQLDescribeParam = (exists <> 0)
+        If SQLGetFunctions(hdbc, SQL_API_SQLDESCRIBEPARAM, exists) = SQL_SUCCESS Then p.Supports_SQLDescribeParam = (exists <> 0)
     End Sub
 
     '---------------------------------------------------------------- catalog functions
@@ -469,7 +469,7 @@ err_routine:
             Exit Function
         End If
         rc = SQLAllocStmt(hdbc, hstmt)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             err = GetErrorMsg()
             errmsg = err
             Exit Function
@@ -478,16 +478,16 @@ err_routine:
         Try
             rc = catcall(hstmt)
             mod_trace(place, "rc=" & rc)
-            If rc = 0 Or rc = 1 Then
+            If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then
                 SQLNumResultCols(hstmt, ncols)
                 rc = SQLFetch(hstmt)
-                Do While rc = 0 Or rc = 1
+                Do While rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO
                     ReDim row(ncols)
                     For i = 1 To ncols
                         ind = IntPtr.Zero
                         ' names are read as UTF-16, whatever the 8-bit code page of the driver
                         rc = SQLGetDataP(hstmt, i, SQL_WCHAR, buf, bufsize, ind)
-                        If (rc = 0 Or rc = 1) And ind.ToInt64 <> SQL_NULL_DATA Then
+                        If (rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO) And ind.ToInt64 <> SQL_NULL_DATA Then
                             row(i) = BufferToString(buf, CInt(Math.Min(Math.Max(ind.ToInt64, 0), bufsize - 2)), True)
                         End If
                     Next
@@ -495,7 +495,7 @@ err_routine:
                     rc = SQLFetch(hstmt)
                 Loop
             End If
-            If rc <> 0 And rc <> 1 And rc <> 100 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO And rc <> SQL_NO_DATA_FOUND Then
                 err = stmt_error(hstmt)
                 errmsg = err
             End If
@@ -517,7 +517,7 @@ err_routine:
         Do
             errtext = Space(512)
             errstate = Space(10)
-            If SQLError(mvarEnvHandle, hdbc, hstmt, errstate, errnum, errtext, 511, errlen) <> 0 Then Exit Do
+            If SQLError(mvarEnvHandle, hdbc, hstmt, errstate, errnum, errtext, 511, errlen) <> SQL_SUCCESS Then Exit Do
             retval = retval & IIf(Len(retval) = 0, "", vbCrLf) & Left(errstate, 5) & "(" & errnum & ")" & Left(errtext, minL(errlen, 511))
             n = n + 1
         Loop While n < 20
