@@ -142,7 +142,7 @@ End Enum
         Dim rc As Short
         rc = SQLSetStmtAttr(hstmt, attr, New IntPtr(value), 0)
         ' a value the driver changed (rc 1) is no warning of the statement itself
-        If rc <> 0 Then get_diag(IIf(rc = SQL_SUCCESS_WITH_INFO, SQL_ERROR, rc), place)
+        If rc <> SQL_SUCCESS Then get_diag(IIf(rc = SQL_SUCCESS_WITH_INFO, SQL_ERROR, rc), place)
         set_attr = rc
     End Function
 
@@ -151,13 +151,13 @@ End Enum
     ' a LIMIT to every statement (a CREATE TABLE failed, a DELETE removed only that many rows).
     Public Function SetMaxRows(ByVal n As Long) As Short
         max_rows = n
-        SetMaxRows = 0
+        SetMaxRows = SQL_SUCCESS
     End Function
 
     ' 0 none, 1 the driver's asynchronous mode, 2 a worker thread
     Public Function SetAsyncMode(ByVal mode As Short) As Short
         asyncmode = mode
-        SetAsyncMode = 0
+        SetAsyncMode = SQL_SUCCESS
     End Function
 
     Public Function SetCursorType(ByVal t As Integer) As Short
@@ -198,7 +198,7 @@ End Enum
         Do
             errtext = Space(512)
             errstate = Space(10)
-            If SQLError(db.EnvHandle, db.GetHandle, hstmt, errstate, errnum, errtext, 511, errlen) <> 0 Then Exit Do
+            If SQLError(db.EnvHandle, db.GetHandle, hstmt, errstate, errnum, errtext, 511, errlen) <> SQL_SUCCESS Then Exit Do
             If firststate = "" Then firststate = Left(errstate, 5)
             retval = retval & IIf(Len(retval) = 0, "", vbCrLf) & Left(errstate, 5) & "(" & errnum & ")" & Left(errtext, minL(errlen, 511))
             n = n + 1
@@ -239,13 +239,13 @@ End Enum
     Private Sub after_exec(ByVal rc As Short)
         Dim nc As Short
         Dim rows As IntPtr
-        If rc <> 0 And rc <> 1 And rc <> 100 Then Exit Sub
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO And rc <> SQL_NO_DATA_FOUND Then Exit Sub
         last_row = IIf(max_rows > 0, num_fetches + max_rows, 0)
         num_rows = -1
         nc = 0
         SQLNumResultCols(hstmt, nc)
-        If SQLRowCount(hstmt, rows) = 0 Then num_rows = CInt(Math.Max(Math.Min(rows.ToInt64, Integer.MaxValue), Integer.MinValue))
-        If rc = 100 And num_rows < 0 Then num_rows = 0
+        If SQLRowCount(hstmt, rows) = SQL_SUCCESS Then num_rows = CInt(Math.Max(Math.Min(rows.ToInt64, Integer.MaxValue), Integer.MinValue))
+        If rc = SQL_NO_DATA_FOUND And num_rows < 0 Then num_rows = 0
         If nc = 0 And num_rows > 0 Then db.add_updates(num_rows)
     End Sub
 
@@ -257,7 +257,7 @@ End Enum
         status = "Executing"
         Select Case asyncmode
             Case async_mode.odbcasync
-                async_on = (SQLSetStmtAttr(hstmt, SQL_ASYNC_ENABLE, New IntPtr(SQL_ASYNC_ENABLE_ON), 0) = 0)
+                async_on = (SQLSetStmtAttr(hstmt, SQL_ASYNC_ENABLE, New IntPtr(SQL_ASYNC_ENABLE_ON), 0) = SQL_SUCCESS)
                 rc = odbccall()
                 Do While rc = SQL_STILL_EXECUTING
                     wait_step(place, started)
@@ -321,10 +321,10 @@ End Enum
             rc = run_call("Prepare", Function() SQLPrepareP(hstmt, p, n))
         End If
         Marshal.FreeHGlobal(p)
-        If rc <> 0 Then get_diag(rc, "Prepare")
+        If rc <> SQL_SUCCESS Then get_diag(rc, "Prepare")
         end_async()
         mvarnumparms = 0
-        If rc = 0 Or rc = 1 Then SQLNumParams(hstmt, mvarnumparms)
+        If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then SQLNumParams(hstmt, mvarnumparms)
         mod_trace("Prepare", "rc=" & rc, sqltext)
         Prepare = rc
     End Function
@@ -350,7 +350,7 @@ End Enum
         If rc = SQL_NEED_DATA Then rc = put_data()
         num_execs = num_execs + 1
         exec_time = qtimer.Elapsed.TotalSeconds
-        If rc <> 0 And rc <> 100 Then get_diag(rc, "ExecDirect")
+        If rc <> SQL_SUCCESS And rc <> SQL_NO_DATA_FOUND Then get_diag(rc, "ExecDirect")
         end_async()
         after_exec(rc)
         mod_trace("ExecDirect", "rc=" & rc, sqltext)
@@ -370,10 +370,10 @@ End Enum
         If rc = SQL_NEED_DATA Then rc = put_data()
         num_execs = num_execs + 1
         exec_time = qtimer.Elapsed.TotalSeconds
-        If rc <> 0 And rc <> 100 Then get_diag(rc, "Execute")
+        If rc <> SQL_SUCCESS And rc <> SQL_NO_DATA_FOUND Then get_diag(rc, "Execute")
         end_async()
         after_exec(rc)
-        If rc <> 0 And rc <> 1 And rc <> 100 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO And rc <> SQL_NO_DATA_FOUND Then
             severe_error = (rc = SQL_INVALID_HANDLE) Or Left(sqlstate, 2) = "08"
         End If
         mod_trace("Execute", "rc=" & rc)
@@ -407,8 +407,8 @@ End Enum
                     rc = SQLPutData(hstmt, data(offset), New IntPtr(n))
                 End If
                 offset = offset + n
-            Loop While offset < data.Length And (rc = 0 Or rc = 1)
-            If rc <> 0 And rc <> 1 Then Exit Do
+            Loop While offset < data.Length And (rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO)
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then Exit Do
             rc = SQLParamDataP(hstmt, token)
         Loop
         put_data = rc
@@ -422,21 +422,21 @@ End Enum
         Dim p As aqtparminfo
         Dim t, scale, nullable As Short
         Dim prec As IntPtr
-        rc = 0
+        rc = SQL_SUCCESS
         free_parms()
         mvarParms = New Collection
         For i = 1 To mvarnumparms
             p = New aqtparminfo
             p.parmptype = SQL_PARAM_INPUT
-            rc1 = -1
+            rc1 = SQL_ERROR
             If db.Properties.Supports_SQLDescribeParam Then
                 rc1 = SQLDescribeParam(hstmt, i, t, prec, scale, nullable)
-                If rc1 <> 0 And rc1 <> 1 Then
+                If rc1 <> SQL_SUCCESS And rc1 <> SQL_SUCCESS_WITH_INFO Then
                     get_diag(rc1, "GetParmInfo")
-                    rc = 1
+                    rc = SQL_SUCCESS_WITH_INFO
                 End If
             End If
-            If rc1 = 0 Or rc1 = 1 Then
+            If rc1 = SQL_SUCCESS Or rc1 = SQL_SUCCESS_WITH_INFO Then
                 p.parmtype = t
                 p.parmprec = CInt(Math.Min(prec.ToInt64, Integer.MaxValue))
                 p.parmscale = scale
@@ -477,10 +477,10 @@ End Enum
     ''' </summary>
     Public Function SetParmValue(ByVal i As Integer, ByVal value As String) As Short
         Dim p As aqtparminfo
-        SetParmValue = 0
+        SetParmValue = SQL_SUCCESS
         If i < 1 Or i > mvarParms.Count Then
             errmsg = "Parameter " & i & " does not exist"
-            SetParmValue = -1
+            SetParmValue = SQL_ERROR
             Exit Function
         End If
         p = mvarParms(i)
@@ -500,7 +500,7 @@ End Enum
             If i <= UBound(vals) Then SetParmValue(i, vals(i))
         Next
         rc = BindParms(True)
-        If rc = 1 Then rc = 0
+        If rc = SQL_SUCCESS_WITH_INFO Then rc = SQL_SUCCESS
         SetParms = rc
     End Function
 
@@ -544,7 +544,7 @@ End Enum
         n = mvarParms.Count
         ReDim parmbuf(n)
         ReDim parmind(n)
-        BindParms = 0
+        BindParms = SQL_SUCCESS
         For i = 1 To n
             p = mvarParms(i)
             sqltype = p.parmtype
@@ -595,13 +595,13 @@ End Enum
             Else
                 rc = SQLBindParameterP(hstmt, i, ptype, fctype, sqltype, colsize, p.parmscale, parmbuf(i), bufsize, parmind(i))
             End If
-            If rc <> 0 Then
+            If rc <> SQL_SUCCESS Then
                 get_diag(rc, "BindParms")
-                If rc <> 1 Then
+                If rc <> SQL_SUCCESS_WITH_INFO Then
                     BindParms = rc
                     Exit Function
                 End If
-                BindParms = 1
+                BindParms = SQL_SUCCESS_WITH_INFO
             End If
         Next
         mod_trace("BindParms", "n=" & n)
@@ -642,7 +642,7 @@ End Enum
         begin_call()
         numcols = 0
         rc = SQLNumResultCols(hstmt, n)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             get_diag(rc, "GetColInfo")
             GetColInfo = rc
             Exit Function
@@ -658,7 +658,7 @@ End Enum
                 rc = SQLDescribeColP(hstmt, i, namebuf, 1024, namelen, sqltype, colsize, scale, nullable)
                 c.colname = BufferToString(namebuf, Math.Min(Math.Max(namelen, 0), 1023), False)
             End If
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 get_diag(rc, "GetColInfo")
                 Marshal.FreeHGlobal(namebuf)
                 GetColInfo = rc
@@ -671,19 +671,19 @@ End Enum
             c.ColNo = i
             slen = IntPtr.Zero
             c.colptype = ""
-            If SQLColAttribute(hstmt, i, SQL_COLUMN_TYPE_NAME, namebuf, 1024, slen, num) = 0 Then
+            If SQLColAttribute(hstmt, i, SQL_COLUMN_TYPE_NAME, namebuf, 1024, slen, num) = SQL_SUCCESS Then
                 c.colptype = BufferToString(namebuf, Math.Min(CInt(slen.ToInt64 And &HFFFF), 1023), False)
             End If
             If c.colptype = "" Then c.colptype = coltypename(sqltype)
             num = IntPtr.Zero
-            If SQLColAttribute(hstmt, i, SQL_COLUMN_DISPLAY_SIZE, IntPtr.Zero, 0, slen, num) = 0 Then
+            If SQLColAttribute(hstmt, i, SQL_COLUMN_DISPLAY_SIZE, IntPtr.Zero, 0, slen, num) = SQL_SUCCESS Then
                 c.collen = CShort(Math.Max(Math.Min(num.ToInt64, Short.MaxValue), 0))
             Else
                 c.collen = CShort(Math.Min(c.colprec, Short.MaxValue))
             End If
             If mvarOptions.SupportUnSignedColumns Then
                 num = IntPtr.Zero
-                If SQLColAttribute(hstmt, i, SQL_COLUMN_UNSIGNED, IntPtr.Zero, 0, slen, num) = 0 AndAlso num <> IntPtr.Zero Then
+                If SQLColAttribute(hstmt, i, SQL_COLUMN_UNSIGNED, IntPtr.Zero, 0, slen, num) = SQL_SUCCESS AndAlso num <> IntPtr.Zero Then
                     ' an unsigned value needs the next wider signed type
                     Select Case sqltype
                         Case SQL_TINYINT : c.coltype = SQL_SMALLINT
@@ -698,7 +698,7 @@ End Enum
         mvarColumns = cols
         numcols = n
         mod_trace("GetColInfo", "numcols=" & n)
-        GetColInfo = 0
+        GetColInfo = SQL_SUCCESS
     End Function
 
     Private Function is_lob(ByVal t As Integer) As Boolean
@@ -801,7 +801,7 @@ End Enum
             Else
                 rc = SQLBindColP(hstmt, i, colctype(i), colbuf(i), size, colind(i))
             End If
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 get_diag(rc, "BindCols " & place)
                 BindCols = rc
                 Exit Function
@@ -809,7 +809,7 @@ End Enum
             colbound(i) = True
         Next
         mod_trace("BindCols", place, "numcols=" & n)
-        BindCols = 0
+        BindCols = SQL_SUCCESS
     End Function
 
     Public Sub UnBindCols()
@@ -869,9 +869,9 @@ End Enum
         rc = If(last_row > 0 And num_fetches >= last_row, SQL_NO_DATA_FOUND, SQLFetch(hstmt))
         If rc = SQL_NO_DATA_FOUND Then
             status = "Completed"
-            Return 100
+            Return SQL_NO_DATA_FOUND
         End If
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             get_diag(rc, "FetchOne")
             If aborted Then Return 1
             If mvarOptions.cont_on_fetch_err And Left(sqlstate, 2) = "22" Then
@@ -880,17 +880,17 @@ End Enum
                     values(i) = IIf(i = 1, errmsg, nullstr)
                 Next
                 num_fetches = num_fetches + 1
-                Return 0
+                Return SQL_SUCCESS
             End If
             Return rc
         End If
-        If rc = 1 Then get_diag(rc, "FetchOne")
+        If rc = SQL_SUCCESS_WITH_INFO Then get_diag(rc, "FetchOne")
         num_fetches = num_fetches + 1
         If values Is Nothing OrElse UBound(values) < n Then ReDim Preserve values(n)
         For i = 1 To n
-            rc = 0
+            rc = SQL_SUCCESS
             v = col_value(i, rc, isnull, maxcollen, nativedt, readlong, lobs, rawbin, lob_path, lob_filetype, lob_prefix, ebcdic)
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 If mvarOptions.cont_on_fetch_err Then
                     values(i) = errmsg
                     Continue For
@@ -903,7 +903,7 @@ End Enum
                 values(i) = format_value(i, v, maxcollen, show_len, right_trim, readlong)
             End If
         Next
-        FetchOne = 0
+        FetchOne = SQL_SUCCESS
     End Function
 
     ' the value of column i of the current row, as fetched
@@ -966,7 +966,7 @@ End Enum
             If fctype = SQL_C_DATE Or fctype = SQL_C_TIME Or fctype = SQL_C_TIMESTAMP Then
                 indp = IntPtr.Zero
                 rc = SQLGetDataP(hstmt, i, fctype, buf, 16, indp)
-                If rc <> 0 And rc <> 1 Then
+                If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                     get_diag(rc, "FetchOne")
                 ElseIf indp.ToInt64 = SQL_NULL_DATA Then
                     isnull = True
@@ -984,10 +984,10 @@ End Enum
                 indp = IntPtr.Zero
                 rc = SQLGetDataP(hstmt, i, fctype, buf, chunksize, indp)
                 If rc = SQL_NO_DATA_FOUND Then
-                    rc = 0
+                    rc = SQL_SUCCESS
                     Exit Do
                 End If
-                If rc <> 0 And rc <> 1 Then
+                If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                     get_diag(rc, "FetchOne")
                     Exit Function
                 End If
@@ -1016,13 +1016,13 @@ End Enum
                 Else
                     ms.Write(chunk, 0, nbytes)
                 End If
-                If rc = 0 Then Exit Do
+                If rc = SQL_SUCCESS Then Exit Do
                 If Not tofile And Not readlong And maxcollen > 0 And ms.Length >= maxcollen * IIf(term = 2, 2, 1) Then
-                    rc = 0
+                    rc = SQL_SUCCESS
                     Exit Do
                 End If
             Loop
-            rc = 0
+            rc = SQL_SUCCESS
             If tofile Then
                 If fs Is Nothing And Not isnull Then
                     fname = lob_file_name(lob_path, lob_filetype, lob_prefix)
@@ -1041,7 +1041,7 @@ End Enum
             End If
         Catch ex As Exception
             errmsg = "Processing error at FetchOne: " & ex.Message
-            rc = -1
+            rc = SQL_ERROR
         Finally
             If Not fs Is Nothing Then fs.Close()
             Marshal.FreeHGlobal(buf)
@@ -1179,7 +1179,7 @@ End Enum
         begin_call()
         UnBindCols()
         rc = SQLNumResultCols(hstmt, n)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             get_diag(rc, "BindColSimple")
             Return rc
         End If
@@ -1197,12 +1197,12 @@ End Enum
             Else
                 rc = SQLBindColP(hstmt, i, colctype(i), colbuf(i), size, colind(i))
             End If
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 get_diag(rc, "BindColSimple")
                 Return rc
             End If
         Next
-        BindColSimple = 0
+        BindColSimple = SQL_SUCCESS
     End Function
 
     ''' <summary>
@@ -1223,8 +1223,8 @@ End Enum
             Return SQL_ERROR
         End If
         rc = If(last_row > 0 And num_fetches >= last_row, SQL_NO_DATA_FOUND, SQLFetch(hstmt))
-        If rc = SQL_NO_DATA_FOUND Then Return 100
-        If rc <> 0 And rc <> 1 Then
+        If rc = SQL_NO_DATA_FOUND Then Return SQL_NO_DATA_FOUND
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             get_diag(rc, "FetchSimple")
             Return rc
         End If
@@ -1244,7 +1244,7 @@ End Enum
         End If
         outlen = CShort(Math.Min(Math.Min(bytes.Length, bufflen), UBound(buf) + 1))
         Array.Copy(bytes, buf, outlen)
-        FetchSimple = 0
+        FetchSimple = SQL_SUCCESS
     End Function
 
     '---------------------------------------------------------------- more results, close
@@ -1252,8 +1252,8 @@ End Enum
         Dim rc As Short
         begin_call()
         rc = SQLMoreResults(hstmt)
-        If rc = 1 Or (rc <> 0 And rc <> 100) Then get_diag(rc, "NextResults")
-        If rc <> 0 And rc <> 1 Then Return False
+        If rc = SQL_SUCCESS_WITH_INFO Or (rc <> SQL_SUCCESS And rc <> SQL_NO_DATA_FOUND) Then get_diag(rc, "NextResults")
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then Return False
         after_exec(rc)
         NextResults = True
     End Function
