@@ -55,7 +55,7 @@
         ' rather than one connection. Return codes 0 and 1 are SQL_SUCCESS and
         ' SQL_SUCCESS_WITH_INFO.
         rc = aqtdbinterface.SQLGetConnectAttr(0, SQL_OPT_TRACEFILE, fname, Len(fname), fname_len)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             GetErrorMsg(place & "1")
             ' Calls msg_box directly rather than do_msg, so the dialog appears even in batch mode;
             ' processing then continues.
@@ -66,12 +66,12 @@
         TraceFile = Left(fname, fname_len)
 
         rc = aqtdbinterface.SQLGetConnectAttrL(0, SQL_OPT_TRACE, trcon, 4, fname_len)
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             GetErrorMsg(place & "2")
             msg_box(errmsg)
         End If
         ' Only a reported value of exactly 1 counts as on.
-        traceon = (trcon = 1)
+        traceon = (trcon = SQL_OPT_TRACE_ON)
         Exit Sub
 err_routine:
         err_msg_simple(place, CStr(Err.Number))
@@ -138,19 +138,19 @@ err_routine:
 
         GetDrivers = New Collection
 
-        direction = 2 ' SQLHandle.SQL_FETCH_FIRST
+        direction = SQL_FETCH_FIRST
         drivername = New String(" "c, 255)
         driverdesc = New String(" "c, 255)
         rc = SQLDrivers(mvarEnvHandle, direction, drivername, CShort(Len(drivername)), NameLen, driverdesc, CShort(Len(driverdesc)), DescLen)
         ' 0 and 1 keep fetching; no data after the last driver, or any error, ends the loop, so a
         ' failure partway returns the drivers read so far.
-        Do While rc = 0 Or rc = 1 ' SQLHandle.SQL_SUCCESS)
+        Do While rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO
             driver = New aqtdb_Driver
             ' If NameLen exceeds the 255-character buffer, Mid returns only what the buffer holds.
             driver.DriverName = Mid(drivername, 1, NameLen)
             driver.DriverDesc = Mid(driverdesc, 1, DescLen)
             GetDrivers.Add(driver)
-            direction = 1 'sqlhandle.SQL_FETCH_NEXT
+            direction = SQL_FETCH_NEXT
             rc = SQLDrivers(mvarEnvHandle, direction, drivername, CShort(Len(drivername)), NameLen, driverdesc, CShort(Len(driverdesc)), DescLen)
         Loop
 
@@ -175,17 +175,17 @@ err_routine:
 
         DescLen = 0
         NameLen = 0
-        direction = 2 ' SQLHandle.SQL_FETCH_FIRST
+        direction = SQL_FETCH_FIRST
         ' Names longer than this 32-character buffer come back truncated.
         SourceName = New String(" "c, 32)
         SourceDesc = New String(" "c, 255)
         rc = SQLDataSources(mvarEnvHandle, direction, SourceName, CShort(Len(SourceName)), NameLen, SourceDesc, CShort(Len(SourceDesc)), DescLen)
-        Do While rc = 0 Or rc = 1 '(sqlhandle.SQL_SUCCESS)
+        Do While rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO
             source = New aqtdb_DataSource
             source.DataSourceName = Mid(SourceName, 1, NameLen)
             source.DataSourceDesc = Mid(SourceDesc, 1, DescLen)
             GetDataSources.Add(source)
-            direction = 1 'sqlhandle.SQL_FETCH_NEXT
+            direction = SQL_FETCH_NEXT
             rc = SQLDataSources(mvarEnvHandle, direction, SourceName, CShort(Len(SourceName)), NameLen, SourceDesc, CShort(Len(SourceDesc)), DescLen)
         Loop
 
@@ -221,7 +221,7 @@ err_routine:
         Dim rc As Short
 
         rc = SQLSetConnectAttr(0, SQL_OPT_TRACEFILE, fname, CShort(Len(fname)))
-        If rc <> 0 And rc <> 1 Then msg_box(GetErrorMsg("SetODBCTraceFile"))
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then msg_box(GetErrorMsg("SetODBCTraceFile"))
         SetODBCTraceFile = rc
     End Function
 
@@ -235,7 +235,7 @@ err_routine:
             ' stays False.
             result = SQLAllocEnv(mvarEnvHandle)
 
-            If result <> 0 And result <> 1 Then
+            If result <> SQL_SUCCESS And result <> SQL_SUCCESS_WITH_INFO Then
                 Dim msg As String
                 msg = GetErrorMsg("SQLAllocHandle")
                 msg_box("Unable to allocate an environment handle: " & vbCrLf & msg)
@@ -268,7 +268,7 @@ err_routine:
         AllocHandle = ""
         Try
             rc = SQLAllocEnv(mvarEnvHandle)
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 errmsg = GetErrorMsg("SQLAllocHandle")
                 AllocHandle = "Unable to allocate an environment handle. " & errmsg
                 Exit Function
@@ -311,7 +311,7 @@ err_routine:
             rc = SQLSetConnectAttrL(0, SQL_OPT_TRACE, SQL_OPT_TRACE_OFF, 4)
         End If
 
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             GetErrorMsg(place)
         End If
 
@@ -444,13 +444,13 @@ err_routine:
 
         errtext = Space(512) ' SQLHandle.SQL_MAX_MESSAGE_LENGTH)
         errstate = Space(10) ' SQLHandle.SQL_SQLSTATE_SIZE)
-        sts = 0 '  SQLHandle.SQL_SUCCESS)
+        sts = SQL_SUCCESS
         retval = ""
         ' Drains the diagnostic records; the loop ends at the first SQLError return other than 0,
         ' including 1 or no data.
-        Do While sts = 0 'SQLHandle.SQL_SUCCESS
+        Do While sts = SQL_SUCCESS
             sts = SQLError(EnvHandle, 0, 0, errstate, errnum, errtext, 512, errlen) 'SQLHandle.SQL_MAX_MESSAGE_LENGTH
-            If sts = 0 Then ' SQLHandle.SQL_SUCCESS
+            If sts = SQL_SUCCESS Then
                 ' Each record is the 5-character SQLSTATE, the native code in parentheses, then
                 ' the trimmed text, e.g. "08001(17)..." The first record is prefixed with a space,
                 ' later ones with a line break.
@@ -466,7 +466,7 @@ err_routine:
     Public Sub CloseHandle()
         Try
             If mvarEnvHandle <> 0 Then
-                SQLFreeHandle(1, mvarEnvHandle) 'SQLHandle.SQL_HANDLE_ENV
+                SQLFreeHandle(SQL_HANDLE_ENV, mvarEnvHandle)
             End If
             ' Zeroing the handle makes a second call skip SQLFreeHandle and makes CreateConnection
             ' refuse afterwards.
