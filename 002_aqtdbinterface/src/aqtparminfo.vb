@@ -136,7 +136,7 @@
         mvarparmscale = 0
         mvarparmnulls = False
         ' The only numeric field that does not start at 0.
-        mvarparmptype = 1
+        mvarparmptype = SQL_PARAM_INPUT
         ' Strings start empty rather than Nothing, so Len and concatenation work before any value
         ' is set.
         mvarparmdtype = ""
