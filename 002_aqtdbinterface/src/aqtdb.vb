@@ -168,9 +168,7 @@ Public Class aqtdb_Index
     ''' </summary>
     Public IndexCols As New Collection
     Public Overrides Function ToString() As String
-        Dim retstr As String
-        retstr = "schema=" & Me.IndexSchema & " name=" & Me.indexname & " numcols=" & IndexCols.Count & " cols=" & collist()
-        Return retstr
+        Return "schema=" & Me.IndexSchema & " name=" & Me.indexname & " numcols=" & IndexCols.Count & " cols=" & collist()
     End Function
     Private Function collist() As String
         'concatenates list of indexcolumnobjects into a single string
@@ -215,12 +213,10 @@ Public Class aqtdb_ForeignKey
     ''' </summary>
     Public fkcols As New Collection
     Public Overrides Function ToString() As String
-        Dim retstr As String
         ' pkcol1 and fkcol1 list every column, not just the first. Both lists walk fkcols in
         ' the same order, so the nth names pair up, e.g. pkcol1=A,B fkcol1=X,Y means A-X and
         ' B-Y.
-        retstr = "pktab=" & pk_tabname & " fktab=" & fk_tabname & " numcols=" & fkcols.Count & " pkcol1=" & pklist() & " fkcol1=" & fklist()
-        Return retstr
+        Return "pktab=" & pk_tabname & " fktab=" & fk_tabname & " numcols=" & fkcols.Count & " pkcol1=" & pklist() & " fkcol1=" & fklist()
     End Function
     Private Function pklist() As String
         Dim retstr As String = ""
