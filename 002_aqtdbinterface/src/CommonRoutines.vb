@@ -101,7 +101,6 @@ Module CommonRoutines
         ' clean out sqlcodes in square brackets
         Dim LeftBracket As Short
         Dim RightBracket As Short
-        Dim leftstr As String
 
         ' This repeatedly strips the first [...] span, brackets included, and then rescans from
         ' the start. For example, "[A][B] msg" becomes " msg". An unmatched "[" ends the loop and
@@ -111,8 +110,7 @@ Module CommonRoutines
             RightBracket = InStr(LeftBracket + 1, s, "]")
             If RightBracket > 0 Then
                 If LeftBracket > 1 Then
-                    leftstr = Mid(s, 1, LeftBracket - 1)
-                    s = leftstr & Mid(s, RightBracket + 1)
+                    s = Mid(s, 1, LeftBracket - 1) & Mid(s, RightBracket + 1)
                 Else
                     s = Mid(s, RightBracket + 1)
                 End If
@@ -445,9 +443,7 @@ next_iteration:
         ' Creating an event source usually needs administrative rights. That failure, like any
         ' other here, is swallowed, so logging never throws to the caller.
         If Not EventLog.SourceExists(sSource, sMachine) Then
-            Dim oEventSource As EventSourceCreationData
-            oEventSource = New EventSourceCreationData(sSource, sLog)
-            EventLog.CreateEventSource(oEventSource)
+            EventLog.CreateEventSource(New EventSourceCreationData(sSource, sLog))
         End If
 
         Dim oEventLog As New EventLog(sLog, sMachine, sSource)
