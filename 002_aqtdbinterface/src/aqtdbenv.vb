@@ -236,9 +236,7 @@ err_routine:
             result = SQLAllocEnv(mvarEnvHandle)
 
             If result <> SQL_SUCCESS And result <> SQL_SUCCESS_WITH_INFO Then
-                Dim msg As String
-                msg = GetErrorMsg("SQLAllocHandle")
-                msg_box("Unable to allocate an environment handle: " & vbCrLf & msg)
+                msg_box("Unable to allocate an environment handle: " & vbCrLf & GetErrorMsg("SQLAllocHandle"))
                 Exit Sub
             End If
             mvarConnections = New Collection
@@ -262,15 +260,13 @@ err_routine:
     End Sub
     Private Function AllocHandle() As String
         Dim rc As Integer
-        Dim errmsg As String
 
         mvarEnvHandle = 0
         AllocHandle = ""
         Try
             rc = SQLAllocEnv(mvarEnvHandle)
             If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
-                errmsg = GetErrorMsg("SQLAllocHandle")
-                AllocHandle = "Unable to allocate an environment handle. " & errmsg
+                AllocHandle = "Unable to allocate an environment handle. " & GetErrorMsg("SQLAllocHandle")
                 Exit Function
             End If
 
