@@ -101,7 +101,7 @@ Partial Module sysadmin
         t1_str = t1_sql_stmt(0)
         t2_str = t1_sql_stmt(1)
 
-        'bug 652 if use ODBC for tables then see if driver supports list objects
+        'if use ODBC for tables then see if driver supports list objects
         If db(0).useodbc Or Left(t1_str, 1) = "O" Then
             use_multiple_sources = True
         End If
