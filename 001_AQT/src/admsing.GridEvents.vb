@@ -455,7 +455,7 @@ err:
 
         somethingchanged = True
 
-        ' if the value is changed and admsing.mode is "alt" then change status of row to "alt or to "new". Color the cell, to show failed rows/cells L49
+        ' if the value is changed and admsing.mode is "alt" then change status of row to "alt or to "new". Color the cell, to show failed rows/cells
 
         Dim s1 As String
         s1 = dr.Tag
@@ -480,7 +480,7 @@ err:
             End If
         End If
 
-        ' if admsing.mode is "new" then insert default values if value in cell is Null L25
+        ' if admsing.mode is "new" then insert default values if value in cell is Null
 
         Dim ind1 As Short
         ' Parameters are enumerated in column order, so ind1 counts from 0 and matches the
@@ -508,9 +508,9 @@ err:
         ' row.
         If s1 = "" Then dr.Tag = "new"
 
-        ' if the tag for the row is Null then if the value in the current cell is not null then change the tad to "new" L20
+        ' if the tag for the row is Null then if the value in the current cell is not null then change the tad to "new"
 
-        ' Enforce value from code for indexed cells (??)L49
+        ' Enforce value from code for indexed cells (??)
         Dim ind As Short = c.ParentColumn.Index + 1
 
         If adm.ParmOK(ind) Then
