@@ -767,8 +767,8 @@ L0:
     If Mode = "alt" Then
 
       For Each drow In xgcol_0.DataRows
-        If CType(drow, DataRow).Tag = "new" Then
-          CType(drow, DataRow).BackColor = Color.Yellow
+        If drow.Tag = "new" Then
+          drow.BackColor = Color.Yellow
         End If
       Next drow
     End If
