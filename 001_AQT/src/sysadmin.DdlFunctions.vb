@@ -15,7 +15,6 @@ Partial Module sysadmin
         On Error Resume Next
         'Select Case
         Dim verb As String
-        Dim action_verb As String
 
         Select Case Mode
             Case "new"
@@ -30,8 +29,7 @@ Partial Module sysadmin
             Case Else
                 verb = ""
         End Select
-        action_verb = db.Name & " - " & verb & adm_gen_sql_obj(db, adm.Caption, adm)
-        Return action_verb
+        Return db.Name & " - " & verb & adm_gen_sql_obj(db, adm.Caption, adm)
     End Function
 
     ''' <summary>
