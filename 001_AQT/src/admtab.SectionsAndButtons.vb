@@ -419,8 +419,7 @@ err_handler:
     Private Sub new_relobj(ByVal index As Integer)
         Try
             If check_has_tabname() = False Then Exit Sub
-            Dim xg As Xceed.Grid.GridControl = get_xglist(index)
-            show_relobject(xg, "new")
+            show_relobject(get_xglist(index), "new")
         Catch ex As Exception
             err_msg_simple("admtab > comnewind_Click: ", ex.Message, "")
         End Try
