@@ -11,7 +11,6 @@ Partial Module sysadmin
         '   Value=parm value
         '   Value2=The value from adm(1)
         On Error GoTo err_handler
-        Dim s As String
         Dim adm_obj1_parm As admparm
         Dim adm_obj2_parm As admparm
         Dim matched As Boolean
@@ -167,8 +166,7 @@ match_loop_next:
 
         '-------------------------------------------------------------------------------------------
         If dbug Then
-            s = "adm_compare_one_obj"
-            mod_trace(s, "---------->Comparing " & adm(0).fullname & " to " & adm(1).fullname, "comp=" & s1 & "=" & s2, "NumParms=" & adm(0).Parameters.Count, "Status=" & p, "", "", "", "")
+            mod_trace("adm_compare_one_obj", "---------->Comparing " & adm(0).fullname & " to " & adm(1).fullname, "comp=" & s1 & "=" & s2, "NumParms=" & adm(0).Parameters.Count, "Status=" & p, "", "", "", "")
         End If
         '-------------------------------------------------------------------------------------------
         Exit Function
