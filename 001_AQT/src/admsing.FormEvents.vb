@@ -532,10 +532,7 @@ mencase_err:
 	
 	
 	Public Sub mengcopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengcopy.Click
-		Dim xg As Xceed.Grid.GridControl
-		
-		xg = getcurrentxg()
-        do_copy_new_xg(xg, statm, dbamdi, False, Nothing, False, False, False, False)
+        do_copy_new_xg(getcurrentxg(), statm, dbamdi, False, Nothing, False, False, False, False)
 	End Sub
 	
 	
