@@ -111,9 +111,7 @@ errhand:
 			ctrlstring = "Del Row"
 			dr.BackColor = System.Drawing.Color.White
 
-			Dim nf As System.Drawing.Font
-			nf = New System.Drawing.Font(dr.Font, System.Drawing.FontStyle.Regular)
-			dr.Font = nf
+			dr.Font = New System.Drawing.Font(dr.Font, System.Drawing.FontStyle.Regular)
 
 			adm_set_readonly_onerow_xg(db, Mode, dr, LookupAttribute)
 
