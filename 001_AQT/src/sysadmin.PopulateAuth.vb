@@ -143,7 +143,7 @@ Partial Module sysadmin
                 query_results_cols = querycols
                 comabort.Enabled = True
                 ' FetchOne returns 0 for each row read. Any other value ends the loop.
-                Do While qu.FetchOne(FieldName, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False) = 0
+                Do While qu.FetchOne(FieldName, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False) = SQL_SUCCESS
                     j = j + 1
                     For k = 1 To querycols
                         ' Null columns become empty strings so the comparisons below treat them as

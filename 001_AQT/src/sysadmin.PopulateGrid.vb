@@ -173,7 +173,7 @@ Partial Module sysadmin
         ' error at endquery.
         rc = rs.FetchOne(qval, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False)
 
-        Do While rc = 0
+        Do While rc = SQL_SUCCESS
             ' In SQL-value mode, only the first column of the first row is put into the edit
             ' control, and the grid is left unchanged.
             If do_sqlval Then
@@ -320,14 +320,14 @@ Partial Module sysadmin
 endquery:
         If Not rs Is Nothing Then
 
-            If rc <> 100 And rc <> 0 Then
+            If rc <> SQL_NO_DATA_FOUND And rc <> SQL_SUCCESS Then
                 ' The error text is read before CloseQuery releases the query.
                 errmsg = rs.GetError()
             End If
             rs.CloseQuery(calling, True)
             rs = Nothing
 
-            If rc <> 100 And rc <> 0 Then
+            If rc <> SQL_NO_DATA_FOUND And rc <> SQL_SUCCESS Then
                 GoTo alloutx
             End If
         End If

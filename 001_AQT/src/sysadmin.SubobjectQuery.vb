@@ -125,7 +125,7 @@ Partial Module sysadmin
                 Cursor.Current = Cursors.WaitCursor
                 'now start fetching rows from the subobject's queries
 
-                Do While aqtquery.FetchOne(values, 10000, Nothing, False, False, True, False, False, True, "", "", "", False, False) = 0 And queryno < 200
+                Do While aqtquery.FetchOne(values, 10000, Nothing, False, False, True, False, False, True, "", "", "", False, False) = SQL_SUCCESS And queryno < 200
                     If dbug Then ftime = ftime + (DateAndTime.Timer - start_time)
                     queryrows = queryrows + 1
                     szz = 1
@@ -390,7 +390,7 @@ en:
                 fldlist(colno) = colinfo.colname
             Next
             statmsg.Text = tstr
-            Do While aqtquery.FetchOne(retr, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False) = 0
+            Do While aqtquery.FetchOne(retr, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False) = SQL_SUCCESS
                 ' The display text comes from column splitval, formatted with the whole row
                 ' available.
                 dstring = adm_gen_sql_obj(db, retr(splitval), adm, genflag1, genflag2, 0, Nothing, Nothing, False, False, 1, retr, fldlist, qcnt, False)
