@@ -323,7 +323,7 @@ skip_add:
                                         ByRef coltype2 As String, _
                                         ByRef has_len As Boolean, _
                                         ByRef has_scale As Boolean) As Boolean
-        Dim argh As String = ""
+        Dim dbtype2 As String = ""
         ' Length and scale default to True when coltype1 is not a known type in dbg1.
         has_len = True
         has_scale = True
@@ -348,13 +348,13 @@ skip_add:
                                           adm_fiddle_coltype(dbtype1), _
                                           CompareMethod.Text) = 0
             If Not compare_column_type Then
-                argh = convert_coltype(dbg1, dbg2, coltype1)
-                compare_column_type = StrComp(adm_fiddle_coltype(argh), _
+                dbtype2 = convert_coltype(dbg1, dbg2, coltype1)
+                compare_column_type = StrComp(adm_fiddle_coltype(dbtype2), _
                                               adm_fiddle_coltype(coltype2), _
                                               CompareMethod.Text) = 0
             End If
             If Not compare_column_type Then
-                compare_column_type = StrComp(argh, dbtype1, _
+                compare_column_type = StrComp(dbtype2, dbtype1, _
                                               CompareMethod.Text) = 0
             End If
         End If
