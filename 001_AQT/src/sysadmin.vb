@@ -245,7 +245,7 @@ err_handler:
         adm_compare_set_result_xg = False
         Dim names_ok As Boolean
         Dim firstrow As Xceed.Grid.DataRow
-        Dim fudge As String = ""
+        Dim result_detail As String = ""
 
         ' The icons are built once and then reused by every later call. Each Tag holds the text
         ' that stands for the icon.
@@ -316,8 +316,8 @@ err_handler:
 
                 ' Compare_Result is text split at Chr(1). Only the part after the split is kept in
                 ' the cell Tag, for display of the details.
-                split_two(parms, Chr(1), common, fudge, True)
-                If Not (firstrow Is Nothing) Then firstrow.Cells(colno + 1).Tag = fudge
+                split_two(parms, Chr(1), common, result_detail, True)
+                If Not (firstrow Is Nothing) Then firstrow.Cells(colno + 1).Tag = result_detail
 
 
             End If
