@@ -142,7 +142,7 @@ err_trap:
         Dim success As Boolean
         Dim i, src_col As Short
         Dim rw1, src_row As Short
-        Dim retire As Short
+        Dim alt_col As Short
         Dim p As admparm
         Dim src_type As String
         Dim no_queries As Short
@@ -179,7 +179,7 @@ err_trap:
                     ' altered cell, with 0 for none.
                     src_col = adm_sql(i).source_num1 - 1
                     src_row = adm_sql(i).source_num2
-                    retire = adm_sql(i).source_num3
+                    alt_col = adm_sql(i).source_num3
                     xg = get_xgcol(src_col)
                     ' A missing grid ends the processing of all remaining results, not just this
                     ' one.
@@ -195,11 +195,11 @@ err_trap:
                             ' later results still match.
                             row.Visible = False
                         Else 'update altcode
-                            If retire > 0 Then
-                                row.Cells(retire - 1).ResetBackColor()
+                            If alt_col > 0 Then
+                                row.Cells(alt_col - 1).ResetBackColor()
                                 ' The cell Tag keeps the committed value as the baseline for that
                                 ' cell.
-                                row.Cells(retire - 1).Tag = row.Cells(retire - 1).Value
+                                row.Cells(alt_col - 1).Tag = row.Cells(alt_col - 1).Value
                             End If
                         End If
                     End If
