@@ -24,7 +24,7 @@ Partial Module sysadmin
         Dim genflag1, genflag2 As Boolean
         Dim tstr As String
         Dim queryrows, tot_rows As Integer
-        Dim splitval, szz As Short
+        Dim splitval, out_rows As Short
         Dim ii As Integer
         Dim queryno As Short
 
@@ -128,7 +128,7 @@ Partial Module sysadmin
                 Do While aqtquery.FetchOne(values, 10000, Nothing, False, False, True, False, False, True, "", "", "", False, False) = SQL_SUCCESS And queryno < 200
                     If dbug Then ftime = ftime + (DateAndTime.Timer - start_time)
                     queryrows = queryrows + 1
-                    szz = 1
+                    out_rows = 1
                     ' Only the first row is used. The text between the first "(" in column 1 and
                     ' the next ")" becomes one row per comma-separated item, with spaces removed.
                     ' For example, "IX (A, B)" gives "A", then "B", each followed by ChrW(4).
@@ -172,19 +172,19 @@ next_group:
                     ElseIf admq.query_flag = "invert" Then
                         ' Collects up to 10 non-Nothing columns of the row. Each one is then
                         ' emitted as its own output row through the loop below.
-                        szz = 0
+                        out_rows = 0
                         'note- invert only handles results being inverted1 column at a time max no opf fields=10
                         For ii = 1 To qcnt
-                            If (Not values(ii) Is Nothing) And szz < 10 Then
-                                szz = szz + 1
-                                prall(szz) = values(ii)
+                            If (Not values(ii) Is Nothing) And out_rows < 10 Then
+                                out_rows = out_rows + 1
+                                prall(out_rows) = values(ii)
                                 values(ii) = ""
                             End If
                         Next ii
                     End If
-                    ' szz is 1 for ordinary rows, giving one output row per fetched row. For
+                    ' out_rows is 1 for ordinary rows, giving one output row per fetched row. For
                     ' "invert" it is the number of collected columns.
-                    For ctr = 1 To szz '>1 means invert operation needed
+                    For ctr = 1 To out_rows '>1 means invert operation needed
                         If admq.query_flag = "invert" Then
                             ' Column 2 is cleared so that each inverted row carries only the one
                             ' value in column 1.
