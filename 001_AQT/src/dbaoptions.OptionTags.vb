@@ -461,7 +461,7 @@ handle_err:
         txtsynfont.Text = sql_fontname
         txtsynfs.Text = CStr(sql_fontsize)
         chksynmbold.CheckState = IIf(sql_fontbold, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
-        chksynttab.CheckState = CShort(syntax_tabs)
+        chksynttab.CheckState = syntax_tabs
         txtsynts.Text = CStr(syntax_numtabs)
         ' Only a value of exactly 1 checks the box; any other value leaves it unchecked.
         If opt.SQL_AutoIndent.value = 1 Then
@@ -532,8 +532,8 @@ handle_err:
     Private Sub chkdrivers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkdrivers.CheckStateChanged
         Dim driver_str As String
         If Not chkdrivers.Enabled Then Exit Sub
-        fpdriver.Visible = CBool(chkdrivers.Checked)
-        comallowc(1).Enabled = CBool(chkdrivers.Checked)
+        fpdriver.Visible = chkdrivers.Checked
+        comallowc(1).Enabled = chkdrivers.Checked
         driver_str = get_driverlist()
         If Not chkdrivers.Checked Then
             If Not formload Then
