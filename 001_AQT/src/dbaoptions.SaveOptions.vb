@@ -175,7 +175,7 @@ Partial Friend Class dbaoptions
                 If move_files("*.*", olddefdir, dfltdir, i, False) Then
                     MsgBox(CStr(i) & " files copied OK", MsgBoxStyle.Information)
                 Else
-                    MsgBox("Copy failed after copying " & i & " files. Files of the same names may already exist in the directory.", 48)
+                    MsgBox("Copy failed after copying " & i & " files. Files of the same names may already exist in the directory.", MsgBoxStyle.Exclamation)
                 End If
             End If
             ' The lobs folder is moved under the new default folder whether or not the user chose
@@ -274,7 +274,7 @@ Partial Friend Class dbaoptions
             apply_colors()
             ' A CheckState of 1 is Checked. syntax_autoindent takes -1 for on and 0 for off, while
             ' the option stores 1 or 0.
-            If chksynti.CheckState = 1 Then
+            If chksynti.CheckState = System.Windows.Forms.CheckState.Checked Then
                 syntax_autoindent = -1
                 opt.SQL_AutoIndent.value = 1
             Else
