@@ -126,7 +126,7 @@ vb_hyp_err:
         signon_pwd = txtpass.Text
         Dim database As String
         Dim prompt_type As Short
-        If chkdbs.CheckState = 0 And Len(txtdbs.Text) > 0 Then
+        If chkdbs.CheckState = System.Windows.Forms.CheckState.Unchecked And Len(txtdbs.Text) > 0 Then
             database = txtdbs.Text
         Else
             database = ""
@@ -142,7 +142,7 @@ vb_hyp_err:
         End If
         ' Ticking the no-password box sends an empty password. Otherwise, a blank password also
         ' blanks the user id.
-        If chkpass.CheckState = 1 Then
+        If chkpass.CheckState = System.Windows.Forms.CheckState.Checked Then
             signon_pwd = ""
             If Len(signon_uid) = 0 Then
             End If
@@ -158,9 +158,9 @@ vb_hyp_err:
         End If
         ' Prompt type is 2 for chkprompt and 1 for chkprompt2; chkprompt takes priority when both
         ' are ticked.
-        If chkprompt.CheckState = 1 Then
+        If chkprompt.CheckState = System.Windows.Forms.CheckState.Checked Then
             prompt_type = 2
-        ElseIf chkprompt2.CheckState = 1 Then
+        ElseIf chkprompt2.CheckState = System.Windows.Forms.CheckState.Checked Then
             prompt_type = 1
         Else
             prompt_type = 0
@@ -391,9 +391,9 @@ vb_hyp_err:
         Call init_menubar(MainMenu1)
         i = i + 1
         If sqldbs = "" Then
-            chkdbs.CheckState = 1
+            chkdbs.CheckState = System.Windows.Forms.CheckState.Checked
         Else
-            chkdbs.CheckState = 0
+            chkdbs.CheckState = System.Windows.Forms.CheckState.Unchecked
             txtdbs.Text = sqldbs
         End If
         ' Reads the Flags digits by position. If a saved value is shorter than five digits, Mid
