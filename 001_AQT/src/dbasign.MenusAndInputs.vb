@@ -13,8 +13,7 @@ Partial Friend Class dbasign
 
     Private Sub lvrecent_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles lvrecent.ColumnClick
         'lv sort
-        Dim this_col As Integer = eventArgs.Column
-        lv_sort(lvrecent, this_col, lvrecent_so)
+        lv_sort(lvrecent, eventArgs.Column, lvrecent_so)
     End Sub
 
     Private Sub lvrecent_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvrecent.DoubleClick
@@ -264,8 +263,7 @@ err_handler:
     End Sub
     Private Sub txtpass_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtpass.TextChanged
         ' Once the box is emptied, the show-password checkbox is usable again.
-        Dim current_state As Boolean = (VB.Len(Me.txtpass.Text) = 0)
-        If current_state Then 'whole thing was removed, so re-enable the show pwd control, so char shows if any added
+        If VB.Len(Me.txtpass.Text) = 0 Then 'whole thing was removed, so re-enable the show pwd control, so char shows if any added
             Me.chkshowpw.Enabled = True
         End If
         ' Any text other than the exact placeholder clears Tag, so only the untouched placeholder

@@ -556,8 +556,7 @@ vb_hyp_err:
         eventArgs.CancelEdit = Cancel
     End Sub
     Private Sub lvdbs_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles lvdbs.ColumnClick
-        Dim ColumnHeader As Integer = eventArgs.Column
-        lv_sort(lvdbs, ColumnHeader, lvdbs_so)
+        lv_sort(lvdbs, eventArgs.Column, lvdbs_so)
     End Sub
     Private Sub lvdbs_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvdbs.DoubleClick
         Try
