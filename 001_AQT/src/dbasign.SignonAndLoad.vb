@@ -61,7 +61,7 @@ Partial Friend Class dbasign
         Dim rp As DB_list_type
         Dim newnum, tidx As Short
         Dim section, valuename, value As String
-        Dim iatbelowschema, iwriteminihkcu, idonthkiv As Boolean
+        Dim machine_key, machine_key_only, deleted_syskey As Boolean
 
         ts = Val(txtrecent.Text)
         ' An unchanged value skips saving and reloading. Val of non-numeric text gives 0, which is
@@ -87,10 +87,10 @@ Partial Friend Class dbasign
             section = "Options"
             valuename = "NumRecent"
             value = CStr(ts)
-            iatbelowschema = False
-            iwriteminihkcu = False
-            idonthkiv = False
-            Call Save_Setting(section, valuename, value, iatbelowschema, iwriteminihkcu, idonthkiv)
+            machine_key = False
+            machine_key_only = False
+            deleted_syskey = False
+            Call Save_Setting(section, valuename, value, machine_key, machine_key_only, deleted_syskey)
             Call load_recent()
         End If
         Call flash_caption(comset)
@@ -186,20 +186,20 @@ vb_hyp_err:
         signon(signon_dbs, signon_uid, signon_pwd, database, prompt_type, conn, cmboracleuser.Text)
         If signedonok Then
             Dim section, valuename, value As String
-            Dim iatbelowschema, iwriteminihkcu, idonthkiv As Boolean
+            Dim machine_key, machine_key_only, deleted_syskey As Boolean
             section = "Signon"
             valuename = "Uid"
-            iatbelowschema = False
-            iwriteminihkcu = False
-            idonthkiv = False
-            Call Save_Setting(section, valuename, signon_uid, iatbelowschema, iwriteminihkcu, idonthkiv)
+            machine_key = False
+            machine_key_only = False
+            deleted_syskey = False
+            Call Save_Setting(section, valuename, signon_uid, machine_key, machine_key_only, deleted_syskey)
             section = "Signon"
             valuename = "Dbs"
             value = txtsys.Text
-            idonthkiv = False
-            iwriteminihkcu = False
-            iatbelowschema = False
-            Call Save_Setting(section, valuename, value, iatbelowschema, iwriteminihkcu, idonthkiv)
+            deleted_syskey = False
+            machine_key_only = False
+            machine_key = False
+            Call Save_Setting(section, valuename, value, machine_key, machine_key_only, deleted_syskey)
 
             ' After an expired-password retry, prompted signon is turned off before the flags are
             ' built, so the forced prompt is not saved.
@@ -212,28 +212,28 @@ vb_hyp_err:
             sflags = CStr(chkpass.CheckState) & chkprompt.CheckState & chkprompt2.CheckState & sdircon & chkrpass.CheckState & IIf(fpmore.Visible = True, 1, 0) & chksetpwd.CheckState
             section = "Signon"
             valuename = "Flags"
-            iatbelowschema = False
-            iwriteminihkcu = False
-            idonthkiv = False
-            Call Save_Setting(section, valuename, sflags, iatbelowschema, iwriteminihkcu, idonthkiv)
+            machine_key = False
+            machine_key_only = False
+            deleted_syskey = False
+            Call Save_Setting(section, valuename, sflags, machine_key, machine_key_only, deleted_syskey)
             ' sqldbs is saved only when the box is unticked and text is present. Otherwise it is
             ' cleared, so the next load ticks chkdbs again.
             If chkdbs.CheckState = System.Windows.Forms.CheckState.Unchecked And txtdbs.Text <> "" Then
                 section = "Signon"
                 valuename = "sqldbs"
                 value = Trim(txtdbs.Text)
-                iatbelowschema = False
-                iwriteminihkcu = False
-                idonthkiv = False
-                Call Save_Setting(section, valuename, value, iatbelowschema, iwriteminihkcu, idonthkiv)
+                machine_key = False
+                machine_key_only = False
+                deleted_syskey = False
+                Call Save_Setting(section, valuename, value, machine_key, machine_key_only, deleted_syskey)
             Else
                 section = "Signon"
                 valuename = "sqldbs"
                 value = ""
-                iatbelowschema = False
-                iwriteminihkcu = False
-                idonthkiv = False
-                Call Save_Setting(section, valuename, value, iatbelowschema, iwriteminihkcu, idonthkiv)
+                machine_key = False
+                machine_key_only = False
+                deleted_syskey = False
+                Call Save_Setting(section, valuename, value, machine_key, machine_key_only, deleted_syskey)
             End If
             If chkshowpw.Checked Then
                 chkshowpw.Checked = False
