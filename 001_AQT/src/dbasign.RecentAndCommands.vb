@@ -496,9 +496,9 @@ load_recent_err:
             Exit Sub
         End If
 
-        Dim strDynamic1 As String
+        Dim dsn_attributes As String
         ' SQLConfigDataSource expects an attribute list ended by two null characters.
-        strDynamic1 = "DSN=" & dsn & Chr(0) & Chr(0)
+        dsn_attributes = "DSN=" & dsn & Chr(0) & Chr(0)
 
         ' Removing a Recent entry (index 3) needs no driver. The other actions stop when no driver
         ' is found.
@@ -515,18 +515,18 @@ load_recent_err:
 
 
                 If is_sys_dsn(dsn) Then
-                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_CONFIG_SYS_DSN, driver, strDynamic1)
+                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_CONFIG_SYS_DSN, driver, dsn_attributes)
                 Else
-                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_CONFIG_DSN, driver, strDynamic1)
+                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_CONFIG_DSN, driver, dsn_attributes)
                 End If
             Case 1 'remove
                 Dim system_dsn As Boolean = is_sys_dsn(dsn)
                 If MsgBox("Delete " & IIf(system_dsn, "System", "User") & "-Datasource " & dsn & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
                 If system_dsn Then
-                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_REMOVE_SYS_DSN, driver, strDynamic1)
+                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_REMOVE_SYS_DSN, driver, dsn_attributes)
                 Else
-                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_REMOVE_DSN, driver, strDynamic1)
+                    config = ODBC.SQLConfigDataSource(Me.Handle, SQLFlag.ODBC_REMOVE_DSN, driver, dsn_attributes)
                 End If
                 ' The list is reloaded so the removed DSN disappears.
                 menref_Click()
@@ -599,29 +599,29 @@ config_error:
     Private Sub comnew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comnew.Click, btnnew.Click
         Try
             Dim newdsn As String
-            Dim temp5 As Collection
-            Dim temp6, temp7 As aqtdb_DataSource
+            Dim sources_before As Collection
+            Dim ds_before, ds_now As aqtdb_DataSource
             Dim item2 As ListViewItem
             Dim found As Boolean
 
             newdsn = ""
             ' The data sources are snapshotted before the dialog opens, and the first name missing
             ' from the snapshot is taken as the new DSN.
-            temp5 = dbenv.GetDataSources()
+            sources_before = dbenv.GetDataSources()
             dbadbsnew.ShowDialog()
-            For Each temp7 In dbenv.GetDataSources()
+            For Each ds_now In dbenv.GetDataSources()
                 found = False
-                For Each temp6 In temp5
-                    If temp6.DataSourceName = temp7.DataSourceName Then
+                For Each ds_before In sources_before
+                    If ds_before.DataSourceName = ds_now.DataSourceName Then
                         found = True
                         Exit For
                     End If
-                Next temp6
+                Next ds_before
                 If Not found Then
-                    newdsn = temp7.DataSourceName
+                    newdsn = ds_now.DataSourceName
                     Exit For
                 End If
-            Next temp7
+            Next ds_now
 
             menref_Click()
             If optstype(1).Checked Then optstype(0).Checked = True
