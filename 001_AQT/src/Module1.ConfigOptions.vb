@@ -11,82 +11,82 @@ Partial Module Module1
             ct = 0 'db2400 
             ' Several product names share one ini name, adm name and type code, such as the three
             ' db2400 entries here, so one setup serves products that report different names.
-            config_add_entry(CShort(ct), "DB2/4", "db2400", "db2400_adm", "4")
+            config_add_entry(ct, "DB2/4", "db2400", "db2400_adm", "4")
             ct = 1 'db2400
-            config_add_entry(CShort(ct), "DB2 UDB", "db2400", "db2400_adm", "4")
+            config_add_entry(ct, "DB2 UDB", "db2400", "db2400_adm", "4")
             ct = 2 'db2400
-            config_add_entry(CShort(ct), "AS", "db2400", "db2400_adm", "4")
+            config_add_entry(ct, "AS", "db2400", "db2400_adm", "4")
             ct = 3 'db2390 
-            config_add_entry(CShort(ct), "DB2/MVS", "db2390", "db2390_adm", "3")
+            config_add_entry(ct, "DB2/MVS", "db2390", "db2390_adm", "3")
             ct = 4 'db2udb 
-            config_add_entry(CShort(ct), "DB2/", "db2udb", "db2udb_adm", "D")
+            config_add_entry(ct, "DB2/", "db2udb", "db2udb_adm", "D")
             ct = 5 'db2390
-            config_add_entry(CShort(ct), "DB2", "db2390", "db2390_adm", "3")
+            config_add_entry(ct, "DB2", "db2390", "db2390_adm", "3")
             ct = 6 'oracle
-            config_add_entry(CShort(ct), "ORA", "oracle", "oracle_adm", "O")
+            config_add_entry(ct, "ORA", "oracle", "oracle_adm", "O")
             ct = 7
-            config_add_entry(CShort(ct), "SQL Server", "sybasee", "sybasee_adm", "E")
+            config_add_entry(ct, "SQL Server", "sybasee", "sybasee_adm", "E")
             ct = 8
-            config_add_entry(CShort(ct), "Microsoft SQL", "sqlserver", "sqlserver_adm", "M")
+            config_add_entry(ct, "Microsoft SQL", "sqlserver", "sqlserver_adm", "M")
             ct = 9 'sybasea
-            config_add_entry(CShort(ct), "Sybase SQL Any", "sybasea", "sybasea_adm", "S")
+            config_add_entry(ct, "Sybase SQL Any", "sybasea", "sybasea_adm", "S")
             ct = SQL_ODBC_VER 'mysql
-            config_add_entry(CShort(ct), "MySQL", "mysql", "mysql_adm", "Y")
+            config_add_entry(ct, "MySQL", "mysql", "mysql_adm", "Y")
             ct = SQL_ROW_UPDATES
-            config_add_entry(CShort(ct), "SQLBASE", "sqlbase", "sqlbase_adm", "B")
+            config_add_entry(ct, "SQLBASE", "sqlbase", "sqlbase_adm", "B")
             ct = SQL_ODBC_SAG_CLI_CONFORMANCE
-            config_add_entry(CShort(ct), "Gupta", "sqlbase", "sqlbase_adm", "B")
+            config_add_entry(ct, "Gupta", "sqlbase", "sqlbase_adm", "B")
             ct = SQL_SERVER_NAME 'informix
-            config_add_entry(CShort(ct), "INFORMIX", "informix", "informix_adm", "I")
+            config_add_entry(ct, "INFORMIX", "informix", "informix_adm", "I")
             ct = SQL_SEARCH_PATTERN_ESCAPE 'sybasea
-            config_add_entry(CShort(ct), "Adaptive Server", "sybasea", "sybasea_adm", "S")
+            config_add_entry(ct, "Adaptive Server", "sybasea", "sybasea_adm", "S")
             ct = SQL_ODBC_SQL_CONFORMANCE 'pervasive
-            config_add_entry(CShort(ct), "Pervasive", "pervasive", "pervasive_adm", "V")
+            config_add_entry(ct, "Pervasive", "pervasive", "pervasive_adm", "V")
             ct = 16 'postgresql
-            config_add_entry(CShort(ct), "Postgres", "postgresql", "postgresql_adm", "P")
+            config_add_entry(ct, "Postgres", "postgresql", "postgresql_adm", "P")
             ct = SQL_DBMS_NAME 'access
-            config_add_entry(CShort(ct), "Access", "", "access_adm", "A")
+            config_add_entry(ct, "Access", "", "access_adm", "A")
             ct = SQL_DBMS_VER
-            config_add_entry(CShort(ct), "XDB", "db2390", "db2390_adm", "X")
+            config_add_entry(ct, "XDB", "db2390", "db2390_adm", "X")
             'Version 8.6
             ct = SQL_ACCESSIBLE_TABLES
-            config_add_entry(CShort(ct), "Sybase SQL IQ", "sybaseiq", "sybaseiq_adm", "Q")
+            config_add_entry(ct, "Sybase SQL IQ", "sybaseiq", "sybaseiq_adm", "Q")
             ct = SQL_ACCESSIBLE_PROCEDURES
             ' Firebird and Interbase both use the interbase setup with no adm name.
-            config_add_entry(CShort(ct), "Firebird", "interbase", "", "F")
+            config_add_entry(ct, "Firebird", "interbase", "", "F")
             ct = SQL_PROCEDURES
-            config_add_entry(CShort(ct), "Interbase", "interbase", "", "F")
+            config_add_entry(ct, "Interbase", "interbase", "", "F")
             ct = SQL_CONCAT_NULL_BEHAVIOR
-            config_add_entry(CShort(ct), "MaxDB", "maxdb", "", "Z")
+            config_add_entry(ct, "MaxDB", "maxdb", "", "Z")
             ct = SQL_CURSOR_COMMIT_BEHAVIOR
-            config_add_entry(CShort(ct), "SAP", "maxdb", "", "Z")
+            config_add_entry(ct, "SAP", "maxdb", "", "Z")
             ct = SQL_CURSOR_ROLLBACK_BEHAVIOR
-            config_add_entry(CShort(ct), "Netezza", "netezza", "", "N")
+            config_add_entry(ct, "Netezza", "netezza", "", "N")
             ct = SQL_DATA_SOURCE_READ_ONLY
-            config_add_entry(CShort(ct), "SQL Anywhere", "sybasea", "sybasea_adm", "S")
+            config_add_entry(ct, "SQL Anywhere", "sybasea", "sybasea_adm", "S")
             ct = SQL_DEFAULT_TXN_ISOLATION
-            config_add_entry(CShort(ct), "CA-IDMS", "idms", "", "C")
+            config_add_entry(ct, "CA-IDMS", "idms", "", "C")
             ct = SQL_EXPRESSIONS_IN_ORDERBY
-            config_add_entry(CShort(ct), "*SQL/MX", "hpsqlmx", "", "H")
+            config_add_entry(ct, "*SQL/MX", "hpsqlmx", "", "H")
             ct = SQL_IDENTIFIER_CASE
-            config_add_entry(CShort(ct), "Tandem NonStop SQL", "hpsqlmp", "", "MP")
+            config_add_entry(ct, "Tandem NonStop SQL", "hpsqlmp", "", "MP")
             ct = SQL_IDENTIFIER_QUOTE_CHAR
-            config_add_entry(CShort(ct), "RedBrick", "redbrick", "", "RB")
+            config_add_entry(ct, "RedBrick", "redbrick", "", "RB")
             ct = SQL_MAX_COLUMN_NAME_LEN
-            config_add_entry(CShort(ct), "OpenEdge", "progress", "", "PR")
+            config_add_entry(ct, "OpenEdge", "progress", "", "PR")
             ct = SQL_MAX_CURSOR_NAME_LEN
-            config_add_entry(CShort(ct), "EXASol", "exasol", "", "EX")
+            config_add_entry(ct, "EXASol", "exasol", "", "EX")
             ct = SQL_MAX_OWNER_NAME_LEN
-            config_add_entry(CShort(ct), "Teradata", "teradata", "", "R")
+            config_add_entry(ct, "Teradata", "teradata", "", "R")
             ct = SQL_MAX_PROCEDURE_NAME_LEN
-            config_add_entry(CShort(ct), "Sybase IQ", "sybaseiq", "sybaseiq_adm", "Q")
+            config_add_entry(ct, "Sybase IQ", "sybaseiq", "sybaseiq_adm", "Q")
             'v8.8 
             ct = SQL_MAX_QUALIFIER_NAME_LEN
-            config_add_entry(CShort(ct), "SQLite", "sqlite", "sqlite_adm", "SL")
+            config_add_entry(ct, "SQLite", "sqlite", "sqlite_adm", "SL")
             ct = SQL_MAX_TABLE_NAME_LEN
-            config_add_entry(CShort(ct), "ingres", "ingres", "ingres_adm", AQT_IN)
+            config_add_entry(ct, "ingres", "ingres", "ingres_adm", AQT_IN)
             ct = SQL_MULT_RESULT_SETS
-            config_add_entry(CShort(ct), "Greenplum", "postgresql", "postgresql_adm", "P")
+            config_add_entry(ct, "Greenplum", "postgresql", "postgresql_adm", "P")
         End If
         If loadnew Then
             'INCLUDE NAME CONVERSION
