@@ -38,7 +38,7 @@ Partial Module Module1
 
 
                     rc = dbdbref.Disconnect
-                    If rc <> 0 And rc <> 1 Then
+                    If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                         Dim err1 As String = dbdbref.GetError
                         batch_message("Error disconnecting from database " & dblistitem.Name)
                         batch_message(err1)

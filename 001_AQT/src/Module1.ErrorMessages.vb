@@ -118,7 +118,7 @@ Partial Module Module1
             sqlstate = q.GetSQLState()
             ' Return codes 0 and 1 both count as success; any other code takes the driver error
             ' text and clears procok.
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 result = q.GetError()
                 procok = False
             End If

@@ -382,7 +382,7 @@ init_err:
 			rc = db.dbobj.Disconnect
 			' Both disconnect and reconnect treat 0 and 1 as success. Any other value fetches the
 			' driver error text.
-			If rc <> 0 And rc <> 1 Then
+			If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
 				msg = db.dbobj.GetError
 				MsgBox("Note: error disconnecting from database " & db_name & vbNewLine & msg)
 			End If
