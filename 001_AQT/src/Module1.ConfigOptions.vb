@@ -454,9 +454,7 @@ ErrorHandler:
         '----------------------------------------------------
         'This surves for result set fname and for chart file name
         '----------------------------------------------------
-        Dim dstring As String
-        dstring = history_savedas_tostring(sqlsave_entry, grdfilename)
-        save_file_history(history_filename_new, dstring)
+        save_file_history(history_filename_new, history_savedas_tostring(sqlsave_entry, grdfilename))
     End Sub
     Public Function history_savedas_tostring(ByRef sqlsave_entry As String, ByRef grdfilename As String) As String
         '----------------------------------------------------
