@@ -365,7 +365,7 @@ local_error:
 
 
     Public Sub get_sqlmx_catschema(ByVal db As AQTDatabase, ByVal instancename As String)
-        Dim sqlo_name, tmpstr As String
+        Dim sqlo_name As String
         db.sqlmx_catschema = "DEFINITION_SCHEMA_VERSION_1200"
         db.sqlmx_node_catalog = ""
         Dim flen As Integer
@@ -384,9 +384,7 @@ local_error:
 
         db.sqlmx_node_catalog = "NONSTOP_SQLMX_" & sqlo_name
 
-        tmpstr = "SELECT DISTINCT SCHEMA_NAME FROM " & db.sqlmx_node_catalog & ".SYSTEM_SCHEMA.SCHEMATA WHERE SCHEMA_NAME LIKE 'DEFINITION_SCHEMA_VERSION%'"
-
-        disp_colinfo_array_new(db, tmpstr, Nothing, Nothing, True, "", "", "", Nothing, Nothing, -1, "")
+        disp_colinfo_array_new(db, "SELECT DISTINCT SCHEMA_NAME FROM " & db.sqlmx_node_catalog & ".SYSTEM_SCHEMA.SCHEMATA WHERE SCHEMA_NAME LIKE 'DEFINITION_SCHEMA_VERSION%'", Nothing, Nothing, True, "", "", "", Nothing, Nothing, -1, "")
         If query_results_cols > 0 And query_results_rows > 0 Then
             ' query_results is 1-based. With no rows, the default schema set above stays.
             db.sqlmx_catschema = query_results(1, 1) 'schema name
