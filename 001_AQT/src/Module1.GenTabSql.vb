@@ -468,7 +468,7 @@ local_error:
 
     Public Sub window_setpos_simple(ByRef f As System.Windows.Forms.Form, ByRef fType As Short, ByRef num As Short, Optional ByRef tabkey As String = "", Optional ByRef never_maximised As Boolean = False, Optional ByRef check_valid_pos As Boolean = False, Optional ByRef Dividor1 As Integer = Nothing, Optional ByRef Dividor2 As Integer = Nothing, Optional ByRef min_width As Integer = Nothing, Optional ByRef min_height As Integer = Nothing, Optional ByVal is_dbamdi_form As Boolean = False)
         On Error GoTo local_error
-        Dim numstr, fstr, wstr As String
+        Dim wstr As String
         Dim Top, Left, width, height, maxx As Integer
         Dim mywininfo As AQTWindowInfo
         Dim wstring_set As Boolean
@@ -629,9 +629,7 @@ local_error:
                 End If
         End Select
         If dbug Then
-            numstr = num.ToString
-            fstr = fType.ToString
-            Call mod_trace(loop_own, numstr, fstr, "top=" & Top.ToString, "left=" & Left.ToString, "width=" & width.ToString, "height=" & height.ToString, "max=" & posit_maxim.ToString, "")
+            Call mod_trace(loop_own, num.ToString, fType.ToString, "top=" & Top.ToString, "left=" & Left.ToString, "width=" & width.ToString, "height=" & height.ToString, "max=" & posit_maxim.ToString, "")
         End If
         Exit Sub
 
