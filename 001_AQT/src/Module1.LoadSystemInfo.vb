@@ -70,7 +70,6 @@ Partial Module Module1
         Dim colon_pos As Short
         Dim tmp_func As String
         Dim tmp_length As String
-        Dim err_line As String
         Dim expl
         Dim tmp_dispcoltype As display_coltype
         Dim exactmatch As Boolean
@@ -813,9 +812,8 @@ parmnumbererror:
 
                 ' A parameter error is reported with the line number and the original line, then
                 ' reading goes on with the next line. Nothing added before the error is removed.
-                err_line = "Error processing line " & linenum & " in file " & fname & vbCr &
-                            parmerrtext & vbCr & save_line
-                err_msg(err_line)
+                err_msg("Error processing line " & linenum & " in file " & fname & vbCr &
+                            parmerrtext & vbCr & save_line)
             End If
         Loop
 
