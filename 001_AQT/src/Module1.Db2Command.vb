@@ -246,15 +246,13 @@ cleanup1:
         Dim drivername As String
         Dim filename As String
         Dim fext As String
-        Dim fdir As String
         Dim idir As String
         Dim fname As String
         Dim mpwd As String
 
         dsn = ""
         fext = file_ext(D)
-        fdir = file_dir(D)
-        idir = remove_last_char(fdir, "\")
+        idir = remove_last_char(file_dir(D), "\")
         fname = file_fname(D)
         mpwd = ""
         If fext = "mdb" Or fext = "accdb" Then
