@@ -420,14 +420,11 @@ Partial Module Module1
 
         On Error GoTo trace_error
 
-        Dim aqttxt As String
-
 
         ' Every line carries nine fields after the timestamp, separated by semicolons, with empty
         ' ones kept. Now is formatted with the current culture.
         If dbug Then
-            aqttxt = Now & ";" & p & ";" & p1 & ";" & p2 & ";" & p3 & ";" & p4 & ";" & p5 & ";" & p6 & ";" & p7 & ";" & p8
-            file_write_one_line(dbugfile, aqttxt, True, False)
+            file_write_one_line(dbugfile, Now & ";" & p & ";" & p1 & ";" & p2 & ";" & p3 & ";" & p4 & ";" & p5 & ";" & p6 & ";" & p7 & ";" & p8, True, False)
         End If
         Exit Sub
 
