@@ -154,32 +154,32 @@ Partial Module Module1
         'interprets SQL SELECT clause and returns formatted SQL
         On Error GoTo err_proc
 
-        Dim spellTemp As Collection
+        Dim union_parts As Collection
         Dim iTemp As Integer
-        Dim selectBit, spellEach, retstr As String
+        Dim selectBit, union_part, retstr As String
         Dim sunion As String = " union "
 
         ' Each part between " union " separators is formatted on its own and then joined with
         ' UNION lines.
-        spellTemp = splitup_line_coll(sql, sunion, True, True, True, "", False, True, False, False)
+        union_parts = splitup_line_coll(sql, sunion, True, True, True, "", False, True, False, False)
         ' Loop through all of the items in the collection.
         retstr = ""
-        For Each spellEach In spellTemp
+        For Each union_part In union_parts
             ' Text before the first "select" in a piece, such as "all " from "union all select",
             ' is kept and put back after "UNION". The search ignores case.
-            iTemp = InStr(1, spellEach, AQT_SELECT, CompareMethod.Text)
+            iTemp = InStr(1, union_part, AQT_SELECT, CompareMethod.Text)
             If iTemp > 0 Then
-                selectBit = Mid(spellEach, 1, iTemp - 1)
-                spellEach = Mid(spellEach, iTemp)
+                selectBit = Mid(union_part, 1, iTemp - 1)
+                union_part = Mid(union_part, iTemp)
             Else
                 selectBit = ""
             End If
-            spellEach = format_sql_select_one(db, spellEach, indent, rewrite)
+            union_part = format_sql_select_one(db, union_part, indent, rewrite)
             ' The first part gets no UNION prefix.
             If retstr <> "" Then
-                spellEach = "UNION " & selectBit & vbCrLf & spellEach
+                union_part = "UNION " & selectBit & vbCrLf & union_part
             End If
-            retstr = concat(retstr, spellEach, vbCrLf)
+            retstr = concat(retstr, union_part, vbCrLf)
         Next
 
         Return retstr
