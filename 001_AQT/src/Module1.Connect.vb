@@ -777,13 +777,13 @@ skip1:
 
             db.useodbc = (db.inifile = "") Or opt.use_odbc_functions(db)
 
-            rc = SQLGetFunctions(htemp, 60, fn_supported)
+            rc = SQLGetFunctions(htemp, SQL_API_SQLFOREIGNKEYS, fn_supported)
             db.supports_SQLForeignKeys = (fn_supported = SQL_TRUE)
-            rc = SQLGetFunctions(htemp, 65, fn_supported)
+            rc = SQLGetFunctions(htemp, SQL_API_SQLPRIMARYKEYS, fn_supported)
             db.supports_SQLPrimaryKey = (fn_supported = SQL_TRUE)
-            rc = SQLGetFunctions(htemp, 53, fn_supported)
+            rc = SQLGetFunctions(htemp, SQL_API_SQLSTATISTICS, fn_supported)
             db.supports_SQLStatistics = (fn_supported = SQL_TRUE)
-            rc = SQLGetFunctions(htemp, 70, fn_supported)
+            rc = SQLGetFunctions(htemp, SQL_API_SQLTABLEPRIVILEGES, fn_supported)
             db.supports_SQLTablePrivileges = (fn_supported = SQL_TRUE)
 
             step1 = step1 + 1
