@@ -391,11 +391,11 @@ procerr:
 
         ' Request 4 adds a system DSN, and 1 adds a user DSN only if that fails. A return of 0
         ' means failure.
-        retcode = SQLConfigDataSource(IntPtr.Zero, 4, driver_name, attrib_str)
+        retcode = SQLConfigDataSource(IntPtr.Zero, ODBC_ADD_SYS_DSN, driver_name, attrib_str)
 
         If retcode = 0 Then
 
-            retcode = SQLConfigDataSource(IntPtr.Zero, 1, driver_name, attrib_str)
+            retcode = SQLConfigDataSource(IntPtr.Zero, ODBC_ADD_DSN, driver_name, attrib_str)
         End If
 
 
