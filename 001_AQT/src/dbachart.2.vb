@@ -1,4 +1,0 @@
-Partial Class dbachart
-    Inherits System.Windows.Forms.Form
-
-End Class
