@@ -59,7 +59,7 @@ Module Database
         rc = dbobj.Commit()
         ' Return codes 0 and 1 are success. A failure is audited even when doaudit is False;
         ' doaudit only suppresses the success entry.
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             db_commit = dbobj.GetError
             If opt.audit_on(db) Then
                 do_audit_end(db, mod_name, "Failed " & db_commit, "", -1, True)
@@ -91,7 +91,7 @@ Module Database
                 t = 0
             End If
             rc = dbobj.SetIsolationMode(t)
-            If rc <> 0 And rc <> 1 Then db_isolation = dbobj.GetError
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then db_isolation = dbobj.GetError
         Catch ex As Exception
             db_isolation = ex.Message
         End Try
@@ -112,7 +112,7 @@ Module Database
         messag = do_msg(3, db)
         rc = dbobj.Rollback()
         ' Return codes 0 and 1 are success. A failure is audited even when doaudit is False.
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             db_rollback = dbobj.GetError
             If opt.audit_on(db) Then
                 do_audit_end(db, mod_name, "Failed " & db_rollback, "", -1, True)
@@ -137,7 +137,7 @@ Module Database
         rc = dbobj.SetTransMode(seton)
         ' Return codes 0 and 1 are success. The audit label includes the requested on/off value,
         ' and failures are audited regardless of doaudit.
-        If rc <> 0 And rc <> 1 Then
+        If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             db_trans = dbobj.GetError
             If opt.audit_on(db) Then
                 do_audit_end(db, "Transaction mode set " & seton, "Failed " & db_trans, "", -1, True)
@@ -230,7 +230,7 @@ Module Database
         Dim Errmsg As String
         ' 0 (SQL_SUCCESS) and 1 (SQL_SUCCESS_WITH_INFO) both count as success. Any other code,
         ' including 100, is treated as an error.
-        If doingrc <> 0 And doingrc <> 1 Then
+        If doingrc <> SQL_SUCCESS And doingrc <> SQL_SUCCESS_WITH_INFO Then
             Errmsg = q.GetError()
             sqlstate = q.GetSQLState()
 
@@ -245,7 +245,7 @@ Module Database
             GoTo L_done
         End If
 
-        If doingrc = 1 Then
+        If doingrc = SQL_SUCCESS_WITH_INFO Then
             If dodiag Then
                 diaginfo = q.GetDiagInfo()
             End If
@@ -270,7 +270,7 @@ Module Database
             GoTo L_skip2
         End If
 
-        If doingrc = 1 Then
+        If doingrc = SQL_SUCCESS_WITH_INFO Then
             ' SQLSTATE 01616 is only offered to the user as a chance to stop. In batch mode
             ' processing always continues.
             If q.GetSQLState() = "01616" And Not batchmode Then
@@ -291,13 +291,13 @@ Module Database
         If storedproc Then GoTo L_skip2 'no param info
 
         doingrc = q.GetParmInfo()
-        If doingrc <> 0 And doingrc <> 1 Then
+        If doingrc <> SQL_SUCCESS And doingrc <> SQL_SUCCESS_WITH_INFO Then
             mStrMessageText = q.GetError() 'get error
 
             GoTo L_done    'done
         End If
 
-        If doingrc = 1 Then     'warning
+        If doingrc = SQL_SUCCESS_WITH_INFO Then     'warning
             If dodiag Then
                 diaginfo = q.GetError()    'get warning text
             End If
@@ -510,7 +510,7 @@ E_handler:
         ' dodiag set, the diagnostic text replaces the error text.
         If qreturn_code Then
             local_msg = q.GetError()
-            If qreturn_code = 1 And dodiag Then
+            If qreturn_code = SQL_SUCCESS_WITH_INFO And dodiag Then
                 local_msg = q.GetDiagInfo()
             End If
             sqlstate = q.GetSQLState
@@ -563,7 +563,7 @@ L_done:
             ' The fifth argument receives the message length, which trims the buffer. Record
             ' indexes 1 to 8 are read until the first call that does not return 0.
             RetCode = SQLInstallerError(index, errorcode, errormsg, 255, nativeerror)
-            If RetCode = 0 Then
+            If RetCode = SQL_SUCCESS Then
                 SQLInstallErr = SQLInstallErr & Microsoft.VisualBasic.Left(errormsg, nativeerror) & vbCrLf
             Else
                 Exit For
@@ -1008,7 +1008,7 @@ E_handler:
                         ' Only rc 0 counts as reconnected. The logon database captured by
                         ' get_db_name is passed so the session returns to the same database.
                         rc = db.dbobj.ReConnect(My.Forms.dbamdi, db.logon_database)
-                        If rc = 0 Then
+                        If rc = SQL_SUCCESS Then
                             numreconnects = numreconnects + 1
                             db.have_disconnected = False
                             Return True
