@@ -86,9 +86,9 @@ Module Database
             ' Mode 1 is requested for uncommitted read and 0 otherwise. An exception is returned
             ' as the error text.
             If uncommitted_read Then
-                t = 1
+                t = aqtdbinterface.aqtdb.TransactionIsolation.ReadUncommitted
             Else
-                t = 0
+                t = aqtdbinterface.aqtdb.TransactionIsolation.ReadCommitted
             End If
             rc = dbobj.SetIsolationMode(t)
             If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then db_isolation = dbobj.GetError
