@@ -314,9 +314,9 @@ Partial Friend Class dbaconnect2
             ' lbldbtype is passed as the driver name. The data source list is reloaded whatever rc
             ' holds.
             If issys Then
-                rc = SQLConfigDataSource(Me.Handle, 6, dbt, strarg)
+                rc = SQLConfigDataSource(Me.Handle, ODBC_REMOVE_SYS_DSN, dbt, strarg)
             Else
-                rc = SQLConfigDataSource(Me.Handle, 3, dbt, strarg)
+                rc = SQLConfigDataSource(Me.Handle, ODBC_REMOVE_DSN, dbt, strarg)
             End If
             If rc = 0 Then MsgBox("Unable to delete data source " & dbs, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly)
             load_datasources()

@@ -599,9 +599,9 @@ NextDBS:
             ' 5 is ODBC_CONFIG_SYS_DSN and 2 is ODBC_CONFIG_DSN. lbldbtype holds the driver name
             ' passed to the call.
             If is_sys Then
-                rc = ODBC.SQLConfigDataSource(Me.Handle, 5, db_type, drivername)
+                rc = ODBC.SQLConfigDataSource(Me.Handle, ODBC_CONFIG_SYS_DSN, db_type, drivername)
             Else
-                rc = ODBC.SQLConfigDataSource(Me.Handle, 2, db_type, drivername)
+                rc = ODBC.SQLConfigDataSource(Me.Handle, ODBC_CONFIG_DSN, db_type, drivername)
             End If
         Catch ex As Exception
 
