@@ -330,7 +330,7 @@ Err_Handler:
         ' active-window mapping.
         helpid = dbaconnect2.showhelp()
       End If
-      show_help(CInt(helpid))
+      show_help(helpid)
     Catch ex As Exception
 
     End Try
@@ -660,12 +660,12 @@ err_handler:
 
   Private Sub menqs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menqs.Click
     Dim helpid As Integer = 1
-    show_help(CInt(helpid))
+    show_help(helpid)
   End Sub
 
   Private Sub menwn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menwn.Click
     Dim helpid As Integer = 1396
-    show_help(CInt(helpid))
+    show_help(helpid)
 
   End Sub
 
