@@ -781,9 +781,9 @@ err_Renamed:
 			' prochist_return is set to True by the history dialog only when an entry is picked.
 			If prochist_return = False Then Exit Sub
 
-			proc_creator = CStr(ProcHistory.pcreator)
-			proc_name = CStr(ProcHistory.pname)
-			proc_id = CStr(ProcHistory.pname_id)
+			proc_creator = ProcHistory.pcreator
+			proc_name = ProcHistory.pname
+			proc_id = ProcHistory.pname_id
 			Call get_proc_info()
 			If proc_creator = pc Then
 				lstproc.Text = proc_name
