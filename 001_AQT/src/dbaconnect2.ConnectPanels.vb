@@ -420,8 +420,7 @@ vberr:
             End Select
         End If
 
-        Dim t As String = "Driver={" & driver & "};" & f
-        Return t
+        Return "Driver={" & driver & "};" & f
     End Function
 
     Private Sub comdsnsel_Click(sender As Object, e As EventArgs) Handles comdsnsel.Click

@@ -708,11 +708,9 @@ SinErr:
             End If
 
         ElseIf thedb = "a" Then
-            Dim accname As String
             db = txtconnacc.Text
 
-            accname = file_fname(txtacc.Text)
-            signon_dbs = accname
+            signon_dbs = file_fname(txtacc.Text)
         End If
 
 
