@@ -340,8 +340,7 @@ ErrorHandler:
     Public Function GetFormFromButton(ByVal tb As ToolStripButton) As Form
 
         If TypeOf (tb.Tag) Is buttontag Then
-            Dim bt As buttontag = CType(tb.Tag, buttontag)
-            Return bt.f
+            Return CType(tb.Tag, buttontag).f
         Else
             Return Nothing
         End If
