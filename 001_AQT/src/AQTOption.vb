@@ -94,8 +94,7 @@ Friend Class AQTOptionBase
     ''' </summary>
     Public Property OptionType() As String
         Get
-            Dim v As String = vtype
-            Select Case v
+            Select Case vtype
                 Case "i"
                     Return "number"
                 Case "s"
