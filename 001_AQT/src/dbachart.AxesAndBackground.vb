@@ -177,8 +177,7 @@ Partial Friend Class dbachart
                 If selected_axis_type = "Z" Then
                     chkgridmaj.Checked = selected_axis.GetMajorShowAtWall(Xceed.Chart.Core.ChartWallType.Floor)
                 Else
-                    Dim gridset As Boolean = selected_axis.GetMajorShowAtWall(Xceed.Chart.Core.ChartWallType.Left)
-                    chkgridmaj.Checked = gridset
+                    chkgridmaj.Checked = selected_axis.GetMajorShowAtWall(Xceed.Chart.Core.ChartWallType.Left)
                 End If
                 btnMax.Enabled = DateAxis
                 btnMin.Enabled = DateAxis
