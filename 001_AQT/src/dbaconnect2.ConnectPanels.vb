@@ -44,20 +44,20 @@ Partial Friend Class dbaconnect2
         End If
 
         Cursor.Current = Cursors.WaitCursor
-        Dim t12 As String = do_connect(conn, t, u, p, database, prompt_type, Me, ToolStripStatusLabel1, True, chkrpass.CheckState = CheckState.Checked, oraclepriv, have_had_pwd_locked, a, "", dbtype, Me, entrytype, tsl)
+        Dim connect_err As String = do_connect(conn, t, u, p, database, prompt_type, Me, ToolStripStatusLabel1, True, chkrpass.CheckState = CheckState.Checked, oraclepriv, have_had_pwd_locked, a, "", dbtype, Me, entrytype, tsl)
 
 
         Cursor.Current = Cursors.Default
-        If Len(t12) > 0 Then
+        If Len(connect_err) > 0 Then
             ' "100" is only returned when the application is closing, so nothing here may touch
             ' the form.
-            If t12 = "100" Then
+            If connect_err = "100" Then
                 'this is only returned when the application is closing in which case everything has already been closed and we get this error as the variables are out of scope and we just need to exit
                 Exit Sub
             End If
             ' The password expired: the prompted option is switched on, and have_had_pwd_locked is
             ' set so the next do_connect call receives it.
-            If InStr(t12, "ORA-28001", CompareMethod.Binary) > 0 Then
+            If InStr(connect_err, "ORA-28001", CompareMethod.Binary) > 0 Then
                 'password has expired, present a message to display to the user to tell them what to do
                 Call showform(True)
                 Me.chkprompt.Checked = True
@@ -69,9 +69,9 @@ Partial Friend Class dbaconnect2
                 Exit Sub
             End If
         End If
-        If Len(t12) > 0 Then
+        If Len(connect_err) > 0 Then
             msg = "Signon to " & dbs & " failed"
-            MsgBox(msg & vbCrLf & t12, MsgBoxStyle.MsgBoxHelp, "Signon Error")
+            MsgBox(msg & vbCrLf & connect_err, MsgBoxStyle.MsgBoxHelp, "Signon Error")
             If tsl IsNot Nothing Then
                 tsl.Text = msg
             End If
