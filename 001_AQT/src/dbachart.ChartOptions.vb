@@ -305,7 +305,7 @@ nodata:
     End Sub
 
     Private Sub load_chart_file(ByVal chartfile As String, ByVal GetColInfo As Boolean, ByVal RedoListBoxes As Boolean, ByVal LoadChartInfo As Boolean, ByVal LoadSQLInfo As Boolean, ByVal SetScriptAttributes As Boolean)
-        Dim aol As Boolean
+        Dim has_sqlerr As Boolean
 
         ' A missing file only skips the layout load. Column info and list boxes are still
         ' refreshed as requested.
@@ -313,7 +313,7 @@ nodata:
         If GetColInfo Then
             ' Cleared so load_cols rebuilds the column list rather than reusing the old one.
             chart.querycols = Nothing
-            load_cols(chart.querycols, aol)
+            load_cols(chart.querycols, has_sqlerr)
         End If
         If RedoListBoxes Then
             SetListBoxes()
