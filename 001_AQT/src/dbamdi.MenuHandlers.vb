@@ -28,7 +28,7 @@ Err_Handler:
   End Sub
 
   Public Sub send_ver_msg()
-    Dim ver_old, ver_new, ver_foo As String
+    Dim ver_old, ver_new, ver_old_first As String
     Dim ver As String
     Dim nextcommand, newtab, newsql As Boolean
     Dim f As Form, name As String
@@ -71,11 +71,11 @@ Err_Handler:
         If Not fileexists(history_filename_new, True) And fileexists(history_filename, True) Then history_convert()
         If Not fileexists(history_filename_proc_new, True) And fileexists(history_filename_proc, True) Then historyproc_convert()
       End If
-      ver_foo = Microsoft.VisualBasic.Left(ver_old, 1)
+      ver_old_first = Microsoft.VisualBasic.Left(ver_old, 1)
       ' Versions stored with the "a" prefix are not numeric, so only stored versions starting with
       ' a digit below 9 get the v9 upgrade.
-      If IsNumeric(ver_foo) Then
-        If Val(ver_foo) < 9 Then
+      If IsNumeric(ver_old_first) Then
+        If Val(ver_old_first) < 9 Then
           ' Index 1 selects text beside the image on window buttons, and the choice is saved.
           mentit_Click(mentit.Item(1), New System.EventArgs)
           init_v9_upgrade()
