@@ -99,7 +99,7 @@ Partial Friend Class dbaload
         ' and when finding the default options that were saved
         '--
         Dim old_setting_up As Boolean
-        Dim f, j As Collection
+        Dim spec_cols, spec_types As Collection
         Dim i As Short
 
         Try
@@ -189,10 +189,10 @@ Partial Friend Class dbaload
                 Next
                 'load from column_spec, which is the target map
                 '   ,load-col@no1not-null@type,load-col@no2@type,...
-                f = splitup_line_coll(load_options.column_spec, ",", True, False, True, "", False, False, False, False)
-                j = splitup_line_coll(load_options.column_spec_types, ",", True, False, True, "", False, False, False, False)
-                Dim j2 As Collection
-                j2 = splitup_line_coll(load_options.column_null, ",", True, False, True, "", False, False, False, False)
+                spec_cols = splitup_line_coll(load_options.column_spec, ",", True, False, True, "", False, False, False, False)
+                spec_types = splitup_line_coll(load_options.column_spec_types, ",", True, False, True, "", False, False, False, False)
+                Dim spec_nulls As Collection
+                spec_nulls = splitup_line_coll(load_options.column_null, ",", True, False, True, "", False, False, False, False)
 
                 Dim colrow As Xceed.Grid.DataRow
                 Dim colno As Short
@@ -201,7 +201,7 @@ Partial Friend Class dbaload
                 Dim s As String
                 ' colno is 1-based to match Collection indexing. The type and null lists are
                 ' positional, so a shorter list leaves later columns with their grid values.
-                For Each colname In f
+                For Each colname In spec_cols
                     colno = colno + 1
                     colname = removechar(colname, Chr(34), False)
                     colrow = Nothing
@@ -228,12 +228,12 @@ Partial Friend Class dbaload
                     fromcols.Add(colrow.Index)
 
                     'get column type
-                    If colno <= j.Count Then
-                        If j(colno) <> "" Then colrow.Cells(2).Value = j(colno)
+                    If colno <= spec_types.Count Then
+                        If spec_types(colno) <> "" Then colrow.Cells(2).Value = spec_types(colno)
                     End If
                     'get column constraint
-                    If colno <= j2.Count Then
-                        colrow.Cells(3).Value = j2(colno)
+                    If colno <= spec_nulls.Count Then
+                        colrow.Cells(3).Value = spec_nulls(colno)
                     End If
                 Next
 
