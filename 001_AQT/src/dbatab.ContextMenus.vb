@@ -161,7 +161,7 @@ L0:
                 add_contextmenustrip_item(cm, "Summarize Table", "summary", "Summarize your table", "summary")
                 add_contextmenustrip_item(cm, "Find Text", "summary", "Find Text in table(s)", "find")
 
-                'enhancement #0037: create menu item to add a new row using the datacard
+                'create menu item to add a new row using the datacard
 
                 '080
                 If Not opt.readonlymode(db) Then
@@ -226,7 +226,6 @@ L0:
 
             For Each detail_entry In objdet.ObjDetailEntry
 
-                '055 enhancement #0170
                 'showif processing
                 ' skip this entry if showif for this entry is false
                 If detail_entry.ShowIf <> "" Then
@@ -240,7 +239,7 @@ L0:
 
                         txt = detail_entry.title
 
-                        'Check for divider line  '030 enhancement #0185
+                        'Check for divider line
                         If txt = "-" Then
                             a0r = New ToolStripSeparator()
                             If cm Is Nothing Then
