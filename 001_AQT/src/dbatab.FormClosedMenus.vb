@@ -115,7 +115,7 @@ Partial Friend Class dbatab
             If dbug Then mod_trace("Disconnected", db.Name, rc.ToString, "", "", "", "", "", "")
             ' Return codes 0 and 1 both count as a successful disconnect. Anything else asks the
             ' user.
-            If rc <> 0 And rc <> 1 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
                 errtext = dbi.GetError()
                 ' Answering No leaves the sub, so the caches, the Databases entry, the group and
                 ' the dbamdi unload below are all skipped.

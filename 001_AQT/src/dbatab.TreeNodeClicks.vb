@@ -144,7 +144,7 @@ err_rename_file:
 			If dbug Then Call mod_trace("Auto-disconnect as idle period exceeded", db.Name, mytimeout.ToString, "", "", "", "", "", "")
 			rc = rcds.Disconnect
 			' Both 0 and 1 from Disconnect count as success.
-			If rc <> 0 And rc <> 1 Then
+			If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
 				msg = rcds.GetError
 				ToolStripStatusLabel1.Text = "Unable to disconnect from database. " & msg
 			Else
