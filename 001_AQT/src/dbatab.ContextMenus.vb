@@ -758,15 +758,15 @@ L0:
                     db_resp = CShort(MsgBox(do_msg(b1, db), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation))
                     Select Case db_resp
 
-                        Case 2        'cancel click
+                        Case MsgBoxResult.Cancel        'cancel click
                             Cancel = True
-                        Case 6        'yes click
+                        Case MsgBoxResult.Yes        'yes click
                             If db_commit(db, True, False) <> "" Then
                                 MsgBox("Unable to Commit" & vbNewLine & errmsg)
                                 Cancel = True
                             End If
                             db_trans(db, False, True)
-                        Case 7        'no click
+                        Case MsgBoxResult.No        'no click
 
                     End Select
 
