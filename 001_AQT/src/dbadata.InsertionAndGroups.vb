@@ -240,7 +240,7 @@ hide_undo:
 				' again, and the user does not have to retype them.
 				For Each key As String In values.Keys
 					If values.TryGetValue(key, value) Then
-						CType(editingrow2.Cells.Item(CStr(key)), Xceed.Grid.InsertionCell).IdleValue = value
+						CType(editingrow2.Cells.Item(key), Xceed.Grid.InsertionCell).IdleValue = value
 					End If
 				Next
 			End If
