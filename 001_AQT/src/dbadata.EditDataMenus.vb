@@ -477,7 +477,7 @@ err_menex:
             ' The space before the where clause is added only when sql_where is not empty and
             ' sql_part2 does not already end in a space, LF or CR. For example, sql_part2 "FROM t"
             ' and sql_where "WHERE x=1" give "FROM t WHERE x=1".
-            Dim dowhere As Boolean = CBool(Len(sql_where) > 0 And p2 <> " " And p2 <> Chr(10) And p2 <> Chr(13))
+            Dim dowhere As Boolean = Len(sql_where) > 0 And p2 <> " " And p2 <> Chr(10) And p2 <> Chr(13)
             sql_gen_simple = sql_part1 & IIf(qinfo_Renamed.distinct, "DISTINCT ", "") & allcols & " " & sql_part2 & IIf(dowhere, " ", "") & sql_where & IIf(Len(sql_part3) > 0, " ", "") & sql_part3
             statinfo1.Text = clean_text(sql_gen_simple, 200)
 
