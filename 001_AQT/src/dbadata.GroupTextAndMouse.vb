@@ -178,14 +178,14 @@ Partial Friend Class dbadata
                 For Each g In xgData.Groups
                     If g.GroupByRowTitle = gval Then
                         If isCollapsed Then
-                            CType(g, Group).Expand()
+                            g.Expand()
                         Else
-                            CType(g, Group).Collapse()
+                            g.Collapse()
                         End If
                     End If
                     ' This call runs for every top-level group, whether or not its own title
                     ' matched.
-                    GroupExpandCollapseAll(CType(g, Group), Not isCollapsed, gval)
+                    GroupExpandCollapseAll(g, Not isCollapsed, gval)
                 Next
             End If
         Else
