@@ -223,7 +223,7 @@ grid_grid_dclick:
         If xgData.ContextMenuStrip Is Nothing Then
             mn = "Nothing"
         Else
-            mn = CType(xgData.ContextMenuStrip, System.Windows.Forms.ContextMenuStrip).Name
+            mn = xgData.ContextMenuStrip.Name
         End If
     End Sub
     Private Sub ColumnManagerRow1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ColumnManagerRow1.DragDrop
