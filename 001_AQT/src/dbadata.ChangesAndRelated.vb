@@ -32,9 +32,7 @@ Partial Friend Class dbadata
             ' Answering No returns 1 without running the statement. For updates the user is also
             ' shown the shortcut that cancels the row edit.
             If MsgBox("Do you want to run the following " & updtype & "?" & vbCrLf & sql, MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
-                Dim w As String
-                w = Microsoft.VisualBasic.Left(actionword, 1)
-                If w = "u" Then
+                If Microsoft.VisualBasic.Left(actionword, 1) = "u" Then
                     Dim sc As String
                     If meneby.ShortcutKeys = Keys.None Then
                         sc = ""
