@@ -107,9 +107,7 @@ err_handler:
 		
 		Exit Function
 err_handler: 
-		Dim ctname As String
-		ctname = "get_col_number_in_query"
-		err_msg_debug(ctname, Err.Description)
+		err_msg_debug("get_col_number_in_query", Err.Description)
 	End Function
 	
 	''' <summary>
