@@ -464,8 +464,7 @@ err_routine:
         linked_form.Activate()
         Exit Sub
 err_routine:
-        Dim subname As String = "comrel_click"
-        err_msg_simple(subname, Err.Description, "")
+        err_msg_simple("comrel_click", Err.Description, "")
     End Sub
 
 
