@@ -215,9 +215,7 @@ L1:
 
 		Exit Sub
 L0:
-		Dim msg As String
-		msg = "mengui"
-        err_msg_simple(msg, Err.Description, "")
+        err_msg_simple("mengui", Err.Description, "")
 
     End Sub
 
@@ -265,9 +263,7 @@ L0:
         End If
         Exit Sub
 L0:
-		Dim msg As String
-		msg = "Unable to save/load the layout"
-        err_msg_simple(msg, Err.Description, "")
+        err_msg_simple("Unable to save/load the layout", Err.Description, "")
 
     End Sub
 
