@@ -411,8 +411,7 @@ menshowval_click:
     Private Sub ToolStripMenuItem10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
         'Add support to display value if <ctrl><v> is used
         If xgRel.CurrentCell IsNot Nothing Then
-            Dim value As String = CStr(xgRel.CurrentCell.Value)
-            msg_box(value, Me, "View Detail", True, True, False, True, xgRel, False, Nothing, False, 0, False, False, "", False)
+            msg_box(CStr(xgRel.CurrentCell.Value), Me, "View Detail", True, True, False, True, xgRel, False, Nothing, False, 0, False, False, "", False)
         End If
     End Sub
     Private Sub _menrowu_0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menrowu_0.Click
