@@ -465,8 +465,7 @@ err_:
                                     ' A custom "##" format is applied only to numeric text, e.g.
                                     ' "#,##0.00" turns 1234.5 into "1,234.50".
                                     If sc.FormatSpecifier.Contains("##") Then
-                                        Dim bIsNum As Boolean = IsNumeric(calcvalue)
-                                        If bIsNum Then
+                                        If IsNumeric(calcvalue) Then
                                             calcvalue = CDec(calcvalue).ToString(sc.FormatSpecifier)
                                         End If
                                     End If
