@@ -466,8 +466,7 @@ err_handler:
         Dim defaultfile As String = opt.querydir.value & "\" & "aqt.grd"
         ' Despite its name, this variable holds the dialog's file filter string.
         Dim initialdir As String = "All Files (*.*)|*.*|AQT Saved Results (*.grd)|*.grd"
-        Dim tit As String = "Open saved results"
-        defaultfile = get_open_file_name(defaultfile, initialdir, 2, tit, dbamdi.dlgOpen, "")
+        defaultfile = get_open_file_name(defaultfile, initialdir, 2, "Open saved results", dbamdi.dlgOpen, "")
         ' An empty name means the dialog was cancelled.
         If defaultfile = "" Then
             Exit Sub
