@@ -279,8 +279,7 @@ ByVal c As String, ByVal t As String, ByVal cid As String, ByVal tid As String)
             q.query_read_only = FileReadOnly(tid)
         End If
         If obtype = "grd" Then
-            Dim filetxt As String = saved_results_sql(tid, False, "", "", 0, 0, "")
-            q.SetSQL(filetxt)
+            q.SetSQL(saved_results_sql(tid, False, "", "", 0, 0, ""))
         End If
 
         q.dbasql_form = Nothing
