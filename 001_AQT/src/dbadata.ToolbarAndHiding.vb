@@ -246,8 +246,7 @@ err_Renamed:
     End Sub
     Private Sub menhidecols_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhidecols.Click
         Try
-            Dim cc As Collection = gridsel.GetCols
-            For Each col As Xceed.Grid.Column In cc
+            For Each col As Xceed.Grid.Column In gridsel.GetCols
                 ' The check runs before each column, so hiding stops at the limit and columns
                 ' already hidden stay hidden.
                 If Not grid_check_number_nohidden_cols(xgData) Then Exit For
@@ -264,8 +263,7 @@ err_Renamed:
     End Sub
     Public Sub HideRows()
         Try
-            Dim rc As Collection = gridsel.GetRows
-            For Each dr As DataRow In rc
+            For Each dr As DataRow In gridsel.GetRows
                 dr.Visible = False
             Next
         Catch ex As Exception
