@@ -112,7 +112,7 @@ err_Renamed:
     ''' columns. Example: visible "2.5" and "4" give "6.5".
     ''' </summary>
     Private Function calc_col_tot(ByRef colno As Short) As String
-        Dim missions As String
+        Dim total_text As String
         Dim valu As Double
         Dim s As String
 
@@ -124,9 +124,9 @@ err_Renamed:
         Dim ret As String
 
         If colno = 1 Then
-            missions = "(total)"
+            total_text = "(total)"
         Else
-            missions = ""
+            total_text = ""
         End If
         valu = 0
         haval = False
@@ -151,10 +151,10 @@ err_Renamed:
         Next
 
         If haval Then
-            missions = CStr(valu)
+            total_text = CStr(valu)
         End If
 calc_col_totexit:
-        Return missions
+        Return total_text
     End Function
 
     'get the layout file name
