@@ -238,15 +238,15 @@ errorhandler:
     Private Sub doresize()
         If loading_form Then Exit Sub
 
-        Dim teest As Integer
+        Dim top_gap As Integer
         ' The split container starts below the toolbar with room for the caption: 50 pixels below
         ' it with a caption, 30 without.
         If showcaption = 1 Then
-            teest = 45
+            top_gap = 45
         Else
-            teest = 25
+            top_gap = 25
         End If
-        sc.Top = ts.Top + teest + 5
+        sc.Top = ts.Top + top_gap + 5
         sc.Height = Me.Height - sc.Top - statmsg.Height - statinfo.Height - 45
         sc.Left = 8
         sc.Width = Me.Width - 30
