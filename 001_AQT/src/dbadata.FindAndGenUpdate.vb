@@ -560,7 +560,7 @@ err_findit:
     End Function
 
     Private Sub get_auto_cols_xg()
-        Dim struc100 As column_type
+        Dim tabinfo_col As column_type
         Dim ctyp As String
         Dim colname1 As String
 
@@ -595,16 +595,16 @@ err_findit:
                 If colno > 0 Then
                     ' colno is 1-based in the table's column list, so 0 means the column was not
                     ' found. slotno selects the tabinfo entry and is set outside this method.
-                    struc100 = tabinfo(slotno).cols(colno)
+                    tabinfo_col = tabinfo(slotno).cols(colno)
 
-                    If struc100.autoval Then
+                    If tabinfo_col.autoval Then
                         auto_col_list = auto_col_list & ";" & colname1 & ";"
                     Else
-                        ctyp = UCase(struc100.type)
+                        ctyp = UCase(tabinfo_col.type)
                         ' COUNTER, SERIAL and any type containing IDENTITY, in any case, also
                         ' count as generated columns.
                         If ctyp = "COUNTER" Or ctyp = "SERIAL" Or InStr(1, ctyp, "IDENTITY", CompareMethod.Text) > 0 Then
-                            struc100.autoval = True
+                            tabinfo_col.autoval = True
                             auto_col_list = auto_col_list & ";" & colname1 & ";"
                         End If
                     End If
