@@ -352,7 +352,7 @@ em_error:
         On Error GoTo rd_error
         Dim xfrom, xto As Integer
         Dim i, j, n, xnum As Short
-        Dim xfalse As Boolean
+        Dim row_deleted As Boolean
         Dim gdel() As Integer
         Dim i1, i2 As Integer
         ' A multi-row range uses the sorted order of the grid. For example, start row 4 and end
@@ -377,8 +377,8 @@ em_error:
                 For i = 1 To xnum
                     If i1 <= xfrom Then
                         xgData.CurrentRow = xgData.DataRows(xgData.GetSortedDataRows(False)(i1).Index)
-                        xfalse = xgdata_BeforeDelete(xgData.CurrentRow)
-                        If xfalse Then
+                        row_deleted = xgdata_BeforeDelete(xgData.CurrentRow)
+                        If row_deleted Then
                             xfrom = xfrom - 1
                         Else
                             i1 = i1 + 1
@@ -387,7 +387,7 @@ em_error:
                 Next
             End If
         Else
-            xfalse = xgdata_BeforeDelete(xgData.CurrentRow)
+            row_deleted = xgdata_BeforeDelete(xgData.CurrentRow)
         End If
         Exit Sub
 
