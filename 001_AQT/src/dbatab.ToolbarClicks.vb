@@ -469,9 +469,9 @@ Partial Friend Class dbatab
         tag = item.Tag
         ' Admin tags carry a three-letter prefix that Mid(tag, 4) strips, so "adm12" passes "12".
         If strLeft(tag, 3) = "adm" Then
-            Dim xgtab_gridsel As Collection = Me.xgdata_gridsel.GetSelectedItems()
+            Dim xgdata_items As Collection = Me.xgdata_gridsel.GetSelectedItems()
             ' call menu item clicked
-            admin_item_clicked(e.ClickedItem.Name, Mid(tag, 4), xgdata_objtype, xgtab_gridsel, True)
+            admin_item_clicked(e.ClickedItem.Name, Mid(tag, 4), xgdata_objtype, xgdata_items, True)
 
         Else
             Select Case tag
