@@ -182,7 +182,7 @@ Partial Friend Class dbaoutput
 		Exit Sub
 ' Errors are reported under the name set_options and the remaining controls are left unloaded.
 err_: 
-		err_msg_simple((CStr("set_options")), Err.Description, (""))
+		err_msg_simple(("set_options"), Err.Description, (""))
 	End Sub
 	Public Sub show_html_example()
 		Dim alig As Short
