@@ -183,9 +183,9 @@ ErrorHandler:
 
                             'date - set to today date
                         Case ODBC.SQL_DATE
-                            litcolvalue = CStr(Format(Now, db.dformat))
+                            litcolvalue = Format(Now, db.dformat)
                         Case ODBC.SQL_TIME
-                            litcolvalue = CStr(Format(Now, db.tformat))
+                            litcolvalue = Format(Now, db.tformat)
 
                             'timestamp
                         Case ODBC.SQL_TIMESTAMP
