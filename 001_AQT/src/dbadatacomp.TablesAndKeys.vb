@@ -90,7 +90,7 @@ Partial Friend Class dbadatacomp
             End If
         End If
 
-        If chkrep.CheckState = 1 Then
+        If chkrep.CheckState = CheckState.Checked Then
             If txtgenfile.Item(1).Text = "" Then
                 msg = "Specify a Report file name"
                 GoTo msgout
