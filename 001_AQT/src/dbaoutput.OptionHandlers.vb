@@ -223,10 +223,10 @@ err_:
 	End Sub
 	Private Sub chkcol_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkcol.CheckStateChanged
 		
-		export_options.insert_inc_cols = (chkcol.CheckState = 1)
+		export_options.insert_inc_cols = (chkcol.CheckState = CheckState.Checked)
 		comcol.Enabled = export_options.insert_inc_cols
 		
-		If chkcol.CheckState = 1 Then
+		If chkcol.CheckState = CheckState.Checked Then
 			' The list is built only when it is empty, so an edited list survives toggling. Names
 			' pass through format_col_name and are joined with commas.
 			If export_options.insert_colname = "" Then
