@@ -61,7 +61,7 @@ Partial Friend Class dbarownew
                 If displayval <> "?" Then displayval = format_literal(db, displayval, coltype, 0, False, False, False)
                 ' The date path runs only when the date option is visible and ticked and the
                 ' column type is 11; it replaces the literal built above.
-                If chktdate.Visible And chktdate.CheckState = CheckState.Checked And coltype = 11 Then
+                If chktdate.Visible And chktdate.CheckState = CheckState.Checked And coltype = ODBC.SQL_TIMESTAMP Then
                     displayval = format_date_todate(CStr(dataRow.Cells(3).Value), db, cellval, True)
                 End If
                 ' SQL "col = Null" never matches, so a Null value switches the operator to "is".

@@ -223,7 +223,7 @@ Partial Friend Class dbarownew
                     If db.aqt_type = "O" Then
                         ' When aqt_type is "O", a type 11 column with precision 26 is labelled
                         ' TIMESTAMP in place of the formatted type.
-                        If ci.coltype = 11 And ci.colprec = 26 Then
+                        If ci.coltype = ODBC.SQL_TIMESTAMP And ci.colprec = 26 Then
                             CType(trow, CellRow).Cells(3).Value = "TIMESTAMP"
                         End If
                     End If
