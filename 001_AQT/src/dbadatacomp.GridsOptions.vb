@@ -372,7 +372,6 @@ err_set_options:
         ' gen_sql_flag is used as an index into optgen, so an out-of-range value goes to the error
         ' handler and the remaining controls are not filled.
         optgen(datacomp_options.gen_sql_flag).Checked = True
-        ' issues 2966, 2967
         gen_sql_flag = datacomp_options.gen_sql_flag
 
         chkshowdiff.CheckState = CType(IIf(datacomp_options.showdiff, 1, 0), CheckState)
