@@ -182,9 +182,7 @@ nextrel:
             ' Screen values are copied into objcomp first so the saved string reflects the current
             ' controls.
             SaveScreenVarsToObjcomp(objcomp)
-            Dim settings As String
-            settings = objcomp.SaveSettings(False)
-            Save_Setting("Options", "Objcomp", settings)
+            Save_Setting("Options", "Objcomp", objcomp.SaveSettings(False))
         Catch ex As Exception
             err_msg_simple("admcompare > set_options: ", ex.Message)
         End Try

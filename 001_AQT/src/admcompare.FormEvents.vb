@@ -400,8 +400,7 @@ Partial Friend Class admcompare
             lstobjparm.Items.Clear()
             c = compare_objects_list(parm_index)
             a = c.obj
-            Dim title As String = c.title
-            lblparm.Text = "Parameters for " & title
+            lblparm.Text = "Parameters for " & c.title
             If Not a Is Nothing Then
                 j = 0
                 For Each p In a.Parameters

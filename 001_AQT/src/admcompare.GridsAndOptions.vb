@@ -408,13 +408,11 @@ err_:
     End Sub
     Private Sub menbatch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menbatch.Click
         Try
-            Dim script As String
             Dim objcomp As New aqtobjcomp
             Call SaveScreenVarsToObjcomp(objcomp)
             ' The compare list is embedded with "," between fields and ";" between entries, unlike
             ' the ";" and CRLF used in the saved file.
-            script = objcomp.SaveSettings(True) & ",compare=(" & adm(0).title & ";" & SaveCompareDetails(",", ";") & ")"
-            msg_box(script, Me, "Object Compare Script", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
+            msg_box(objcomp.SaveSettings(True) & ",compare=(" & adm(0).title & ";" & SaveCompareDetails(",", ";") & ")", Me, "Object Compare Script", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
         Catch ex As Exception
             Call err_msg_simple("SaveOptions", ex, "")
         End Try
