@@ -204,7 +204,6 @@ err_:
 
     Private Sub init_xgact_act()
         On Error GoTo err_
-        Dim imgkey As String
         Dim i As Short
 
         xgact.Columns.Clear()
@@ -258,8 +257,7 @@ err_:
         For i = 1 To dbamdi.imglAQT.Images.Count
             ' Keys are zero-based while the loop counts from 1. With 3 images, i runs 1 to 3
             ' and reads keys 0 to 2.
-            imgkey = dbamdi.imglAQT.Images.Keys.Item(i - 1)
-            col.Items.Add(imgkey)
+            col.Items.Add(dbamdi.imglAQT.Images.Keys.Item(i - 1))
         Next
         xgact.RowSelectorPane.Visible = True
 
