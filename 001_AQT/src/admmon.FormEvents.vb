@@ -157,8 +157,6 @@ err_handler:
     End Sub
 
     Private Sub admmon_Activated(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Me.Activated
-        Dim errstr As String
-        Dim errstr2 As String
 
         Try
             If Not sbutt Is Nothing Then dbamdi.setactive(Me)
@@ -171,9 +169,7 @@ err_handler:
 
         Catch ex As Exception
 
-            errstr = "dbatnew > dbatab_Activated: "
-            errstr2 = ex.Message
-            err_msg_simple(errstr, errstr2, "")
+            err_msg_simple("dbatnew > dbatab_Activated: ", ex.Message, "")
         End Try
 
     End Sub
@@ -227,8 +223,6 @@ err_handler:
         Dim titl As String
         Dim ii As Short
         Dim mb As System.Windows.Forms.ToolStripDropDownButton
-        Dim errstr As String
-        Dim errstr2 As String
         Try
             ' first set up the form to be standard size and remember all of the properties
             titl = "System Monitor"
@@ -303,9 +297,7 @@ err_handler:
 
             Exit Sub
         Catch ex As Exception
-            errstr = "admmon > SetUpForm: "
-            errstr2 = ex.Message
-            err_msg_simple(errstr, errstr2, "")
+            err_msg_simple("admmon > SetUpForm: ", ex.Message, "")
         End Try
     End Sub
 
@@ -332,8 +324,6 @@ err_handler:
         '----------------------------------------------------------------------------------
         ' Ensure that any cleaning up is done at this point
         '----------------------------------------------------------------------------------
-        Dim errstr As String
-        Dim errstr2 As String
 
         Try
 
@@ -344,9 +334,7 @@ err_handler:
             dbamdi.do_unload(Me)
 
         Catch ex As Exception
-            errstr = "admmon > admmon_FormClosed: "
-            errstr2 = ex.Message
-            err_msg_simple(errstr, errstr2, "")
+            err_msg_simple("admmon > admmon_FormClosed: ", ex.Message, "")
         End Try
     End Sub
 

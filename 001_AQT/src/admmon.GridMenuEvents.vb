@@ -177,17 +177,12 @@ L1:
 
     End Sub
     Private Sub xgBot_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xgBot.MouseDoubleClick
-        Dim t As String
-        Dim frm As System.Windows.Forms.Form
         Try
             If xgBot.CurrentCell Is Nothing Then Exit Sub
             If xgBot.CurrentCell.Value.ToString.Length < 1 Then Exit Sub
-            t = xgBot.CurrentCell.Value.ToString
-            frm = Me
-            msg_box(t, frm, "", True, True, False, True, Nothing, False, Nothing, False, 0, False, False, "", False)
+            msg_box(xgBot.CurrentCell.Value.ToString, Me, "", True, True, False, True, Nothing, False, Nothing, False, 0, False, False, "", False)
         Catch ex As Exception
-            t = "admmon > xgBot_MouseDoubleClick: "
-            err_msg_simple(t, ex.Message, "")
+            err_msg_simple("admmon > xgBot_MouseDoubleClick: ", ex.Message, "")
         End Try
     End Sub
     Private Sub xgBot_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgBot.Enter
@@ -220,18 +215,13 @@ L1:
     End Sub
 
     Private Sub xgDet_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xgDet.MouseDoubleClick
-        Dim t As String
-        Dim frm As System.Windows.Forms.Form
         Try
             If xgDet.CurrentCell Is Nothing Then Exit Sub
             If xgDet.CurrentCell.Value.ToString.Length < 1 Then Exit Sub
-            t = xgDet.CurrentCell.Value.ToString
-            frm = Me
-            msg_box(t, frm, "", True, True, False, True, Nothing, False, Nothing, False, 0, False, False, "", False)
+            msg_box(xgDet.CurrentCell.Value.ToString, Me, "", True, True, False, True, Nothing, False, Nothing, False, 0, False, False, "", False)
 
         Catch ex As Exception
-            t = "admmon > xgDet_MouseDoubleClick: "
-            err_msg_simple(t, ex.Message, "")
+            err_msg_simple("admmon > xgDet_MouseDoubleClick: ", ex.Message, "")
         End Try
     End Sub
 
@@ -265,17 +255,12 @@ L1:
 
     End Sub
     Private Sub xgMon_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xgMon.MouseDoubleClick
-        Dim t As String
-        Dim frm As System.Windows.Forms.Form
         Try
             If xgMon.CurrentCell Is Nothing Then Exit Sub
             If xgMon.CurrentCell.Value.ToString.Length < 1 Then Exit Sub
-            t = xgMon.CurrentCell.Value.ToString
-            frm = Me
-            msg_box(t, frm, "", True, True, False, True, Nothing, False, Nothing, False, 0, False, False, "", False)
+            msg_box(xgMon.CurrentCell.Value.ToString, Me, "", True, True, False, True, Nothing, False, Nothing, False, 0, False, False, "", False)
         Catch ex As Exception
-            t = "admmon > xgMon_MouseDoubleClick: "
-            err_msg_simple(t, ex.Message, "")
+            err_msg_simple("admmon > xgMon_MouseDoubleClick: ", ex.Message, "")
         End Try
     End Sub
     Private Sub xgMon_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgMon.Enter
@@ -285,7 +270,6 @@ L1:
     Private Sub xgMon_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xgMon.MouseClick
 
         Dim enab, enib As Boolean
-        Dim T, ts, tx As String
         Try
             enab = False : enib = False
             If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -306,10 +290,7 @@ L1:
 
             End If
         Catch ex As Exception
-            T = "admmon > xgMon_MouseClick: "
-            ts = ex.Message
-            tx = ""
-            err_msg_simple(T, ts, tx)
+            err_msg_simple("admmon > xgMon_MouseClick: ", ex.Message, "")
         End Try
 
 
@@ -366,8 +347,7 @@ L1:
     End Sub
     Private Sub dbs_clicked(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim cb As ComboBox = CType(sender, System.Windows.Forms.ComboBox)
-        Dim gotdb As AQTDatabase = Databases.GetComboItem(cb)
-        set_database(gotdb)
+        set_database(Databases.GetComboItem(cb))
     End Sub
 
 
@@ -461,9 +441,7 @@ L1:
                 show_entry(s, e.ClickedItem, con)
             End If
         Catch ex As Exception
-            b = "admmon > ts_ItemClicked: "
-            Dim bb As String = ex.Message, x As String = ""
-            err_msg_simple(b, bb, x)
+            err_msg_simple("admmon > ts_ItemClicked: ", ex.Message, "")
         End Try
 
 
