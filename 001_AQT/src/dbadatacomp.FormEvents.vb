@@ -312,8 +312,7 @@ err_handler:
             End Select
             If datacomp_options.gen_filename(0) = "" Then Exit Sub
 
-            Dim s As String = read_file(datacomp_options.gen_filename(0), 0, False, True, False, True, True, "")
-            msg_box(s, Me, "Synchronization script (note: this will run against " + db(gen_sql_flag - 1).Name + ")", False, True, False, False, Nothing, True, run_db, False, 0, False, False, "", False)
+            msg_box(read_file(datacomp_options.gen_filename(0), 0, False, True, False, True, True, ""), Me, "Synchronization script (note: this will run against " + db(gen_sql_flag - 1).Name + ")", False, True, False, False, Nothing, True, run_db, False, 0, False, False, "", False)
 
         Catch ex As Exception
             err_msg_simple("dbadatacomp > comview_Click: ", ex.Message, "")

@@ -176,7 +176,6 @@ men_open_err:
 
         On Error GoTo menssave_err
         Dim aqtfile As String
-        Dim aqtset As String
         Dim r As Short
         Dim fn As String
 
@@ -193,8 +192,7 @@ men_open_err:
 
             Call set_options()
 
-            aqtset = datacomp_save_settings()
-            r = save_to_file(fn, aqtset, True, True, False)
+            r = save_to_file(fn, datacomp_save_settings(), True, True, False)
             If r = 2 Then
                 MsgBox("Saved failed")
             End If
