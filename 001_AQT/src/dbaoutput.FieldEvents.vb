@@ -80,8 +80,7 @@ Partial Friend Class dbaoutput
     End Sub
 
     Private Sub tvopt_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvopt.NodeMouseClick
-        Dim nde As TreeNode = eventArgs.Node
-        nodeclick(nde.Name)
+        nodeclick(eventArgs.Node.Name)
 
 
     End Sub

@@ -502,8 +502,7 @@ L1:
 			export_options.insert_tabname = Tname
 		End If
 		
-        Dim msg As String = export_save_settings(db)
-		msg_box(msg, Me, "Export Options")
+		msg_box(export_save_settings(db), Me, "Export Options")
 	End Sub
 	
 	Public Sub menhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menhelp.Click
@@ -551,13 +550,11 @@ L1:
 	Public Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensave.Click
 		
 		Dim s As String
-        Dim s1 As String
         Try
 		
 			s = get_save_file_name(export_filename)
 			If s <> "" Then
-				s1 = export_save_settings(db)
-				save_to_file(s, s1)
+				save_to_file(s, export_save_settings(db))
 			End If
 		
 		Catch ex As Exception
