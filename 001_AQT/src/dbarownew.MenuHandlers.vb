@@ -191,7 +191,6 @@ Partial Friend Class dbarownew
 	Private Sub mencut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencut.Click, cm_mencut.Click
 		Dim str_selected As String
 		Dim selstart As Integer
-		Dim str_after As String
 		Dim edit_cell As WinTextBox
 		Try
 
@@ -204,8 +203,7 @@ Partial Friend Class dbarownew
 				selstart = edit_cell.TextBoxArea.SelectionStart
 				' The selection is removed from the editor text and the caret is put back where
 				' the selection began.
-				str_after = edit_cell.TextBoxArea.Text.Remove(selstart, edit_cell.TextBoxArea.SelectionLength)
-				edit_cell.TextBoxArea.Text = str_after
+				edit_cell.TextBoxArea.Text = edit_cell.TextBoxArea.Text.Remove(selstart, edit_cell.TextBoxArea.SelectionLength)
 				edit_cell.TextBoxArea.SelectionStart = selstart
 			End If
 

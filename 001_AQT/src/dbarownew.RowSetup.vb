@@ -502,9 +502,7 @@ ErrorHandler:
             AddHandler gcolumn.VisibleIndexChanged, AddressOf ResetSelection
         Next
 
-        Dim sortchoice As String
-        sortchoice = Module2.Get_Setting("Settings", "EnableSorting", "n", False, False)
-        mensort.Checked = sortchoice = "y"
+        mensort.Checked = Module2.Get_Setting("Settings", "EnableSorting", "n", False, False) = "y"
 
         ' Gridloading is cleared before the explicit call to xg_CurrentRowChanged with Nothing
         ' arguments.

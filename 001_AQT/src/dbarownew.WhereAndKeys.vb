@@ -33,7 +33,7 @@ Partial Friend Class dbarownew
         Dim wherestr As String, dataRow As Xceed.Grid.DataRow
         Dim whereno As Short = 0
         Dim displayval As String, cellval As String
-        Dim actcolname As String, fmtcolname As String
+        Dim fmtcolname As String
         wherestr = " where "
         For Each dataRow In xg.DataRows
             ' Only rows whose tick cell (index 1) is checked add a condition; the value comes from
@@ -66,8 +66,7 @@ Partial Friend Class dbarownew
                 End If
                 ' SQL "col = Null" never matches, so a Null value switches the operator to "is".
                 If displayval = "Null" Then operat = " is "
-                actcolname = get_actual_colname(db, xgdata, colinfo)
-                fmtcolname = format_col_name(db, actcolname, False, False)
+                fmtcolname = format_col_name(db, get_actual_colname(db, xgdata, colinfo), False, False)
                 If db.db2type Then
                     ' On DB2 a column named RID is written as RID(table) instead of a plain column
                     ' name.
