@@ -383,7 +383,7 @@ merror:
         For Each col As column_type In tabinfo(ti).cols
             ctr = ctr + 1
 
-            Dim daratype As Short = col_type_rev(db.db_group, col.type, False)
+            Dim datatype As Short = col_type_rev(db.db_group, col.type, False)
 
             If ctr < tabinfo(ti).cols.Count Then
                 dtypen = coldelq
@@ -393,7 +393,7 @@ merror:
 
 
             If ctr > 1 Then SQ = SQ & concat
-            tr = col_type2(daratype)
+            tr = col_type2(datatype)
             cnamen = format_col_name(db, col.name)
             tabname = cnamen ' default simply select the column
             ' Non-character columns are converted to character on SQL Server/Sybase and DB2 so
