@@ -165,8 +165,8 @@ Partial Friend Class dbarownew
             Dim col As Xceed.Grid.Column
             Dim tpos As Integer
             Dim ci As aqtdbinterface.aqtcolinfo
-            Dim newqueryclols As Collection
-            newqueryclols = New Collection()
+            Dim newquerycols As Collection
+            newquerycols = New Collection()
 
             If xgdata IsNot Nothing Then
                 ' This walks the source grid by visible index and keeps only visible columns
@@ -180,12 +180,12 @@ Partial Friend Class dbarownew
                             ' The column title is kept in Tag so the row shows the grid's heading
                             ' instead of colname.
                             ci.Tag = col.Title
-                            newqueryclols.Add(ci)
+                            newquerycols.Add(ci)
                         End If
                     End If
                 Next
             Else
-                newqueryclols = querycols
+                newquerycols = querycols
             End If
 
             ' The handler is detached so adding rows does not fire it. It is attached again after
@@ -193,7 +193,7 @@ Partial Friend Class dbarownew
             RemoveHandler xg.CurrentRowChanged, AddressOf xg_CurrentRowChanged
 
             tpos = 0
-            For Each ci In newqueryclols
+            For Each ci In newquerycols
 
                 trow = xg.DataRows.AddNew()
 
