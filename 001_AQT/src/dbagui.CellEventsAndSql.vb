@@ -539,20 +539,20 @@ L1:
         save_formload = formload
         formload = "y"
 
-        optcolcase(CShort(Qopt.colnames_case)).Checked = True
-        opttabcase(CShort(Qopt.tabnames)).Checked = True
-        optkeycase(CShort(Qopt.keywords_case)).Checked = True
-        optinnerjoin(CShort(Qopt.inner_jtype)).Checked = True
-        optouterjoin(CShort(Qopt.outer_jtype)).Checked = True
-        chkbtab.CheckState = CShort(Qopt.tabb)
-        chkbon.CheckState = CShort(Qopt.onb)
-        chkbkey.CheckState = CShort(Qopt.keyb)
-        chkbwhere.CheckState = CShort(Qopt.whereb)
+        optcolcase(Qopt.colnames_case).Checked = True
+        opttabcase(Qopt.tabnames).Checked = True
+        optkeycase(Qopt.keywords_case).Checked = True
+        optinnerjoin(Qopt.inner_jtype).Checked = True
+        optouterjoin(Qopt.outer_jtype).Checked = True
+        chkbtab.CheckState = Qopt.tabb
+        chkbon.CheckState = Qopt.onb
+        chkbkey.CheckState = Qopt.keyb
+        chkbwhere.CheckState = Qopt.whereb
         chkqual.CheckState = IIf(Qopt.qual, 1, 0)
         chkqualcase.CheckState = IIf(Qopt.qualcase, 1, 0)
-        optbcol(CShort(Qopt.colb)).Checked = True
-        optordname(CShort(Qopt.ordnames)).Checked = True
-        optgroupname(CShort(Qopt.groupnames)).Checked = True
+        optbcol(Qopt.colb).Checked = True
+        optordname(Qopt.ordnames).Checked = True
+        optgroupname(Qopt.groupnames).Checked = True
         chkselast.CheckState = IIf(Qopt.selast, 1, 0)
 
         ' This must run after the Qopt assignments above, because some database types override the
@@ -577,7 +577,7 @@ L1:
                 optouterjoin(0).Checked = True
         End Select
 
-        opttabid(CShort(Qopt.tabid_opt)).Checked = True
+        opttabid(Qopt.tabid_opt).Checked = True
 
         vstabid0.Value = Qopt.tabid_numchars 'need to reset these because sets back to 0 from not showing when switching between +/-
         vstabid1.Value = Qopt.tabid_numchars_end

@@ -134,7 +134,7 @@ L0:
         tc = q.TabCol
         acb = New Xceed.Editors.WinComboBox
         ' Each row change gets a fresh combo whose items depend on that column's type.
-        CType(DRT.Cells(4), Xceed.Grid.Cell).CellEditorManager = New Xceed.Grid.Editors.ComboBoxEditor(acb)
+        DRT.Cells(4).CellEditorManager = New Xceed.Grid.Editors.ComboBoxEditor(acb)
 
         If Not tc Is Nothing Then
             If QB.GroupBy Then
@@ -335,7 +335,7 @@ L0:
 
     Private Sub chksumm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chksumm.CheckedChanged
         On Error Resume Next
-        QB.GroupBy = CBool(chksumm.Checked)
+        QB.GroupBy = chksumm.Checked
         ' Column 8 holds the group-by order and is shown only while summarising.
         xgcols.Columns(8).Visible = QB.GroupBy
         gensql(db)

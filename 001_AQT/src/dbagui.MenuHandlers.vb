@@ -202,7 +202,7 @@ err_handler:
 	End Sub
 	
 	Sub menconn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menconn.Click
-		DirectCast(dbamdi, dbamdi).database_connect(Nothing, False, False)
+		dbamdi.database_connect(Nothing, False, False)
 	End Sub
 	
 	Sub menjoindel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menjoindel.Click
@@ -439,10 +439,10 @@ err_handler:
 		Next t
 		
 		If dbasql_form Is Nothing Then
-			dbasql_form = DirectCast(dbamdi, dbamdi).getsqlform(False, True)
+			dbasql_form = dbamdi.getsqlform(False, True)
 		Else 
 			' The cached SQL window may have been closed and disposed, so a new one is fetched.
-			If dbasql_form.IsDisposed Then dbasql_form = DirectCast(dbamdi, dbamdi).getsqlform(False, True)
+			If dbasql_form.IsDisposed Then dbasql_form = dbamdi.getsqlform(False, True)
 		End If
 		
 		' A True result from check_file_save means the SQL window's own unsaved text was not
@@ -472,8 +472,8 @@ err_handler:
 		Dim cliptext As String
 		On Error GoTo err_handler
 		
-		If dbasql_form Is Nothing Then dbasql_form = DirectCast(dbamdi, dbamdi).getsqlform(False, True)
-		If dbasql_form.IsDisposed Then dbasql_form = DirectCast(dbamdi, dbamdi).getsqlform(False, True)
+		If dbasql_form Is Nothing Then dbasql_form = dbamdi.getsqlform(False, True)
+		If dbasql_form.IsDisposed Then dbasql_form = dbamdi.getsqlform(False, True)
 		
 		' The SQL is pasted into the editor through the clipboard. The user's clipboard text is
 		' saved first and put back after the paste.
