@@ -72,7 +72,7 @@ error_handler:
         ' Removes everything after the "xc" item, working from the end. If no "xc" item exists,
         ' the whole dropdown is emptied.
         For i = menfilt.DropDownItems.Count To 1 Step -1
-            dp = CType(menfilt.DropDownItems(i - 1), ToolStripItem)
+            dp = menfilt.DropDownItems(i - 1)
             If dp.Name = "xc" Then Exit For
             Call menfilt.DropDownItems.Remove(dp)
         Next

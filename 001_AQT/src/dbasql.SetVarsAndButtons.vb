@@ -531,7 +531,7 @@ err_:
 		If histno > 0 Then
 			' Text that differs from the newest entry only in trailing spaces is not recorded
 			' again.
-			If CStr(RTrim(ec.Text)) = CStr(RTrim(undo_hist(histno).txt)) Then Exit Sub
+			If RTrim(ec.Text) = RTrim(undo_hist(histno).txt) Then Exit Sub
 		End If
 		histno = CShort(histno + 1)
 		' The history is a ring of slots 1 to 9. After slot 9, histno becomes 10 and wraps back to

@@ -114,7 +114,7 @@ err_:
         db = new_db
         set_backcolor(Me, new_db)
         apply_syntax_colors()
-        statsql.Text = "Database changed to " & CStr(db.Name)
+        statsql.Text = "Database changed to " & db.Name
         ' The current table's identity is captured before QTabs is cleared. It is then re-added
         ' against the new database under the same name, schema and correlation.
         Dim schema, correls, tabnames, dbnames As String

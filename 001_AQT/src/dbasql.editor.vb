@@ -189,7 +189,7 @@ wrap_done:
         If db IsNot Nothing Then
             ' Only a connection with aqt_type D or 3 shows the button. With no connection it is
             ' hidden.
-            Return CBool(db.aqt_type = "D" Or db.aqt_type = "3")
+            Return db.aqt_type = "D" Or db.aqt_type = "3"
         Else
             Return False
         End If
@@ -526,7 +526,7 @@ wrap_done:
 
                 If TypeOf sender Is Xceed.Grid.Cell Then
                     Dim cell As Xceed.Grid.Cell = CType(sender, Xceed.Grid.Cell)
-                    Dim xg As Xceed.Grid.GridControl = CType(cell.GridControl, Xceed.Grid.GridControl)
+                    Dim xg As Xceed.Grid.GridControl = cell.GridControl
 
                     current_grdSel.EndSelection(cell)
                     ShowSelectionInfo(xg, current_grdSel)
