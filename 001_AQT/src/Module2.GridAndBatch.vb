@@ -144,7 +144,7 @@ Partial Module Module2
             For i = 1% To querycols.Count
                 Dim ci As aqtcolinfo = querycols.Item(i) 'collection of aqtcolinfo from rs.fields
                 coln = ci.colname
-                Dim coltype As Short = CShort(ci.coltype)
+                Dim coltype As Short = ci.coltype
                 Dim gtype As String
 
                 ' With grid formatting off, every column is text. With it on, date columns can
