@@ -359,7 +359,7 @@ cont:
     End Function
 
     Public Function format_txn_capable(ByRef txn_capable As Short) As String
-        ' 25 (#60) Return strings! Easier to debug / read this way.
+        ' Return strings! Easier to debug / read this way.
         Select Case txn_capable
             Case 0
                 format_txn_capable = "None"
@@ -378,7 +378,7 @@ cont:
     End Function
 
     Public Function get_aqt_type(ByRef db As AQTDatabase) As String
-        ' 26 (#43) Replaced with function call for debugging. Don't need variable
+        ' Replaced with function call for debugging. Don't need variable
         If db Is Nothing Then
             ' A missing database gives an empty type rather than an error.
             get_aqt_type = ""
