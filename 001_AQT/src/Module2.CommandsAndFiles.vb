@@ -208,7 +208,7 @@ errhandler:
                 odbcdb = db.dbobj
                 rc = odbcdb.Disconnect
                 ' Disconnect codes 0 and 1 both count as success.
-                If rc = 0 Or rc = 1 Then
+                If rc = SQL_SUCCESS Or rc = SQL_SUCCESS_WITH_INFO Then
                     db.Name = ""
                     db.basename = ""
                     ' The method returns straight after Remove, so the For Each does not continue
