@@ -122,12 +122,12 @@ wrap_done:
         ' parameters are marked in sql_gotparms.
         Select Case LCase(parms(1))
             Case "out"
-                parm.parmptype = 4 ' out
+                parm.parmptype = SQL_PARAM_OUTPUT ' out
                 sql_gotparms(parmno) = True
             Case "inout"
-                parm.parmptype = 2 ' inout
+                parm.parmptype = SQL_PARAM_INPUT_OUTPUT ' inout
             Case Else
-                parm.parmptype = 1 ' input
+                parm.parmptype = SQL_PARAM_INPUT ' input
         End Select
         col_type_full_rev(dbg, parms(2), parm.parmtype, parm.parmprec, parm.parmscale)
         parm.parmvalue = do_expl_replace(parms(3), sql, explainid, explain_tab)
