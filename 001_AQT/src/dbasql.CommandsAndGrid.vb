@@ -232,8 +232,7 @@ err_handler:
     ''' </summary>
     Private Sub show_where_dialog()
         Try
-            Dim linecount = ec.Lines.Length
-            parse_sql(linecount, "")
+            parse_sql(ec.Lines.Length, "")
             ' QB stays Nothing when parse_sql finds no query in the text.
             If QB Is Nothing Then
                 MsgBox("Cannot find a query in your SQL", MsgBoxStyle.Information)

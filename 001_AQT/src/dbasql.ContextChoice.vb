@@ -473,8 +473,7 @@ errhandl:
 
             'User selected a text from context choice
         Catch
-            Dim X As ErrObject = Err()
-            Call err_msg_simple("EditControl_ContextChoiceSelectedTextInsert", X.Description, "")
+            Call err_msg_simple("EditControl_ContextChoiceSelectedTextInsert", Err.Description, "")
         End Try
     End Sub
     
@@ -484,9 +483,7 @@ errhandl:
             ' The editor settings are changed on the UI thread, where the editor uses them.
             LoadIntellMethods()
         Catch
-            Dim X As ErrObject = Err()
-
-            Call err_msg_simple("LoadIntellCollectionsRunThread", X.Description, "")
+            Call err_msg_simple("LoadIntellCollectionsRunThread", Err.Description, "")
         End Try
 
     End Sub

@@ -346,8 +346,7 @@ Partial Friend Class dbasql
     Public Sub HighlightTableCols(ByVal parseSQL As Boolean)
         syntax_clear_table_column_keywords()
         If parseSQL Then
-            Dim tot As Integer = ec.Lines.Length
-            parse_sql(tot)
+            parse_sql(ec.Lines.Length)
         End If
         Dim tabs As QTab
         Dim cols As QTabCol

@@ -580,8 +580,7 @@ L0:
         End If
         Exit Sub
 L0:
-        Dim mytitl As String = "dbasql_new > xg_MouseDoubleClick: "
-        err_msg_simple(mytitl, VB.Err.Description, "")
+        err_msg_simple("dbasql_new > xg_MouseDoubleClick: ", VB.Err.Description, "")
 
     End Sub
 

@@ -90,11 +90,9 @@ err_sql_setup_window:
             Exit Sub
         End If
         Dim i1 As Short
-        Dim i2 As Integer
-        i2 = ec.Lines.Length
         ' QB.QTabs is filled as a side effect of parsing. The counts and loops below read it
         ' afterwards.
-        Me.parse_sql(i2)
+        Me.parse_sql(ec.Lines.Length)
         Dim thecount As Short
         thecount = QB.QTabs.Count
         Dim curid As Short

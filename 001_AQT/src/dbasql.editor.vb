@@ -207,16 +207,14 @@ wrap_done:
     End Sub
 
     Private Sub RenameTab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menrename.Click
-        Dim tempchar As String
         Dim tpg As TabPage
         Try
             If tcgrid.SelectedTab Is Nothing Then Exit Sub
             tpg = tcgrid.SelectedTab
-            tempchar = "x"
             ' The tab text goes through remove_last_char before the dialog and through
             ' set_tabcontrol_button_name after it, so the dialog edits the text without the part
             ' remove_last_char strips.
-            dbarename_file = remove_last_char(tpg.Text, tempchar).Trim
+            dbarename_file = remove_last_char(tpg.Text, "x").Trim
             dbarename.Text = "Rename Tab"
             dbarename.ShowDialog()
             tcgrid.SelectedTab.Text = set_tabcontrol_button_name(dbarename_file)
