@@ -254,7 +254,7 @@ err_:
 
 		' x records how far setup got, and the error handler reports it to locate a failure.
 		Dim x As Short
-		Dim d15 As AQTDatabase
+		Dim first_db As AQTDatabase
 		x = 0
 		Dim bd As AQTDatabase
 
@@ -263,8 +263,8 @@ err_:
 		Else
 			' With no database passed in, the first registered database is used. If none exist, bd
 			' stays Nothing.
-			For Each d15 In Databases.Databases
-				bd = d15
+			For Each first_db In Databases.Databases
+				bd = first_db
 				Exit For
 			Next
 		End If
