@@ -156,7 +156,7 @@ Public Class LibraryTests
         Assert.Equal("Cascade", fk.del_rule)
         Assert.Equal("parent_id", fk.fkcols(1).fkcol)
         Assert.Equal("id", fk.fkcols(1).pkcol)
-        ' The explorer's Referenced Tables (Module1.11.vb) and sysadmin.6.vb ask with "F" for the same key.
+        ' The explorer's Referenced Tables (Module1.RunSystemQuery.vb) and sysadmin.OdbcObjectValues.vb ask with "F" for the same key.
         Assert.Equal("aqt_parent", Assert.Single(db.GetForeignKeys(schema, "aqt_child", "F", err)).pk_tabname)
         ' The dependants of the parent are the same key seen from the other side.
         Dim deps = db.GetForeignKeys(schema, "aqt_parent", "D", err)
