@@ -40,7 +40,7 @@ Friend Module ProgramDb
         Return New dbadata
     End Function
 
-    ' With asconnect, the database is also configured as do_connect does it (Module1.9.vb): the cfg
+    ' With asconnect, the database is also configured as do_connect does it (Module1.Connect.vb): the cfg
     ' and adm files of its Inifiles entry in the cfg folder, its DBMS type, ODBC-catalogue mode
     ' only without a cfg file, and load_system_info with the file.
     Function Open(envvar As String, Optional asconnect As Boolean = False) As AQTDatabase

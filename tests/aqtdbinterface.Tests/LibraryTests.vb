@@ -7,7 +7,7 @@ Public Class LibraryTests
 
     <Fact>
     Public Sub CreateConnection_refuses_the_programs_own_licence()
-        ' The name and key that the program passes (Module1.29.vb: SetLicense(ZALVITRA, 416960)).
+        ' The name and key that the program passes (Module1.InitAqt.vb: SetLicense(ZALVITRA, 416960)).
         Dim env As New aqtdbenv
         env.SetLicense("Zalvitra", 416960)
         Assert.Null(env.CreateConnection())
