@@ -610,7 +610,7 @@ err_exit:
             ser.Series = Nothing
         Next
 
-        xcAxis = CType(chart.Axes(2), Axis)
+        xcAxis = chart.Axes(2)
         ' This must stay after the SaveSeriesInfo loop above, which reads settings from the series
         ' this call discards.
         chart.Series.Clear()
@@ -618,8 +618,8 @@ err_exit:
         xcAxis.DimensionScale.AutoLabels = False
         xcAxis.SetPredefinedTextLayout(CType(PreDefinedTextLayout, Xceed.Chart.Core.PredefinedTextLayout))
 
-        CType(chart.Axes(0), Axis).TitleText.Offset = New Point(-50, CInt(CType(chart.Axes(0), Axis).TitleText.Offset.Y))
-        CType(chart.Axes(1), Axis).TitleText.Offset = New Point(50, CInt(CType(chart.Axes(1), Axis).TitleText.Offset.Y))
+        chart.Axes(0).TitleText.Offset = New Point(-50, chart.Axes(0).TitleText.Offset.Y)
+        chart.Axes(1).TitleText.Offset = New Point(50, chart.Axes(1).TitleText.Offset.Y)
 
         For Each ser In chart_series_sorted()
             colno = colno + 1
@@ -628,7 +628,7 @@ err_exit:
             ' ones were cleared above. When no series has been created yet, it becomes bar.
             If ser.SeriesType = "" Then
                 If chart.Series.Count > 0 Then
-                    ser.SeriesType = GetSeriesType(CType(chart.Series(0), Xceed.Chart.Core.Series))
+                    ser.SeriesType = GetSeriesType(chart.Series(0))
                 Else
                     ser.SeriesType = "bar"
                 End If
@@ -777,7 +777,7 @@ err_exit:
     End Function
     Public Function NumPoints(ByVal xc As Xceed.Chart.ChartControl) As Integer
         If xc.Charts(0).Series.Count > 0 Then
-            Dim s As Series = CType(xc.Charts(0).Series.Item(0), Series)
+            Dim s As Series = xc.Charts(0).Series.Item(0)
             NumPoints = s.Labels.Count
         Else
             NumPoints = 0
@@ -1833,7 +1833,7 @@ skiprow:
             ' DrawChart made the file's series in chart_series_sorted order.
             For Each ser In chart_series_sorted()
                 If i < xc.Charts(0).Series.Count Then
-                    ser.Series = CType(xc.Charts(0).Series(i), Xceed.Chart.Core.Series)
+                    ser.Series = xc.Charts(0).Series(i)
                 End If
                 i = i + 1
             Next
@@ -1961,7 +1961,7 @@ skiprow:
 
         ' This counts the labels of the first series, so an appended ExcludeOtherString entry is
         ' included.
-        series = CType(ch.Series.Item(0), Xceed.Chart.Core.Series)
+        series = ch.Series.Item(0)
         Return series.Labels.Count
 
     End Function
@@ -2025,7 +2025,7 @@ skiprow:
 
             minvalue = Nothing
             maxvalue = Nothing
-            s = CType(xc.Series.Item(0), Xceed.Chart.Core.Series)
+            s = xc.Series.Item(0)
             For Each Odate In s.Labels
                 ' Null labels charted as "NULL" are left out of the minimum and maximum.
                 If Not Odate Is Nothing And Odate <> "NULL" Then
@@ -2521,7 +2521,7 @@ skiprow:
                         If valnum <= xg.DataRows.Count Then
                             ' The series values go to column seriesnum because column 0 holds the
                             ' labels.
-                            CType(xg.DataRows.Item(valnum), Xceed.Grid.DataRow).Cells(seriesnum).Value = seriesval.ToString
+                            xg.DataRows.Item(valnum).Cells(seriesnum).Value = seriesval.ToString
                         End If
                         valnum = valnum + 1
 
