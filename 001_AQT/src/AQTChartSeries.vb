@@ -361,8 +361,8 @@ Friend Class AQTChartSeries
         SeriesTitle = Series.Name
         If (IsLineSeries) Then
             line_markers_visible = Series.Markers.Visible
-            line_markers_height = CSng(Series.Markers.Height)
-            line_markers_width = CSng(Series.Markers.Width)
+            line_markers_height = Series.Markers.Height
+            line_markers_width = Series.Markers.Width
             line_markers_style = Series.Markers.Style
             'UPGRADE_WARNING: Couldn't resolve default property of object Series.Markers.FillEffect. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             line_markers_FillEffect = Series.Markers.FillEffect
