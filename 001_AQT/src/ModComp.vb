@@ -2968,7 +2968,7 @@ exit_now:
 
                 ' Table-2 columns are placed to the right of all table-1 columns, starting at
                 ' column cx + 1.
-                Call ExportDataSetupCol(xwi, xsi, newsheetno, CShort(cx + x), col0.Title, col0.Width)
+                Call ExportDataSetupCol(xwi, xsi, newsheetno, cx + x, col0.Title, col0.Width)
 
             Next
 
