@@ -1311,7 +1311,7 @@ wrapline_err:
         Dim lng, num As Integer
         Try
 
-            lng = CType(ec.Language, Config.ConfigLanguage).Count
+            lng = ec.Language.Count
             For num = 0 To lng - 1
                 ' Every syntax format gets the editor's own font, so all token styles use one
                 ' font.
