@@ -519,7 +519,7 @@ zaxiscol_found:
             rc = quer.FetchOne(row, 1000, Nothing, False, False, False, False, False, True, "", "", "", False, False)
 
             ' The loop runs only while FetchOne returns 0. Any other code ends it.
-            Do While rc = 0
+            Do While rc = SQL_SUCCESS
                 'create a new row in the datatable
                 If LabelColType = "S" Then
                     ' Fetched values are text. An "S" label is converted because its column is
