@@ -395,7 +395,7 @@ Module ModComp
                     ' the pass.
                     If InStr(sqlerr, "truncat") > 0 Then
                         'a truncation error: treat the row as not found
-                        rc = 100
+                        rc = SQL_NO_DATA_FOUND
                         GoTo exit_while
                     End If
                     compare_data_two_pass = sqlerr
@@ -407,7 +407,7 @@ Module ModComp
             ' value ends the pass with the module error text.
             rc = dbasql1.FetchOne(rsrow1, 10000, Nothing, True, False, datacomp_options.compare_blobs, False, False, opt.right_trim.value, "", "", "", False, False)
 
-            If rc <> 0 And rc <> 100 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_NO_DATA_FOUND Then
                 compare_data_two_pass = Module1.errmsg
                 GoTo exit_loop
             End If
@@ -416,7 +416,7 @@ exit_while:
             ' two statements are outstanding at once.
             Call dbasql1.CloseStmt()
 
-            is_further1 = rc = 0
+            is_further1 = rc = SQL_SUCCESS
             If is_further1 Then fetch1 += 1
 
             If numrowsread = 1 Or not_single_aqt_db Or Not datacomp_options.twopass_use_parameterized_query Then
@@ -447,7 +447,7 @@ exit_while:
                 If Not sqlok Then
                     If InStr(sqlerr, "truncat") > 0 Then
                         'a truncation error: treat the row as not found
-                        rc = 100
+                        rc = SQL_NO_DATA_FOUND
                         GoTo exit_while2
                     End If
                     compare_data_two_pass = sqlerr
@@ -457,13 +457,13 @@ exit_while:
 
             rc = dbasql2.FetchOne(rsrow2, 10000, Nothing, True, False, datacomp_options.compare_blobs, False, False, opt.right_trim.value, "", "", "", False, False)
 
-            If rc <> 0 And rc <> 100 Then
+            If rc <> SQL_SUCCESS And rc <> SQL_NO_DATA_FOUND Then
                 compare_data_two_pass = Module1.errmsg
                 GoTo exit_loop
             End If
 exit_while2:
             Call dbasql2.CloseStmt()
-            is_further2 = rc = 0
+            is_further2 = rc = SQL_SUCCESS
             If is_further2 Then fetch2 += 1
 
             ' compare_row sets at most one of the three gen flags for a row. Which one it sets
