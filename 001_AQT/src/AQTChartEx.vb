@@ -24,23 +24,23 @@ Friend Class AQTChartEx
     End Function
 
     Friend Sub FromScript(ByVal inline As String)
-        Dim aaa As String
-        Dim bbb As String
+        Dim keyname As String
+        Dim keyval As String
         Dim clist As Collection
         Dim item As String
-        aaa = ""
-        bbb = ""
+        keyname = ""
+        keyval = ""
         clist = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
         For Each item In clist
-            split_two(item, "=", aaa, bbb, True)
+            split_two(item, "=", keyname, keyval, True)
             ' Unknown keys are skipped, and a key that is absent leaves its field unchanged.
-            Select Case aaa
+            Select Case keyname
                 Case "col"
-                    ExcludeCol = bbb
+                    ExcludeCol = keyval
                 Case "op"
-                    ExcludeOp = bbb
+                    ExcludeOp = keyval
                 Case "val"
-                    ExcludeVal = bbb
+                    ExcludeVal = keyval
             End Select
         Next
     End Sub
