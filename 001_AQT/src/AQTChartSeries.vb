@@ -242,30 +242,30 @@ Friend Class AQTChartSeries
     End Function
 
     Public Sub FromScriptStatement(ByVal inline As String)
-        Dim aaa As String
-        Dim bbb As String
+        Dim keyname As String
+        Dim keyval As String
         Dim clist As Collection
         Dim item As String
 
-        aaa = ""
-        bbb = ""
+        keyname = ""
+        keyval = ""
         clist = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
         ' Pairs are applied in the order they appear, and a later duplicate key overwrites an
         ' earlier one.
         For Each item In clist
-            split_two(item, "=", aaa, bbb, True)
-            Select Case aaa
+            split_two(item, "=", keyname, keyval, True)
+            Select Case keyname
                 Case "col"
                     ' Reading col also resets the title, so a title pair placed before col would
                     ' be lost. ToScriptStatement always writes col first.
-                    ColName = bbb
+                    ColName = keyval
                     SeriesTitle = ColName
                 Case "title"
-                    SeriesTitle = bbb
+                    SeriesTitle = keyval
                 Case "rightaxis"
                     ' A missing rightaxis key leaves ShowOnRightAxis as it was. It does not force
                     ' False, so a reused instance can keep an earlier True.
-                    ShowOnRightAxis = is_yes(bbb)
+                    ShowOnRightAxis = is_yes(keyval)
             End Select
         Next
     End Sub
