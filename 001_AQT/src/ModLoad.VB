@@ -1770,13 +1770,13 @@ ErrorHandler:
             loadmult.ReportComplete(numloads, numerr, numerrstatus, stat)
 
             If Not batchmode And Not pause Then
-                Dim display3 As Boolean
+                Dim show_report_ok As Boolean
                 Select Case loadmult.show_report_file
-                    Case 0 : display3 = False
-                    Case 1 : display3 = MsgBox("Load has completed. Do you wish to view the Report File?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes
-                    Case 2 : display3 = True
+                    Case 0 : show_report_ok = False
+                    Case 1 : show_report_ok = MsgBox("Load has completed. Do you wish to view the Report File?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes
+                    Case 2 : show_report_ok = True
                 End Select
-                If display3 Then show_file(loadmult.report_filename, Nothing, False)
+                If show_report_ok Then show_file(loadmult.report_filename, Nothing, False)
             End If
 
             If Not loadstat Is Nothing Then loadstat.Text = ""
