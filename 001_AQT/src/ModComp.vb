@@ -2048,7 +2048,7 @@ error_writing_scriptfile:
         Dim text1, text2, file1, file2 As String
         Dim col1, col2 As column_type
 
-        Dim ones1 As Integer
+        Dim cmp_result As Integer
         Dim ostring As String
         Dim idx, slen As Integer
         Dim dx, dy As Integer
@@ -2096,7 +2096,7 @@ error_writing_scriptfile:
 
         If out1 And out2 Then
 
-            ones1 = 0
+            cmp_result = 0
             For idx = 1 To numcols
 
                 dx = compcols(0, idx) : dy = compcols(1, idx)
@@ -2118,9 +2118,9 @@ error_writing_scriptfile:
                     file2 = Mid(text2, 10)
                     ostring = compare_files(file1, file2, common)
                     If ostring = "" Then
-                        ones1 = 0
+                        cmp_result = 0
                     Else
-                        ones1 = 1
+                        cmp_result = 1
                     End If
                 Else
                     'convert both values to their canonical form for the compare
@@ -2140,11 +2140,11 @@ error_writing_scriptfile:
                         text2 = Left(text2, slen)
                     End If
 
-                    ones1 = StrComp(text1, text2, compare_type)
+                    cmp_result = StrComp(text1, text2, compare_type)
 
                 End If
 
-                If ones1 <> 0 Then
+                If cmp_result <> 0 Then
                     ' diff is assigned only when a difference is found, so callers may read it
                     ' only when rowstatus is not "ok". Each differing column adds one line to
                     ' diff2 with both values cut to 100 characters.
