@@ -14,12 +14,12 @@ Friend Class AQTDBGroups
 	End Sub
 	
 	Public Function GetGroupwithCfgFile(ByVal cfgfile As String) As AQTDBGroup
-		Dim Curr_Renamed As AQTDBGroup
-		For Each Curr_Renamed In Groups
+		Dim group As AQTDBGroup
+		For Each group In Groups
 			' Groups without their own config file never match, so an empty cfgfile returns
 			' Nothing.
-			If Curr_Renamed.inifile <> "" And Curr_Renamed.inifile = cfgfile Then Return Curr_Renamed
-		Next Curr_Renamed
+			If group.inifile <> "" And group.inifile = cfgfile Then Return group
+		Next group
 		Return Nothing
 	End Function
 End Class
