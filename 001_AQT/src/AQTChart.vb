@@ -148,7 +148,6 @@ Friend Class AQTChart
 
     Private Function get_data_from_grid(ByVal xg As GridControl) As String
         Dim series As AQTChartSeries
-        Dim ColName As String
         Dim gc As Column
         Dim gc2 As Column
         Dim colnum As Integer
@@ -250,11 +249,10 @@ zaxiscol_found:
             seriesnum = 0
             For Each series In SortedSeries
                 colnum = series.DataColNo
-                ColName = xg.Columns(colnum).Title
                 ' Each series column is named after its grid title. Two series on the same grid
                 ' column, or a title of exactly Label or zaxis, repeats a name already in the
                 ' table. Add then throws, and the Catch returns the message.
-                col = New System.Data.DataColumn(ColName, xg.Columns(colnum).DataType)
+                col = New System.Data.DataColumn(xg.Columns(colnum).Title, xg.Columns(colnum).DataType)
                 datatab.Columns.Add(col)
                 seriesnum = seriesnum + 1
                 ' DataTableIndex is the datatable column of this series. It starts at 1 because
@@ -777,8 +775,7 @@ err_exit:
     End Function
     Public Function NumPoints(ByVal xc As Xceed.Chart.ChartControl) As Integer
         If xc.Charts(0).Series.Count > 0 Then
-            Dim s As Series = xc.Charts(0).Series.Item(0)
-            NumPoints = s.Labels.Count
+            NumPoints = xc.Charts(0).Series.Item(0).Labels.Count
         Else
             NumPoints = 0
         End If
@@ -849,7 +846,6 @@ skiprow:
         Dim row As System.Data.DataRow
         Dim colnum As Short
         Dim xvalues As Xceed.Chart.Core.DataSeries = Nothing
-        Dim aDate As DateTime
         Dim lineseries As Xceed.Chart.Core.LineSeries
         Dim series As Xceed.Chart.Core.Series
 
@@ -888,8 +884,7 @@ skiprow:
             values.Add(value)
             If Not lineseries Is Nothing And ScalingSelected Then
                 If IsDate(Label) Then
-                    aDate = CDate(Label)
-                    xvalues.Add(aDate.ToOADate)
+                    xvalues.Add(CDate(Label).ToOADate)
                 End If
             End If
             xc_chart.Axes(2).Labels.add(Label)
@@ -924,7 +919,6 @@ skiprow:
         Dim valcol As Integer
         Dim lineseries As Xceed.Chart.Core.LineSeries
         Dim areaseries As Xceed.Chart.Core.AreaSeries
-        Dim pointseries As Xceed.Chart.Core.PointSeries
         Dim numvalues As Integer = 0
         Dim chartseries As AQTChartSeries
         Dim excluded As Boolean = False
@@ -1108,8 +1102,7 @@ skiprow:
                                         value = "NULL"
                                     End If
                                     ZAxisValue = get_series_value_as_double(ZAxisColType, CStr(value))
-                                    pointseries = CType(series, Xceed.Chart.Core.PointSeries)
-                                    pointseries.ZValues.Add(ZAxisValue)
+                                    CType(series, Xceed.Chart.Core.PointSeries).ZValues.Add(ZAxisValue)
                                 End If
                             End If
 
@@ -1603,7 +1596,6 @@ skiprow:
     Public Function FromScript(ByVal inline As String, ByVal load_sql_info As Boolean) As String
         Dim argument As String
         Dim layout As String
-        Dim ca As Microsoft.VisualBasic.Collection
         Dim ln As String
         Dim ln_r As String
         Dim ser As AQTChartSeries
@@ -1655,9 +1647,7 @@ skiprow:
             End If
 
             'split up the line first
-            ca = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
-
-            For Each argument In ca
+            For Each argument In splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
                 split_two(argument, "=", ln, svalues, True)
                 ' Every double quote is removed from the value, including the ones ToScript
                 ' wrapped around header, footer, sql, other and caption.
@@ -1943,15 +1933,10 @@ skiprow:
         Return numseries
     End Function
     Public Function GetNumValues(ByVal xc As Xceed.Chart.ChartControl) As Integer
-        Dim ch As Xceed.Chart.Core.Chart
-
-        ch = xc.Charts(0)
-        Return GetNumValues(ch)
+        Return GetNumValues(xc.Charts(0))
 
     End Function
     Public Function GetNumValues(ByVal ch As Xceed.Chart.Core.Chart) As Integer
-        Dim series As Xceed.Chart.Core.Series
-
         If ch Is Nothing Then
             Return 0
         End If
@@ -1961,8 +1946,7 @@ skiprow:
 
         ' This counts the labels of the first series, so an appended ExcludeOtherString entry is
         ' included.
-        series = ch.Series.Item(0)
-        Return series.Labels.Count
+        Return ch.Series.Item(0).Labels.Count
 
     End Function
 
