@@ -26,12 +26,10 @@ Friend Class AQTChartEx
     Friend Sub FromScript(ByVal inline As String)
         Dim keyname As String
         Dim keyval As String
-        Dim clist As Collection
         Dim item As String
         keyname = ""
         keyval = ""
-        clist = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
-        For Each item In clist
+        For Each item In splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
             split_two(item, "=", keyname, keyval, True)
             ' Unknown keys are skipped, and a key that is absent leaves its field unchanged.
             Select Case keyname
