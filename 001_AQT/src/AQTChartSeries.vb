@@ -244,15 +244,13 @@ Friend Class AQTChartSeries
     Public Sub FromScriptStatement(ByVal inline As String)
         Dim keyname As String
         Dim keyval As String
-        Dim clist As Collection
         Dim item As String
 
         keyname = ""
         keyval = ""
-        clist = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
         ' Pairs are applied in the order they appear, and a later duplicate key overwrites an
         ' earlier one.
-        For Each item In clist
+        For Each item In splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
             split_two(item, "=", keyname, keyval, True)
             Select Case keyname
                 Case "col"
