@@ -45,13 +45,11 @@ Friend Class AQTComparer
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         Dim Str1 As String
         Dim Str2 As String
-        Dim ret As Integer
         Str1 = CStr(x)
         Str2 = CStr(y)
 
 
-        ret = String.Compare(Str1, Str2, ignore_case)
-        Return ret
+        Return String.Compare(Str1, Str2, ignore_case)
     End Function
 	
     Public Sub New(ByVal IgnoreCase As Boolean)
