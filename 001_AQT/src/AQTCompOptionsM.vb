@@ -326,9 +326,7 @@ errhand:
 
             stat = save_file(report_filename, result, True, False, False, False, False, False)
             If stat = "" And compopt.report_rows_written <> 0 Then
-                Dim outstr As String
-                outstr = "Information has been written to " & compopt.actual_reportfile
-                stat = save_file(report_filename, outstr, True, False, False, False, False, False)
+                stat = save_file(report_filename, "Information has been written to " & compopt.actual_reportfile, True, False, False, False, False, False)
             End If
 
             If stat = "" Then stat = save_file(report_filename, "", True, False, False, False, False, False)
