@@ -478,8 +478,7 @@ Friend Class AQTGlobalOptions
         dbexplorer_header_backcolor = AddColorOption("Explorer_Header_BackColor", System.Drawing.Color.FromArgb(192, 192, 255))
         dbexplorer_header_forecolor = AddColorOption("Explorer_Header_ForeColor", System.Drawing.Color.White)
         ' The path is fixed when the options object is built.
-        Dim windir As String = GetWinDir() & "\notepad.exe"
-        EditorProgram = AddStringOption("ExternalEditorProgram", windir, False)
+        EditorProgram = AddStringOption("ExternalEditorProgram", GetWinDir() & "\notepad.exe", False)
         EditorProgramArgs = AddStringOption("EditorProgramArgs", "", False)
 
         Save_Session_On_Close = AddBooleanOption("SaveSession", False, False)
@@ -894,13 +893,12 @@ Friend Class AQTGlobalOptions
         ' their new values.
         On Error GoTo Handler
 
-        Dim col As Collection, line As String, opt As AQTOptionBase
+        Dim line As String, opt As AQTOptionBase
         Dim opt_name As String = "", opt_value As String = "", temp As String = ""
         Dim str0 As String = "", str1 As String = ""
         ' Each line is expected as "name=value", optionally followed by ";locked". For example,
         ' "MaxRows=100;locked" sets MaxRows to 100 and locks it.
-        col = read_file_lines(fname)
-        For Each line In col
+        For Each line In read_file_lines(fname)
             str0 = "" : str1 = ""
             Call split_two(line, ";", str0, str1, True)
             Call split_two(str0, "=", opt_name, opt_value, True)
