@@ -330,7 +330,6 @@ Friend Class AQTLoadOptions
 
         Dim tmpcoll_type_value As colfunction_type
         Dim tmpcoll As Collection
-        Dim tmppart As String = ""
         FromString = ""
 
         ' get initial "aqt load"
@@ -549,8 +548,7 @@ Friend Class AQTLoadOptions
                     ' our colfunctions collection
                     Dim tmpstring2 As String
                     tmpstring = "" : tmpstring2 = ""
-                    tmppart = removebrak(param_value)
-                    split_two(tmppart, ",", tmpstring, tmpstring2, True)
+                    split_two(removebrak(param_value), ",", tmpstring, tmpstring2, True)
                     tmpcoll_type_value = New colfunction_type
                     tmpcoll_type_value.coltype = removechar(tmpstring, Chr(34), False)
                     tmpcoll_type_value.colfunction = removechar(tmpstring2, Chr(34), False)
