@@ -163,7 +163,6 @@ Friend Class AQTLoadOptionsMult
     ''' continues past unknown keys.
     ''' </summary>
     Public Function FromString(OptionString As String) As String
-        Dim parse_key_entries As Collection
         Dim key As String
         Dim value As String
         Dim tmpstring As String
@@ -182,8 +181,7 @@ Friend Class AQTLoadOptionsMult
         ' Resetting here means any key missing from the string keeps its default rather than a
         ' value left over from a previous spec.
         SetDefaults()
-        parse_key_entries = splitup_line_coll(OptionString, ",", True, True, True, "", False, False, False, False)
-        For Each tmpstring In parse_key_entries
+        For Each tmpstring In splitup_line_coll(OptionString, ",", True, True, True, "", False, False, False, False)
             ModString.split_two(tmpstring, "=", key, value, True)
             ' Quotes are removed from every value, not just the ones ToString quoted.
             value = removechar(value, """", False)
@@ -401,17 +399,13 @@ err_:
     ''' </summary>
     Public Function GetFilesInDirectory() As Collection
         Dim fname As String
-        Dim filec As Collection
         Dim rtn_FilesInDirectory As New Collection
-        Dim table_with_ext As String
         Try
-            filec = GetFilesInDir(directory, "*." & filetype)
-            For Each fname In filec
+            For Each fname In GetFilesInDir(directory, "*." & filetype)
                 ' A wildcard such as "*.csv" can also match longer extensions on Windows, so each
                 ' file's extension is checked again here, ignoring case.
                 If file_ext(fname).ToLower = filetype.ToLower Then
-                    table_with_ext = file_fname(fname)
-                    rtn_FilesInDirectory.Add(file_name(table_with_ext))
+                    rtn_FilesInDirectory.Add(file_name(file_fname(fname)))
                 End If
             Next
         Catch ex As Exception
