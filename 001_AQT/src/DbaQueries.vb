@@ -109,17 +109,14 @@ L0:
 
     Private Sub comcan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comcan.Click
 
-        Dim q As aqtdbinterface.aqtquery
-
 
         'Try to abort the query
         If xg.CurrentRow Is Nothing Then
 
         ElseIf TypeOf xg.CurrentRow.Tag Is aqtdbinterface.aqtquery Then
 
-            q = CType(xg.CurrentRow.Tag, aqtdbinterface.aqtquery)
             ' This only requests the cancel; the row stays listed until Refresh is clicked.
-            q.AbortQuery()
+            CType(xg.CurrentRow.Tag, aqtdbinterface.aqtquery).AbortQuery()
             MsgBox("Cancel command for query has been issued. The query may take a while to cancel")
         End If
 
