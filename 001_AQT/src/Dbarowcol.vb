@@ -45,8 +45,7 @@ Friend Class dbarowcol
 			Dim sa As String = ""
 			Dim odi As String = ""
 			Dim qb As New aqtQB
-			Dim qt As QTab = qb.AddTable(db, tabname, True)
-			GetFKForColumn(db, qt, colname, odi, sa)
+			GetFKForColumn(db, qb.AddTable(db, tabname, True), colname, odi, sa)
 			' When the column has a foreign key, values come from the referenced table and column,
 			' capped at 500. Otherwise they come from the column itself.
 			If odi <> "" Then
@@ -237,10 +236,7 @@ lstvals_Error:
 	Private Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked
 		On Error GoTo tb_Click_Error
 
-		Dim pvalue As String
-
-		pvalue = e.ClickedItem.Name
-		Select Case pvalue
+		Select Case e.ClickedItem.Name
 			Case "cut"
 				mencut_Click(mencut, New System.EventArgs())
 			Case "copy"
