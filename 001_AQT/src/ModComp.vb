@@ -156,7 +156,6 @@ Module ModComp
 
     Public Function unused_compare_datavals(ByRef v1 As String, ByRef v2 As String, ByRef dtype As String, ByRef compare_type As Short) As Short
         'v1, v2 are canonical values, dtype is data-type
-        Dim v As String
         ' A missing value sorts after any present value, and two missing values are equal.
         If v1 Is Nothing Then
             If v2 Is Nothing Then
@@ -168,8 +167,7 @@ Module ModComp
             If v2 Is Nothing Then
                 unused_compare_datavals = -1
             Else
-                v = dtype
-                Select Case v
+                Select Case dtype
                     Case "N"
                         'only compare numbers after converting them
                         If Val(v1) < Val(v2) Then
@@ -1739,7 +1737,7 @@ L1:
         'The pk (key) values make up the WHERE part of the update and delete statements.
         Dim tabno As Integer
         Dim col, col1no, col2no As Integer
-        Dim setstring, status, valstring, innersql As String
+        Dim status, valstring, innersql As String
         Dim msgs(3) As String
         On Error GoTo L0
         status = ""
@@ -1804,8 +1802,7 @@ L1:
                     col = compcols(tabno, collit)
                     If col > 0 And compcols(1 - tabno, collit) > 0 Then
                         coldata = tabinfo(slotno(tabno)).cols.Item(col)
-                        setstring = format_col_name(db(tabno), coldata.name, False, False)
-                        collist = concat(collist, setstring, ", ")
+                        collist = concat(collist, format_col_name(db(tabno), coldata.name, False, False), ", ")
                     End If
                 Next
 
@@ -2049,7 +2046,6 @@ error_writing_scriptfile:
         Dim col1, col2 As column_type
 
         Dim cmp_result As Integer
-        Dim ostring As String
         Dim idx, slen As Integer
         Dim dx, dy As Integer
 
@@ -2116,8 +2112,7 @@ error_writing_scriptfile:
                     'recognise file-objects and compare them as such
                     file1 = Mid(text1, 10)
                     file2 = Mid(text2, 10)
-                    ostring = compare_files(file1, file2, common)
-                    If ostring = "" Then
+                    If compare_files(file1, file2, common) = "" Then
                         cmp_result = 0
                     Else
                         cmp_result = 1
@@ -2194,13 +2189,9 @@ next_col_in_row:
     Public Function compare_row_report(ByVal fw As StreamWriter, ByVal diff As String, ByVal key As String, _
                     ByVal diff2 As String) As String
 
-        Dim message As String
-
         ' In the report, key parts are joined with "+", and diff2 follows with one line per
         ' differing column.
-        message = "STATUS=" & diff & " KEY=" & Replace(key, Chr(1), "+") & diff2
-
-        compare_row_report = file_write(fw, message)
+        compare_row_report = file_write(fw, "STATUS=" & diff & " KEY=" & Replace(key, Chr(1), "+") & diff2)
 
     End Function
 
@@ -2322,7 +2313,6 @@ dont_bother_writing:
 
         Dim x, y As Short
         Dim o As AQTCfgObjTree
-        Dim l As AQTCfgObjList
         Dim j As AQTCfgObjListEntry
 
         get_tablist_sql = ""
@@ -2349,8 +2339,7 @@ dont_bother_writing:
                     If StrComp(Replace(o.title, "&", ""), title, CompareMethod.Text) = 0 Or title = "" Then
                         title = Replace(o.title, "&", "")
                         y = o.showmenu
-                        l = grp.FindObjList(y)
-                        j = l.ObjListEntry(1) : y = j.query
+                        j = grp.FindObjList(y).ObjListEntry(1) : y = j.query
                         q = Get_System_Query(db, y)
                         If Not (q Is Nothing) Then
                             get_tablist_sql = q.text : qtype = q.type
@@ -2843,12 +2832,10 @@ exit_now:
     Friend Sub SaveCheckedItems(ByVal xg As GridControl)
         Try
             If xg.Columns.Count < 2 Then Return
-            Dim sval As Boolean
             ' The checkbox state is stored in cell 1's Tag as 1 or 0. SetCheckedItems restores it,
             ' leaving rows without a Tag unchanged.
             For Each dr As Xceed.Grid.DataRow In xg.DataRows
-                sval = CBool(dr.Cells(0).Value)
-                dr.Cells(1).Tag = IIf(sval, 1, 0)
+                dr.Cells(1).Tag = IIf(CBool(dr.Cells(0).Value), 1, 0)
             Next
         Catch ex As Exception
             'swallow
