@@ -449,10 +449,8 @@ Module ModDocLoc
 		Dim DLPath As String = ""
 		Dim DLFileName As String = ""
 		Dim LocalPath As String = ""
-		Dim LocalDir As String
 		Call DLInterpretFilename(filename, DLRepository, DLPath, DLFileName, LocalPath)
-		LocalDir = DLGetLocalDirectory(DLRepository) & LocalPath
-		Return DLGetFileFromRepository(DLRepository, DLPath, DLFileName, LocalDir, errmsg, DoNotGetIfLocalFile)
+		Return DLGetFileFromRepository(DLRepository, DLPath, DLFileName, DLGetLocalDirectory(DLRepository) & LocalPath, errmsg, DoNotGetIfLocalFile)
 	End Function
 	Private Function DLGetFileFromRepository(ByVal DLRepository As String, ByVal DLPath As String, ByVal DLfilename As String, ByVal LocalFilePath As String, ByRef errmsg As String, ByVal DoNotGetIfLocalFile As Boolean) As String
 		Dim llib As Object = Nothing
