@@ -218,11 +218,7 @@ Module ModEdit
     Private Sub edit_changecase(ByVal ec As EditControl, ByVal index As Short)
         On Error GoTo err_hand
 
-        Dim newText As String
-
-        newText = docase(ec.SelectedText, index, True)
-
-        ec.SelectedText = newText
+        ec.SelectedText = docase(ec.SelectedText, index, True)
 
         Exit Sub
 err_hand:
@@ -1046,7 +1042,7 @@ menunformat_err:
 
         Dim txtbef As String, txtaft As String
         Dim sqltxt() As String, sqllinecount As Integer, minq As Boolean, j As Integer
-        Dim refs As Long, result As String, newtext As String
+        Dim refs As Long, newtext As String
         Dim _errorMsg As String
 
         'init
@@ -1106,9 +1102,7 @@ menunformat_err:
 
             sqltxt(j) = RTrim(sqltxt(j))
             ' Trailing spaces are cut before wrapping so they cannot count toward the limit.
-            result = wrapline(db, sqltxt(j), wraplim) & vbCrLf
-
-            addstring(newtext, result, resultlen)
+            addstring(newtext, wrapline(db, sqltxt(j), wraplim) & vbCrLf, resultlen)
 
             ' Abort jumps past the text update and the status message, so the editor keeps its
             ' text. The abort controls are still disabled.
@@ -1159,7 +1153,6 @@ menwrap60_err:
         On Error GoTo wrapline_err
 
         Dim i As Integer
-        Dim ch As String
         Const commstart As String = "--"
 
         Dim inq As Boolean, indq As Boolean, inside As Boolean
@@ -1196,9 +1189,7 @@ menwrap60_err:
                 'scan each character until we reached wraplimit characters 
                 For i = 1 To wraplimit
 
-                    ch = Mid(inline, i, 1)
-
-                    Select Case ch
+                    Select Case Mid(inline, i, 1)
                         Case "'" 'quote
                             inq = Not inq
                         Case Chr(34) 'double quote
@@ -1308,11 +1299,10 @@ wrapline_err:
     <System.Runtime.CompilerServices.Extension()>
     Public Sub Edit_Align_Text(ByRef ec As EditControl)
         '21MAY2016
-        Dim lng, num As Integer
+        Dim num As Integer
         Try
 
-            lng = ec.Language.Count
-            For num = 0 To lng - 1
+            For num = 0 To ec.Language.Count - 1
                 ' Every syntax format gets the editor's own font, so all token styles use one
                 ' font.
                 CType(CType(ec.Language, Formatting.FormatManager)(num), Formatting.Format).Font = New Font(ec.Font.Name, ec.Font.Size, ec.Font.Style)
