@@ -148,9 +148,7 @@ oops:
         Exit Function
 ' Reached when MkDir fails or the name is empty; the function then returns False.
 oops:
-        Dim dir As String
-        dir = file_dir(remove_last_char(fdir, "\"))
-        MsgBox("Invalid directory path " & fdir & vbCrLf & "This is probably because directory " & dir & " doesn't exist")
+        MsgBox("Invalid directory path " & fdir & vbCrLf & "This is probably because directory " & file_dir(remove_last_char(fdir, "\")) & " doesn't exist")
     End Function
     Public Sub DeleteFile(ByVal filename As String)
         On Error Resume Next
@@ -246,7 +244,7 @@ oops:
     Public Sub view_file(ByRef fname As String, f As Form)
         'Views a file in text format using MsgBox
         On Error GoTo oops
-        Dim filetext, tit As String
+        Dim filetext As String
         Dim is_too_long As Boolean = False
         If fileexists(fname) Then
             filetext = read_file(fname, 100000, False, True, is_too_long)
@@ -255,8 +253,7 @@ oops:
             Else
                 ' read_file flags a file of exactly 100000 bytes as too long as well.
                 If is_too_long Then
-                    tit = "Sample of " & fname & " (first 100K bytes shown)"
-                    msg_box(filetext, f, tit)
+                    msg_box(filetext, f, "Sample of " & fname & " (first 100K bytes shown)")
                 Else
                     msg_box(filetext, f, fname)
                 End If
@@ -481,12 +478,10 @@ oops:
     ''' such as a missing directory.
     ''' </summary>
     Public Function GetFilesInDir(ByRef fdir As String, ByRef filemask As String) As Collection
-        Dim filenames() As String 'create an array to hold our file names
         Try
             Dim nextfile As String
             GetFilesInDir = New Collection
-            filenames = System.IO.Directory.GetFiles(fdir, filemask)
-            For Each nextfile In filenames
+            For Each nextfile In System.IO.Directory.GetFiles(fdir, filemask)
                 GetFilesInDir.Add(nextfile)
             Next nextfile
         Catch ex As Exception
@@ -497,12 +492,10 @@ oops:
     ''' Returns Nothing rather than an empty collection on failure.
     ''' </summary>
     Public Function GetDirectoriesInDir(ByRef fdir As String) As Collection
-        Dim dirnames() As String 'create an array to hold our directory names
         Try
             Dim dirname As String
             GetDirectoriesInDir = New Collection
-            dirnames = System.IO.Directory.GetDirectories(fdir)
-            For Each dirname In dirnames
+            For Each dirname In System.IO.Directory.GetDirectories(fdir)
                 GetDirectoriesInDir.Add(dirname)
             Next dirname
         Catch ex As Exception
@@ -512,8 +505,7 @@ oops:
     Public Sub SetFileReadOnly(ByRef f As String, ByRef ro As Boolean)
         'Sets a file to readonly
         On Error Resume Next
-        Dim fso As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(f)
-        fso.IsReadOnly = ro
+        My.Computer.FileSystem.GetFileInfo(f).IsReadOnly = ro
     End Sub
     Public Function SetFileSystem(ByRef f As String) As Boolean
         'Sets a file to system file (to protect it from moving)
@@ -670,10 +662,8 @@ oops:
                 errmsg = "File " & f & " not found"
                 Exit Try
             End If
-            Dim cc As Collection
             Dim line1, val1 As String
-            cc = read_file_lines(f)
-            For Each line1 In cc
+            For Each line1 In read_file_lines(f)
                 If delim = "" Then
                     val1 = line1
                 Else
