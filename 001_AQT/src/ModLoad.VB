@@ -430,7 +430,7 @@ ErrorHandler:
 
     Public Function load_delim_decode(ByRef v As String) As String
 
-        Dim rtn, s As String
+        Dim rtn As String
         Select Case LCase(v)
             Case "tab" : rtn = Chr(9)
             Case "space" : rtn = " "
@@ -438,8 +438,7 @@ ErrorHandler:
         End Select
         If v.ToLower.StartsWith("0x") Then
             Try
-                s = Mid(v, 3)
-                rtn = HexToStr(s)
+                rtn = HexToStr(Mid(v, 3))
             Catch ex As Exception
                 err_msg_debug("Delimiter not a valid hex value", v, ex.Message)
             End Try
@@ -671,8 +670,7 @@ ErrorHandler:
                 DoEvents()
             End If
             If dbug Then mod_trace("File not open: opening it")
-            Dim ext As String = file_ext(fname)
-            If ext.ToLower.Trim = "xlsx" Then
+            If file_ext(fname).ToLower.Trim = "xlsx" Then
                 xa.DefaultVersion = Syncfusion.XlsIO.ExcelVersion.Excel2010
             End If
             If read_only Then
@@ -1867,7 +1865,6 @@ ErrorHandler:
     Public Function convert_coltype_from_mapping(coltype As String, mapping As String) As String
 
         Dim s1, s2 As String
-        Dim mapcols As Collection
         Dim acol As String
         Dim rtn As String = ""
         s1 = ""
@@ -1877,8 +1874,7 @@ ErrorHandler:
 
             If mapping = "" Then GoTo Exiting
             'get required column type
-            mapcols = splitup_line_coll(mapping, ",", True, False, False, "", False, False, False, False)
-            For Each acol In mapcols
+            For Each acol In splitup_line_coll(mapping, ",", True, False, False, "", False, False, False, False)
                 split_two(acol, "->", s1, s2, True)
                 If s1.ToLower = coltype.ToLower Then
                     rtn = s2
