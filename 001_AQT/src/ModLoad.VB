@@ -147,7 +147,7 @@ Module ModLoad
                     part2 = concat(part2, str1, ss2)
                     sqltext &= "?" & IIf(col < numcols, ",", "")
                     sql_parms_value(num_parms) = vals(col)
-                    sql_parms_ptype(num_parms) = 1
+                    sql_parms_ptype(num_parms) = SQL_PARAM_INPUT
                     sql_parms_dtype(num_parms) = ""
                     sql_gotsomeparms = True
                 Case Else
@@ -215,7 +215,7 @@ ErrorHandler:
                     ss3 = vbCrLf
                     part2 = concat(part2, str1, ss3)
                     sql_parms_value(num_parms) = vals(col)
-                    sql_parms_ptype(num_parms) = 1
+                    sql_parms_ptype(num_parms) = SQL_PARAM_INPUT
                     sql_parms_dtype(num_parms) = ""
                     sql_gotsomeparms = True
                     parm_val = "?"
