@@ -155,7 +155,7 @@ Module ModLoad
                     If col <= parminfo.Count Then
                         parmtype = CType(parminfo(col), aqtdbinterface.aqtparminfo).parmtype
                     Else
-                        parmtype = 1
+                        parmtype = SQL_CHAR
                     End If
                     sqltext &= format_literal(db, vals(col), parmtype, 0, do_todate, False, False) & IIf(col < numcols, ", ", "")
             End Select
@@ -224,7 +224,7 @@ ErrorHandler:
                     If col <= parminfo.Count Then
                         parmtype = CType(parminfo(col), aqtdbinterface.aqtparminfo).parmtype
                     Else
-                        parmtype = 1
+                        parmtype = SQL_CHAR
                     End If
 
                     parm_val = format_literal(db, vals(col), parmtype, 0, do_todate, False, False)
