@@ -307,7 +307,7 @@ zaxiscol_found:
     End Function
 
     Private Function get_coltype_from_gridcol(ByVal col As Column) As String
-        Dim coltype As Short = 1
+        Dim coltype As Short = SQL_CHAR
         If Not col.Tag Is Nothing Then
             If TypeOf col.Tag Is aqtcolinfo Then
                 coltype = CType(col.Tag, aqtcolinfo).coltype
