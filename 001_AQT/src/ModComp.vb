@@ -2902,7 +2902,7 @@ exit_now:
         Dim xai As Syncfusion.XlsIO.ExcelEngine = Nothing
         Dim result As String
         Dim xa As Syncfusion.XlsIO.IApplication = Nothing
-        Dim dev As aqttimer
+        Dim export_timer As aqttimer
         Dim xwi As Syncfusion.XlsIO.IWorkbook = Nothing
         Dim xsi, xsf As Syncfusion.XlsIO.IWorksheet
         xsi = Nothing : xsf = Nothing
@@ -2923,8 +2923,8 @@ exit_now:
             Dim headeradded As Boolean = True
 
             Dim newsheetno As Integer = 1
-            dev = New aqttimer(1)
-            dev.BeforeEvent(1)
+            export_timer = New aqttimer(1)
+            export_timer.BeforeEvent(1)
 
             xai = New Syncfusion.XlsIO.ExcelEngine
             xa = xai.Excel
@@ -3054,12 +3054,12 @@ exit_now:
 
             r.CellStyle.Borders(Syncfusion.XlsIO.ExcelBordersIndex.EdgeRight).LineStyle = Syncfusion.XlsIO.ExcelLineStyle.Double
 
-            dev.AfterEvent(1)
+            export_timer.AfterEvent(1)
 
             result = "Compare Results written to " & CompExportOptions.actual_filename & " (" & CompExportOptions.actual_sheetname & ")"
 
             If dbug Then
-                Call mod_trace(procname, result, dev.GetElapsed)
+                Call mod_trace(procname, result, export_timer.GetElapsed)
             End If
 
         Catch ex As Exception
