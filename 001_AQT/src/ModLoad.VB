@@ -50,14 +50,14 @@ Module ModLoad
                     End Select
                 End If
             Case "C" 'character
-                Dim xx As String
+                Dim char_type As String
                 Select Case db.aqt_type
-                    Case "O" : xx = "VARCHAR2"
-                    Case Else : xx = "VARCHAR"
+                    Case "O" : char_type = "VARCHAR2"
+                    Case Else : char_type = "VARCHAR"
                 End Select
                 Dim dl_temp As Integer = dl
                 If increase_varchar Then dl = CInt(dl_temp * 1.5)
-                DataType = xx & "(" & dl_temp & ")"
+                DataType = char_type & "(" & dl_temp & ")"
             Case "D" 'date
                 Select Case db.aqt_type
                     Case "D", "3", "4" : DataType = "DATE"
