@@ -112,7 +112,7 @@ Module ModDocLoc
 			o = Nothing
 		End If
 	End Sub
-	Private Sub DLFinalReleaseyObject(ByVal o As Object)
+	Private Sub DLFinalReleaseObject(ByVal o As Object)
 		If Not o Is Nothing Then
 			System.Runtime.InteropServices.Marshal.FinalReleaseComObject(o)
 			o = Nothing
