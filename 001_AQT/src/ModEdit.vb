@@ -530,7 +530,7 @@ err_hand:
     Public Function GetECText_Net(ByRef ec As EditControl, ByVal ecLinesLength As Integer, Optional ByRef maxlines As Integer = 0) As String
 
         '20MAY2016 - .net controls
-        '18DEc2014 - CBUG9595 - Support more than 64000 lines in SQL Code
+        '18DEc2014 - Support more than 64000 lines in SQL Code
         '03DEC2014
         '11MAY2005 - Fixed minor bug, semi-colon was being added to edit control
 
