@@ -636,7 +636,7 @@ L0:
     Public Sub butt_setenabled(ByVal ts As ToolStrip, ByVal butt As String, ByVal enab As Boolean)
 
         If ts.Items.Item(butt) IsNot Nothing Then
-            ts.Items.Item(butt).Enabled = CBool(enab)
+            ts.Items.Item(butt).Enabled = enab
         End If
     End Sub
 
