@@ -294,12 +294,12 @@ errh:
                     ' This is set explicitly because assigning txtauthname.Text above fires
                     ' txtauthname_TextChanged before authname_parmno holds this position, so that
                     ' handler cannot pass the value on.
-                    adm_parm.Value = CStr(txtauthname.Text)
+                    adm_parm.Value = txtauthname.Text
             End Select
         Next adm_parm
         ' Without an authorisation name, the text box is hidden and the "on"/"to" suffix is
         ' dropped from the label.
-        If CStr(txtauthname.Text) = "" Then
+        If txtauthname.Text = "" Then
             posoption = ""
             txtauthname.Visible = False
         End If
@@ -430,7 +430,7 @@ errh:
             If Me._comshow_1.Visible Then
                 posoption = posoption & " or " & _comshow_1.Text
             End If
-            MsgBox("There are no existing authorities" & IIf(CStr(txtauthname.Text) <> "", " for " & CStr(txtauthname.Text), "") & ". Use " & ControlChars.Quote & "Add to grid" & ControlChars.Quote & " to add some entries to the grid.")
+            MsgBox("There are no existing authorities" & IIf(txtauthname.Text <> "", " for " & txtauthname.Text, "") & ". Use " & ControlChars.Quote & "Add to grid" & ControlChars.Quote & " to add some entries to the grid.")
         End If
         ' The first two insertion-row cells are made editable so new entries can be keyed in.
         InsertionRow1.Cells(0).ReadOnly = False
@@ -822,7 +822,7 @@ errh:
 
         Try
             If adm.ParmOK(authname_parmno) Then
-                adm.Parameters(authname_parmno).Value = CStr(txtauthname.Text)
+                adm.Parameters(authname_parmno).Value = txtauthname.Text
             End If
         Catch ex As Exception
             Call err_msg_simple("admauth > txtauthname_TextChanged: ", ex.Message, "")
