@@ -42,23 +42,23 @@ Module ODBCCode
             do_disp_nondisp = opt.null_display(db)
         Else
             Select Case dtype
-                Case 9
+                Case ODBC.SQL_DATE
                     'SQL_DATE
                     do_disp_nondisp = format_date_change(s, opt.date_format(db), True, islocal, mydate, db)
-                Case 10
+                Case ODBC.SQL_TIME
                     'SQL_TIME
                     do_disp_nondisp = format_time_change(s, opt.time_format(db), True, islocal, mytime, db)
-                Case 11
+                Case ODBC.SQL_TIMESTAMP
                     'SQL_TIMESTAMP
                     'fractions questionable
                     do_disp_nondisp = format_timestamp_change(s, opt.date_format(db), opt.time_format(db), _
                         db.dformat, db.tformat, True, dlen, db.showts = "A", db)
 
-                Case 3, 6, 7, 8
+                Case ODBC.SQL_DECIMAL, ODBC.SQL_FLOAT, ODBC.SQL_REAL, ODBC.SQL_DOUBLE
                     ' Commas become points so a comma decimal separator reads as a decimal point.
                     do_disp_nondisp = Replace(s, ",", ".")
                     'change thousand, to decimal . except for int times
-                Case -7
+                Case ODBC.SQL_BIT
                     ' Only "0" and "1" are mapped to False and True; any other text passes through
                     ' unchanged.
                     Select Case s
