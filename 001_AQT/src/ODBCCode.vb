@@ -178,9 +178,7 @@ Module ODBCCode
                 End If
             End If
             If ts.yy < 100 Then
-                Dim tz As String
-                tz = opt.date_format(db)
-                format_timestamp = format_date_low(format_timestamp, tz, ts.yy)
+                format_timestamp = format_date_low(format_timestamp, opt.date_format(db), ts.yy)
             End If
 
         End If
