@@ -27,10 +27,8 @@ Friend Class TB_Renderer_Simple
 
             'If the toolstrip button is checked, draw a filled rectangle
             If lclTS.Checked Then
-                Dim b As Brush = Brushes.Lavender
                 ' Inset by one pixel on each side so the button edge stays visible.
-                Dim r2 As Rectangle = New Rectangle(r.X + 1, r.Y + 1, r.Width - 2, r.Height - 2)
-                e.Graphics.FillRectangle(b, r2)
+                e.Graphics.FillRectangle(Brushes.Lavender, New Rectangle(r.X + 1, r.Y + 1, r.Width - 2, r.Height - 2))
             End If
 
             If Not opt.WindowListBarCloseButton.value Then Exit Sub
