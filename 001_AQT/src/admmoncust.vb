@@ -21,14 +21,12 @@ Friend Class admmoncust
 	Private Sub do_revert()
 		On Error GoTo err_do_revert
 		
-		Dim a, b As Short
 		Dim sysno As Short
 		Dim actionobj As admactionobj
 		Dim qobj As admqueryobj
 		Dim q2obj As admquery
 		
-		a = adm.ActionNo
-		actionobj = sysadmin.adm_get_action(dbg, a)
+		actionobj = sysadmin.adm_get_action(dbg, adm.ActionNo)
 		If actionobj Is Nothing Then Exit Sub
 		If actionobj.system_entry Is Nothing Then
 			sysno = 0
@@ -49,8 +47,7 @@ Friend Class admmoncust
 			End If
 		End If
 		' The default query text is shown; save_sql removes the custom SQL when it is saved.
-		b = CShort(adm.queries(1).query)
-		qobj = sysadmin.adm_get_query(dbg, b, False)
+		qobj = sysadmin.adm_get_query(dbg, CShort(adm.queries(1).query), False)
 		q2obj = adm.queries(1)
 		If Not qobj Is Nothing Then
 			txtsql.Text = qobj.sql
