@@ -64,14 +64,12 @@ err_do_revert:
 	
 	Private Sub load_data(ByRef admshow As admobj, ByRef show_def_query As Boolean)
 		Dim ap As admparm
-		Dim aq, dt, sd, db1, th, w, c, nm As String
+		Dim aq, dt, sd, db1, w, c, nm As String
 		Dim aqobj As admquery
 		Dim gr As DataRow
-		Dim cb As Boolean
 		Dim dbg As AQTDBGroup
 		dbg = db.db_group
 		
-		Dim form_col_name As String
 		Dim form_ptype_name As String
 		Dim form_dtype_name As String
 		
@@ -122,8 +120,7 @@ err_do_revert:
 				
 				gr.Cells(3).Value = db1
 				
-				th = ap.ParmType
-				Select Case th
+				Select Case ap.ParmType
 					Case "c"
 						sd = "check box"
 					Case "ed"
@@ -133,9 +130,7 @@ err_do_revert:
 				End Select
 				gr.Cells(4).Value = sd
 				
-				form_col_name = ap.DataType
-				
-				Select Case form_col_name
+				Select Case ap.DataType
 					Case "c"
 						sd = "char"
 					Case "n"
@@ -147,9 +142,7 @@ err_do_revert:
 				
 				' The hidden flag is stored as showparm "nnnn"; save_parms writes "nnnn" when
 				' ticked and "" otherwise.
-				cb = (ap.showparm = "nnnn")
-				
-				gr.Cells(6).Value = cb
+				gr.Cells(6).Value = (ap.showparm = "nnnn")
 				gr.Cells(7).Value = ap.warn
 				gr.Cells(8).Value = ap.crit
 				gr.EndEdit()
