@@ -64,7 +64,7 @@ err_do_revert:
 	
 	Private Sub load_data(ByRef admshow As admobj, ByRef show_def_query As Boolean)
 		Dim ap As admparm
-		Dim aq, dt, sd, db1, w, c, nm As String
+		Dim aq, dt, sd, func_name, w, c, nm As String
 		Dim aqobj As admquery
 		Dim gr As DataRow
 		Dim dbg As AQTDBGroup
@@ -75,7 +75,7 @@ err_do_revert:
 		
 		sd = ""
 		nm = ""
-		db1 = ""
+		func_name = ""
 		Try
 			If admshow.queries.Count > 0 Then
 				aqobj = admshow.queries(1)
@@ -98,7 +98,7 @@ err_do_revert:
 				gr.Cells(1).Value = ap.parmname
 				
 				nm = ""
-				db1 = ""
+				func_name = ""
 				sd = ap.source
 				If sd.Length > 0 Then
 					' A source of the form "<Q1.col:func>" is split into query column and
@@ -106,7 +106,7 @@ err_do_revert:
 					' same form, so both sides must stay in step.
 					If sd.Substring(0, 1) = "<" And sd.Substring(sd.Length - 1, 1) = ">" Then
 						sd = Mid(sd, 2, Len(sd) - 2)
-						Call ModString.split_two(sd, ":", nm, db1, True)
+						Call ModString.split_two(sd, ":", nm, func_name, True)
 						If VB.Left(nm, 3) = "Q1." Then
 							'20/10/2017
 							nm = Mid(nm, 4)
@@ -118,7 +118,7 @@ err_do_revert:
 				
 				gr.Cells(2).Value = nm
 				
-				gr.Cells(3).Value = db1
+				gr.Cells(3).Value = func_name
 				
 				Select Case ap.ParmType
 					Case "c"
@@ -166,7 +166,7 @@ err_do_revert:
 		Dim sa As Short
 		Dim ap As admparm
 		Dim s, src, qcol, pt, dt, id, pname As String
-		Dim db1 As String
+		Dim hidden_flag As String
 		Dim i, c As Short
 		Dim recreate As Boolean
 		
@@ -211,9 +211,9 @@ err_do_revert:
 				qcol = qcol & ">"
 			End If
 			If gr.Cells(6).Value Then
-				db1 = "nnnn"
+				hidden_flag = "nnnn"
 			Else
-				db1 = ""
+				hidden_flag = ""
 			End If
 			' Here dt holds the display-type code and pt the data-type code, and they are passed
 			' to adm_save_parm in these positions. "normal" is saved as "", and load_data reads
@@ -237,7 +237,7 @@ err_do_revert:
 			ap = gr.Tag
 			pname = gr.Cells(1).Value
 			id = gr.Cells(0).Value
-			s = sysadmin.adm_save_parm(pname, id, qcol, dt, ap.DataVals, ap.DefaultVal, ap.mand, ap.ReadOnly_Renamed, pt, ap.SectionNo, ap.Desc, ap.Format_Parm, ap.Alter_SQL, db1, ap.Special_Type, ap.showif, ap.Enabled, ap.Alt_Enabled, ap.Do_Compare, gr.Cells(7).Value, gr.Cells(8).Value, False)
+			s = sysadmin.adm_save_parm(pname, id, qcol, dt, ap.DataVals, ap.DefaultVal, ap.mand, ap.ReadOnly_Renamed, pt, ap.SectionNo, ap.Desc, ap.Format_Parm, ap.Alter_SQL, hidden_flag, ap.Special_Type, ap.showif, ap.Enabled, ap.Alt_Enabled, ap.Do_Compare, gr.Cells(7).Value, gr.Cells(8).Value, False)
 			cad.ActionParms.Add(s)
 		Next 
 		
