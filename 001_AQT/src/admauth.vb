@@ -131,7 +131,7 @@ Partial Friend Class admauth
             column_names(i) = q1.Columns(i).colname
         Next i
         Do While q1.FetchOne(words, opt.maxcol(db), Nothing, False,
-                             False, True, False, False, True, "", "", "", False, False) = 0
+                             False, True, False, False, True, "", "", "", False, False) = SQL_SUCCESS
             row += 1
             For j = 1 To k
                 ' Missing column values are turned into empty strings before they are used.
