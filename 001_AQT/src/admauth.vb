@@ -89,7 +89,7 @@ Partial Friend Class admauth
         Dim column_names() As String
         Dim parmvalue As String
         Dim i, j As Short
-        Dim sql_err As Boolean
+        Dim procok As Boolean
         Dim q1 As aqtdbinterface.aqtquery
         Dim err_msg As String
         Dim row As Integer
@@ -98,7 +98,7 @@ Partial Friend Class admauth
 
         firstrow_changed = False
         q1 = Nothing
-        sql_err = False
+        procok = False
         err_msg = ""
 
         ' Returns without error when there is no query or its SQL comes out empty.
@@ -120,10 +120,10 @@ Partial Friend Class admauth
 
         Call xg.SelectedRows.Clear()
         row = 0
-        Call do_sql_new(db, source, opt.maxrows(db), opt.maxcol(db), Nothing, "P", sql_err, err_msg, k, False, Me.ToolStripStatusLabel1, Me.comabort, q1,
+        Call do_sql_new(db, source, opt.maxrows(db), opt.maxcol(db), Nothing, "P", procok, err_msg, k, False, Me.ToolStripStatusLabel1, Me.comabort, q1,
                         True, False, False, False, True, Nothing, Nothing, False, False, 1, False, 1, False, False, False, False, True,
                         False, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, Nothing, Nothing, Nothing, "")
-        If Not sql_err Then GoTo errh
+        If Not procok Then GoTo errh
         If k = 0 Then Exit Sub
         ReDim words(k)
         ReDim column_names(k)
@@ -517,7 +517,7 @@ errh:
         Dim number_of_rows As Integer
         Dim sql_no As Short
         Try
-            Dim err As Boolean = False
+            Dim procok As Boolean = False
             Dim err_msg As String = ""
             gen_sql(gen_mode)
             If adm_sql_count = 0 Then Exit Sub
@@ -541,10 +541,10 @@ errh:
             ' this form in calling_admauth, and process_results is not called on that path here.
             If words_count = 1 Then
                 Call do_sql_new(db, words(1), opt.maxrows(db), opt.maxcol(db), Nothing,
-                                "N", err, err_msg, number_of_rows, False, ToolStripStatusLabel1, comabort, Nothing,
+                                "N", procok, err_msg, number_of_rows, False, ToolStripStatusLabel1, comabort, Nothing,
                                 False, False, True, False, False, Nothing, Nothing, False, False, 1, False, 1, False, False, False, False, True,
                                 False, False, False, Nothing, False, False, Nothing, "", Nothing, Nothing, Nothing, Nothing, Nothing, "")
-                If err Then
+                If procok Then
                     ToolStripStatusLabel1.Text = "SQL Processed OK"
                     adm_sql(1).result = "OK"
                 Else
