@@ -578,7 +578,7 @@ errh:
         'comshow(1) = get 0 = groups
         'comshow(2) = get 0 = roles
 
-        Dim numberic_option As Boolean
+        Dim numeric_option As Boolean
         Dim selection As String
         Dim value As String
 
@@ -588,20 +588,20 @@ errh:
         ' as "S3", is resolved to SQL by adm_get_sql2 using the whole action string. Anything else
         ' goes to the schema picker as dbanewtab_type.
         If IsNumeric(selection) Then
-            numberic_option = True
+            numeric_option = True
             If selection = 0 Then Exit Sub
         Else
             'Check if we have an SQL statement
             If selection.Substring(0, 1) = "S" Then    'SQL
                 value = Mid(selection, 2)
                 If value <> "" And IsNumeric(value) Then
-                    numberic_option = True
+                    numeric_option = True
                 End If
             End If
         End If
 
 
-        If numberic_option Then
+        If numeric_option Then
             value = adm_get_sql2(db, selection)
             Call adm_populate_users_xg(db, xg, value, adm, Me.ToolStripStatusLabel1, Me.comabort, False, "", "")
         Else
