@@ -461,7 +461,7 @@ errh:
         ' ===================================================================================================================
         'Replace database and user in the SQL and display
         ' ===================================================================================================================
-        Dim s, s1 As String
+        Dim s1 As String
 
         Try
 
@@ -472,8 +472,7 @@ errh:
             s1 = ToolStripStatusLabel1.Text
             ToolStripStatusLabel1.Text = s1 & ". Displaying results...."
 
-            s = adm_sql_from_array(db, False)
-            Call msg_box(s, Me, "Generated SQL", False, True,
+            Call msg_box(adm_sql_from_array(db, False), Me, "Generated SQL", False, True,
                             False, False, Nothing, True,
                             db, True, 0, regtype <> "X", False, "", False)
 
