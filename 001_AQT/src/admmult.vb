@@ -387,7 +387,7 @@ erh:
 
 
         ''''''''''  populate each grid with data
-        Do While query.FetchOne(s1, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False) = 0
+        Do While query.FetchOne(s1, opt.maxcol(db), Nothing, False, False, True, False, False, True, "", "", "", False, False) = SQL_SUCCESS
             For i = 1 To j
                 'check s1 has been initialized, else set default value
                 If s1(i) Is Nothing Then
