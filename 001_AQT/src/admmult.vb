@@ -613,17 +613,14 @@ erh:
     End Sub
     Private Sub comprev_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comprev.Click
 
-        Dim s As String
-
 
         gen_sql(False)
         If abort Then Exit Sub
         If Len(outsql) = 0 Then Exit Sub
 
-        s = Replace(outsql, Chr(1), ";" & vbNewLine)
         ' Statement separators are shown as ";" plus a new line. For example, "A", Chr(1), "B" is
         ' shown as "A;" and "B" on the next line.
-        msg_box(s, Me, "Generated SQL", False, True, False, False, Nothing, True, db, True, 0, regtype <> "X", False, "", False)
+        msg_box(Replace(outsql, Chr(1), ";" & vbNewLine), Me, "Generated SQL", False, True, False, False, Nothing, True, db, True, 0, regtype <> "X", False, "", False)
 
     End Sub
     Private Sub comref_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comref.Click
@@ -810,8 +807,6 @@ erh:
 
     Private Sub admmult_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        Dim s As String
-
         Select Case eventArgs.CloseReason
 
         End Select
@@ -824,8 +819,7 @@ erh:
                 ' updated. Answering No cancels the close.
                 If db.dbobj.InTransaction And db.dbobj.NumRowsUpdated > 0 Then
 
-                    s = do_msg(4, db)
-                    If (MsgBox(s & vbNewLine & "Do you still want to exit?", _
+                    If (MsgBox(do_msg(4, db) & vbNewLine & "Do you still want to exit?", _
                                MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation) = MsgBoxResult.No) Then
                         eventArgs.Cancel = True
                         Exit Sub
