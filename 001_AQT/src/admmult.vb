@@ -201,12 +201,12 @@ Exit_gen_sql:
         Dim i As Integer
         Dim docol As Short
         Dim screenname As String
-        Dim selected_tabname As String
+        Dim title_start As String
         Dim selected_item As Collection
 
         selected_item = Nothing
         screenname = ""
-        selected_tabname = ""
+        title_start = ""
 
         If populate_from_query Then
             If show_selected_item Then selected_item = pass_selected_item
@@ -221,8 +221,8 @@ Exit_gen_sql:
             docol = xg.Columns.Count - 1
             ' A last column whose title begins with "Desc" or "Comm" is widened by 100, to at
             ' least 300. For example, width 150 becomes 300 and width 250 becomes 350.
-            selected_tabname = Microsoft.VisualBasic.Left(xg.Columns(docol).Title, 4)
-            If selected_tabname = "Desc" Or selected_tabname = "Comm" Then
+            title_start = Microsoft.VisualBasic.Left(xg.Columns(docol).Title, 4)
+            If title_start = "Desc" Or title_start = "Comm" Then
                 xg.Columns(docol).Width = xg.Columns(docol).Width + 100
                 If xg.Columns(docol).Width < 300 Then xg.Columns(docol).Width = 300
 
