@@ -73,7 +73,6 @@ Friend Class admddl
         Dim item_num As Short = 0
 
         Dim admrel As admrelobj
-        Dim n6 As String
         Dim nd2 As TreeNode
         For Each admrel In adm.RelObjects
             item_num = item_num + 1
@@ -91,10 +90,9 @@ Friend Class admddl
 
                 ' get_relitems dereferences relobj, so entries without one must be skipped here.
                 If admrel.relobj Is Nothing Then GoTo get_next_item
-                n6 = admrel.relobj.objname
 
                 nd2 = New TreeNode
-                nd2.Text = n6
+                nd2.Text = admrel.relobj.objname
                 nd2.Tag = admrel
                 ' Only first-level related nodes take their initial check state from
                 ' gen_ddl_for_this; deeper nodes start unchecked.
