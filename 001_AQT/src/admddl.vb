@@ -768,7 +768,6 @@ admddlload_err:
         Dim nd As TreeNode
         Dim itemtext As String
         Dim clean_text As String
-        Dim b As Boolean
         ddlopt.ddl_checked_items.Clear()
         ddlopt.ddl_genatend_items.Clear()
         For Each nd In get_all_nodes(tv)
@@ -776,8 +775,7 @@ admddlload_err:
             clean_text = text_before(itemtext, "(")
             nd.Text = itemtext
             clean_text = clean_text.Trim
-            b = nd.Checked
-            If b Then ddlopt.ddl_checked_items.Add(clean_text)
+            If nd.Checked Then ddlopt.ddl_checked_items.Add(clean_text)
             If TypeOf nd.Tag Is admrelobj Then If DirectCast(nd.Tag, admrelobj).gen_at_end Then ddlopt.ddl_genatend_items.Add(clean_text)
         Next nd
     End Sub
@@ -1172,8 +1170,7 @@ err_meno:
             ddlopt.output_type = 1
         End If
 
-        Dim s As String = ddlopt.To_String(False)
-        msg_box(s, Me, "DDL Generation script", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
+        msg_box(ddlopt.To_String(False), Me, "DDL Generation script", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
 
     End Sub
 
