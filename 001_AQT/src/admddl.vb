@@ -358,7 +358,7 @@ comfile_err:
         Dim parms(4) As String
         On Error GoTo comgen_err
         Dim tabname As String = ""
-        Dim strxx As String = ""
+        Dim ddl_text As String = ""
         Dim cnt As Integer = 0
         Dim obj_to_gen_for As String = ""
         Dim sql2 As String = ""
@@ -572,9 +572,9 @@ comfile_err:
                     parms(level_num) = sql2
                 Next level_num
 
-                strxx = adm_gen_ddl_obj(db, db.db_group, obj_to_gen_for, actno, adm, "dbs", ddlopt, True, adm.Auth_Gen_DDL, parms(1), parms(2), parms(3), parms(4), ts1, comabort, gen_parent_ddl, 0, lbl1 & ". ", actual_db, True, False)
+                ddl_text = adm_gen_ddl_obj(db, db.db_group, obj_to_gen_for, actno, adm, "dbs", ddlopt, True, adm.Auth_Gen_DDL, parms(1), parms(2), parms(3), parms(4), ts1, comabort, gen_parent_ddl, 0, lbl1 & ". ", actual_db, True, False)
 
-                strxx = adm_unreplace_ctl_chars(strxx)
+                ddl_text = adm_unreplace_ctl_chars(ddl_text)
 
                 ts1.Text = lbl1 & ". Completed"
 
@@ -583,7 +583,7 @@ comfile_err:
                 'any separation - so crstb and crind for add_constraint concatenate without a space.
                 'Last 2 chars of result will always be vbcrlf
                 For i = 1 To 2
-                    If strRight(strxx, 2) = vbCrLf Then strxx = strLeft(strxx, Len(strxx) - 2)
+                    If strRight(ddl_text, 2) = vbCrLf Then ddl_text = strLeft(ddl_text, Len(ddl_text) - 2)
                 Next i
 
                 'do the parent objects
@@ -604,10 +604,10 @@ comfile_err:
                     End If
                 Next admrelx
 
-                If Len(strxx) > 0 Then
+                If Len(ddl_text) > 0 Then
                     ' A failed write jumps to error2, which skips the child loop, refresh_counts
                     ' and the completion message.
-                    If Not admddl_write_one(ddlopt, strxx, tabname) Then GoTo error2
+                    If Not admddl_write_one(ddlopt, ddl_text, tabname) Then GoTo error2
                 End If
 
                 comabort.Enabled = True
