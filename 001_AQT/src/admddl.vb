@@ -239,59 +239,59 @@ get_next_item:
         cl.Width = 50
         xg.Columns.Add(cl)
 
-        Dim o4 As Xceed.Grid.Column
-        For Each o4 In pass_xg.Columns
-            cl = New Xceed.Grid.Column(o4.Title, o4.DataType)
-            cl.ReadOnly = o4.ReadOnly
-            cl.Visible = o4.Visible
-            cl.Width = o4.Width + 5
+        Dim src_col As Xceed.Grid.Column
+        For Each src_col In pass_xg.Columns
+            cl = New Xceed.Grid.Column(src_col.Title, src_col.DataType)
+            cl.ReadOnly = src_col.ReadOnly
+            cl.Visible = src_col.Visible
+            cl.Width = src_col.Width + 5
             xg.Columns.Add(cl)
         Next
         xg.ReadOnly = False
         xg.SingleClickEdit = True
 
-        Dim dr4 As Xceed.Grid.DataRow
-        Dim dr5 As Xceed.Grid.DataRow
+        Dim new_row As Xceed.Grid.DataRow
+        Dim src_row As Xceed.Grid.DataRow
         Dim col As Short
         Dim myitem As String
-        For Each dr5 In pass_xg.DataRows
-            If dr5.Tag = objtype Then
+        For Each src_row In pass_xg.DataRows
+            If src_row.Tag = objtype Then
                 ' With filtering disabled, rows hidden on the main form are dropped, and first
                 ' turns False so the filter box is disabled below.
-                If filter_disabled And Not dr5.Visible Then
+                If filter_disabled And Not src_row.Visible Then
                     first = False
                 Else
-                    dr4 = xg.DataRows.AddNew()
+                    new_row = xg.DataRows.AddNew()
 
                     For col = 1 To pass_xg.Columns.Count
                         ' Strings are trimmed so the name compares cleanly with the selected items
                         ' and is passed without padding.
-                        If TypeOf dr5.Cells(col - 1).Value Is String Then
-                            dr4.Cells(col).Value = Trim(dr5.Cells(col - 1).Value)
+                        If TypeOf src_row.Cells(col - 1).Value Is String Then
+                            new_row.Cells(col).Value = Trim(src_row.Cells(col - 1).Value)
                         Else
-                            dr4.Cells(col).Value = dr5.Cells(col - 1).Value
+                            new_row.Cells(col).Value = src_row.Cells(col - 1).Value
                         End If
                     Next col
 
-                    If dr5.IsCurrent Then
-                        n = dr4.Index
+                    If src_row.IsCurrent Then
+                        n = new_row.Index
                     End If
 
                     'internal value used for ID
-                    dr4.Cells(0).Value = False
+                    new_row.Cells(0).Value = False
                     ' A row is pre-ticked when its name matches a main-form selection, ignoring
                     ' case. pass_selected_item must hold strings.
                     For Each myitem In pass_selected_item
-                        If StrComp(dr4.Cells(1).Value, myitem, CompareMethod.Text) = 0 Then
-                            dr4.Cells(0).Value = True
+                        If StrComp(new_row.Cells(1).Value, myitem, CompareMethod.Text) = 0 Then
+                            new_row.Cells(0).Value = True
                         End If
                     Next
 
-                    dr4.EndEdit()
-                    dr4 = Nothing
+                    new_row.EndEdit()
+                    new_row = Nothing
                 End If
             End If
-        Next dr5
+        Next src_row
 
         Dim t3 As New aqttimer(1)
         If Len(filter_text) > 0 And Not filter_disabled Then
