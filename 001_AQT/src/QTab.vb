@@ -609,7 +609,7 @@ err_:
         Dim blnResult As Boolean
         Dim strCaller As String
         Dim strInfo As String
-        Dim temp As String
+        Dim udr_time As String
 
         On Error GoTo Error_Handler
         blnResult = False
@@ -628,10 +628,10 @@ err_:
         ' The file times are compared as strings. A changed time reloads the UDR joins even when
         ' they were already loaded. On the first call udr_file_time is "", but vgotudrjoins is
         ' False then anyway.
-        temp = ModFile.FileTime(db.udr_filename)
-        If Not vgotudrjoins Or temp <> udr_file_time Then
+        udr_time = ModFile.FileTime(db.udr_filename)
+        If Not vgotudrjoins Or udr_time <> udr_file_time Then
             get_UDR_joins_for_table()
-            udr_file_time = temp
+            udr_file_time = udr_time
         End If
         Exit Sub
 
