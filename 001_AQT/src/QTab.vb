@@ -948,7 +948,7 @@ Error_Handler:
             ' 09/10/98 Implemented Get name_quoted property
             '
             '*******************************************************************************
-            Dim tabcorrel As String
+            Dim tabname_part As String
             Dim sql As String
             Dim qualified_tabname As Boolean
             On Error GoTo gen_sql_tabname
@@ -967,14 +967,14 @@ Error_Handler:
                 sql = "(" & varexpression & ")"
             Else
                 If qualified_tabname And Len(TabName) > 0 Then
-                    tabcorrel = Me.tabname_quoted
+                    tabname_part = Me.tabname_quoted
                 ElseIf Not dbname = "" Then
                     ' this prompts the user for the owner if needed (with QO.qual)
-                    tabcorrel = get_tabname(db, "", vtname, True, dbname)
+                    tabname_part = get_tabname(db, "", vtname, True, dbname)
                 Else
-                    tabcorrel = vtname
+                    tabname_part = vtname
                 End If
-                sql = Trim$(docase(tabcorrel, QOpt.tabnames))
+                sql = Trim$(docase(tabname_part, QOpt.tabnames))
             End If
             ' The normal path returns here, before the label. After an error the text built so far
             ' is returned without the correlation.
