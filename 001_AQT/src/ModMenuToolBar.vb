@@ -1841,21 +1841,21 @@ L1:
     ''' the bottom. Nothing repaints it, so the form's next repaint covers it.
     ''' </summary>
     Public Sub FormBackground(ByVal f As Form) 'optional for XP style background
-        Dim l_forecolor As Color = opt.backcolor.value
+        Dim top_color As Color = opt.backcolor.value
         Dim grBrush As System.Drawing.Drawing2D.LinearGradientBrush
         Dim grRect As RectangleF
-        Dim dummy As Graphics
+        Dim form_graphics As Graphics
 
         grRect = New RectangleF(0, 0, f.Width, f.Height)
         grBrush = New System.Drawing.Drawing2D.LinearGradientBrush _
-                 (grRect, l_forecolor, Color.White, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+                 (grRect, top_color, Color.White, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
 
         Try
-            dummy = f.CreateGraphics
+            form_graphics = f.CreateGraphics
             Try
-                dummy.FillRectangle(grBrush, New RectangleF(0, 0, f.Width, f.Height))
+                form_graphics.FillRectangle(grBrush, New RectangleF(0, 0, f.Width, f.Height))
             Finally
-                dummy.Dispose()
+                form_graphics.Dispose()
             End Try
         Finally
             grBrush.Dispose()
