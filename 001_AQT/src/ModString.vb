@@ -54,7 +54,7 @@ Friend Module ModString
         Loop
 
         For i = 3 To endparm Step 2
-            keyfound = (StrComp(Parms(2), Parms(i), 1) = 0)
+            keyfound = (StrComp(Parms(2), Parms(i), vbTextCompare) = 0)
             If keyfound Then
                 do_decode = Parms(i + 1)
                 Exit Function
@@ -111,7 +111,7 @@ Friend Module ModString
                     If numeric_sort Then
                         swapit = Val(sortstring(order(spos1))) < Val(sortstring(order(spos2)))
                     Else
-                        swapit = StrComp(sortstring(order(spos1)), sortstring(order(spos2)), 1) < 0
+                        swapit = StrComp(sortstring(order(spos1)), sortstring(order(spos2)), vbTextCompare) < 0
                     End If
                 End If
                 If swapit Then
@@ -135,7 +135,7 @@ Friend Module ModString
             For spos2 = spos1 + 1 To numvals
                 s1 = sortcoll(order(spos1)).ToString
                 s2 = sortcoll(order(spos2)).ToString
-                swapit = StrComp(s1, s2, 1) > 0
+                swapit = StrComp(s1, s2, vbTextCompare) > 0
                 If swapit Then
                     temp = order(spos1)
                     order(spos1) = order(spos2)
@@ -160,7 +160,7 @@ Friend Module ModString
             For spos2 = spos1 + 1 To numvals
                 s1 = sortcoll(order(spos1)).ToString
                 s2 = sortcoll(order(spos2)).ToString
-                swapit = StrComp(s1, s2, 1) > 0
+                swapit = StrComp(s1, s2, vbTextCompare) > 0
                 If swapit Then
                     temp = order(spos1)
                     order(spos1) = order(spos2)
@@ -1223,11 +1223,11 @@ err_num:
         ls1 = Len(sstring)
         If ls1 < 1 Or spos = 0 Then Exit Function
         Do While True
-            s1 = InStrRev(fstring, sstring, spos, 1)
+            s1 = InStrRev(fstring, sstring, spos, vbTextCompare)
             If s1 = 0 Then
                 Exit Do
             End If
-            s2 = InStrRev(fstring, "'", spos, 0)
+            s2 = InStrRev(fstring, "'", spos, vbBinaryCompare)
             s3 = InStrRev(fstring, """", spos)
             qpos = s1
             If s3 > qpos Then qpos = s3
@@ -1237,7 +1237,7 @@ err_num:
                 findstring_rev = qpos
                 Exit Do
             Case s2
-                qpos = InStrRev(fstring, "'", qpos - 1, 0)
+                qpos = InStrRev(fstring, "'", qpos - 1, vbBinaryCompare)
                 If qpos = 0 Then
                     Exit Do
                 End If
@@ -1982,7 +1982,7 @@ next_char:
                 End If
             Next i
             ' Any "sql" in any case becomes "SQL": "my_sql_table" gives "My_SQL_Table".
-            outval = Replace(outval, "sql", "SQL", 1, -1, 1)
+            outval = Replace(outval, "sql", "SQL", 1, -1, vbTextCompare)
         Case 4 'upper case, words separated by underscore
             ' An underscore goes between a lower-case character and an upper-case one: "orderDate"
             ' gives "ORDER_DATE". A digit counts as both cases, so "abc1" gives "ABC_1".
