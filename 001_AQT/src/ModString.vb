@@ -830,7 +830,7 @@ err_num:
     ''' </summary>
     Function replace_delim(ByRef v As String) As String
         Dim start_pos, spos As Integer
-        Dim mid_string, midx As String
+        Dim mid_string As String
         'this should replace ALL "[n]" strings by the "decoded" value of "n"
         start_pos = 1
         replace_delim = v
@@ -839,8 +839,7 @@ err_num:
             If start_pos > 0 Then
                 spos = InStr(start_pos, replace_delim, "]")
                 If spos > 0 Then
-                    midx = Mid(replace_delim, start_pos + 1, spos - start_pos - 1)
-                    mid_string = batch_delim_decode(midx)
+                    mid_string = batch_delim_decode(Mid(replace_delim, start_pos + 1, spos - start_pos - 1))
                     replace_delim = Left(replace_delim, start_pos - 1) & _
                         mid_string & Mid(replace_delim, spos + 1)
                     start_pos = start_pos + Len(mid_string)
