@@ -1066,7 +1066,7 @@ err_num:
         If ignorecase Then
             compare_method = vbTextCompare
         Else
-            compare_method = 0
+            compare_method = vbBinaryCompare
         End If
         ignoreinsquarebrakVal = ignoreinbrak And sstring = ")"
         s5a = ignoreinsquarebrak And sstring = "]"
