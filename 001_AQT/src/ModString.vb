@@ -2763,7 +2763,6 @@ dtfv:
         '-----------------------------------------------------------------------
         Dim gt_pos As Short
         Dim lt_pos As Short
-        Dim simplefind As Boolean
 
         lt_pos = InStr(s, "<")
         gt_pos = 0
@@ -2773,8 +2772,7 @@ dtfv:
             parmfunc = s
         Else
             s = Mid(s, lt_pos + 1, (gt_pos - lt_pos) - 1)
-            simplefind = True
-            split_two(s, ":", parmname, parmfunc, simplefind)
+            split_two(s, ":", parmname, parmfunc, True)
         End If
     End Sub
 
@@ -2804,9 +2802,7 @@ dtfv:
         End If
     End Function
     Function text_between(ByRef t As String, ByRef d1 As String, ByRef d2 As String) As String
-        Dim s As String
-        s = text_after(t, d1)
-        text_between = text_before(s, d2)
+        text_between = text_before(text_after(t, d1), d2)
     End Function
     ''' <summary>
     ''' Uses the last D, while text_before uses the first: for "a.b.c" and ".", this gives "c" and
