@@ -3595,7 +3595,6 @@ err_num:
         Dim epos As Integer
         Dim numwords As Integer
         Dim text As String
-        Dim szero As Short
         Dim tw As textwords
         inline = clean_text2(inline)
         inline = Replace(inline, vbTab, " ")
@@ -3604,16 +3603,14 @@ err_num:
             epos = startpos
             numwords = 1
             While epos <> 0 And numwords <> 0
-                szero = 1
-                epos = findnb(inline, epos, szero, False)
+                epos = findnb(inline, epos, 1, False)
                 ' After the last word, findb returns Len + 1 and findnb gives that start back
                 ' unchanged. This check then ends the loop.
                 If epos > Len(inline) Then
                     epos = 0
                 End If
                 If epos > 0 Then
-                    szero = 1
-                    numwords = findb(inline, epos, szero, False, True)
+                    numwords = findb(inline, epos, 1, False, True)
                     If numwords = 0 Then
                         text = Mid(inline, epos)
                     Else
