@@ -3593,7 +3593,7 @@ err_num:
     Function split_into_words(ByVal inline As String, Optional ByVal startpos As Integer = 1, _
         Optional ByVal maxentries As Integer = 0) As Collection
         Dim epos As Integer
-        Dim numwords As Integer
+        Dim word_end As Integer
         Dim text As String
         Dim tw As textwords
         inline = clean_text2(inline)
@@ -3601,8 +3601,8 @@ err_num:
         Dim retcoll As New Collection
         Try
             epos = startpos
-            numwords = 1
-            While epos <> 0 And numwords <> 0
+            word_end = 1
+            While epos <> 0 And word_end <> 0
                 epos = findnb(inline, epos, 1, False)
                 ' After the last word, findb returns Len + 1 and findnb gives that start back
                 ' unchanged. This check then ends the loop.
@@ -3610,17 +3610,17 @@ err_num:
                     epos = 0
                 End If
                 If epos > 0 Then
-                    numwords = findb(inline, epos, 1, False, True)
-                    If numwords = 0 Then
+                    word_end = findb(inline, epos, 1, False, True)
+                    If word_end = 0 Then
                         text = Mid(inline, epos)
                     Else
-                        text = Mid(inline, epos, numwords - epos)
+                        text = Mid(inline, epos, word_end - epos)
                     End If
                     Dim item As New textwords
                     item.text = text
                     item.startpos = epos
                     retcoll.Add(item)
-                    epos = numwords
+                    epos = word_end
                     If maxentries > 0 Then
                         If retcoll.Count >= maxentries Then
                             epos = 0
