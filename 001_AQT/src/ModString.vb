@@ -3666,9 +3666,7 @@ err_num:
 
     End Function
     Friend Function IsQryFile(ByVal fname As String) As Boolean
-        Dim ext As String
-        ext = file_ext(fname)
-        Return ext.ToLower = "qry"
+        Return file_ext(fname).ToLower = "qry"
     End Function
     ''' <summary>
     ''' Lines starting "--%" are dropped and the rest are joined with LF. On any exception the input
