@@ -2451,16 +2451,16 @@ dtfv:
     Function instr_name(ByRef db As AQTDatabase, ByRef s As String) As Short
         Dim i As Integer
         Dim inbrak As Boolean
-        Dim firstchar As String
+        Dim thischar As String
         For i = 1 To Len(s)
-            firstchar = Mid(s, i, 1)
-            If firstchar = db.dbms_char_left Then
+            thischar = Mid(s, i, 1)
+            If thischar = db.dbms_char_left Then
                 inbrak = True
-            ElseIf firstchar = db.dbms_char_right Then
+            ElseIf thischar = db.dbms_char_right Then
                 If inbrak Then inbrak = False
-            ElseIf firstchar = """" Then
+            ElseIf thischar = """" Then
                 inbrak = Not inbrak
-            ElseIf firstchar = "." Then
+            ElseIf thischar = "." Then
                 If Not inbrak Then
                     instr_name = CShort(i)
                     Exit Function
