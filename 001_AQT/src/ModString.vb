@@ -1873,15 +1873,15 @@ next_char:
     ''' Returns Nothing, not "", when findnb gives 0.
     ''' </summary>
     Function findnb_char(ByRef s As String, ByRef startpos As Integer, Optional ByRef dirn As Short = 1, Optional ByRef ignore_ctl_chars As Boolean = False) As String
-        Dim slen, fstart, temppos, fincr As Integer
+        Dim nb_pos, fstart, temppos, fincr As Integer
         Dim ch As String
 
         findnb_char = ""
-        slen = findnb(s, startpos, dirn, ignore_ctl_chars)
-        If slen = 0 Then
+        nb_pos = findnb(s, startpos, dirn, ignore_ctl_chars)
+        If nb_pos = 0 Then
             findnb_char = Nothing
         Else
-            findnb_char = Mid(s, slen, 1)
+            findnb_char = Mid(s, nb_pos, 1)
         End If
     End Function
     ''' <summary>
