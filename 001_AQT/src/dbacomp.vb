@@ -27,7 +27,7 @@ Friend Class dbacomp
             xgcomp.DataRows.Clear()
             ' The by-number flag is True only when compareby is 0.
             Call do_tables_compare_Net(comp.db1, comp.schema1, comp.db2, comp.schema2, _
-                    comp.tabname1, comp.tabname2, comp.dbname2, CBool(comp.compareby = 0), _
+                    comp.tabname1, comp.tabname2, comp.dbname2, comp.compareby = 0, _
                     xgcomp, comabort, ToolStripStatusLabel1, False, "")
         Catch ex As Exception
             err_msg_simple("dbacomp > Do_Compare: ", ex.Message, "")
