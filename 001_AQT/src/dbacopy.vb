@@ -178,7 +178,7 @@ Friend Class dbacopy
             If srow <> -1 Or erow <> -1 Then
                 'selected rows, not all rows
                 For r = srow To erow
-                    row = CType(rows_enumerator.Item(r), Xceed.Grid.DataRow)
+                    row = rows_enumerator.Item(r)
                     tr = False
                     'check if the row is visible
                     If row.Visible Then
@@ -371,12 +371,12 @@ err_Renamed:
 
                     For r = srow To erow
 
-                        row = CType(rs.Item(r), Xceed.Grid.DataRow)
+                        row = rs.Item(r)
 
                         If row.Visible Then
                             If tr Then sbrow.Append(copycoldelim) Else tr = True
                             'write out the column record
-                            scell = get_cell_value(CType(row.Cells(col), Xceed.Grid.Cell), c)
+                            scell = get_cell_value(row.Cells(col), c)
                             If remove_crlf Then scell = crlf_to_space(scell)
                             sbrow.Append(quoteval & scell & quoteval)
                             numcopied = numcopied + 1
