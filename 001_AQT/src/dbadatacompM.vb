@@ -409,7 +409,7 @@ err_handler:
         xg.ReadOnly = False
         xg.SingleClickEdit = True
         ' Attached to the row template, so the rows added from it raise this.
-        AddHandler CType(xg.DataRowTemplate, DataRow).EditEnded, AddressOf xg_endedit
+        AddHandler xg.DataRowTemplate.EditEnded, AddressOf xg_endedit
         ' Objects for doing selection/copy
         xgsel = New GridSelection
         xgsel.SetGrid(Me.xg)
