@@ -1546,7 +1546,7 @@ err_handler:
                 ' ends with rightbrak 2 and b=2 has leftbrak 2.
                 If prevlevel >= indentlevel And QWheres.Count > 0 Then
                     newwhereclause = QWheres.Item(QWheres.Count)
-                    newwhereclause.rightbrak = newwhereclause.rightbrak + CShort((prevlevel - indentlevel))
+                    newwhereclause.rightbrak = newwhereclause.rightbrak + (prevlevel - indentlevel)
                 End If
                 prevlevel = indentlevel
             Else
@@ -1575,7 +1575,7 @@ err_handler:
                 ' set when climbing out, because those brackets were closed on an earlier
                 ' entry.
                 If Not indentlevel < prevlevel Then
-                    newwhereclause.leftbrak = CShort(indentlevel - prevlevel)
+                    newwhereclause.leftbrak = indentlevel - prevlevel
                 End If
                 newwhereclause.rightbrak = 0
                 newwhereclause.having = having
@@ -1620,7 +1620,7 @@ err_handler:
                     If bracktDifference > 0 Then
                         If cnt < QWheres.Count Then
                             prevwhere = QWheres.Item(cnt + 1)
-                            prevwhere.leftbrak = CShort(prevwhere.leftbrak + bracktDifference)
+                            prevwhere.leftbrak = prevwhere.leftbrak + bracktDifference
                         End If
                     End If
                     If bracktDifference < 0 Then
@@ -3098,7 +3098,7 @@ err_handler:
         If Len(instring) = 0 Then Exit Function
         Dim inlen As Short = Len(inclause)
         If inlen > 0 And inlen < indentamount Then
-            lc_bd_deqoper = New String(" "c, CShort(indentamount - inlen) - 1)
+            lc_bd_deqoper = New String(" "c, indentamount - inlen - 1)
         End If
         Return " " & clausedelim & docase(inclause, Qopt.keywords_case + 1, True) & lc_bd_deqoper & " " & Trim(instring)
 err_handler:
