@@ -133,7 +133,7 @@ Friend Class dbacopy
         col = 0
 
         ' A CheckState of 1 is Checked. Each value is then wrapped in a single quote.
-        quoteval = IIf(copyquote = 1, "'", "")
+        quoteval = IIf(copyquote = CheckState.Checked, "'", "")
 
         Dim clip_txt As String
         Dim row As Xceed.Grid.DataRow
