@@ -66,7 +66,7 @@ Friend Class admquery
 		End If
 		
 		' Compare mode 1 is a text comparison, so "s5" and "S5" both select system query 5.
-		If StrComp(Left(show_this, 1), "S", 1) = 0 Then
+		If StrComp(Left(show_this, 1), "S", CompareMethod.Text) = 0 Then
 			'system query
 			res1 = Val(Mid(show_this, 2))
 			get_sql = Module1.Get_System_Query_Text(db, res1)
