@@ -167,7 +167,7 @@ Friend Class datacomp_options_type
         If showdiff Then
             s = s & ",showdiff=y"
         End If
-        If gen_sql_flag <> 0 Then
+        If gen_sql_flag <> datacomp_resync.compare_none Then
             s = s & ",genscript=" & CStr(Me.gen_sql_flag)
             If Me.gen_filename(0) <> DATACOMP_DEFAULT_GENFILE Then
                 s = s & ",genfile=" & Me.gen_filename(0)
@@ -245,7 +245,7 @@ Friend Class datacomp_options_type
 
         ' These flags default to True, so only a False value is written, and only when a script is
         ' generated. FromString accepts them whether or not genscript is present.
-        If gen_sql_flag <> 0 Then
+        If gen_sql_flag <> datacomp_resync.compare_none Then
             If Not gen_inserts Then
                 s = s & ",geninserts=n"
             End If
@@ -256,7 +256,7 @@ Friend Class datacomp_options_type
                 s = s & ",gendeletes=n"
             End If
         End If
-        If gen_sql_flag <> 0 Then
+        If gen_sql_flag <> datacomp_resync.compare_none Then
             If gen_updates_as_delete_insert Then
                 s = s & ",gen_upd_as_del_insrt=y"
             End If
@@ -473,7 +473,7 @@ ErrHand:
         Next i
         compare_blobs = False
         showdiff = False
-        gen_sql_flag = 0
+        gen_sql_flag = datacomp_resync.compare_none
         gen_filename(0) = DATACOMP_DEFAULT_GENFILE
         do_report = True
         report_filename = DATACOMP_DEFAULT_RPTFILE
