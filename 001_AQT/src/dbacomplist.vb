@@ -297,8 +297,7 @@ err_handler:
     End Sub
 
     Public Sub menh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menh.Click
-        Dim q As Integer = 266
-        Call show_help(q)
+        Call show_help(266)
     End Sub
     Public Sub menpd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpd.Click
         On Error Resume Next

@@ -177,10 +177,7 @@ ErrorHandler:
     End Sub
 
     Private Sub menhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menhelp.Click
-        Dim topic As Integer
-
-        topic = 55
-        show_help(topic)
+        show_help(55)
 
     End Sub
 
