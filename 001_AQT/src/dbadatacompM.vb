@@ -122,10 +122,9 @@ Partial Friend Class dbadatacompM
         ' Runs even after the prompt so schema2_coll is set when dbs2 already existed.
         get_schema2_coll(False)
 
-        Dim optstr As String = Get_Setting("Settings", "datacompoptM", "")
         ' The saved default options replace the compopts loaded by
         ' set_screen_variables_from_options.
-        LoadOptions(optstr)
+        LoadOptions(Get_Setting("Settings", "datacompoptM", ""))
         Me.LoadTablesGrid()
         ' check existence of tables
         Me.CheckSourceTablesExist()
@@ -560,13 +559,11 @@ err_handler:
         ' an include list. None checked gives an empty include list.
         Dim getinclude As Boolean = (cnt <= cnt_checked / 2)
         Dim coll As New Collection
-        Dim tname1 As String
         For Each dr As Xceed.Grid.DataRow In xg.DataRows
             ' Hidden rows go into neither list.
             If dr.Visible Then 'Hidden rows can get ignored
                 If (dr.Cells(0).Value And getinclude) Or (Not dr.Cells(0).Value And Not getinclude) Then
-                    tname1 = format_col_name(datacomp_options_mult.dbs1, dr.Cells(1).Value)
-                    coll.Add(tname1)
+                    coll.Add(format_col_name(datacomp_options_mult.dbs1, dr.Cells(1).Value))
                 End If
             End If
         Next
@@ -582,8 +579,7 @@ err_handler:
     End Sub
 
     Private Sub btngoto2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btngoto2.Click
-        Dim dirr As String = file_dir(txtreportfile.Text)
-        OpenDirectoryInExplorer(dirr)
+        OpenDirectoryInExplorer(file_dir(txtreportfile.Text))
     End Sub
     Private Sub LoadOptions(ByVal compoptionstring As String)
         Try
@@ -777,7 +773,6 @@ err_handler:
         ' Generate the script(s) and return as a collection
         Dim coll As New Collection
         Dim opts As datacomp_options_type
-        Dim tname As String
         Dim key As String
         SaveOptionsFromGrid()
         Try
@@ -789,8 +784,7 @@ err_handler:
                     ' Each row gets its own clone of the options in Tag. GetFile, the result panel
                     ' and the View menu read it later.
                     dr.Tag = opts
-                    tname = dr.Cells(1).Value
-                    compdata_set_comp_options(datacomp_options_mult, opts, tname)
+                    compdata_set_comp_options(datacomp_options_mult, opts, dr.Cells(1).Value)
                     key = opts.To_String(True)
                     key = load_data_replace_tname(datacomp_options_mult.dbs1, key, opts.table(0))
 
@@ -804,7 +798,6 @@ err_handler:
     Private Sub SaveOptionsFromGrid()
         Dim indx As Short
         Dim sval As String
-        Dim sec, itm As String
         Try
             With base_compopt
                 .gen_filename(0) = txtscript.Text
@@ -854,9 +847,7 @@ err_handler:
             ' This runs on every call, so building scripts, saving a spec or comparing also
             ' overwrites the saved default options that setvars reloads.
             sval = base_compopt.To_String
-            sec = "Settings"
-            itm = "datacompoptM"
-            Save_Setting(sec, itm, sval)
+            Save_Setting("Settings", "datacompoptM", sval)
         Catch ex As Exception
         End Try
     End Sub
@@ -1069,7 +1060,6 @@ err_handler:
         Dim indx2 As Short
         Dim suffix As String
         Dim isenabled As Boolean
-        Dim addstr As String
         Try
             ' Skipped while LoadOptionGrid sets the checkbox, which would otherwise rewrite the
             ' name and reload the grid recursively.
@@ -1093,8 +1083,7 @@ err_handler:
             End If
             ' Per-table files get "_<tname>" added back. Single-file mode keeps the stripped name.
             If Not chkusesinglefile.Checked Then
-                addstr = "_<tname>"
-                fname = file_addtoname(fname, addstr)
+                fname = file_addtoname(fname, "_<tname>")
             End If
             txtscript.Text = fname
             base_compopt.gen_filename(0) = fname
@@ -1131,10 +1120,8 @@ err_handler:
         End Try
     End Function
     Private Sub btnvscript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnvscript.Click
-        Dim fname As String
         Try
-            fname = btnvscript.Tag
-            ShowScript(fname)
+            ShowScript(btnvscript.Tag)
         Catch ex As Exception
         End Try
 
@@ -1143,10 +1130,8 @@ err_handler:
         MsgBox("File " & fname & " does not exist or is empty")
     End Sub
     Private Sub btnrscript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrscript.Click
-        Dim fname As String
         ' Both buttons share the single script file name stored in btnvscript.Tag.
-        fname = btnvscript.Tag
-        RunScript(fname)
+        RunScript(btnvscript.Tag)
     End Sub
     Public Sub RunScript(ByVal fname As String)
         Dim db As AQTDatabase
@@ -1280,8 +1265,7 @@ set_enabled:
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim dirr As String = file_dir(txtscript.Text)
-        OpenDirectoryInExplorer(dirr)
+        OpenDirectoryInExplorer(file_dir(txtscript.Text))
     End Sub
 
     Private Sub chktabs_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chktabs.CheckedChanged
