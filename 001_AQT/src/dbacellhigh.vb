@@ -157,8 +157,7 @@ Friend Class dbacellhigh
         ' contents.
         f.SetCellHigh(SaveData, chkshow.Checked)
         statmsg.Text = "Applying....."
-        Dim i As Long = f.ApplyCellHigh
-        statmsg.Text = format_word("cell", i, False) & " highlighted"
+        statmsg.Text = format_word("cell", f.ApplyCellHigh, False) & " highlighted"
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         AddNewRows()
