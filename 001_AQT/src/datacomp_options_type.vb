@@ -588,9 +588,7 @@ ErrHand:
     ''' </summary>
     Public Function Clone() As Object
         Dim copy As New datacomp_options_type(Doing_Comp_Mult)
-        Dim s As String
-        s = To_String()
-        copy.FromString(s)
+        copy.FromString(To_String())
         Clone = copy
     End Function
     Public Sub SetScriptFileNames()
