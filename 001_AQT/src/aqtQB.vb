@@ -3351,7 +3351,6 @@ err_handler:
     Friend Function GetActualColNum(ByVal col As QCol, ByRef sortedcols As Collection) As Short
         'Returns the number of the column in the results, or 0 if it is not shown
         Dim mc As QCol
-        Dim found As Boolean
         ' sortedcols is filled on first use and handed back ByRef for reuse. Example: shown,
         ' hidden, shown in ColOrder makes the third column number 2.
         If sortedcols Is Nothing Then sortedcols = QColsSorted
@@ -3359,8 +3358,7 @@ err_handler:
         For Each mc In sortedcols
             If mc.ShowCol Then
                 GetActualColNum = GetActualColNum + 1
-                found = Object.Equals(mc, col)
-                If found Then
+                If Object.Equals(mc, col) Then
                     Return GetActualColNum
                 End If
             End If
@@ -3372,7 +3370,7 @@ err_handler:
         'Takes the raw parameters for a where clause and builds the where text.
         Dim proc As String = "GenWhereClause"
         On Error GoTo err_handler
-        Dim wc, wc1, u_op As String
+        Dim wc, wc1 As String
         wc = tabcol.formatted_name(func) & " "
         ' CONTAINS and STARTS WITH undo the rewrite in sql_interpret_where_clause. 'abc'
         ' becomes "'%abc%'" or "'abc%'" with LIKE.
@@ -3403,8 +3401,7 @@ err_handler:
         ' opnot negates the operator: '=' becomes '<>', IS becomes IS NOT, and others get
         ' 'not' in front, e.g. 'not LIKE'.
         If opnot Then
-            u_op = UCase(op)
-            Select Case u_op
+            Select Case UCase(op)
                 Case "="
                     op = "<>"
                 Case "IS"
