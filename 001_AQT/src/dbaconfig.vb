@@ -602,14 +602,14 @@ ErrorHandler:
     ''' to 12 column titles and lengths.
     ''' </summary>
     Private Sub txtqueryno_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtqueryno.TextChanged
-        Dim queryno As Boolean
+        Dim saved_dataload As Boolean
         Dim i As Short
         Dim sysquery As ExSysQuery
         Dim sysqrycol As ExSysQueryCol
 
         Try
 
-            queryno = dataload
+            saved_dataload = dataload
             dataload = True
 
             If Not IsNumeric(txtqueryno.Text) Then
@@ -647,7 +647,7 @@ ErrorHandler:
 
             End If
 
-            dataload = queryno
+            dataload = saved_dataload
 
         Catch ex As Exception
             err_msg_simple("dbaconfig > TextChanged: ", _
