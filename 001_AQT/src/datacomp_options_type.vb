@@ -102,7 +102,7 @@ Friend Class datacomp_options_type
     ''' </summary>
     Public Function To_String(Optional ByVal FullScript As Boolean = False) As String
         Dim s As String
-        Dim tmp As Boolean
+        Dim lowercase As Boolean
         'first form the string
         s = "--aqt datacomp"
 
@@ -266,7 +266,7 @@ Friend Class datacomp_options_type
             s = s & ",xlrpt_file=(" & xl_rpt_filename & ")"
             s = s & ",xlrpt_sheet=(" & xl_rpt_sheetname & ")"
             s = s & ",xlrpt_format=" & xl_rpt_file_format
-            s = s & ",xlrpt_onlydiff=" & set_yn(xl_rpt_onlydiff, tmp)
+            s = s & ",xlrpt_onlydiff=" & set_yn(xl_rpt_onlydiff, lowercase)
         End If
 
         'now return the string
