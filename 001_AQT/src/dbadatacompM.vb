@@ -1036,14 +1036,14 @@ err_handler:
         If fname <> "" Then
             ' replace tname by <tname>
             fname = Replace(fname, "tname", "<tname>")
-            ' Saved first because Change_Scipt_FileName reloads the option grid from base_compopt,
+            ' Saved first because Change_Script_FileName reloads the option grid from base_compopt,
             ' which would discard unsaved grid edits.
             SaveOptionsFromGrid()
             txtscript.Text = fname
-            Change_Scipt_FileName(fname)
+            Change_Script_FileName(fname)
         End If
     End Sub
-    Private Sub Change_Scipt_FileName(ByVal fname As String)
+    Private Sub Change_Script_FileName(ByVal fname As String)
         ' If the check state changes, chkappend_CheckedChanged runs at once and rewrites txtscript
         ' and base_compopt before the lines below assign fname again.
         chkusesinglefile.Checked = (InStr(fname, "<") = 0)
@@ -1291,7 +1291,7 @@ set_enabled:
             ' Applies a script name typed directly into the box.
             If txtscript.Text <> base_compopt.gen_filename(0) Then
                 SaveOptionsFromGrid()
-                Change_Scipt_FileName(txtscript.Text)
+                Change_Script_FileName(txtscript.Text)
             End If
         Catch ex As Exception
         End Try
