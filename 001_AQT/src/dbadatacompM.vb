@@ -673,13 +673,13 @@ err_handler:
     Private Sub menselall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menselall.Click
         SelectItems(True)
 
-        Dim hasdone As Boolean
+        Dim table_exists As Boolean
 
         For Each dr As Xceed.Grid.DataRow In xg.DataRows
             ' Rows whose Tag is not True end up unchecked, including rows never checked for
             ' existence, since a Nothing Tag converts to False.
-            hasdone = dr.Cells(0).Tag
-            If Not hasdone Then dr.Cells(0).Value = False
+            table_exists = dr.Cells(0).Tag
+            If Not table_exists Then dr.Cells(0).Value = False
         Next
 
         GridSelectedMsg(statmsg, Me.xg)
