@@ -3093,14 +3093,14 @@ err_handler:
         'The key word is padded so that the clauses line up.
         Dim proc As String = "gensql_cl"
         On Error GoTo err_handler
-        Dim lc_bd_deqoper As String = ""
+        Dim padding As String = ""
         gensql_clause = ""
         If Len(instring) = 0 Then Exit Function
         Dim inlen As Short = Len(inclause)
         If inlen > 0 And inlen < indentamount Then
-            lc_bd_deqoper = New String(" "c, indentamount - inlen - 1)
+            padding = New String(" "c, indentamount - inlen - 1)
         End If
-        Return " " & clausedelim & docase(inclause, Qopt.keywords_case + 1, True) & lc_bd_deqoper & " " & Trim(instring)
+        Return " " & clausedelim & docase(inclause, Qopt.keywords_case + 1, True) & padding & " " & Trim(instring)
 err_handler:
         err_msg_simple(proc, Err.Description, "")
     End Function
