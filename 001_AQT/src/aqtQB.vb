@@ -3281,13 +3281,13 @@ err_handler:
         Dim mycol As QCol
         Dim sortedcols As New Collection
         Try
-            Dim highestgroupno As Short = 0
+            Dim highestsortno As Short = 0
             For Each mycol In QCols
-                If mycol.SortOrder > highestgroupno Then highestgroupno = mycol.SortOrder
+                If mycol.SortOrder > highestsortno Then highestsortno = mycol.SortOrder
             Next
             ' Gaps left by removed columns are skipped, and equal orders come out in QCols
             ' order.
-            For i = 1 To highestgroupno
+            For i = 1 To highestsortno
                 For Each mycol In QCols
                     If mycol.SortOrder = i Then
                         sortedcols.Add(mycol)
