@@ -1462,7 +1462,7 @@ err_handler:
         Dim cw1 As Integer
         Dim opnot As Boolean = False
         Dim pop, newprevop As String
-        Dim clausepos, endpos, sortpos, betandpos As Integer
+        Dim clausepos, endpos, orpos, betandpos As Integer
         Dim newwhereclause, prevwhere As QWhere
         Dim my_dependant_indent As Boolean = False
         Dim startpos As Integer
@@ -1503,7 +1503,7 @@ err_handler:
 
             'We look for the conjunctions AND and OR.
             endpos = findstring(uw, clausepos, outlen, " AND ", True, "", False, "", False, False)
-            sortpos = findstring(uw, clausepos, outlen, " OR ", True, "", False, "", False, False)
+            orpos = findstring(uw, clausepos, outlen, " OR ", True, "", False, "", False, False)
             clauseno = clauseno + 1
             cw1 = Len(uw)
             ' The nearer of AND and OR ends this condition. cw1 is the position of the space
@@ -1514,8 +1514,8 @@ err_handler:
                 If Not my_dependant_indent Then startpos = clausepos
                 undodepth = 3
             End If
-            If sortpos > 0 And sortpos < cw1 Then
-                cw1 = sortpos
+            If orpos > 0 And orpos < cw1 Then
+                cw1 = orpos
                 startpos = clausepos
                 wc = "OR"
                 undodepth = 2
