@@ -1614,7 +1614,7 @@ err_handler:
             Dim nextwhere As QWhere
             For Each nextwhere In QWheres
                 cnt = cnt + 1
-                Dim joinWasAdded As Boolean = False
+                Dim joinWasDropped As Boolean = False
                 If nextwhere.join_clause Then
                     bracktDifference = nextwhere.leftbrak - nextwhere.rightbrak
                     If bracktDifference > 0 Then
@@ -1630,14 +1630,14 @@ err_handler:
                         End If
                     End If
                     nextwhere = Nothing
-                    joinWasAdded = True
+                    joinWasDropped = True
                     endpos = 1
                 Else
                     ' clausepos holds the index of the last non-join entry, which is where a
                     ' surplus ')' is handed.
                     clausepos = cnt
                 End If
-                If Not joinWasAdded Then NewQWheres.Add(nextwhere, nextwhere.Key)
+                If Not joinWasDropped Then NewQWheres.Add(nextwhere, nextwhere.Key)
             Next
             ' QWheres is replaced by a new collection, so anything still holding the old
             ' collection does not see this result.
