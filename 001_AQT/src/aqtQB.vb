@@ -1451,7 +1451,7 @@ err_handler:
         Dim clauseno As Integer
         Dim op, colval, colval2 As String
         Dim cnt As Short
-        Dim bracktDifference As Short = 0
+        Dim bracketDifference As Short = 0
         colval = ""
         colval2 = ""
         cfunc2 = ""
@@ -1616,17 +1616,17 @@ err_handler:
                 cnt = cnt + 1
                 Dim joinWasDropped As Boolean = False
                 If nextwhere.join_clause Then
-                    bracktDifference = nextwhere.leftbrak - nextwhere.rightbrak
-                    If bracktDifference > 0 Then
+                    bracketDifference = nextwhere.leftbrak - nextwhere.rightbrak
+                    If bracketDifference > 0 Then
                         If cnt < QWheres.Count Then
                             prevwhere = QWheres.Item(cnt + 1)
-                            prevwhere.leftbrak = prevwhere.leftbrak + bracktDifference
+                            prevwhere.leftbrak = prevwhere.leftbrak + bracketDifference
                         End If
                     End If
-                    If bracktDifference < 0 Then
+                    If bracketDifference < 0 Then
                         If clausepos > 0 Then
                             prevwhere = QWheres.Item(clausepos)
-                            prevwhere.rightbrak = prevwhere.rightbrak - bracktDifference
+                            prevwhere.rightbrak = prevwhere.rightbrak - bracketDifference
                         End If
                     End If
                     nextwhere = Nothing
