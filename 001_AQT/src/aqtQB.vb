@@ -2231,7 +2231,7 @@ err_handler:
         Dim havingpart As String
         Dim cpos As Short
         Dim wwdelim As String
-        Dim colsperline As Short
+        Dim keyword_width As Short
         Dim joinwhere, onpart As String
         Dim i As Integer
         Dim summarymsg, stmt As String
@@ -2245,7 +2245,7 @@ err_handler:
         cpos = 0
         newcolpart = ""
         el3 = ""
-        colsperline = 0
+        keyword_width = 0
         el3sp = ""
         el4 = ""
         havingpart = ""
@@ -2257,13 +2257,13 @@ err_handler:
         fieldwhere = 0
         ' 9 is the keyword width: clause text starts after nine characters so the clauses line
         ' up. keyb 0 sets it to 1, which turns the padding off.
-        colsperline = 9
-        If vGroupBy Then colsperline = 9
-        If Qopt.keyb = 0 Then colsperline = 1
+        keyword_width = 9
+        If vGroupBy Then keyword_width = 9
+        If Qopt.keyb = 0 Then keyword_width = 1
 
         fieldwhere = CShort(IIf(Qopt.whereb = 0, 0, 9))
 
-        wwdelim = New String(" "c, colsperline)
+        wwdelim = New String(" "c, keyword_width)
         newline = New String(" "c, 9)
         ' keyb, whereb and tabb decide whether clauses, where conditions and tables start on
         ' new lines. 0 keeps them on one line.
@@ -2327,19 +2327,19 @@ err_handler:
 
         ' gensql_clause needs non-empty text, so ' ' is passed and LTrim drops the leading
         ' space. With width 9 this gives 'SELECT' followed by three spaces.
-        stmt = gensql_msg & LTrim(gensql_clause("SELECT", " ", colsperline, "")) & _
+        stmt = gensql_msg & LTrim(gensql_clause("SELECT", " ", keyword_width, "")) & _
             IIf(vDistinct, docase("DISTINCT ", Qopt.keywords_case + 1, True), "") & _
             IIf(vSelBit <> "", docase(vSelBit, Qopt.keywords_case + 1, True) & " ", "") & _
             colpart
 
         If vStmtType = "I" And Len(vIntoClause) > 0 Then
-            stmt = stmt & gensql_clause("INTO", vIntoClause, colsperline, el3)
+            stmt = stmt & gensql_clause("INTO", vIntoClause, keyword_width, el3)
         End If
-        stmt = stmt & gensql_clause("FROM", tabpart, colsperline, el3)
-        stmt = stmt & gensql_clause("WHERE", whereclause, colsperline, el3)
-        stmt = stmt & gensql_clause("GROUP BY", groupbypart, colsperline, el3)
-        stmt = stmt & gensql_clause("HAVING", havingpart, colsperline, el3)
-        stmt = stmt & gensql_clause("ORDER BY", orderpart, colsperline, el3)
+        stmt = stmt & gensql_clause("FROM", tabpart, keyword_width, el3)
+        stmt = stmt & gensql_clause("WHERE", whereclause, keyword_width, el3)
+        stmt = stmt & gensql_clause("GROUP BY", groupbypart, keyword_width, el3)
+        stmt = stmt & gensql_clause("HAVING", havingpart, keyword_width, el3)
+        stmt = stmt & gensql_clause("ORDER BY", orderpart, keyword_width, el3)
 
         'a query against a stored procedure or function is put into its wrapper at $sql
         If vStmtType = "O" Then
