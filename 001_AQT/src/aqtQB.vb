@@ -420,7 +420,7 @@ err_handler:
         Dim proc As String = "JoinIsInQuery"
         Dim j As QJoin
         Dim jc1 As QJoinCol
-        Dim JC1_C1 As QTabJoinCol
+        Dim tabjc As QTabJoinCol
         Dim i As Short
 
         JoinIsInQuery = False
@@ -444,27 +444,27 @@ err_handler:
                     ' not match.
                     For i = 1 To j.JoinCols.Count
                         jc1 = j.JoinCols.Item(i)
-                        JC1_C1 = TabJoin.JoinCols.Item(i)
+                        tabjc = TabJoin.JoinCols.Item(i)
                         If (jc1.TabCol1 Is Nothing) Or (jc1.TabCol2 Is Nothing) Then
                             emsg(proc & "3")
                             GoTo nextJoin
                         End If
-                        If (jc1.TabCol1.Colname <> JC1_C1.colname) Then GoTo nextJoin
-                        If (jc1.TabCol2.Colname <> JC1_C1.rel_colname) Then GoTo nextJoin
+                        If (jc1.TabCol1.Colname <> tabjc.colname) Then GoTo nextJoin
+                        If (jc1.TabCol2.Colname <> tabjc.rel_colname) Then GoTo nextJoin
                     Next
                 ElseIf (j.Table1.TabName = TabJoin.rel_tabname And j.Table2.TabName = TabJoin.tab.TabName) Then
                     'the tables are the other way round.
                     For i = 1 To j.JoinCols.Count
                         ' With the tables reversed, colname and rel_colname swap sides.
                         jc1 = j.JoinCols.Item(i)
-                        JC1_C1 = TabJoin.JoinCols.Item(i)
+                        tabjc = TabJoin.JoinCols.Item(i)
                         If (jc1.TabCol1 Is Nothing) Or (jc1.TabCol2 Is Nothing) Then
                             emsg(proc & "4")
                             GoTo nextJoin
                         End If
                         ' all of the columns in the join relationship must be in our query
-                        If (jc1.TabCol1.Colname <> JC1_C1.rel_colname) Then GoTo nextJoin
-                        If (jc1.TabCol2.Colname <> JC1_C1.colname) Then GoTo nextJoin
+                        If (jc1.TabCol1.Colname <> tabjc.rel_colname) Then GoTo nextJoin
+                        If (jc1.TabCol2.Colname <> tabjc.colname) Then GoTo nextJoin
                     Next
                 Else
                     'the join is between other tables.
