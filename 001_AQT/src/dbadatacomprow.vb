@@ -73,12 +73,12 @@ Class dbadatacomprow
 
             'leave xg1 and xg2 unchanged - so we can resync
             If rowno >= 0 And rowno < xg1.DataRows.Count Then
-                row1 = CType(xg1.DataRows(rowno), DataRow)
+                row1 = xg1.DataRows(rowno)
             Else
                 row1 = Nothing
             End If
             If rowno >= 0 And rowno < xg2.DataRows.Count Then
-                row2 = CType(xg2.DataRows(rowno), DataRow)
+                row2 = xg2.DataRows(rowno)
             Else
                 row2 = Nothing
             End If
@@ -212,7 +212,7 @@ Class dbadatacomprow
             Else
                 If CType(xg1.DataRows(r), GridElement).Visible = True Then
                     If diffrow Then
-                        row = CType(xg1.DataRows(r), DataRow)
+                        row = xg1.DataRows(r)
                         If CType(row, CellRow).Cells(0).Tag <> "ok" Then
                             get_next_row = r
                             Exit Do
