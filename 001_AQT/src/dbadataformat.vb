@@ -347,7 +347,7 @@ Friend Class dbadataformat
                     dro.Height = dro.GetFittedHeight(Xceed.Grid.AutoHeightMode.ResizeColumns) + 2
                 Next
 
-                xg.CurrentCell = CType(xg.DataRows(0), Xceed.Grid.DataRow).Cells(0) 'make sure when datagrid loaded, we can add empty row
+                xg.CurrentCell = xg.DataRows(0).Cells(0) 'make sure when datagrid loaded, we can add empty row
                 
                 SetRowSelectorWidth(xg)
             End If
