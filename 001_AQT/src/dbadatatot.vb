@@ -135,18 +135,18 @@ err_load_grid:
         'The whole way of making the group calcs is painful too (everytime we refresh the grid) due to problem of renaming variables and correspondence
         For i As Integer = 0 To xg.DataRows.Count - 1
             ' Rows match by trimmed title, so every row with the same title gets ticked.
-            If DirectCast(xg.DataRows(i), Xceed.Grid.DataRow).Cells(0).Value.ToString.Trim = col Then
+            If xg.DataRows(i).Cells(0).Value.ToString.Trim = col Then
                 Select Case stat
                     Case Xceed.Grid.StatFunction.Sum
-                        DirectCast(xg.DataRows(i), Xceed.Grid.DataRow).Cells(1).Value = True
+                        xg.DataRows(i).Cells(1).Value = True
                     Case Xceed.Grid.StatFunction.Avg
-                        DirectCast(xg.DataRows(i), Xceed.Grid.DataRow).Cells(2).Value = True
+                        xg.DataRows(i).Cells(2).Value = True
                     Case Xceed.Grid.StatFunction.Max
-                        DirectCast(xg.DataRows(i), Xceed.Grid.DataRow).Cells(3).Value = True
+                        xg.DataRows(i).Cells(3).Value = True
                     Case Xceed.Grid.StatFunction.Min
-                        DirectCast(xg.DataRows(i), Xceed.Grid.DataRow).Cells(4).Value = True
+                        xg.DataRows(i).Cells(4).Value = True
                     Case Xceed.Grid.StatFunction.Count
-                        DirectCast(xg.DataRows(i), Xceed.Grid.DataRow).Cells(5).Value = True
+                        xg.DataRows(i).Cells(5).Value = True
                 End Select
             End If
         Next i
