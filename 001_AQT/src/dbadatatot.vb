@@ -181,19 +181,19 @@ err_load_grid:
                                 ' These stored numbers do not follow the tick column order; keep
                                 ' them in step with the StatFunction cases in setGridValues, which
                                 ' turn a stored statistic back into a ticked cell.
-                                s_stat = 4 'note reordering making valid with the GroupCalc function
+                                s_stat = Xceed.Grid.StatFunction.Sum 'note reordering making valid with the GroupCalc function
                             Case 2
                                 curr_stat = "Average"
-                                s_stat = 5
+                                s_stat = Xceed.Grid.StatFunction.Avg
                             Case 3
                                 curr_stat = "Max"
-                                s_stat = 2
+                                s_stat = Xceed.Grid.StatFunction.Max
                             Case 4
                                 curr_stat = "Min"
-                                s_stat = 1
+                                s_stat = Xceed.Grid.StatFunction.Min
                             Case 5
                                 curr_stat = "Count"
-                                s_stat = 3
+                                s_stat = Xceed.Grid.StatFunction.Count
                             Case Else
                                 curr_stat = ""
                         End Select
