@@ -51,19 +51,19 @@ skip_invalid:
         Dim i, j As Short
         Dim i1 As Integer
         Dim thisrow As DataRow
-        Dim enableDisable As Boolean
+        Dim non_numeric As Boolean
 
         For i = 0 To f.xgData.Columns.Count - 1
             thisrow = xg.DataRows.AddNew
             thisrow.Cells(0).Value = f.xgData.Columns(i).Title
             ' The Tag keeps the source column index for sample_text.
             thisrow.Tag = f.xgData.Columns(i).Index
-            enableDisable = Not GridColIsNumeric(f.xgData.Columns(i))
+            non_numeric = Not GridColIsNumeric(f.xgData.Columns(i))
             ' Non-numeric columns get read-only, greyed Sum and Avg cells. xg_CurrentRowChanged
             ' reads Cells(1).ReadOnly as the non-numeric marker.
-            thisrow.Cells(1).ReadOnly = enableDisable
-            thisrow.Cells(2).ReadOnly = enableDisable
-            If enableDisable = True Then
+            thisrow.Cells(1).ReadOnly = non_numeric
+            thisrow.Cells(2).ReadOnly = non_numeric
+            If non_numeric = True Then
                 thisrow.Cells(1).BackColor = Me.BackColor
                 thisrow.Cells(2).BackColor = Me.BackColor
             End If
@@ -155,7 +155,7 @@ err_load_grid:
     Private Sub sample_text()
         Dim tcol As String
         Dim curr_stat As String
-        Dim normuniq As String
+        Dim calc_text As String
         Dim footer_text As String
         Dim s_stat As Xceed.Grid.StatFunction
         Dim tgc As GroupCalc
@@ -163,7 +163,7 @@ err_load_grid:
         Try
             'run through grids and apply
             groupCalsCol = New Collection
-            normuniq = ""
+            calc_text = ""
             footer_text = ""
             numcalcs = 0
             txtfooter.Text = ""
@@ -208,16 +208,16 @@ err_load_grid:
                         tgc.statistic = s_stat
                         groupCalsCol.Add(tgc)
 
-                        normuniq = curr_stat & " of " & Me.f.xgData.Columns(Integer.Parse(tcol)).Title & " is GroupCalc(" & numcalcs & ") "
+                        calc_text = curr_stat & " of " & Me.f.xgData.Columns(Integer.Parse(tcol)).Title & " is GroupCalc(" & numcalcs & ") "
 
                         If numcalcs > UBound(calc_cols_text) Then ReDim Preserve calc_cols_text(numcalcs)
                         calc_cols_text(numcalcs) = curr_stat & " of " _
                             & Me.f.xgData.Columns(Integer.Parse(tcol)).Title & ":"
 
                         If footer_text = "" Then
-                            footer_text = normuniq
+                            footer_text = calc_text
                         Else
-                            footer_text = footer_text & " " & normuniq
+                            footer_text = footer_text & " " & calc_text
                         End If
                     End If
                 Next i
