@@ -39,7 +39,7 @@ Friend Class dbadataformat
             Dim fsize As Single
             Dim hhead As Boolean
             Dim Align As Xceed.Grid.HorizontalAlignment
-            Dim colname As String
+            Dim align_text As String
             Dim datatype As String
             Dim Width As Integer
             Dim hidden As Boolean
@@ -70,14 +70,14 @@ Friend Class dbadataformat
                 ' Tag holds the column of f.xgData that load_grid_xg tied to this row. Rows
                 ' without it make col Nothing and end up in the Catch.
                 col = dr.Tag
-                colname = dr.Cells("Alignment").Value.ToString.Trim
+                align_text = dr.Cells("Alignment").Value.ToString.Trim
 
                 'set alignment for each column for the main grid
-                If colname = "Left" Then
+                If align_text = "Left" Then
                     Align = Xceed.Grid.HorizontalAlignment.Left
-                ElseIf colname = "Center" Then
+                ElseIf align_text = "Center" Then
                     Align = Xceed.Grid.HorizontalAlignment.Center
-                ElseIf colname = "Right" Then
+                ElseIf align_text = "Right" Then
                     Align = Xceed.Grid.HorizontalAlignment.Right
                 Else
                     Align = Xceed.Grid.HorizontalAlignment.Default
@@ -259,7 +259,7 @@ Friend Class dbadataformat
             Dim dr As Xceed.Grid.DataRow
             Dim isort As Integer
             Dim align_index As Integer
-            Dim idrow As String
+            Dim row_type As String
 
             ' work out datatype
 
@@ -295,21 +295,21 @@ Friend Class dbadataformat
 
                 coltype = grid_get_coltype(col)
                 If coltype = "s" Then
-                    idrow = "String"
+                    row_type = "String"
                 ElseIf coltype = "n" OrElse coltype = "e" Then
-                    idrow = "Number"
+                    row_type = "Number"
                 ElseIf coltype = "d" Then
-                    idrow = "Date"
+                    row_type = "Date"
                 ElseIf coltype = "b" Then
-                    idrow = "Boolean"
+                    row_type = "Boolean"
                 ElseIf coltype = "p" Then
-                    idrow = "Image"
+                    row_type = "Image"
                 Else
                     'unknown type'
-                    idrow = ""
+                    row_type = ""
                 End If
-                dr.Cells("Type").Value = idrow
-                SetupComboFormat(idrow, dr.Cells("Format"), col.FormatSpecifier)
+                dr.Cells("Type").Value = row_type
+                SetupComboFormat(row_type, dr.Cells("Format"), col.FormatSpecifier)
 
                 dr.Cells("Hidden").Value = Not CType(col, Xceed.Grid.GridElement).Visible
                 dr.Cells("Fixed").Value = col.Fixed
