@@ -530,9 +530,7 @@ Friend Class dbadataformat
             xg.SingleClickEdit = True
 
             ' Replaces the designer's row template with one whose row selector shows row numbers.
-            Dim tmpRow As Xceed.Grid.DataRow = New Xceed.Grid.DataRow(New NumberedRowSelector())
-
-            xg.DataRowTemplate = tmpRow
+            xg.DataRowTemplate = New Xceed.Grid.DataRow(New NumberedRowSelector())
 
             'alignment
             Dim cbe_Alignment As Xceed.Grid.Editors.ComboBoxEditor
