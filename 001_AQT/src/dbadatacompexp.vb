@@ -3,12 +3,10 @@ Public Class dbadatacompexp
         Try
             Dim xf As String
             Dim efilt As String
-            Dim efnm As String
-            efnm = ModString.file_ext(txtfname.Text)
 
             ' The current file's extension decides which filter comes first, so filter index 1
             ' preselects the type already in use.
-            If efnm = "xlsx" Then
+            If ModString.file_ext(txtfname.Text) = "xlsx" Then
                 efilt = "Excel 2007 Files (*.xlsx)|*.xlsx|Excel Files (*.xls)|*.xls|XML Spreadsheet (*.xml)|*.xml"
             Else
                 efilt = "Excel Files (*.xls)|*.xls|Excel 2007 Files (*.xlsx)|*.xlsx|XML Spreadsheet (*.xml)|*.xml"
