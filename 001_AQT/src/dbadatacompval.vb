@@ -95,15 +95,12 @@ Friend Class dbadatacompval
     End Sub
 
     Public Sub setvars(ByVal val1 As String, ByVal val2 As String)
-        Dim fname As String
         ' A value accepted by isaqtfile is replaced by the contents of the file it names.
         If isaqtfile(val1) Then
-            fname = get_aqtfile(val1)
-            val1 = read_file(fname, 0, False, True, False, True, True, "")
+            val1 = read_file(get_aqtfile(val1), 0, False, True, False, True, True, "")
         End If
         If isaqtfile(val2) Then
-            fname = get_aqtfile(val2)
-            val2 = read_file(fname, 0, False, True, False, True, True, "")
+            val2 = read_file(get_aqtfile(val2), 0, False, True, False, True, True, "")
         End If
         ' The comparison runs on the replaced text, so x'00' in one value and x'01' at the same
         ' position in the other compare as equal.
