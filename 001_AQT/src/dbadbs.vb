@@ -13,14 +13,12 @@ Friend Class dbadbs
 		'---------------------------------------------------------------
 		Dim dbobj As aqtdbinterface.aqtdb
 		Dim i As Integer
-		Dim tmp As String
 		Dim ii As Short
 		Dim jj As Integer
 		Dim kk As Short
 		
 		On Error GoTo dbadbs_load_err
 		
-		tmp = ""
 		ii = 0
 		jj = 0
 		kk = 0
@@ -73,9 +71,8 @@ Friend Class dbadbs
 		lbladmcfg.Text = Mid(db.adm_inifile, jj + 1)
 		
 		' The masked string is only shown here; db.dbinfo keeps the original.
-		tmp = replace_pwd_string(db.dbinfo, ";")
 		' Each semicolon-separated part goes on its own line in the multiline box.
-		txtconn.Text = Replace(tmp, ";", vbCrLf)
+		txtconn.Text = Replace(replace_pwd_string(db.dbinfo, ";"), ";", vbCrLf)
 		
 		txtconn.Select(0, 0)
 		
