@@ -79,8 +79,7 @@ Partial Public Class dbaenv
         If xg.DataRows.Count < 1 Then Exit Sub
         If c Is Nothing Then Exit Sub
         If Not TypeOf (xg.CurrentRow) Is Xceed.Grid.DataRow Then Exit Sub
-        Dim s As String = c.GetDisplayText
-        msg_box(s, Me, "Detail of Data Value", True, True, False, True, xg)
+        msg_box(c.GetDisplayText, Me, "Detail of Data Value", True, True, False, True, xg)
         Exit Sub
 gerr: err_msg_simple("grid_dclick", Err.Description, "")
     End Sub
