@@ -69,7 +69,7 @@ Friend Class dbafavadd
             dbanewtab.allow_diffdb = False
             dbanewtab.showcopy = False
             dbanewtab_type = "%"
-            VB6.ShowForm(dbanewtab, 1, dbamdi)
+            VB6.ShowForm(dbanewtab, VB6.FormShowConstants.Modal, dbamdi)
             ' An empty name means the picker was cancelled, so the current object is kept.
             If Len(dbanewtab_tabname) > 0 Then
                 objname = dbanewtab_tabname
