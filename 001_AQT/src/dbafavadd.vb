@@ -118,9 +118,7 @@ Friend Class dbafavadd
 			newfave.entry_type = "node"
 			newfave.database = dbname
 			newfave.folder = newpath
-			Dim newent As String
-			newent = favourites_to_string(newfave)
-            save_file(fav_fname, newent, True, False, False, False, False, False)
+            save_file(fav_fname, favourites_to_string(newfave), True, False, False, False, False, False)
 			' The tree is rebuilt so the new folder appears. selected_foldername is left as it
 			' was.
 			favourites_show_tree(db, tv, dbname, False, "%")
@@ -177,7 +175,6 @@ Friend Class dbafavadd
 		'enter it in the text box
 		'set objname to short name
 		Dim openfname As String
-		Dim ext As String
 		Try
 			If opt.dialog(db) Then
                 ' Filter index 1 makes .sql the default filter.
@@ -205,8 +202,7 @@ Friend Class dbafavadd
             txtname.Text = ""
             objname = txtqshort.Text
             'set the object type as the extension
-            ext = file_ext(openfname)
-            Select Case ext
+            Select Case file_ext(openfname)
                 Case "grd"
                     objtype = "grd"
                 Case "sql"
@@ -303,10 +299,9 @@ Friend Class dbafavadd
         End Try
     End Sub
     Private Sub tv_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tv.NodeMouseClick
-        Dim Node As System.Windows.Forms.TreeNode = eventArgs.Node
         ' Only a mouse click updates the folder. Moving the selection with the keyboard leaves
         ' selected_foldername unchanged.
-        selected_foldername = Node.Name
+        selected_foldername = eventArgs.Node.Name
     End Sub
     Private Sub txtqshort_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtqshort.TextChanged
         Try
