@@ -160,7 +160,6 @@ ErrHand:
 			Dim favfile As String
 			Dim subfolder As String
 			Dim folder As String
-			Dim message As String
 			
 			favfile = db.fav_fname
 			subfolder = InputBox("Enter folder name. This will be a subfolder of folder """ & cmbfolder.Text & """")
@@ -175,9 +174,7 @@ ErrHand:
 			End If
 			
 			' For example: "node;mydb;db\reports;".
-			message = "node;" & dbname & ";" & folder & ";"
-			
-            save_file(favfile, message, True, False, False, False, False, False)
+            save_file(favfile, "node;" & dbname & ";" & folder & ";", True, False, False, False, False, False)
             ' The list is reloaded first so that the new folder can be selected on the next line.
             favourites_show_nodes(db, cmbfolder, dbname)
 			
