@@ -609,7 +609,7 @@ ErrorHandler:
         ' add_entry handles its own errors, so failed entries are left out and loading goes on.
         On Error Resume Next
         Dim k As String = ""
-        Dim i As Integer = 0
+        Dim numnotloaded As Integer = 0
 
         Dim f As favobj
         Dim nd As System.Windows.Forms.TreeNode
@@ -626,12 +626,12 @@ ErrorHandler:
         ' Add all children recusively
         For Each f In entries
             If f.entry_type = "node" Then
-                add_entry(i, f)
+                add_entry(numnotloaded, f)
             End If
         Next
         For Each f In entries
             If f.entry_type = "obj" Then
-                add_entry(i, f)
+                add_entry(numnotloaded, f)
             End If
         Next
 
@@ -640,8 +640,8 @@ ErrorHandler:
             tv.SelectedNode = tv.Nodes(0)
         End If
 
-        If i > 1 Then
-            MsgBox("Error loading Favourites - " & i & " folders could not be loaded")
+        If numnotloaded > 1 Then
+            MsgBox("Error loading Favourites - " & numnotloaded & " folders could not be loaded")
         End If
 
     End Sub
