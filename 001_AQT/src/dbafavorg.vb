@@ -511,7 +511,6 @@ ErrorExit:
     Private Function save_fav_entry(ByRef nd As System.Windows.Forms.TreeNode, _
                           ByRef fav As favobj, ByRef dbname As String) As String
 
-        Dim s As String = ""
         save_fav_entry = ""
         Try
             ' Folders are recognised by their image key. Their path, type and database are rebuilt
@@ -524,8 +523,7 @@ ErrorExit:
             Else
                 fav.folder = get_node_key(nd.Parent)
             End If
-            s = favourites_to_string(fav)
-            save_fav_entry = s
+            save_fav_entry = favourites_to_string(fav)
 
         Catch ex As System.Exception
             err_msg_simple("dabfavorg > save_fav_entry: ", ex.Message, "")
@@ -673,7 +671,6 @@ ErrorHandler:
         Dim res As Short
         Dim k As System.Windows.Forms.TreeNode
         Dim n As System.Windows.Forms.TreeNode
-        Dim msg As String
         Dim numentries As Short
 
         Try
@@ -688,8 +685,7 @@ ErrorHandler:
             ' Check if there are any entries in this folder
             numentries = get_num_children(n)
             If numentries > 0 Then
-                msg = "Delete this folder and " & format_word("item", numentries, False) & "?"
-                res = MsgBox(msg, vbQuestion + vbYesNo)
+                res = MsgBox("Delete this folder and " & format_word("item", numentries, False) & "?", vbQuestion + vbYesNo)
                 If res = vbNo Then Exit Sub
             End If
 
@@ -854,17 +850,14 @@ ErrorHandler:
     End Sub
     Public Sub menexport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexport.Click
         Dim fname As String
-        Dim s As String
 
         ' Export the list of objects and folders
         Dim len_of_parentkey As Short
-        Dim line As String
 
         Try
             ' See if requesting top-level or a specific node
             fname = opt.defdir.value & "\favexport_" & db.basename & ".txt"
-            line = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
-            fname = get_save_file_name(fname, line, 1, "", "", True)
+            fname = get_save_file_name(fname, "Text Files (*.txt)|*.txt|All Files (*.*)|*.*", 1, "", "", True)
             If fname = "" Then Exit Sub
 
             If tv.SelectedNode Is Nothing Then tv.SelectedNode = tv.Nodes(0)
@@ -875,8 +868,7 @@ ErrorHandler:
             Else
                 len_of_parentkey = Len(get_node_key(tv.SelectedNode.Parent))
             End If
-            s = export_favs(tv.SelectedNode, True, len_of_parentkey)
-            save_file(fname, s, False, True, False, False, False, False)
+            save_file(fname, export_favs(tv.SelectedNode, True, len_of_parentkey), False, True, False, False, False, False)
 
         Catch ex As System.Exception
             err_msg_simple("dbafavorg > menexport_Click: ", ex.Message, "")
@@ -1041,8 +1033,7 @@ ErrorHandler:
 
 
     Private Sub tv_NodeClick(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tv.NodeMouseClick
-        Dim node As System.Windows.Forms.TreeNode = eventArgs.Node
-        SelectNode(node)
+        SelectNode(eventArgs.Node)
     End Sub
 
     Private Sub SelectNode(ByVal node As TreeNode)
