@@ -238,8 +238,8 @@ Class dbafind
             Dim search_sql As String
             Dim reason As String
             Dim cols_searched As Collection = Nothing
-            Dim createtab As String
-            Dim tabname As String
+            Dim fullname As String
+            Dim creator As String
 
             J = 0
             I = 0
@@ -251,7 +251,7 @@ Class dbafind
             numrowsfound = 0
             btnpause.Enabled = True
             reason = "completed"
-            Dim sel_reason As String
+            Dim tname As String
             cols_searched = Nothing
             btnpause.Text = "Pause"
             ' Cells(1).Tag marks rows searched in this run; it is set True once a table finishes.
@@ -280,26 +280,26 @@ Class dbafind
                 Call reset_row(DisplayRow)
                 flag1 = False
                 'This is blank if basetabs
-                tabname = ""
-                sel_reason = CStr(DisplayRow.Cells(1).Value)
+                creator = ""
+                tname = CStr(DisplayRow.Cells(1).Value)
                 ' In favourites mode, the Name cell holds a full name, which is split into creator
                 ' and table name.
                 If displaying_favorites Then
-                    createtab = sel_reason
-                    Call split_tabname(db, createtab, tabname, sel_reason, False, "", "")
+                    fullname = tname
+                    Call split_tabname(db, fullname, creator, tname, False, "", "")
                 Else
-                    tabname = tab_creator
+                    creator = tab_creator
                     'Don't miss this out - very important. It stops views belonging to the selected database loading instead
                     'of the current database (as this insists the team option is active and uses the tabs table).
                     If db.dbms_owner = "" Then
-                        createtab = get_tabname(db, "", sel_reason, True, "", False, True, "")
+                        fullname = get_tabname(db, "", tname, True, "", False, True, "")
                     Else
-                        createtab = get_tabname(db, tabname, sel_reason, True, "", False, True, "")
+                        fullname = get_tabname(db, creator, tname, True, "", False, True, "")
                     End If
                 End If
 
                 'I know it is only a search but you want to be able to abort it!
-                statmain.Text = "Searching (" & J & " of " & datarows.Count & ") " & createtab
+                statmain.Text = "Searching (" & J & " of " & datarows.Count & ") " & fullname
 
                 search_sql = ""
                 DisplayRow.Cells(5).Value = "Searching...."
@@ -310,7 +310,7 @@ Class dbafind
                 DoEvents()
 
                 'Search the table
-                msg = SearchTable(tabname, sel_reason, createtab, datafindopt, DisplayRow, numrows, errorstate, numcols_searched, cols_searched, search_sql)
+                msg = SearchTable(creator, tname, fullname, datafindopt, DisplayRow, numrows, errorstate, numcols_searched, cols_searched, search_sql)
                 With DisplayRow.Cells(3)
                     ' The display reads "columns searched of columns listed", for example "6 of
                     ' 10" for two values over 5 columns.
