@@ -84,39 +84,39 @@ Class dbafind
             'Show only those tables that are visible
             Dim current_row As Integer = -1
             Dim dr1 As DataRow
-            Dim tt As String
-            Dim xx As String
+            Dim type_tag As String
+            Dim type_text As String
             Dim enable_filter As Boolean = True
             Dim only_show_vis As Boolean
             ' With this option set, rows hidden in the source grid are left out. The filter box is
             ' then disabled, because the list is no longer complete.
             only_show_vis = opt.DoNotUseFilter.value
             For Each dr1 In f.getxgtab.GetSortedDataRows(True)
-                tt = CStr(dr1.Tag)
+                type_tag = CStr(dr1.Tag)
                 If only_show_vis And Not dr1.Visible Then
                     enable_filter = False
                 Else
                     ' T and V are tables and views, and Z takes its type text from the second
                     ' source cell. Other tags are kept only if is_tabletype accepts them, falling
                     ' back to the tag itself. Rows with an empty type are skipped.
-                    Select Case tt
+                    Select Case type_tag
                         Case "T"
-                            xx = "TABLE"
+                            type_text = "TABLE"
                         Case "V"
-                            xx = "VIEW"
+                            type_text = "VIEW"
                         Case "Z"
-                            xx = CStr(dr1.Cells(1).Value)
+                            type_text = CStr(dr1.Cells(1).Value)
                         Case Else
-                            xx = ""
-                            If is_tabletype(tt) Then
-                                xx = get_objname(db.db_group, tt)
-                                If xx = "" Then xx = tt
+                            type_text = ""
+                            If is_tabletype(type_tag) Then
+                                type_text = get_objname(db.db_group, type_tag)
+                                If type_text = "" Then type_text = type_tag
                             End If
                     End Select
-                    If xx <> "" Then
+                    If type_text <> "" Then
                         With xgtables.DataRows.AddNew
                             .Cells(1).Value = dr1.Cells(0).Value.ToString.Trim
-                            .Cells(2).Value = xx
+                            .Cells(2).Value = type_text
                             ' The source grid's current object starts out selected and current
                             ' here.
                             If dr1.IsCurrent Then
