@@ -204,14 +204,14 @@ Class dbafind
     End Sub
     Private Sub Load_SearchTypes()
         Try
-            Dim bold As Boolean
+            Dim start_checked As Boolean
             Dim ct As AQTDBGroup.datafind_column_type
             lsttypes.Items.Clear()
             For Each ct In db.db_group.datafind_types
-                ' bold is passed as the checked state, so types whose display name starts with
+                ' start_checked is passed as the checked state, so types whose display name starts with
                 ' "char" start checked.
-                bold = ct.displayname.ToLower.StartsWith("char")
-                lsttypes.Items.Add(ct, bold)
+                start_checked = ct.displayname.ToLower.StartsWith("char")
+                lsttypes.Items.Add(ct, start_checked)
             Next
         Catch ex As Exception
         End Try
