@@ -443,7 +443,7 @@ Class dbafind
             Dim findstuff As String
             Dim expectcol As Boolean
             Dim slen As String
-            Dim Visited As Boolean
+            Dim type_matches As Boolean
             Dim tableno As Short
             Dim objname As String
 
@@ -490,11 +490,11 @@ Class dbafind
                             'If v starts with * look for the rest anywhere in the type
                             If v.StartsWith("*") Then
                                 v = Mid(v, 2)
-                                Visited = InStr(tname, v) > 0
-                            Else : Visited = v.ToLower = tname
+                                type_matches = InStr(tname, v) > 0
+                            Else : type_matches = v.ToLower = tname
                             End If
 
-                            If Visited Then
+                            If type_matches Then
                                 va_match = b
                                 GoTo outofloop
                             End If
