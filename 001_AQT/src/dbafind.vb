@@ -986,7 +986,7 @@ L0:
     End Sub
     Private Sub RunQuery(ByVal sqlline As String, ByVal DisplayGrid As Xceed.Grid.GridControl)
         On Error GoTo L0
-        Dim reason As String = ""
+        Dim elap As String = ""
         Dim rows As Integer
         Dim success As Boolean = False
         Dim ErrMsg As String
@@ -1015,13 +1015,13 @@ L0:
             Next
         End If
 
-        reason = qinfo.elap
+        elap = qinfo.elap
 
         ' elap holds elapsed seconds as text. When it is blank, no "(n secs)" suffix is added.
-        If reason = "" Then
+        If elap = "" Then
             statmsg.Text = ErrMsg
         Else
-            statmsg.Text = ErrMsg & " (" & reason & " secs)"
+            statmsg.Text = ErrMsg & " (" & elap & " secs)"
         End If
         Exit Sub
 L0:
