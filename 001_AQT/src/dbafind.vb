@@ -442,7 +442,6 @@ Class dbafind
             numcolssearched = 0
             Dim findstuff As String
             Dim expectcol As Boolean
-            Dim slen As String
             Dim type_matches As Boolean
             Dim tableno As Short
             Dim objname As String
@@ -526,8 +525,7 @@ outofloop:
                     If InStr(st, "<collen>") > 0 Then
                         ' <collen> becomes the column length plus 2, so a 10-character column
                         ' gives 12.
-                        slen = (c.len_Renamed + 2).ToString
-                        st = Replace(st, "<collen>", slen)
+                        st = Replace(st, "<collen>", (c.len_Renamed + 2).ToString)
                     End If
                     st = Replace(st, "<colscale>", CStr(c.dscale))
                     st = Replace(st, "<value>", tx)
@@ -698,15 +696,11 @@ colsearched:
     Private Sub HighlightRows(ByVal xgData As Xceed.Grid.GridControl, ByVal searchstring As String)
         Dim row As Xceed.Grid.DataRow
         Dim cell As Xceed.Grid.Cell
-        Dim string1 As String
-        Dim colindex As Integer
         For Each row In xgData.DataRows
             For Each cell In row.Cells
-                string1 = CStr(cell.Value)
                 ' The match ignores case whatever chkcase says, so highlighting can mark cells the
                 ' SQL matched without regard to case as well.
-                colindex = InStr(1, string1, searchstring, CompareMethod.Text)
-                If colindex > 0 Then
+                If InStr(1, CStr(cell.Value), searchstring, CompareMethod.Text) > 0 Then
                     cell.BackColor = Color.Yellow
                 End If
             Next
