@@ -1304,17 +1304,17 @@ L0:
             Dim datarows As Collection = GridGetSelected(xgtables, False)
             Dim dr As DataRow
 
-            Dim msg As String = ""
+            Dim table_list As String = ""
             Dim f As String
             For Each dr In datarows
                 ' The file holds one selected table name per line.
-                msg = msg & dr.Cells(1).Value & vbCrLf
+                table_list = table_list & dr.Cells(1).Value & vbCrLf
             Next
 
             f = get_save_file_name(finddata_filename, "All Files (*.*)|*.*|Text Files (*.txt)|*.txt", 2, "Save Table List", "", True)
             If f <> "" Then
                 finddata_filename = f
-                save_file(f, msg, False, True, False, False, False, False)
+                save_file(f, table_list, False, True, False, False, False, False)
             End If
         Catch ex As Exception
         End Try
