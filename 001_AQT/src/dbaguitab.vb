@@ -142,9 +142,7 @@ Friend Class dbaguitab
 
         Exit Sub
 ERH:
-        Dim Tname As String = "guitab_loadtxt"
-        Dim ss As String = ""
-        err_msg_simple(Tname, Err.Description, ss)
+        err_msg_simple("guitab_loadtxt", Err.Description, "")
 
 	End Sub
 	
@@ -236,9 +234,7 @@ ERH:
         On Error GoTo ERH
         Exit Sub
 ERH:
-        Dim Tname As String = "MouseMove"
-        Dim ss As String = ""
-        err_msg_simple(Tname, Err.Description, ss)
+        err_msg_simple("MouseMove", Err.Description, "")
     End Sub
 	Private Sub T_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
 		Dim t As Label
@@ -305,9 +301,7 @@ ERH:
 		
 		Exit Sub
 ERH: 
-        Dim Tname As String = "MouseMove"
-        Dim ss As String = ""
-        err_msg_simple(Tname, Err.Description, ss)
+        err_msg_simple("MouseMove", Err.Description, "")
 
 	End Sub
 	
@@ -377,9 +371,7 @@ ERH:
         Exit Sub
 
 ERH:
-        Dim Tname As String = "txtcol_dragdrop"
-        Dim ss As String = ""
-        err_msg_simple(Tname, Err.Description, ss)
+        err_msg_simple("txtcol_dragdrop", Err.Description, "")
 
     End Sub
     Private Sub T_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
@@ -419,9 +411,7 @@ ERH:
         Exit Sub
 
 ERH:
-        Dim Tname As String = "DragEnter"
-        Dim ss As String = ""
-        err_msg_simple(Tname, Err.Description, ss)
+        err_msg_simple("DragEnter", Err.Description, "")
 
     End Sub
     Private Sub T_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs)
