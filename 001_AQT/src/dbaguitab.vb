@@ -82,7 +82,6 @@ Friend Class dbaguitab
         txtboxes.Clear()
         chkboxes.Clear()
 
-        Dim s As String
         For Each col As QTabCol In tab.ColsSorted(sortbyname, True)
             Dim txt As New Label
             txt.Top = toptext
@@ -98,9 +97,8 @@ Friend Class dbaguitab
             ' reload.
             col.txtbox = txt
 
-            s = col.Tab.tabname_quoted & Chr(13) & Chr(10) & col.Colname & Chr(13) & Chr(10) & _
-            col.coltypefull & Chr(13) & Chr(10) & col.coldesc
-            Me.tt.SetToolTip(txt, s)
+            Me.tt.SetToolTip(txt, col.Tab.tabname_quoted & Chr(13) & Chr(10) & col.Colname & Chr(13) & Chr(10) & _
+            col.coltypefull & Chr(13) & Chr(10) & col.coldesc)
 
             ' Primary key columns are shown in blue.
             If col.pkcol = True Then
