@@ -16,7 +16,6 @@ Friend Class dbajointype
 	''' highlights unchanged.
 	''' </summary>
 	Private Sub join_desc(ByRef index As Short)
-		Dim errstr As String
 		
 		Try
 			' This swatch colour is reused to highlight the table whose rows are all kept
@@ -41,8 +40,7 @@ Friend Class dbajointype
 					Picture2.BackColor = Picture3.BackColor
 			End Select
 		Catch ex As Exception
-			errstr = "dbajointype > join_desc: "
-			Call err_msg_simple(errstr, ex.Message, "")
+			Call err_msg_simple("dbajointype > join_desc: ", ex.Message, "")
 		End Try
 	End Sub
 	
@@ -53,7 +51,6 @@ Friend Class dbajointype
 	
 	Private Sub dbajointype_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim j As Integer
-		Dim errstr As String
 		
 		Try
 			Call initialise_form(Me)
@@ -94,8 +91,7 @@ Friend Class dbajointype
 			xgb.Visible = True
 			xgc.Visible = True
 		Catch ex As Exception
-			errstr = "dbajointype > dbajointype_Load: "
-			Call err_msg_simple(errstr, ex.Message, "")
+			Call err_msg_simple("dbajointype > dbajointype_Load: ", ex.Message, "")
 		End Try
 	End Sub
 	
@@ -141,7 +137,6 @@ Friend Class dbajointype
 	End Sub
 	
 	Private Sub loadGridxgc()
-		Dim errstr As String
 		
 		Try
 			' Rebuilt on every join change, so old rows must go or they would pile up.
@@ -215,14 +210,12 @@ Friend Class dbajointype
 				End With
 			End If
 		Catch ex As Exception
-			errstr = "dabjointype > loadGridxgc: "
-			Call err_msg_simple(errstr, ex.Message, "")
+			Call err_msg_simple("dabjointype > loadGridxgc: ", ex.Message, "")
 		End Try
 	End Sub
 	
 	Private Sub optjtype_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optjtype.CheckedChanged
 		Dim index As Short
-		Dim errstr As String
 		
 		Try
 			' CheckedChanged also fires for the button being cleared; acting only on the checked
@@ -236,8 +229,7 @@ Friend Class dbajointype
 				Call join_desc(index)
 			End If
 		Catch ex As Exception
-			errstr = "dbajointype > optjtype_CheckedChanged: "
-			Call err_msg_simple(errstr, ex.Message, "")
+			Call err_msg_simple("dbajointype > optjtype_CheckedChanged: ", ex.Message, "")
 		End Try
 	End Sub
 End Class
