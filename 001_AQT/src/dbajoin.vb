@@ -335,8 +335,7 @@ aerr:
         ' If no names match, five blank rows are added so the user can pair columns by hand.
         If xgjoin.DataRows.Count = 0 Then
             For index As Integer = 1 To 5
-                Dim d4 As DataRow = xgjoin.DataRows.AddNew
-                d4.EndEdit()
+                xgjoin.DataRows.AddNew().EndEdit()
             Next index
         End If
 
@@ -567,8 +566,7 @@ aerr:
             If xgjoin.DataRows.Count > 0 Then set_type2(xgjoin.DataRows.Item(0))
         Else
             For i = 1 To 5
-                Dim d3 As DataRow = xgjoin.DataRows.AddNew
-                d3.EndEdit()
+                xgjoin.DataRows.AddNew().EndEdit()
             Next i
         End If
         check_joinok()
