@@ -28,11 +28,11 @@ Friend Class dbainsertc
 
         ' The bound is numcols, so the array has numcols+1 slots; only 0 to numcols-1 are read
         ' below.
-        Dim dummy_cols(numcols) As String
+        Dim col_names(numcols) As String
         Call Grid_Add_Numbers(xgcols)
 
 
-        Call splitup_line_simple_net(dbainsertc_colnames, ",", numcols, dummy_cols, True, False, True, False, "", False, False)
+        Call splitup_line_simple_net(dbainsertc_colnames, ",", numcols, col_names, True, False, True, False, "", False, False)
 
         xgcols.DataRows.Clear()
         ' The grid stays hidden while rows are added so it doesn't redraw for each one. If numcols
@@ -41,7 +41,7 @@ Friend Class dbainsertc
         Dim i As Short
         For i = 0 To numcols - 1
             Dim gridrow As Xceed.Grid.DataRow = xgcols.DataRows.AddNew()
-            gridrow.Cells(1).Value = removebrak(dummy_cols(i))
+            gridrow.Cells(1).Value = removebrak(col_names(i))
             gridrow.EndEdit()
             gridrow = Nothing
         Next
