@@ -84,14 +84,14 @@ ErrorHandler:
         If Len(dbanewtab_tabname) = 0 Then Exit Sub
 
         Dim ret As Short = get_colinfo(dbanewtab_db, dbanewtab_tabname, "", "", "", "", "", ToolStripStatusLabel1, comabort, False, False, False, "", Nothing, False, "T", True, "")
-        Dim column_diff As Boolean
+        Dim no_columns As Boolean
         ' A table that isn't found and a table with no columns get the same message.
         If ret = 0 Then
-            column_diff = True
+            no_columns = True
         Else
-            column_diff = (tabinfo(ret).cols.Count = 0)
+            no_columns = (tabinfo(ret).cols.Count = 0)
         End If
-        If column_diff Then
+        If no_columns Then
             MsgBox("Could not find table " & dbanewtab_tabname & " in database " & dbanewtab_db.Name)
             Exit Sub
         End If
