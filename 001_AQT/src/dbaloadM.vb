@@ -1472,7 +1472,7 @@ Err_menu:
             If st Is Nothing Then Exit Sub
             stype = CStr(st.Tag)
             If Not stype Is Nothing Then _
-                SetSourceType(CStr(stype))
+                SetSourceType(stype)
         Catch excp As Exception
         End Try
     End Sub
