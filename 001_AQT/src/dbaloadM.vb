@@ -84,10 +84,8 @@ Friend Class dbaloadM
     Private Sub build_tv()
         Try
             If tv.Nodes.Count > 0 Then Exit Sub
-            Dim ikey As String
             Dim parentnode, subnode As TreeNode
-            ikey = "opt"
-            parentnode = tv.Nodes.Add(ikey, "Load data from")
+            parentnode = tv.Nodes.Add("opt", "Load data from")
             subnode = parentnode.Nodes.Add("T", "Tables")
             subnode.Tag = "T"
             subnode = parentnode.Nodes.Add("F", "Files")
@@ -102,7 +100,6 @@ Friend Class dbaloadM
 
     Public Sub setvars(ByVal indb As AQTDatabase, ByVal inschema As String, _
     ByVal intabname As String, ByVal inxg As GridControl, ByVal filter As String)
-        Dim loadoptionstring As String
         ' Created once and then reused, so directory and source settings persist between calls. On
         ' first use, the directory defaults to the folder of the single-table load file.
         If load_options_mult Is Nothing Then
@@ -127,8 +124,7 @@ Friend Class dbaloadM
 
         ' The saved "loadoptM" settings are applied after set_screen_variables_from_options. They
         ' override the options held in load_options_mult.loadopts.
-        loadoptionstring = Get_Setting("Settings", "loadoptM", "", False, False)
-        LoadOptions(loadoptionstring)
+        LoadOptions(Get_Setting("Settings", "loadoptM", "", False, False))
         LoadTablesGrid()
 
         CheckSourceTablesExist()
@@ -214,14 +210,12 @@ Err_Lvopen:
     Private Sub menselall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menselall.Click
         Try
             SelectItems(True)
-            Dim sel As Boolean
             ' CheckSourceTablesExist stores existence in Cells(0).Tag. Outside create mode, Select
             ' All therefore unchecks rows whose source is missing. A row whose Tag was never set
             ' also counts as False.
             If Not chkcreate.Checked Then
                 For Each dr As DataRow In xg.DataRows
-                    sel = CBool(dr.Cells(0).Tag)
-                    If Not sel Then
+                    If Not CBool(dr.Cells(0).Tag) Then
                         dr.Cells(0).Value = False
                     End If
                 Next
@@ -627,7 +621,7 @@ Err_Lvopen:
 
     End Sub
     Private Sub SaveOptions()
-        Dim pt1, pt2, lostr As String
+        Dim pt1, pt2 As String
         pt1 = "" : pt2 = ""
         Dim i As Short
 
@@ -730,9 +724,7 @@ Err_Lvopen:
             End If
         Next
 
-        lostr = base_loadopt.ToString
-
-        Save_Setting("Settings", "loadoptM", lostr, False, False, False)
+        Save_Setting("Settings", "loadoptM", base_loadopt.ToString, False, False, False)
     End Sub
 
     Private Sub btnload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnload.Click
@@ -948,15 +940,13 @@ Err_Lvopen:
     End Sub
 
     Private Sub menviewopt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menviewopt.Click
-        Dim s As String
         If Not GridCheckSelected(xg) Then Exit Sub
         set_options()
-        s = load_options_mult.ToString
-        msg_box(s, Me, "Load Options", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
+        msg_box(load_options_mult.ToString, Me, "Load Options", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
     End Sub
 
     Private Sub mensaveopt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mensaveopt.Click
-        Dim filename, content As String
+        Dim filename As String
 
         On Error GoTo Err_menu
         If Not GridCheckSelected(xg) Then Exit Sub
@@ -967,8 +957,7 @@ Err_Lvopen:
         If filename = "" Then Exit Sub
         load_filename = filename
 
-        content = load_options_mult.ToString
-        save_to_file(filename, content, True, True, False)
+        save_to_file(filename, load_options_mult.ToString, True, True, False)
         Exit Sub
 
 Err_menu:
@@ -1053,7 +1042,6 @@ Err_menu:
             sno = 1
         End If
         Dim inc_tables As Boolean
-        Dim tname As String
         ' Both lists are built only when some visible rows are unchecked, and only the shorter
         ' side is stored. For example, with 10 visible rows and 3 checked, 3 <= 5, so the 3
         ' checked names go to include_tables. With 8 checked, 8 > 5, so the 2 unchecked names go
@@ -1067,8 +1055,7 @@ Err_menu:
                 If dr.Visible Then
                     If (dr.Cells(0).Value And inc_tables) Or _
                     (Not dr.Cells(0).Value And Not inc_tables) Then
-                        tname = format_col_name(load_options_mult.db, dr.Cells(sno).Value, False, True)
-                        c.Add(tname)
+                        c.Add(format_col_name(load_options_mult.db, dr.Cells(sno).Value, False, True))
                     End If
                 End If
             Next
@@ -1119,8 +1106,7 @@ Err_menu:
                 chknames1.Checked = .first_line_has_colnames
                 chknames2.Checked = .first_line_has_colnames
             End With
-            Dim nodecoll As Collection = get_all_nodes(tv)
-            For Each tnode As TreeNode In nodecoll
+            For Each tnode As TreeNode In get_all_nodes(tv)
                 ' tv_AfterSelect runs here, but loading_grid is still True. SetSourceType
                 ' therefore only switches the panels and does not reload the source list or the
                 ' grid.
@@ -1303,9 +1289,7 @@ Err_menu:
     End Sub
 
     Private Sub btngoto2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btngoto2.Click
-        Dim s As String
-        s = file_dir(txtreportfile.Text)
-        OpenDirectoryInExplorer(s)
+        OpenDirectoryInExplorer(file_dir(txtreportfile.Text))
     End Sub
 
     Private Sub chkcreate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkcreate.CheckedChanged
