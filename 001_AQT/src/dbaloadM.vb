@@ -733,7 +733,7 @@ Err_Lvopen:
         Dim succ As Integer = 0
         Dim retry As Short = 0
 
-        Dim scolcoll As String = ""
+        Dim errmsg As String = ""
 
         Try
             ' Clear the pause and abort flags left by the Pause and Abort buttons before a new
@@ -743,8 +743,8 @@ Err_Lvopen:
 
             ' Options are not checked here, so the drop-table note does not block the load. That
             ' case gets the Yes/No prompt below instead.
-            If Not CheckSourceOK(scolcoll, False) Then
-                MsgBox(scolcoll)
+            If Not CheckSourceOK(errmsg, False) Then
+                MsgBox(errmsg)
                 Exit Sub
             End If
 
@@ -762,9 +762,9 @@ Err_Lvopen:
                         Exit Sub
             End If
 
-            scolcoll = load_options_mult.InitializeReport()
-            If Not scolcoll = "" Then
-                MsgBox(scolcoll)
+            errmsg = load_options_mult.InitializeReport()
+            If Not errmsg = "" Then
+                MsgBox(errmsg)
                 Exit Sub
             End If
 
