@@ -213,7 +213,7 @@ err_:
 		Call setlist(lstanal, False, pivot_options.analysis_col)
 		Call check_pivot_type((lstpiv.Text))
         On Error Resume Next
-        If pivot_options.no_anal_col Then chkanal.CheckState = 1
+        If pivot_options.no_anal_col Then chkanal.CheckState = CheckState.Checked
         chksort.Checked = pivot_options.sort_cols
         chkslots.Checked = pivot_options.use_buckets
 		
@@ -320,9 +320,9 @@ err_:
 		End If
 		
 		' CheckState 1 is Checked.
-		pivot_options.buckets_inc_null = chknull.CheckState = 1
-		pivot_options.buckets_inc_last = chklast.CheckState = 1
-		pivot_options.no_anal_col = chkanal.CheckState = 1
+		pivot_options.buckets_inc_null = chknull.CheckState = CheckState.Checked
+		pivot_options.buckets_inc_last = chklast.CheckState = CheckState.Checked
+		pivot_options.no_anal_col = chkanal.CheckState = CheckState.Checked
 		If lstanal.Items.Count = 0 Or pivot_options.no_anal_col Then
 			pivot_options.analysis_col = ""
 		Else
@@ -344,7 +344,7 @@ err_:
             MsgBox("Analysis column cannot be the same as Pivot column")
             Exit Function
         End If
-        pivot_options.sort_cols = chksort.CheckState = 1
+        pivot_options.sort_cols = chksort.CheckState = CheckState.Checked
         set_options = True
         Exit Function
 err_:
@@ -375,7 +375,7 @@ err_:
         err_msg_simple("setlist", Err.Description, "")
     End Sub
     Private Sub chkslots_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkslots.CheckStateChanged
-        comslots.Enabled = chkslots.CheckState = 1
+        comslots.Enabled = chkslots.CheckState = CheckState.Checked
         If chkslots.Checked = False Then
             fpslot.Visible = False
             xg.DataRows.Clear()
