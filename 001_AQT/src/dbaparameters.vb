@@ -114,7 +114,7 @@ ERR_RTN:
 
 
         ' Maps True to 1 (Checked) and False to 0 (Unchecked).
-        Me.chkparms.CheckState = IIf(opt_enable_parms, 1, 0)
+        Me.chkparms.CheckState = IIf(opt_enable_parms, CheckState.Checked, CheckState.Unchecked)
 
 
         ' The grid columns must exist before load_parms fills cells 0 to 3.
