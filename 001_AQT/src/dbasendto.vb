@@ -81,7 +81,7 @@ flaggy:
 			txtdesc(sendtoNum - 1).Text = sendto(sendtoNum).descr
 			txtftype(sendtoNum - 1).Text = sendto(sendtoNum).fType
 			txtprog(sendtoNum - 1).Text = sendto(sendtoNum).prog
-			chkdef(sendtoNum - 1).CheckState = VB.IIf(sendto(sendtoNum).default_Renamed = True, 1, 0)
+			chkdef(sendtoNum - 1).CheckState = VB.IIf(sendto(sendtoNum).default_Renamed = True, CheckState.Checked, CheckState.Unchecked)
 			chkdef(sendtoNum - 1).Enabled = Len(sendto(sendtoNum).descr) > 0 And Len(sendto(sendtoNum).fType) > 0
 		Next 
 	End Sub
