@@ -18,17 +18,13 @@ Friend Class dbamonflags
 	End Sub
 	
 	Private Sub comhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As EventArgs) Handles comhelp.Click
-		Dim num As Integer
-		num = 702
-		show_help(num)
+		show_help(702)
 	End Sub
 	
 	Private Sub comref_Click(ByVal eventSender As System.Object, ByVal eventArgs As EventArgs) Handles comref.Click
         Try
 
-            Dim sq As String
-            sq = Get_System_Query_Text(db, db.db_group.monitor_switches)
-            disp_colinfo_array_new(db, sq, ToolStripStatusLabel1)
+            disp_colinfo_array_new(db, Get_System_Query_Text(db, db.db_group.monitor_switches), ToolStripStatusLabel1)
             'populate the check boxes
             Dim iter As Short
             For iter = 1 To query_results_cols
@@ -38,9 +34,7 @@ Friend Class dbamonflags
                 End If
             Next iter
         Catch ex As Exception
-            Dim msg As String
-            msg = ex.Message
-            err_msg_simple("dbamonflags > comref_click: ", msg, "")
+            err_msg_simple("dbamonflags > comref_click: ", ex.Message, "")
         End Try
 
     End Sub
