@@ -50,12 +50,12 @@ Friend Class dbamonflags
         If instance = "" Then Exit Sub
         db.db2_instance = UCase(instance)
         flags = flags & "update monitor switches using "
-        Dim borg As System.Windows.Forms.CheckBox
-        For Each borg In chkboxes
+        Dim switch_box As System.Windows.Forms.CheckBox
+        For Each switch_box In chkboxes
             ' Each checkbox's Text becomes the switch keyword in the command, so the labels must
             ' stay valid DB2 switch names, e.g. "Lock on".
-            flags = flags & borg.Text & " " & IIf(borg.Checked, "on", "off") & " "
-        Next borg
+            flags = flags & switch_box.Text & " " & IIf(switch_box.Checked, "on", "off") & " "
+        Next switch_box
 
         ' The instance name is already saved even if the user cancels here.
         If MsgBox("AQT is changing the Monitor Switches by opening a DB2 Command window. This change only remains in effect while this window is open. Please keep the DB2 Command window open until you no longer need these Monitor Switches.", MsgBoxStyle.OkCancel + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp) = MsgBoxResult.Cancel Then Exit Sub
