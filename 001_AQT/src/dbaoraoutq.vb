@@ -15,7 +15,7 @@ Friend Class dbaoraoutq
 		
 	End Sub
 	Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
-        Dim sql, func_create As String
+        Dim create_err, func_create As String
 		
 		Try
 			' The name is upper-cased before use, so both the created function and the saved
@@ -28,11 +28,11 @@ Friend Class dbaoraoutq
 				func_create = Replace(func_create, "<name>", function_name)
 				func_create = Replace(func_create, vbCrLf, vbLf)
 				
-				sql = SQLExecD(db, func_create, True, "", True, True, Nothing, 0)
+				create_err = SQLExecD(db, func_create, True, "", True, True, Nothing, 0)
 				' An empty string from SQLExecD means success; any other text is the error shown
 				' to the user.
-				If sql <> "" Then
-					MsgBox("Unable to create Function " & function_name & vbCrLf & sql, MsgBoxStyle.OkOnly)
+				If create_err <> "" Then
+					MsgBox("Unable to create Function " & function_name & vbCrLf & create_err, MsgBoxStyle.OkOnly)
 				Else
 					MsgBox("Function " & function_name & " created successfully", MsgBoxStyle.OkOnly)
 				End If
