@@ -132,7 +132,6 @@ comadd_error:
         ' write out the pk_file from grid data
         On Error GoTo pk_write_error
         Dim i As Int16
-        Dim file_line As String
         Dim pk_class As New pk_type
         Dim free_file As Int16
 
@@ -146,8 +145,7 @@ comadd_error:
             pk_class.cols = xgpk.DataRows(i).Cells(2).Value
             ' Rows with no table name or no columns are left out of the file.
             If pk_class.Tname <> "" And pk_class.cols <> "" Then
-                file_line = pk_to_string(pk_class)
-                PrintLine(free_file, file_line)
+                PrintLine(free_file, pk_to_string(pk_class))
             End If
         Next
         FileClose(free_file)
