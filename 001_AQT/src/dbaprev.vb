@@ -86,8 +86,6 @@ err_handler:
 
     Private Sub menrun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrun.Click
         On Error GoTo err_handler
-        Dim still_in_comment As Short
-        Dim msg As String
         Dim error_text As String
         Dim i As Short
         Dim j As Short
@@ -123,8 +121,7 @@ err_handler:
         ' The plain And still reads opt.prompt_tran when db is Nothing, but AndAlso keeps db.dbobj
         ' from being touched. The warning shows only when a transaction is open with updated rows.
         If (db IsNot Nothing And opt.prompt_tran.value) AndAlso (db.dbobj.InTransaction And db.dbobj.NumRowsUpdated > 0) Then
-            still_in_comment = 4
-            MsgBox(do_msg(still_in_comment, db))
+            MsgBox(do_msg(4, db))
         End If
         statmsg.Text = Replace(error_text, vbCrLf, " ")
 
@@ -136,8 +133,7 @@ err_handler:
         End If
         Exit Sub
 err_handler:
-    msg = "menrun_Click"
-    Call err_msg_simple(msg, Err.Description, "")
+    Call err_msg_simple("menrun_Click", Err.Description, "")
     End Sub
 
     Public Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensave.Click
