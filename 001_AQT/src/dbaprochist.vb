@@ -196,7 +196,6 @@ Friend Class dbaprochist
     Private Sub write_history(ByRef fname As String, ByRef numentries As Integer, Optional ByRef remove_failed_SQL As Boolean = False)
         Dim numwritten As Integer
         Dim n As Integer
-        Dim s As String
 
         Dim outf As IO.StreamWriter
         Dim tpath As String
@@ -221,8 +220,7 @@ Friend Class dbaprochist
                 End If
             End If
 
-            s = history_proc_record_to_string()
-            outf.WriteLine(s)
+            outf.WriteLine(history_proc_record_to_string())
 Skip:
         Next n
         outf.Close()
