@@ -60,7 +60,7 @@ Friend Class dbasendto
 	
 	Private Sub comsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comsel.Click
 		Dim Index As Short = comsel.GetIndex(eventSender)
-		On Error GoTo flaggy
+		On Error GoTo comsel_Click_err
 		dlgOpen.Filter = "Programs (*.exe)|*.exe"
 		' The file name is preset to the current text, so cancelling the dialog writes the same
 		' value back.
@@ -69,7 +69,7 @@ Friend Class dbasendto
 		dlgOpen.ShowDialog()
 		txtprog(Index).Text = dlgOpen.FileName
 		Exit Sub
-flaggy: 
+comsel_Click_err: 
 	End Sub
 	
 	Private Sub dbasendto_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
