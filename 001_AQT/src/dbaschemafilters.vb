@@ -17,10 +17,8 @@ Public Class dbaschemafilters
             ' The collection is created before the file is read, so after a read error it is still
             ' a usable collection rather than Nothing.
             filters = New Collection
-            Dim coll As Collection
-            coll = read_file_lines(filename)
             Dim filter_line As String
-            For Each filter_line In coll
+            For Each filter_line In read_file_lines(filename)
                 If filter_line <> "" Then
                     Dim filt As New schemafilter
                     filt.FromString(filter_line)
