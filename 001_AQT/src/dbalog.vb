@@ -172,8 +172,7 @@ Partial Friend Class dbalog
             xgLog.RowSelectorPane.Visible = True
             ' Replaces the row template with one that numbers its row selector. This happens only
             ' when the grid is first built from here.
-            Dim drow As New Xceed.Grid.DataRow(New NumberedRowSelector())
-            xgLog.DataRowTemplate = drow
+            xgLog.DataRowTemplate = New Xceed.Grid.DataRow(New NumberedRowSelector())
         End If
 
         Dim xrow As Xceed.Grid.DataRow
@@ -712,9 +711,7 @@ err_handler: err_msg_simple("dbalog_run", Err.Description)
         ' Height is off.
         rowHeight = 17 'default rowheight
 
-        Dim cols_widths_str As String
-        cols_widths_str = Module2.Get_Setting("Screen Positions V9", "RunMultipleWidths")
-        grid_set_colwidths(xgLog, cols_widths_str)
+        grid_set_colwidths(xgLog, Module2.Get_Setting("Screen Positions V9", "RunMultipleWidths"))
 
         ' The fixed-height handler is attached only when rows already exist.
         If xgLog.DataRows.Count > 0 Then
