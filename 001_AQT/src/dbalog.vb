@@ -974,8 +974,8 @@ err_handler:
                 xgLog.DataRowTemplate.WordWrap = True
                 RemoveHandler xgLog.DataRowTemplate.HeightChanged, AddressOf DataRowTemplate_HeightChanged
             Else
-                For Each i As Xceed.Grid.DataRow In xgLog.DataRows
-                    i.Height = rowHeight
+                For Each row As Xceed.Grid.DataRow In xgLog.DataRows
+                    row.Height = rowHeight
                 Next
                 AddHandler xgLog.DataRowTemplate.HeightChanged, AddressOf DataRowTemplate_HeightChanged
                 xgLog.DataRowTemplate.WordWrap = False
