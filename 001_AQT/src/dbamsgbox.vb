@@ -1018,11 +1018,11 @@ ToolStripClickErr:
     ''' </summary>
     Private Sub ViewData(ByVal index As Short)
         Dim i As Short
-        Dim B As Boolean
+        Dim hex_was_visible As Boolean
         On Error Resume Next
 
         ' Records whether the hex grid was showing before the view switches.
-        B = xgHex.Visible
+        hex_was_visible = xgHex.Visible
 
 
         txtmsg.Visible = (index < 2)
@@ -1060,7 +1060,7 @@ ToolStripClickErr:
 
         ' viewhex overwrites the status line with the 1000-byte file message, so returning from
         ' hex to text for a file reference reloads the value and its status.
-        If Not xgPG Is Nothing And isaqtfile(displaytext) And index < 2 And B Then
+        If Not xgPG Is Nothing And isaqtfile(displaytext) And index < 2 And hex_was_visible Then
             setgtext()
 
         End If
