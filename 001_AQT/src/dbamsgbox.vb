@@ -357,7 +357,7 @@ getfile_err:
 	Public Function get_aqtfile_text(ByVal t As String, ByVal maxbytes As Integer) As String
 		Dim flen As Long
 		Dim rval As String
-		Dim fname As String
+		Dim shown_part As String
         Dim fullfile As Boolean
 		get_aqtfile_text = t
 
@@ -375,11 +375,11 @@ getfile_err:
                 ' status reads "First 1000 bytes of file ... shown. File size is 5000 bytes".
                 fullfile = (flen <= maxbytes Or maxbytes = 0)
                 If fullfile Then
-                    fname = "F"
+                    shown_part = "F"
                 Else
-                    fname = "First " & CStr(maxbytes) & " bytes of f"
+                    shown_part = "First " & CStr(maxbytes) & " bytes of f"
                 End If
-                ToolStripStatusLabel1.Text = fname & "ile " & rval & " shown. File size is " & CStr(flen) & " bytes"
+                ToolStripStatusLabel1.Text = shown_part & "ile " & rval & " shown. File size is " & CStr(flen) & " bytes"
             Else
                 ToolStripStatusLabel1.Text = "File " & rval & " does not exist"
             End If
