@@ -564,21 +564,21 @@ getfile_err:
 
     Private Sub mencopysql_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopysql.Click
 
-        Dim SQL As dbasql
+        Dim sql_form As dbasql
         On Error Resume Next
 
         'if already but not in use then use it
-        SQL = dbamdi.getsqlform(False, True)
+        sql_form = dbamdi.getsqlform(False, True)
         'find out if  already a loaded file
-        If SQL.check_file_save() Then
+        If sql_form.check_file_save() Then
             Exit Sub
         End If
-        SQL.setvars((txtmsg.Text), db, "", "", "", "", "", False, True, True, 0, False, True)
+        sql_form.setvars((txtmsg.Text), db, "", "", "", "", "", False, True, True, 0, False, True)
         ' This window closes and pending messages are processed before the SQL window is shown.
         Close()
         Application.DoEvents()
-        SQL.show()
-        SQL.Activate()
+        sql_form.show()
+        sql_form.Activate()
 
         Exit Sub
 
