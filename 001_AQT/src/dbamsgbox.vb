@@ -144,13 +144,11 @@ load_hex_err:
     ''' True only when save_file returns an empty string; an exception reports and returns False.
     ''' </summary>
     Private Function save_to_file(ByRef fname As String) As Boolean
-        Dim st As String
 
         Dim s As String
         Try
 
-            st = save_file(fname, txtmsg.Text, False, True, False, False, False, False)
-            save_to_file = (st = "")
+            save_to_file = (save_file(fname, txtmsg.Text, False, True, False, False, False, False) = "")
 
         Catch ex As Exception
             err_msg_simple("dbamsgbox > save_to_file: ", ex.Message, "")
