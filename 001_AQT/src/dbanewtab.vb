@@ -49,7 +49,7 @@ Partial Friend Class dbanewtab
         'application.
 
         On Error GoTo menu2_setup_error
-        Dim tname, minimum As String
+        Dim tname As String
         Dim ok As Boolean
         Dim session As Short
         Dim asysq As ExSysQuery
@@ -90,8 +90,7 @@ endfor:
 
         Exit Sub
 menu2_setup_error:
-        minimum = "menu2_setup: "
-        err_msg_simple(minimum, Err.Description, "")
+        err_msg_simple("menu2_setup: ", Err.Description, "")
     End Sub
 
     Private Sub build_tv()
@@ -206,7 +205,6 @@ build_tv_error:
         Next
     End Sub
     Private Sub get_known(ByVal tab As QTab)
-        Dim tname As String
         Dim j As Integer
 
         On Error GoTo get_known_error
@@ -225,13 +223,11 @@ build_tv_error:
         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
         Exit Sub
 get_known_error:
-        tname = "get_known"
-        err_msg_simple(tname, Err.Description, "")
+        err_msg_simple("get_known", Err.Description, "")
     End Sub
 
     Private Sub get_selection_xg()
         'Loads get_selection array
-        Dim tname As String
         Dim objrow As DataRow
         Dim row As Row
 
@@ -273,8 +269,7 @@ get_known_error:
 
         Exit Sub
 get_selection_err:
-        tname = "get_selection"
-        err_msg_simple(tname, Err.Description, "")
+        err_msg_simple("get_selection", Err.Description, "")
     End Sub
 
     Private Sub get_selection_one(ByVal dr As DataRow)
@@ -525,7 +520,6 @@ menu2_click_Error:
         menview(1).Checked = show_favorites
     End Sub
     Private Sub setup_joingrid_xg()
-        Dim tname As String
 
         On Error GoTo setup_joingrid_err
 
@@ -543,8 +537,7 @@ menu2_click_Error:
 
         Exit Sub
 setup_joingrid_err:
-        tname = "setup_joingrid"
-        err_msg_simple(tname, Err.Description, "")
+        err_msg_simple("setup_joingrid", Err.Description, "")
     End Sub
 
 
@@ -590,9 +583,7 @@ setup_joingrid_err:
         Exit Sub
 
 show_dbs_list_err:
-        Dim tname As String
-        tname = "show_dbs_list"
-        err_msg_simple(tname, Err.Description, "")
+        err_msg_simple("show_dbs_list", Err.Description, "")
     End Sub
 
     Private Sub showdata()
@@ -794,9 +785,7 @@ show_dbs_list_err:
         Exit Sub
 
 comok_click_err:
-        Dim tname As String
-        tname = "comok_Click"
-        err_msg_simple(tname, Err.Description, "")
+        err_msg_simple("comok_Click", Err.Description, "")
     End Sub
 
     Public Sub set_table_list(ByVal tablename As String)
@@ -1095,7 +1084,7 @@ menview_error:
 
     Private Sub tvNodeClick(ByVal node As TreeNode)
         Dim thiskey, tname As String
-        Dim key, key_nme, desc As String
+        Dim desc As String
         Dim siz, objk As Short
         Dim new_root As TreeNode
         Dim filter As String = ""
@@ -1138,9 +1127,8 @@ menview_error:
             objk = CType(new_root.Tag, aqt_objtree).objkey
         End If
         If dbug Then
-            key = "new_tv_click"
             thiskey = CStr(objk)
-            mod_trace(key, thiskey)
+            mod_trace("new_tv_click", thiskey)
             objk = CShort(thiskey)
         End If
 
@@ -1217,8 +1205,7 @@ menview_error:
 new_tv_click_Error:
         doing_click = False
 
-        key_nme = "new_tv_click"
-        err_msg_simple(key_nme, Err.Description, "")
+        err_msg_simple("new_tv_click", Err.Description, "")
 
         Exit Sub
         Resume Next
@@ -1392,7 +1379,7 @@ got_ole:
 
     Private Sub xgNewTab_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgNewTab.CurrentRowChanged
 
-        Dim tname, ttname, key, desc, obj As String
+        Dim ttname, key, desc, obj As String
         'this event is also triggered by clicking on criteria button
         Dim qj As QTabJoin
         Dim row As DataRow
@@ -1416,8 +1403,7 @@ got_ole:
 
         Exit Sub
 xgNewTab_CurrentRowChanged_err:
-        tname = "xgNewTab_CurrentRowChanged"
-        err_msg_simple(tname, Err.Description, "")
+        err_msg_simple("xgNewTab_CurrentRowChanged", Err.Description, "")
     End Sub
     Private Sub selection_msg()
         Dim row As DataRow
