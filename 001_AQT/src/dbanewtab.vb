@@ -1086,7 +1086,6 @@ menview_error:
         Dim thiskey, tname As String
         Dim desc As String
         Dim siz, objk As Short
-        Dim new_root As TreeNode
         Dim filter As String = ""
 
         On Error GoTo new_tv_click_Error
@@ -1123,8 +1122,7 @@ menview_error:
 
         ' A key of 0 means the node takes its object type from its parent node.
         If objk = 0 Then
-            new_root = node.Parent
-            objk = CType(new_root.Tag, aqt_objtree).objkey
+            objk = CType(node.Parent.Tag, aqt_objtree).objkey
         End If
         If dbug Then
             thiskey = CStr(objk)
