@@ -656,7 +656,6 @@ show_dbs_list_err:
 
     Private Sub cmbtab_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbtab.SelectedIndexChanged
         Dim pt As ListItemObj
-        Dim pobjl As AQTCfgObjListEntry
 
         If do_not_do_cmbtab_click Then Exit Sub
 
@@ -667,8 +666,7 @@ show_dbs_list_err:
             If TypeOf cmbtab.SelectedItem Is ListItemObj Then
                 pt = CType(cmbtab.SelectedItem, ListItemObj)
                 If TypeOf pt.Data Is AQTCfgObjListEntry Then
-                    pobjl = CType(pt.Data, AQTCfgObjListEntry)
-                    ObjListEntry = pobjl
+                    ObjListEntry = CType(pt.Data, AQTCfgObjListEntry)
                     Call menu2_Click(True)
                 End If
             End If
