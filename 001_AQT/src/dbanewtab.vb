@@ -543,7 +543,7 @@ setup_joingrid_err:
 
     Private Sub show_dbs_list()
         Dim i As Short
-        Dim Val As Object
+        Dim tab_item As Object
         On Error GoTo show_dbs_list_err
 
         If f Is Nothing Then Exit Sub
@@ -570,8 +570,8 @@ setup_joingrid_err:
 
         cmbtab.Visible = f.cmbtab.Visible
         cmbtab.Items.Clear()
-        For Each Val In f.cmbtab.Items
-            cmbtab.Items.Add(Val)
+        For Each tab_item In f.cmbtab.Items
+            cmbtab.Items.Add(tab_item)
         Next
         ' The flag stops the copied selection from refetching the grid through
         ' cmbtab_SelectedIndexChanged.
