@@ -43,7 +43,7 @@ Partial Friend Class dbapiv
 		Dim aggregate, otherval, ncell_t As String
 		Dim true_list As String
 		Dim i As Integer
-		Dim qr As Short
+		Dim pivot_colno As Short
         Dim false_list(1) As String
 		slot_col_lo = ""
 		Dim nfalse_list As Short = 0
@@ -64,11 +64,11 @@ Partial Friend Class dbapiv
 		Else
 			otherval = "0"
 		End If
-        qr = grid_get_colno_from_name_xg(from_xg, pivot_options.pivot_col, True)
-		If qr = -1 Then Exit Function
+        pivot_colno = grid_get_colno_from_name_xg(from_xg, pivot_options.pivot_col, True)
+		If pivot_colno = -1 Then Exit Function
         ' A True return stops SQL generation. Otherwise false_list(1..nfalse_list) holds the pivot
         ' values or slot labels that become columns.
-        If do_pivot_slots_xg(db, from_xg, from_xg.DataRows.Count - 1, qr, nfalse_list, false_list, False) Then Exit Function
+        If do_pivot_slots_xg(db, from_xg, from_xg.DataRows.Count - 1, pivot_colno, nfalse_list, false_list, False) Then Exit Function
         ' True only when a numeric or date pivot column is split into slots. Then there is no
         ' "other" column and the trailing-comma rules below change.
         is_numeric_anal_col = (pivot_options.pivot_col_type = "N" Or pivot_options.pivot_col_type = "D") And pivot_options.use_buckets
