@@ -421,14 +421,12 @@ err_:
     End Sub
     Private Sub comslots_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comslots.Click
         On Error GoTo err_
-        Dim DR As DataRow
         Dim i As Integer
         xg.DataRows.Clear()
         xg.Columns.Clear()
         xg.FixedFooterRows.Clear()
         grid_setcols_xg(Me.xg, "n", "400", False, "", "", "f", True, "Specify the upper bound of each slot", False, "")
-        DR = New DataRow(New NumberedRowSelector)
-        xg.DataRowTemplate = DR
+        xg.DataRowTemplate = New DataRow(New NumberedRowSelector)
         xg.RowSelectorPane.Visible = True
         ' Previously saved slots are shown first, then 5 empty rows for new entries.
         If Not pivot_options.bucket_vals Is Nothing Then
