@@ -136,7 +136,6 @@ err_handler:
         Close()
     End Sub
     Private Sub comdirect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comdirect.Click
-        Dim fname_only As String
         ' open the file directly
         Dim sqlfilename As String
 
@@ -160,8 +159,7 @@ err_handler:
         If allow_multiselect Then set_mult_files()
         dbasave_ok = True
 
-        fname_only = file_dir(dbasave_fname)
-        set_save_history(fname_only, dbasave_fname)
+        set_save_history(file_dir(dbasave_fname), dbasave_fname)
         dbasave_runfromfile = True
         Close()
 
@@ -200,12 +198,10 @@ err_handler:
     End Sub
 
     Private Sub comret_Click()
-        Dim filedir As String
         On Error GoTo err_handler
 
         If allow_multiselect Then set_mult_files()
-        filedir = file_dir(dbasave_fname)
-        set_save_history(filedir, dbasave_fname)
+        set_save_history(file_dir(dbasave_fname), dbasave_fname)
         Me.Close()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -216,7 +212,6 @@ err_handler:
     End Sub
 
     Private Sub comsave_Click(ByVal fname_full As String)
-        Dim fname_only As String
         Dim msg As String
         msg = ""
         ' if registered - allow the save
@@ -225,8 +220,7 @@ err_handler:
             dbasave_ok = False
             Exit Sub
         End If
-        fname_only = file_dir(fname_full)
-        set_save_history(fname_only, fname_full)
+        set_save_history(file_dir(fname_full), fname_full)
 
         Me.Close()
 
