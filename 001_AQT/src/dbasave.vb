@@ -176,9 +176,7 @@ err_handler:
     End Sub
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
-        Dim sqlfilename As String
-        sqlfilename = txtfname.Text
-        If Len(sqlfilename) = 0 Then
+        If Len(txtfname.Text) = 0 Then
             MsgBox("Enter a file name")
         ElseIf Not My.Computer.FileSystem.DirectoryExists(fdir) Then
             MsgBox("Invalid Directory: " & fdir)
@@ -486,9 +484,7 @@ NextFile:
         Try
 
             Dim sz As String
-            Dim wt As String
             Dim collength As Short
-            Dim sz1 As String
             show_chart_files = False
             ' save the positions
             If SplitContainer1.Width > 0 Then
@@ -507,12 +503,9 @@ NextFile:
             ' Widths are saved comma-separated in column order, and setup_grid reads them back by
             ' position under the same key.
             For Each col As Xceed.Grid.Column In xg.Columns
-                sz1 = col.Width.ToString
-                sz = concat(sz, sz1, ",")
+                sz = concat(sz, col.Width.ToString, ",")
             Next
-            wt = "Screen Positions V9"
-            sz1 = "OpenSaveColWidths"
-            Save_Setting(wt, sz1, sz, False, False, False)
+            Save_Setting("Screen Positions V9", "OpenSaveColWidths", sz, False, False, False)
             Exit Sub
         Catch ex As Exception
 
