@@ -516,7 +516,6 @@ NextFile:
 
         Dim fname_only As String
         Dim path As String
-        Dim x As String
         Dim ext As String
         Dim sz As Integer
         Dim sz1 As Integer
@@ -586,8 +585,7 @@ NextFile:
 
         txtdirname.Visible = True
         If Not dbasave_fname = "" Then
-            x = file_dir(dbasave_fname)
-            set_list_value(x, savedirs, 10)
+            set_list_value(file_dir(dbasave_fname), savedirs, 10)
 
 
         End If
@@ -681,9 +679,7 @@ NextFile:
 
         Exit Sub
 err_handler:
-        Dim err_msg As String
-        err_msg = "dbasave_load"
-        err_msg_simple(err_msg, Err.Description, "")
+        err_msg_simple("dbasave_load", Err.Description, "")
         loadingform = False
 
     End Sub
@@ -1123,7 +1119,6 @@ err_handler:
     End Sub
     Public Sub setup_grid()
         Dim ds As New System.Globalization.DateTimeFormatInfo
-        Dim s As String
         Dim w1, w2 As Integer
         Dim col As Collection
         Try
@@ -1154,8 +1149,7 @@ err_handler:
             GridSetHotStyle(xg)
 
 
-            s = "OpenSaveColWidths"
-            col = splitup_line_coll(Get_Setting("Screen Positions V9", s, "", False, False), ",", True, False, False, "", False, False, False, False)
+            col = splitup_line_coll(Get_Setting("Screen Positions V9", "OpenSaveColWidths", "", False, False), ",", True, False, False, "", False, False, False, False)
             For w1 = 1 To col.Count
 
                 If IsNumeric(col(w1)) Then
