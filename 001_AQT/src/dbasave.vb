@@ -1286,7 +1286,7 @@ err_handler:
                 End If
             Else
                 If MsgBox("Delete these " & xg.SelectedRows.Count & " files?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
-                Dim some As Boolean
+                Dim deleted As Boolean
                 Dim ts As Short
                 Dim fn_row As String
                 Dim rw As Xceed.Grid.DataRow
@@ -1296,10 +1296,10 @@ err_handler:
                     ts = ts + 1
                     If rw.Tag <> "d" Then
                         fn_row = rw.Cells(0).Tag
-                        some = DeleteFile(fn_row, (ts < xg.SelectedRows.Count), continue_deleting)
+                        deleted = DeleteFile(fn_row, (ts < xg.SelectedRows.Count), continue_deleting)
 
 
-                        If some Then
+                        If deleted Then
                             dlist.Add(rw)
                         End If
                         If Not continue_deleting Then
