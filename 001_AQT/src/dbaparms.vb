@@ -379,7 +379,7 @@ bye:
                 ' paramvalue told driver the type
                 lbl.Text = Module1.parms_type(i)
                 If parms_type(i).ToUpper = "DATE" Or parms_type(i).ToUpper = "TIME" Or parms_type(i).ToUpper = "TIMESTAMP" Then
-                    parmtype = parms_type(i).ToString.ToUpper
+                    parmtype = parms_type(i).ToUpper
                     Select Case parmtype
                         Case "DATE"
                             btn.Text = "Select Date"
@@ -517,7 +517,7 @@ bye:
                     btn.Width = xg.Columns("Select").Width
                     btn.BackColor = Color.LightGray
                     btn.Name = "Date"
-                    parmtype = parms_type(i + 1).ToString.ToUpper
+                    parmtype = parms_type(i + 1).ToUpper
                     Select Case parmtype
                         Case "DATE"
                             btn.Text = "Select Date"
