@@ -13,7 +13,6 @@ Module ModFav
     Public Const FAV_ROOT As String = "db"   'favorite root node
     Public Const FAV_FOLDER As String = "node" 'favorite folder node
     Public Const FAV_OBJ As String = "obj" 'favorite object node
-    'Q805
     Public Sub favourites_changed_folders(ByRef favname As String)
         Try
             'update favorite folders in tabular form
@@ -68,11 +67,9 @@ Module ModFav
         favourites_import.tname_id = ""
         favourites_import.tname_id2 = ""
 
-        'Q667
         words_count = splitup_line_simple(inline, ";", 20, words, True, False, False, False, "", False, False, False)
         For i = 1 To words_count
             If inline <> "" Then
-                'Q667
                 split_two(words(i), "=", a1, a2, True)
                 ' Keys not listed here are ignored, and later duplicates of a key overwrite
                 ' earlier ones.
@@ -141,7 +138,7 @@ errh:
     ' are to be shown
     'showtype (optional) = default is all. Otherwise, may alternatively show 
     '        only favorites of a certain type
-    'Q943 Added param
+    'Added param
     '-----------------------------------------------------------
     Public Sub favourites_show_tree(ByRef db As AQTDatabase, ByRef tv As System.Windows.Forms.TreeView, ByRef dbname As String, ByVal ShowSchemaEntries As Boolean, Optional ByRef showtype As String = "%")
         On Error GoTo errh
@@ -193,7 +190,7 @@ errh:
                     'set path to table folder
                     folder = fav.folder
                     tname = fav.ObjName
-                    'Q912 is_schema_table has an optional showtype argument
+                    'is_schema_table has an optional showtype argument
                     If showtype <> "%" Then
                         'must match
                         If showtype = "Z" Or showtype = "" Then
@@ -224,7 +221,7 @@ errh:
                             'add icon (class is stored in tag)
                             fold_node = tv.Nodes.Find(folder, True)(0).Nodes.Add(fav.folder, tname, "closed", "open")
                         End If
-                        'Q947 Needed for is_allowed
+                        'Needed for is_allowed
                         keytag = New aqt_objtree
                         ' ObjName is empty for folder entries, so creator is empty for them.
                         CType(keytag, aqt_objtree).creator = fav.ObjName
@@ -236,7 +233,7 @@ errh:
 
                         ' Only nodes directly under the root are made visible, which opens the
                         ' first level of folders.
-                        If fold_node.Parent IsNot Nothing Then   'Q975
+                        If fold_node.Parent IsNot Nothing Then
                             If fold_node.Parent.Name = FAV_ROOT Then
                                 fold_node.EnsureVisible()
                             End If
@@ -418,8 +415,7 @@ errh:
         Err_msg_simple("fav_del_entry", Err.Description, "")
         Exit Sub
     End Sub
-    'Q23
-    'Q103 Moved from ModUtil
+    'Moved from ModUtil
     '-----------------------------------------------------------
     'favorites_info
     '-----------------------------------------------------------
@@ -435,18 +431,14 @@ errh:
             init_array(varr)
             Dim newtype As String = ""
 
-            'Q23
             newtype = Left(inline, 10)
-            'Q667
             If (InStr(newtype, "=") > 0) Then
                 ' Passing FAV_ROOT puts every imported folder under "db\", which matches the key
                 ' of the tree root.
                 favourites_info = favourites_import(inline, FAV_ROOT)
             Else
-                'Q667
                 splitup_line_simple(inline, ";", 10, varr, True, True, False, False, "", False, False, False)
                 favourites_info = New favobj()
-                'Q23
 
                 If varr(1) = FAV_OBJ Then
                     favourites_info.entry_type = varr(1)
@@ -476,7 +468,6 @@ errh:
         End Try
 
     End Function
-    'Q23
     '-----------------------------------------------------------
     'favourites_object_exists 
     '-----------------------------------------------------------
@@ -491,7 +482,7 @@ errh:
             'init
             favourites_object_exists = False
 
-            'Q39 added check for node - this function is mainly used to check for nodes
+            'added check for node - this function is mainly used to check for nodes
             If entrytype = FAV_FOLDER And foldername = FAV_ROOT Then
                 favourites_object_exists = True
                 GoTo line_exit
@@ -520,9 +511,9 @@ errh:
                         If foldername = fav_entry.folder _
                            And ObjName = fav_entry.ObjName _
                            And objtype = fav_entry.objtype Then
-                            GoTo fav_file_found 'Q35
+                            GoTo fav_file_found
                         End If
-                    End If 'Q79 merged this end if on fav_object = obj
+                    End If 'merged this end if on fav_object = obj
                 End If
 nextline:
             Next inline
@@ -538,7 +529,6 @@ line_exit:
         End Try
 
     End Function
-    'Q25
     '-----------------------------------------------------------
     'favourites_get_entry
     '-----------------------------------------------------------
@@ -584,7 +574,7 @@ line_exit:
 
     End Function
 
-    'Q23 COMPLETELY CHANGED
+    'COMPLETELY CHANGED
     '-----------------------------------------------------------
     'favourites_show_objects_in_node_xg
     '-----------------------------------------------------------
@@ -716,7 +706,7 @@ errh:
     '-----------------------------------------------------------
     ' gridstyle passes grid style to use
     '-----------------------------------------------------------
-    'Q805 - using setcols_xg
+    'using setcols_xg
     Public Sub favorites_setup_xg(ByRef xg As Xceed.Grid.GridControl, ByVal gridstyle As String)
 
         Try
@@ -763,7 +753,6 @@ errh:
         ' the Mid start of 4 must change together with FAV_ROOT.
         If Left(temp_folder, 3) = "db\" Then
             temp_folder = Mid(temp_folder, 4)
-            'Q1012
         ElseIf temp_folder = FAV_ROOT Then
             temp_folder = ""
         End If
@@ -789,10 +778,10 @@ errh:
             If fav.tname_id2 <> "" Then
                 newline = newline & "objid2=" & fav.tname_id2 & ";"
             End If
-            'Q824 - isschema and schema options added
+            'isschema and schema options added
             If fav.IsSchemaEntry Then
                 newline = newline & "isschema=y;"
-                'Q619 added query
+                'added query
                 If fav.queryno > 0 Then
                     newline = newline & "query=" & fav.queryno & ";"
                 End If
