@@ -10,7 +10,7 @@ Friend Class dbatabexp
 	
 	Public Sub set_load_options()
 		
-		'M3: init options object with the defaults (that are derived from the .ini file)
+		'init options object with the defaults (that are derived from the .ini file)
 		With load_options
 			' SetDefaults must run first, because every assignment below overrides a default and
 			' would otherwise be overwritten by it.
@@ -131,7 +131,7 @@ err_handler:
 		load_cmbdbs(cmbdbs, db)
 		Call init_menubar(MainMenu1)
 		
-		'M3: init options object with the defaults (that are derived from the .ini file)
+		'init options object with the defaults (that are derived from the .ini file)
 		load_options = New AQTLoadOptions(False)
 		
 		txtspace.Text = load_options.tablespace_name
