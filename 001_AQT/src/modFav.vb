@@ -224,11 +224,11 @@ errh:
                         'Needed for is_allowed
                         keytag = New aqt_objtree
                         ' ObjName is empty for folder entries, so creator is empty for them.
-                        CType(keytag, aqt_objtree).creator = fav.ObjName
-                        CType(keytag, aqt_objtree).creatorid = fav.schema_id
-                        CType(keytag, aqt_objtree).nodefilter = ""
+                        keytag.creator = fav.ObjName
+                        keytag.creatorid = fav.schema_id
+                        keytag.nodefilter = ""
 
-                        CType(keytag, aqt_objtree).tag = fav
+                        keytag.tag = fav
                         fold_node.Tag = keytag
 
                         ' Only nodes directly under the root are made visible, which opens the
