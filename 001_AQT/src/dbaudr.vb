@@ -90,7 +90,7 @@ Friend Class dbaudr
         Else
             dbajoin.joinmode = "a"
         End If
-		QJ.jointype = CStr(DirectCast(xgJoins.DataRows(rowno), Xceed.Grid.DataRow).Cells(5).Value)
+		QJ.jointype = CStr(xgJoins.DataRows(rowno).Cells(5).Value)
 		
 		dbajoin.fgui = Nothing
 		dbajoin.passjoin = QJ
@@ -137,7 +137,7 @@ Friend Class dbaudr
         End If
 
         mydatarow.Cells(4).Value = maxcol.ToString
-		DirectCast(Me.xgJoins.DataRows(rowno), Xceed.Grid.DataRow).Cells(5).Value = QJ.jointype
+		Me.xgJoins.DataRows(rowno).Cells(5).Value = QJ.jointype
         comok.Enabled = True
         resize_grid_xg(xgJoins, 2)
         Exit Sub
@@ -174,7 +174,7 @@ err_handler:
     End Sub
 	
 	Private Function get_tablist(ByRef rowno As Integer) As String
-        get_tablist = CStr(DirectCast(xgJoins.DataRows(rowno), Xceed.Grid.DataRow).Cells(0).Value & Chr(1) & "" & Chr(1) & 1 & Chr(1) & DirectCast(xgJoins.DataRows(rowno), Xceed.Grid.DataRow).Cells(1).Value & Chr(1) & "" & Chr(1) & 2)
+        get_tablist = CStr(xgJoins.DataRows(rowno).Cells(0).Value & Chr(1) & "" & Chr(1) & 1 & Chr(1) & xgJoins.DataRows(rowno).Cells(1).Value & Chr(1) & "" & Chr(1) & 2)
     End Function
 	
 	''' <summary>
@@ -250,22 +250,22 @@ err_handler:
         FileOpen(fn, db.udr_filename, OpenMode.Output)
 
         For i = 0 To xgJoins.DataRows.Count - 1
-            If CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(0).Value) <> "" And CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(1).Value) <> "" And CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(2).Value) <> "" And CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(3).Value) <> "" And CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(4).Value) <> "" Then
-                udr.tabfrom = CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(0).Value)
-                udr.tabto = CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(1).Value)
-                udr.jtype = CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(5).Value)
+            If CStr(xgJoins.DataRows(i).Cells(0).Value) <> "" And CStr(xgJoins.DataRows(i).Cells(1).Value) <> "" And CStr(xgJoins.DataRows(i).Cells(2).Value) <> "" And CStr(xgJoins.DataRows(i).Cells(3).Value) <> "" And CStr(xgJoins.DataRows(i).Cells(4).Value) <> "" Then
+                udr.tabfrom = CStr(xgJoins.DataRows(i).Cells(0).Value)
+                udr.tabto = CStr(xgJoins.DataRows(i).Cells(1).Value)
+                udr.jtype = CStr(xgJoins.DataRows(i).Cells(5).Value)
                 ' An empty join type is saved as Inner.
                 If udr.jtype = "" Then udr.jtype = "Inner"
 
 
                 ' splitup_line returns its result in the shared words and words_count, so each
                 ' list is copied before the next call overwrites them.
-                splitup_line((CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(2).Value)), ",")
+                splitup_line((CStr(xgJoins.DataRows(i).Cells(2).Value)), ",")
                 For x = 1 To words_count
                     udr.colsfrom(x) = words(x)
                 Next
                 udr.numcols = words_count
-                splitup_line((CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(3).Value)), ",")
+                splitup_line((CStr(xgJoins.DataRows(i).Cells(3).Value)), ",")
                 For x = 1 To words_count
                     udr.colsto(x) = words(x)
                 Next
@@ -276,16 +276,16 @@ err_handler:
                 ' The database name is kept only when dbsysowner is set, and saved empty
                 ' otherwise.
                 If Len(db.dbsysowner) > 0 Then
-                    udr.database = CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(6).Value)
+                    udr.database = CStr(xgJoins.DataRows(i).Cells(6).Value)
                 Else
                     udr.database = ""
                 End If
 
-                udr.isfkjoin = (DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(7).Value <> "0")
+                udr.isfkjoin = (xgJoins.DataRows(i).Cells(7).Value <> "0")
                 ' Semicolons in the description are saved as commas.
-                udr.Desc = Replace(CStr(DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(8).Value), ";", ",")
-                udr.ignore_schema = (DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(9).Value <> "0")
-                Dim mycell As Xceed.Grid.Cell = DirectCast(xgJoins.DataRows(i), Xceed.Grid.DataRow).Cells(10)
+                udr.Desc = Replace(CStr(xgJoins.DataRows(i).Cells(8).Value), ";", ",")
+                udr.ignore_schema = (xgJoins.DataRows(i).Cells(9).Value <> "0")
+                Dim mycell As Xceed.Grid.Cell = xgJoins.DataRows(i).Cells(10)
                 udr.joinwhere = clean_text2(CStr(mycell.Value))
 
                 mystring = udr.ToString
@@ -331,9 +331,9 @@ err_handler:
             get_table(indx.Cells(0))
         End If
 
-        If DirectCast(xgJoins.DataRows(Me.xgJoins.DataRows.Count - 1), Xceed.Grid.DataRow).Cells(0).Value <> "" Then
+        If xgJoins.DataRows(Me.xgJoins.DataRows.Count - 1).Cells(0).Value <> "" Then
             get_table(indx.Cells(1), Tname)
-            If DirectCast(xgJoins.DataRows(Me.xgJoins.DataRows.Count - 1), Xceed.Grid.DataRow).Cells(1).Value <> "" Then
+            If xgJoins.DataRows(Me.xgJoins.DataRows.Count - 1).Cells(1).Value <> "" Then
                 get_joins(Me.xgJoins.DataRows.Count - 1)
                 comok.Enabled = True
             End If
@@ -522,11 +522,11 @@ err_handler:
         Dim cnta, cntb As Short
 
 		If colid = 2 Or colid = 3 Then
-            splitup_line(CStr(DirectCast(xgJoins.DataRows(rowid), Xceed.Grid.DataRow).Cells(2).Value), ",")
+            splitup_line(CStr(xgJoins.DataRows(rowid).Cells(2).Value), ",")
             cnta = words_count
-            splitup_line(CStr(DirectCast(xgJoins.DataRows(rowid), Xceed.Grid.DataRow).Cells(3).Value), ",")
+            splitup_line(CStr(xgJoins.DataRows(rowid).Cells(3).Value), ",")
             cntb = words_count
-            DirectCast(xgJoins.DataRows(rowid), Xceed.Grid.DataRow).Cells(4).Value = minI(cnta, cntb).ToString
+            xgJoins.DataRows(rowid).Cells(4).Value = minI(cnta, cntb).ToString
         End If
 
         Exit Sub
