@@ -178,7 +178,7 @@ Friend Class dbatoolbar
         Next
 
         If Not xg Is Nothing And xg.DataRows.Count > 0 Then
-            xg.CurrentCell = CType(xg.DataRows.Item(0), DataRow).Cells(0)
+            xg.CurrentCell = xg.DataRows.Item(0).Cells(0)
         End If
         Exit Sub
 
@@ -221,40 +221,40 @@ err_rtn:
         ' the saved order follows the Up/Down and separator renumbering.
         For i = 0 To xg.DataRows.Count - 1
             For t_order = 0 To xg.DataRows.Count - 1
-                If CType(xg.DataRows.Item(t_order), DataRow).Cells("index").Value = i Then
-                    index = xg.DataRows.IndexOf(CType(xg.DataRows.Item(t_order), DataRow))
+                If xg.DataRows.Item(t_order).Cells("index").Value = i Then
+                    index = xg.DataRows.IndexOf(xg.DataRows.Item(t_order))
                     Exit For
                 End If
             Next
-            If CType(xg.DataRows.Item(index), DataRow).Cells(2).Value = "s" Then
+            If xg.DataRows.Item(index).Cells(2).Value = "s" Then
                 line = ""
                 ' An unchecked separator is dropped from the list entirely, without a trailing
                 ' comma.
-                If CType(xg.DataRows.Item(index), DataRow).Cells(0).Value = 0 Then
+                If xg.DataRows.Item(index).Cells(0).Value = 0 Then
                     GoTo SkipDelete
                 End If
-                If CType(xg.DataRows.Item(index), DataRow).Cells(7).Value Then
+                If xg.DataRows.Item(index).Cells(7).Value Then
                     line = ":s:1:1:1"
                 End If
             Else
                 '   store stuff
-                t_key = CType(xg.DataRows.Item(index), DataRow).Cells(5).Value
-                linetype = CType(xg.DataRows.Item(index), DataRow).Cells(2).Value
-                If CType(xg.DataRows.Item(index), DataRow).Cells(0).Value Then
+                t_key = xg.DataRows.Item(index).Cells(5).Value
+                linetype = xg.DataRows.Item(index).Cells(2).Value
+                If xg.DataRows.Item(index).Cells(0).Value Then
                     t_show = 1
                 Else
                     t_show = 0
                 End If
                 ' A locked Show cell (monitor entries, flagged separators) is saved as show value
                 ' 2, not 1.
-                If CType(xg.DataRows.Item(index), DataRow).Cells(0).ReadOnly Then t_show = 2
+                If xg.DataRows.Item(index).Cells(0).ReadOnly Then t_show = 2
 
-                If CType(xg.DataRows.Item(index), DataRow).Cells(6).Value Then
+                If xg.DataRows.Item(index).Cells(6).Value Then
                     t_vis = 1
                 Else
                     t_vis = 0
                 End If
-                If CType(xg.DataRows.Item(index), DataRow).Cells(7).Value Then
+                If xg.DataRows.Item(index).Cells(7).Value Then
                     t_right = 1
                 Else
                     t_right = 0
@@ -381,15 +381,15 @@ err_hand:
         Try
 
             index = xg.DataRows.IndexOf(xg.CurrentRow)
-            n_index = CInt(CType(xg.DataRows.Item(index), DataRow).Cells("index").Value)
+            n_index = CInt(xg.DataRows.Item(index).Cells("index").Value)
 
             ' Every row at or after the current row's index moves down by one, and the new
             ' separator takes the freed number. For example, with the current row at index 3, rows
             ' 3, 4, … become 4, 5, …, and the separator gets 3, so it sorts just above the current
             ' row.
             For i = 0 To xg.DataRows.Count - 1
-                If CType(xg.DataRows.Item(i), DataRow).Cells("index").Value >= n_index Then _
-                    CType(xg.DataRows.Item(i), DataRow).Cells("index").Value += 1
+                If xg.DataRows.Item(i).Cells("index").Value >= n_index Then _
+                    xg.DataRows.Item(i).Cells("index").Value += 1
             Next
             '   add row into grid
             r = xg.DataRows.AddNew()
@@ -400,10 +400,10 @@ err_hand:
             r.Cells(3).Value = "(separator)"
             r.Cells(4).Value = "(separator)"
             r.Cells("index").Value = n_index
-            n_index = xg.DataRows.IndexOf(CType(xg.DataRows.Item(xg.DataRows.Count - 1), DataRow))
+            n_index = xg.DataRows.IndexOf(xg.DataRows.Item(xg.DataRows.Count - 1))
             xg.Columns("index").SortDirection = Xceed.Grid.SortDirection.Ascending
             r.EndEdit()
-            xg.CurrentRow = CType(xg.DataRows.Item(n_index), DataRow)
+            xg.CurrentRow = xg.DataRows.Item(n_index)
             r = Nothing
         Catch ex As Exception
             Dim er_com As String = "dbatoolbar > comadd_Click: "
