@@ -62,21 +62,21 @@ Public Class dbaver
         v2 = Val(vercoll_bits(2))
         v1 = Val(vercoll_bits(3))
 
-        If CInt(v3) > My.Application.Info.Version.Major Then
+        If v3 > My.Application.Info.Version.Major Then
             Return False
-        ElseIf CInt(v3) < My.Application.Info.Version.Major Then
+        ElseIf v3 < My.Application.Info.Version.Major Then
             Return True
         End If
 
-        If CInt(v2) > My.Application.Info.Version.Minor Then
+        If v2 > My.Application.Info.Version.Minor Then
             Return False
-        ElseIf CInt(v2) < My.Application.Info.Version.Minor Then
+        ElseIf v2 < My.Application.Info.Version.Minor Then
             Return True
         End If
 
-        If CInt(v1) > My.Application.Info.Version.Build Then
+        If v1 > My.Application.Info.Version.Build Then
             Return False
-        ElseIf CInt(v1) < My.Application.Info.Version.Build Then
+        ElseIf v1 < My.Application.Info.Version.Build Then
             Return True
         End If
 
