@@ -55,28 +55,28 @@ Public Class dbaver
             Return False
         End If
 
-        Dim v1, v2, v3 As Integer
+        Dim ver_build, ver_minor, ver_major As Integer
         ' Collection items are 1-based: item 1 is major, 2 is minor and 3 is build. Val turns a
         ' non-numeric part into 0.
-        v3 = Val(vercoll_bits(1))
-        v2 = Val(vercoll_bits(2))
-        v1 = Val(vercoll_bits(3))
+        ver_major = Val(vercoll_bits(1))
+        ver_minor = Val(vercoll_bits(2))
+        ver_build = Val(vercoll_bits(3))
 
-        If v3 > My.Application.Info.Version.Major Then
+        If ver_major > My.Application.Info.Version.Major Then
             Return False
-        ElseIf v3 < My.Application.Info.Version.Major Then
+        ElseIf ver_major < My.Application.Info.Version.Major Then
             Return True
         End If
 
-        If v2 > My.Application.Info.Version.Minor Then
+        If ver_minor > My.Application.Info.Version.Minor Then
             Return False
-        ElseIf v2 < My.Application.Info.Version.Minor Then
+        ElseIf ver_minor < My.Application.Info.Version.Minor Then
             Return True
         End If
 
-        If v1 > My.Application.Info.Version.Build Then
+        If ver_build > My.Application.Info.Version.Build Then
             Return False
-        ElseIf v1 < My.Application.Info.Version.Build Then
+        ElseIf ver_build < My.Application.Info.Version.Build Then
             Return True
         End If
 
