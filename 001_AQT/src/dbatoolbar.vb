@@ -32,16 +32,14 @@ Friend Class dbatoolbar
 	End Sub
 	
 	Private Sub comhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comhelp.Click
-		Dim help_id As Integer
-		help_id = 96
-		show_help(help_id)
+		show_help(96)
 	End Sub
 
 	Private Sub dbatoolbar_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
 		
 		Dim editor As Xceed.Grid.Editors.CheckBoxEditor
-		Dim grid_editable, grid_columns As String
+		Dim grid_columns As String
 		Dim grid_columnswidth As String
 		Dim grid_disabled As Boolean
         Dim xp_style As String
@@ -93,10 +91,7 @@ Friend Class dbatoolbar
             gridsel.SetGrid(xg)
             gridsel.StartSel()
         Catch ex As Exception
-            xp_style = "dbatoolbar > load: "
-            grid_editable = ex.Message
-
-            err_msg_simple(xp_style, grid_editable, "")
+            err_msg_simple("dbatoolbar > load: ", ex.Message, "")
 
         End Try
 	End Sub
@@ -108,7 +103,7 @@ Friend Class dbatoolbar
         '   toollist = list of buttons and separators
 
         Dim a(100) As String
-        Dim scutype, linetype, lne, er_com, comm, err_src As String
+        Dim scutype, linetype, lne, comm, err_src As String
         Dim curr_row As Integer
         Dim r As DataRow
 
@@ -183,9 +178,8 @@ Friend Class dbatoolbar
         Exit Sub
 
 err_rtn:
-        er_com = "populate_grid_xg"
         err_src = Err.Description
-        err_msg_simple(er_com, err_src, "")
+        err_msg_simple("populate_grid_xg", err_src, "")
         Err.Description = err_src
     End Sub
 
@@ -196,10 +190,7 @@ err_rtn:
             ' tested in dbatoolbar_Load.
             If eventSender.Checked Then ShowCaptions = optcap.GetIndex(eventSender)
         Catch ex As Exception
-            Dim er_com As String = "dbatoolbar > optcap_CheckedChanged: "
-            Dim err_src As String = ex.Message
-
-            err_msg_simple(er_com, err_src, "")
+            err_msg_simple("dbatoolbar > optcap_CheckedChanged: ", ex.Message, "")
 
         End Try
 	End Sub
@@ -406,11 +397,7 @@ err_hand:
             xg.CurrentRow = xg.DataRows.Item(n_index)
             r = Nothing
         Catch ex As Exception
-            Dim er_com As String = "dbatoolbar > comadd_Click: "
-            Dim err_src As String = ex.Message
-            Dim err_mess As String = ""
-
-            err_msg_simple(er_com, err_src, err_mess)
+            err_msg_simple("dbatoolbar > comadd_Click: ", ex.Message, "")
 
         End Try
 	End Sub
