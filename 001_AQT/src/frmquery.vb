@@ -491,8 +491,7 @@ ErrorHandler:
 
 
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > setup_grid_xg: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > setup_grid_xg: ", ex.Message, "")
         End Try
 
     End Sub
@@ -585,8 +584,7 @@ ErrorHandler:
             End If
 
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > comall_Click: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > comall_Click: ", ex.Message, "")
         End Try
     End Sub
 
@@ -622,8 +620,7 @@ ErrorHandler:
             gen_sql()
 
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > comclear_Click: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > comclear_Click: ", ex.Message, "")
         End Try
     End Sub
 
@@ -713,8 +710,7 @@ ErrorHandler:
             End If
 
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > frmquery_Load: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > frmquery_Load: ", ex.Message, "")
         End Try
 
 
@@ -762,8 +758,7 @@ ErrorHandler:
             xg.CurrentCell.Value = w
             gen_sql()
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > lstval_SelectedIndexChanged: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > lstval_SelectedIndexChanged: ", ex.Message, "")
         End Try
     End Sub
 
@@ -966,8 +961,7 @@ ErrorHandler:
             Call get_vals(db, testtype.Name, lstval, ToolStripStatusLabel1, comabort, Tname, "", 500, testtype.type, Nothing, False, "")
             comabort.Visible = False
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > CellButtonClick: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > CellButtonClick: ", ex.Message, "")
         End Try
     End Sub
 
@@ -997,8 +991,7 @@ ErrorHandler:
             gen_sql()
 
         Catch ex As System.Exception
-            Dim sub_name As String = "frmquery > _menclear_0_Click: "
-            Call err_msg_simple(sub_name, ex.Message, "")
+            Call err_msg_simple("frmquery > _menclear_0_Click: ", ex.Message, "")
         End Try
     End Sub
 
