@@ -53,8 +53,7 @@ Friend Class frmquery
         Const sub_name As String = "frmquery_gensql"
         On Error GoTo ErrorHandler
         Dim f As Short, s As String
-        Dim i As Short, strtmp As String, sand As String
-        Dim inner As String, orout As String
+        Dim i As Short
         Dim sqlout As String = ""
 
         ' Index 3 is the first search column; 0 to 2 are Column, Not and Op. Row conditions within
@@ -65,11 +64,8 @@ Friend Class frmquery
             s = ""
             For i = 0 To xg.DataRows.Count - 1 ' For each row
                 ' Cells holding only spaces are skipped.
-                sand = Trim(xg.DataRows.Item(i).Cells(f).Value)
-                If sand <> "" Then
-                    strtmp = gen_sql_one(i, f)
-                    inner = " and "
-                    s = concat(s, strtmp, inner)
+                If Trim(xg.DataRows.Item(i).Cells(f).Value) <> "" Then
+                    s = concat(s, gen_sql_one(i, f), " and ")
                 End If
             Next i
             If s <> "" Then
@@ -78,8 +74,7 @@ Friend Class frmquery
                 If InStr(1, s, " and ", CompareMethod.Text) > 0 Then
                     s = "(" & s & ")"
                 End If
-                orout = " or "
-                sqlout = concat(sqlout, s, orout)
+                sqlout = concat(sqlout, s, " or ")
             End If
         Next f
         txtsql.Text = sqlout
