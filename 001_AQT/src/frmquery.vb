@@ -97,7 +97,7 @@ ErrorHandler:
         Dim wordno As Short
         Dim temp2 As String, temp3 As String, fullcond As String = ""
         Dim colop As String, collen As String
-        Dim exact_match As Boolean, boo As Boolean
+        Dim is_between As Boolean, had_quotes As Boolean
 
         temp = format_col_name(db, CStr(xg.DataRows(rowno).Cells(0).Value), False, False)
         ' Grid rows are 0-based while tabinfo cols is indexed from 1, so row n maps to cols(n +
@@ -115,10 +115,10 @@ ErrorHandler:
         ' =6,>20        =6 or greater than 20
         ' not 7         not 7
 
-        boo = False
+        had_quotes = False
         colop = ""
         collen = ""
-        exact_match = False
+        is_between = False
 
         temp2 = CStr(xg.DataRows(rowno).Cells(colno).Value)
         ' Each comma-separated entry becomes one clause, and the clauses are joined with " or "
@@ -128,7 +128,7 @@ ErrorHandler:
         For wordno = 1 To words_count ' For each condition
 
             testaand = words(wordno)
-            exact_match = False
+            is_between = False
             ' eg "not test"
             If VB.Left(testaand, 3) = "not" AndAlso Not Char.IsLetter(Mid(testaand & " ", 4, 1), 0) Then
                 colop = "not "
@@ -194,16 +194,15 @@ ErrorHandler:
             If findstring(testaand, 1, outlen, " to ", False, "", False, "", False, False) > 0 Then
                 ' split up
                 Call split_two(testaand, " to ", testname, testtoint, False)
-                ' " to " marks a between range. exact_match is reused as the between flag, not as
-                ' a test for an exact match.
+                ' " to " marks a between range.
                 testname = unformat_literal(db, testcoltype, testname, False)
                 testtoint = unformat_literal(db, testcoltype, testtoint, False)
-                exact_match = True ' flag that we have a "between" condition
+                is_between = True ' flag that we have a "between" condition
             End If
 
-            ' testaand="2001-01-02 to 2001-01-03 "  exact_match = TRUE, testtoint = 2001....
+            ' testaand="2001-01-02 to 2001-01-03 "  is_between = TRUE, testtoint = 2001....
             ' remove literal delimiters '
-            testaand = unformat_literal(db, testcoltype, testaand, boo)
+            testaand = unformat_literal(db, testcoltype, testaand, had_quotes)
             ' eg "test " or "2001-01-02 "
             ' unquote and unbind literal e.g. remove quotes
             ' C & "something" ==> C and something
@@ -214,19 +213,19 @@ ErrorHandler:
                 Case "c" ' Character
                     ' A value typed in quotes is already an SQL literal; only an unquoted one
                     ' has its apostrophes doubled.
-                    If Not boo Then
+                    If Not had_quotes Then
                         testname = Replace(testname, "'", "''")
                         testtoint = Replace(testtoint, "'", "''")
                         testaand = Replace(testaand, "'", "''")
                     End If
-                    If exact_match Then
+                    If is_between Then
                         temp3 = colop & " between '" & testname & "' and '" & testtoint & "'"
                     Else
                         Select Case collen
                             Case ""
                                 ' A "*" produces a like pattern only when unformat_literal left
-                                ' boo False, and each "*" becomes the SQL "%" wildcard.
-                                If boo = False And InStr(testaand, "*", VB.CompareMethod.Binary) > 0 Then
+                                ' had_quotes False, and each "*" becomes the SQL "%" wildcard.
+                                If had_quotes = False And InStr(testaand, "*", VB.CompareMethod.Binary) > 0 Then
                                     ' Wildcard string appropriate
                                     temp3 = colop & "like '" & Replace(testaand, "*", "%") & "'"
                                 Else
@@ -244,7 +243,7 @@ ErrorHandler:
                     End If
 
                 Case Else ' s - string and variations
-                    If exact_match Then
+                    If is_between Then
                         temp3 = colop & " between " & format_literal(db, testname, testcoltype, 0, False, False, False) & " and " & format_literal(db, testtoint, testcoltype, 0, False, False, False)
                     Else
                         ' Non-character types default to "=", and a not combined with "=" is
