@@ -178,11 +178,8 @@ err_handler:
 	End Sub
 	
 	Sub menviewc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menviewc.Click
-        Dim s As String
-
         Call set_load_options()
-        s = load_options.ToString
-        Call msg_box(s, Me, "Table Export Options")
+        Call msg_box(load_options.ToString, Me, "Table Export Options")
     End Sub
 	
 	
