@@ -30,35 +30,20 @@ Class ddl_options
 	Public filter As String
 
 	Public Sub New()
-		Dim a, b, c As String
-		Dim b1, b2 As Boolean
-
 		' initvars sets fdir from opt.defdir, and the DDLDir setting then replaces it. ddldir and
 		' ddlmask are read from settings only while empty, so later instances reuse the first
 		' values.
 		initvars()
 		If ddldir = "" Then
 			'Try local default
-			a = "Options"
-			b = "DDLDir"
-			c = opt.defdir.value & "\DDL\"
-			b1 = False : b2 = False
-			ddldir = Get_Setting(a, b, c, b1, b2)
+			ddldir = Get_Setting("Options", "DDLDir", opt.defdir.value & "\DDL\", False, False)
 		End If
 		fdir = ddldir
 		If ddlmask = "" Then
-			a = "Options"
-			b = "DDLMask"
-			c = "<obj>.ddl"
-			b1 = False : b2 = False
-			ddlmask = Get_Setting(a, b, c, b1, b2)
+			ddlmask = Get_Setting("Options", "DDLMask", "<obj>.ddl", False, False)
 		End If
 		mask = ddlmask
-		a = "Settings"
-		b = "DDLMapping"
-		c = ""
-		b1 = False : b2 = False
-		typemapping = Get_Setting(a, b, c, b1, b2)
+		typemapping = Get_Setting("Settings", "DDLMapping", "", False, False)
 	End Sub
 
 	Private Sub initvars()
