@@ -71,7 +71,7 @@ Class ddl_options
 	End Sub
 
 	Function To_String(ByVal SaveAll As Boolean) As String
-		Dim s, so As String
+		Dim s As String
 
 		To_String = "--aqt genddl"
 		To_String = To_String & ",db=" & dbname
@@ -98,8 +98,7 @@ Class ddl_options
 		' words, which FromString expands back.
 		If delim <> ";" Then
 			s = delim
-			so = delim
-			Select Case so
+			Select Case delim
 				Case vbCrLf & "go" : s = "go"
 				Case vbCrLf & "/" : s = "/"
 			End Select
@@ -130,7 +129,6 @@ Class ddl_options
 		Dim lhs, rhs As String
 		Dim coll As Collection
 		Dim optstr As String
-		Dim spc As String
 
 		Try
 			lhs = ""
@@ -144,11 +142,9 @@ Class ddl_options
 				Exit Function
 			End If
 			initvars()
-			spc = ","
-			coll = splitup_line_coll(OptionString, spc, True, True, True, "", False, False, False)
+			coll = splitup_line_coll(OptionString, ",", True, True, True, "", False, False, False)
 			For Each optstr In coll
-				spc = "="
-				split_two(optstr, spc, lhs, rhs, True)
+				split_two(optstr, "=", lhs, rhs, True)
 				Select Case lhs
 					Case "db"
 						dbname = rhs
