@@ -229,10 +229,8 @@ LOCAL_ERROR:
                 End If
 
             End If
-            Dim ci As Short
             chktdate.Visible = ( db.aqt_type = "O" )
-            ci = load_collist("")
-            set_col(ci)
+            set_col(load_collist(""))
             cmbcol.Text = colname
         End If
 
