@@ -541,8 +541,7 @@ save_changes_err:
 	End Sub
 	
 	Private Sub comvals_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _comvals_1.Click, _comvals_2.Click, _comvals_0.Click
-		Dim index As Short = comvals.GetIndex(eventSender)
-		Call get_values(index)
+		Call get_values(comvals.GetIndex(eventSender))
 	End Sub
 	
 	Private Sub Form_Initialize_Renamed()
