@@ -134,7 +134,6 @@ err_handler:
 
     'create SQL clause from grid values
     Function set_clause() As String
-        Dim drs As Xceed.Grid.Collections.ReadOnlyDataRowList
         Dim dr As Xceed.Grid.DataRow
         Dim str, q As String
 
@@ -142,9 +141,8 @@ err_handler:
 
         ' Sorted rows are used so the clause follows the order shown in the grid. Empty cells are
         ' skipped, and values are joined by commas with no spaces.
-        drs = xg.GetSortedDataRows(False)
         str = ""
-        For Each dr In drs
+        For Each dr In xg.GetSortedDataRows(False)
             q = dr.Cells(0).Value
             If String.IsNullOrEmpty(q) Then Continue For
             q = format_val(q)
@@ -302,12 +300,10 @@ err_handler:
 
     'remove everything in grid back to lstvals
     Private Sub btnremA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnremA.Click
-        Dim drs As Xceed.Grid.Collections.ReadOnlyDataRowList
         Dim dr As Xceed.Grid.DataRow
 
         On Error GoTo err_handler
-        drs = xg.GetSortedDataRows(False)
-        For Each dr In drs
+        For Each dr In xg.GetSortedDataRows(False)
             RemoveOne(dr.Cells(0).Value)
         Next
         xg.DataRows.Clear()
