@@ -540,14 +540,12 @@ Friend Class dbasumm
         Try
             Dim b As Boolean
             Dim dr As Xceed.Grid.DataRow
-            Dim ct As String
             b = chknum.Checked
             For Each dr In xgstat.DataRows 'loops through the collection of Datarows
                 ' Row 0 (Number of Rows) has no column type and is always kept visible.
                 If dr.Index <> 0 Then 'To avoid the special row in 'xgstat'
                     If b Then
-                        ct = col_type2(db.db_group, dr.cells(1).value)
-                        dr.Visible = ct = "N"
+                        dr.Visible = col_type2(db.db_group, dr.cells(1).value) = "N"
                     Else
                         dr.Visible = True
                     End If
