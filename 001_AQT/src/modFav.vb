@@ -429,10 +429,8 @@ errh:
 
         Try
             init_array(varr)
-            Dim newtype As String = ""
 
-            newtype = Left(inline, 10)
-            If (InStr(newtype, "=") > 0) Then
+            If (InStr(Left(inline, 10), "=") > 0) Then
                 ' Passing FAV_ROOT puts every imported folder under "db\", which matches the key
                 ' of the tree root.
                 favourites_info = favourites_import(inline, FAV_ROOT)
