@@ -33,11 +33,8 @@ Module modunicode
         End Try
     End Sub
     Public Function clipboard_get() As String
-        Dim res As String
-
         ' GetText gives an empty string when the clipboard holds no text.
-        res = Clipboard.GetText()
-        Return res
+        Return Clipboard.GetText()
     End Function
 
     '----------------------------------------------------
