@@ -724,10 +724,8 @@ err_handler:
             If pos_2nd_quote = 0 Then
                 Exit Do
             End If
-            Dim ms As Integer
             sval = Mid(s, spos + 1, pos_2nd_quote - spos - 1)
-            ms = 100
-            If is_unicode(sval, ms) Then
+            If is_unicode(sval, 100) Then
                 ' The whole literal, quotes included, becomes one positional marker. Its inner
                 ' text is stored in words() in the same left-to-right order, so the Nth "?" gets
                 ' the Nth value.
@@ -811,8 +809,6 @@ err_handler:
         Dim pos_2nd_quote As Integer
         Dim sval As String
 
-        Dim smax As Integer
-
         spos = 1
         Do While spos <> 0
             'can't call function call inside a literal
@@ -836,10 +832,9 @@ err_handler:
                 Exit Do
             End If
             sval = Mid(s, spos + 1, pos_2nd_quote - spos - 1)
-            smax = 100
             ' Prefix only when the literal is not already written as N'...'. Only the first 100
             ' characters decide whether the literal counts as Unicode.
-            If is_unicode(sval, smax) AndAlso (spos = 1 OrElse Mid(s, spos - 1, 1) <> "N") Then
+            If is_unicode(sval, 100) AndAlso (spos = 1 OrElse Mid(s, spos - 1, 1) <> "N") Then
                 ' Inserting "N" shifts the rest of the string right by one, so the closing quote
                 ' now sits at pos_2nd_quote + 1 and scanning resumes just after it.
                 s = Left(s, spos - 1) + "N" + Mid(s, spos)
@@ -1009,7 +1004,6 @@ err_handler:
     Public Function has_unicode_strings(ByRef s As String) As Boolean
         Dim pos1, pos2 As Integer
         Dim checkstring As String
-        Dim maxlen As Integer
 
         has_unicode_strings = False
         pos1 = 1
@@ -1028,8 +1022,7 @@ err_handler:
             'about that case, but will handle a case like 'nice' || 'chars'
             ' || ' ' || ' '...etc
             checkstring = Mid(s, pos1 + 1, pos2 - pos1 - 1)
-            maxlen = 100
-            If is_unicode(checkstring, maxlen) Then
+            If is_unicode(checkstring, 100) Then
                 Return True
             End If
             pos1 = pos2 + 1
