@@ -8,14 +8,12 @@ Module udr_code
 
         On Error GoTo err_trap
         fname = db.udr_filename
-        Dim out As String
         Dim filehandle As Short = FreeFile()
 
         FileOpen(filehandle, fname, OpenMode.Append)
 
         If Len(Trim(udr.tabfrom)) > 0 Then
-            out = udr.ToString
-            PrintLine(filehandle, out)
+            PrintLine(filehandle, udr.ToString)
         End If
 
         FileClose(filehandle)
