@@ -243,7 +243,6 @@ err_handler:
         On Error GoTo err_handler
         Dim udr As New udr_type
         Dim i, x As Short
-        Dim mystring As String
 
         Dim fn As Short = FreeFile()
 
@@ -288,9 +287,7 @@ err_handler:
                 Dim mycell As Xceed.Grid.Cell = xgJoins.DataRows(i).Cells(10)
                 udr.joinwhere = clean_text2(CStr(mycell.Value))
 
-                mystring = udr.ToString
-
-                PrintLine(fn, mystring)
+                PrintLine(fn, udr.ToString)
             End If
         Next
 
