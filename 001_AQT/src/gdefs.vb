@@ -474,34 +474,33 @@ SumEnd:
     Friend Function GetNumberOfCellsSelected() As Int32
         ' returns the number of selected cells, if there are some selected and is visible
 
-        Dim r, c As Int32
-        Dim rr, cc As Int32
+        Dim start_row, end_row As Int32
+        Dim start_col, end_col As Int32
         Dim dr As Xceed.Grid.DataRow
         Dim drc As Xceed.Grid.Collections.ReadOnlyDataRowList
 
         Try
 
-            ' Here c holds the end row and rr the start column.
-            r = GetStartRow()
-            c = GetEndRow()
-            rr = GetStartCol()
-            cc = GetEndCol()
+            start_row = GetStartRow()
+            end_row = GetEndRow()
+            start_col = GetStartCol()
+            end_col = GetEndCol()
 
-            If r = -1 Then Return 0  ' Means either we did not start a selection or selection was an error
-            If c = -1 Then Return 0  ' Means either we did not start a selection or selection was an error
-            If (r = -1 Or c = -1) Then Return 0  ' Make it more clear that it may be an error earlier
+            If start_row = -1 Then Return 0  ' Means either we did not start a selection or selection was an error
+            If end_row = -1 Then Return 0  ' Means either we did not start a selection or selection was an error
+            If (start_row = -1 Or end_row = -1) Then Return 0  ' Make it more clear that it may be an error earlier
 
             drc = xg.GetSortedDataRows(True)
             Dim row_visible As Int32
             ' Only visible rows and columns count. For example, rows 2 to 5 with one hidden and
             ' cols 0 to 1 both visible give 3 * 2 = 6.
-            For x = r To c
+            For x = start_row To end_row
                 dr = drc(x)
                 If dr.Visible Then row_visible += 1
             Next
 
             Dim col_visible As Int32
-            For x = rr To cc
+            For x = start_col To end_col
                 ' Visibility here is read by displayable index x.
                 If xg.Columns.GetColumnAtDisplayableIndex(x).Visible Then col_visible += 1
             Next
