@@ -427,7 +427,7 @@ exit_here:
         Dim lineno As Integer
         Dim strpos As Integer = 0
 
-        Dim in_quoteflag, in_dquoteflag, in_commentflag2, in_commentflag, in_commentflag1, in_blockcomment As Boolean
+        Dim in_quoteflag, in_dquoteflag, scan_in_dquote, scan_in_squote, scan_in_comment, in_blockcomment As Boolean
 
         Dim linepos As Integer
         Dim colstart As Integer
@@ -440,9 +440,9 @@ exit_here:
 
         in_quoteflag = False
         in_dquoteflag = False
-        in_commentflag2 = False
-        in_commentflag = False
-        in_commentflag1 = False
+        scan_in_dquote = False
+        scan_in_squote = False
+        scan_in_comment = False
         in_blockcomment = False
 
         linepos = 0
@@ -498,9 +498,9 @@ exit_here:
             End If
 
         Next
-        in_commentflag2 = in_dquoteflag
-        in_commentflag = in_quoteflag
-        in_commentflag1 = in_blockcomment
+        scan_in_dquote = in_dquoteflag
+        scan_in_squote = in_quoteflag
+        scan_in_comment = in_blockcomment
 
         For lineno = rowstart To ec.Lines.Length()
             commstr = ec.GetLineText(lineno)
@@ -517,8 +517,8 @@ exit_here:
                 strpos = 1
             End If
 
-            retpos = scan_for_delim(db, commstr, delim, strpos, True, in_commentflag2, in_commentflag,
-                            in_commentflag1, linklen)
+            retpos = scan_for_delim(db, commstr, delim, strpos, True, scan_in_dquote, scan_in_squote,
+                            scan_in_comment, linklen)
             If retpos > 0 Then
                 eline = lineno
                 ' Add linklen so the end column takes in the delimiter itself.
@@ -534,9 +534,9 @@ exit_here:
         End If
 
         'find start position
-        in_commentflag2 = in_dquoteflag
-        in_commentflag = in_quoteflag
-        in_commentflag1 = in_blockcomment
+        scan_in_dquote = in_dquoteflag
+        scan_in_squote = in_quoteflag
+        scan_in_comment = in_blockcomment
 
         For lineno = rowstart To 1 Step -1
             commstr = ec.GetLineText(lineno)
@@ -554,7 +554,7 @@ exit_here:
             Else
                 strpos = Len(commstr)
             End If
-            retpos = scan_for_delim(db, commstr, delim, strpos, False, in_commentflag2, in_commentflag, in_commentflag1, linklen)
+            retpos = scan_for_delim(db, commstr, delim, strpos, False, scan_in_dquote, scan_in_squote, scan_in_comment, linklen)
             If retpos > 0 Then
                 ' A delimiter that ends an earlier line means the statement starts on the next
                 ' line.
