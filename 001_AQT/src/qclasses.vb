@@ -755,7 +755,7 @@ Friend Class QWhere
 
         'Take the where stuff in whereobject to generate a complete where clause
         'this is passed back as str
-        Dim func, value1str As String
+        Dim col_text, value1str As String
         Dim where_op, where_clause_piece As String
 
         ' On any error the message is shown and the function returns Nothing, since GenWhereClause
@@ -766,7 +766,7 @@ Friend Class QWhere
             ' The trailing space separates the column from the operator. The column name comes
             ' from the QTabCol's own QOpt, while keyword case comes from this object's QOpt. Both
             ' must be set before this runs.
-            func = vtabcol.formatted_name(vfunc) & " "
+            col_text = vtabcol.formatted_name(vfunc) & " "
             where_op = vop
             value1str = vvalue1
             ' CONTAINS and STARTS WITH add their own quotes and % signs, so value1 must be given
@@ -796,7 +796,7 @@ Friend Class QWhere
             ' EXISTS drops the column, so the text starts with the operator and value1 holds the
             ' subquery.
             If StrComp(vop, "EXISTS", CompareMethod.Text) = 0 Then
-                func = ""
+                col_text = ""
             End If
             ' The Select tests the original op, not where_op. Any other operator gets "not " in
             ' front of the mapped one, so CONTAINS becomes "not LIKE".
@@ -822,7 +822,7 @@ Friend Class QWhere
             End If
 
             'Make up the where condition string
-            where_clause_piece = func & docase(where_op, QOpt.keywords_case, False) & " " & value1str
+            where_clause_piece = col_text & docase(where_op, QOpt.keywords_case, False) & " " & value1str
 
             'if user has specified a Between operator then
             'include the 2nd part of the between
