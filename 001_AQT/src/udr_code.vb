@@ -60,9 +60,9 @@ err_trap:
         'attempt to read the next udr - return true if failed. Ie End of File!!
 
         On Error GoTo err_trap
-        Dim inline As Microsoft.VisualBasic.Collection
+        Dim fields As Microsoft.VisualBasic.Collection
 
-        Dim instr As String = ""
+        Dim line As String = ""
 
         udr_read_one = False
         Dim i As Short = 0
@@ -70,33 +70,33 @@ err_trap:
 
         Do Until EOF(filehandle)
 
-            instr = LineInput(filehandle)
+            line = LineInput(filehandle)
             'skip comment lines,  and blank lines
-            If Left(instr, 1) = "'" Then GoTo next_line
-            If Trim(instr) = "" Then GoTo next_line
+            If Left(line, 1) = "'" Then GoTo next_line
+            If Trim(line) = "" Then GoTo next_line
 
-            inline = splitup_line_coll(instr, ";", True, True, False, "", False, False, False, False)
+            fields = splitup_line_coll(line, ";", True, True, False, "", False, False, False, False)
             ' Fields are 1-based: from table, to table, join type, description, column count, then
             ' the columns.
-            udr.tabfrom = inline(1)
-            udr.tabto = inline(2)
-            udr.jtype = inline(3)
-            udr.Desc = inline(4)
-            udr.numcols = Val(inline(5))
+            udr.tabfrom = fields(1)
+            udr.tabto = fields(2)
+            udr.jtype = fields(3)
+            udr.Desc = fields(4)
+            udr.numcols = Val(fields(5))
 
             ' More than 10 columns overruns the arrays and ends in err_trap, which returns True.
             For i = 1 To udr.numcols
-                udr.colsfrom(i) = removechar(inline(5 + i), """", False)
-                udr.colsto(i) = removechar(inline(5 + i + udr.numcols), """", False)
+                udr.colsfrom(i) = removechar(fields(5 + i), """", False)
+                udr.colsto(i) = removechar(fields(5 + i + udr.numcols), """", False)
             Next
 
             ' With 2 columns, the from columns are fields 6 and 7 and the to columns are 8 and 9,
             ' so i is 9 and the trailing fields are 10 to 13.
             i = 5 + udr.numcols * 2
-            udr.database = inline(i + 1)
-            udr.isfkjoin = (LCase(inline(i + 2)) = "y")
-            udr.ignore_schema = (LCase(inline(i + 3)) = "y")
-            udr.joinwhere = inline(i + 4)
+            udr.database = fields(i + 1)
+            udr.isfkjoin = (LCase(fields(i + 2)) = "y")
+            udr.ignore_schema = (LCase(fields(i + 3)) = "y")
+            udr.joinwhere = fields(i + 4)
 
 
             Exit Function
