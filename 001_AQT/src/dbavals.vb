@@ -21,21 +21,21 @@ Partial Friend Class dbavals
         Dim val1_quoted As String
         Dim val2_quoted As String
         Dim colname_q As String
-        Dim where_errs As String = "Enter a value here"
+        Dim value_prompt As String = "Enter a value here"
         where = ""
 
         If opt > 0 Then
             ' The prompt text counts as empty, so OK stays disabled until a real value replaces
             ' it.
-            If txtval1.Text = "" Or txtval1.Text = where_errs Then
-                txtval1.Text = where_errs
+            If txtval1.Text = "" Or txtval1.Text = value_prompt Then
+                txtval1.Text = value_prompt
                 comok.Enabled = False
                 Exit Sub
             End If
         End If
         If opt = 3 Then
-            If txtval2.Text = "" Or txtval2.Text = where_errs Then
-                txtval2.Text = where_errs
+            If txtval2.Text = "" Or txtval2.Text = value_prompt Then
+                txtval2.Text = value_prompt
                 comok.Enabled = False
                 Exit Sub
             End If
