@@ -41,7 +41,7 @@ Friend Class dbastyle
     End Sub
 
     Private Sub cmbstyle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbstyle.SelectedIndexChanged
-        Dim valid As Boolean
+        Dim is_file_style As Boolean
 
         On Error GoTo err_handler
 
@@ -57,11 +57,11 @@ Friend Class dbastyle
         xg.ApplyStyleSheet(ss)
 
         Call load_stylesheet_info(ss)
-        valid = strLeft(stylesheetname, 1) = "<"
-        Label11.Visible = Not valid
-        comsave.Enabled = valid
+        is_file_style = strLeft(stylesheetname, 1) = "<"
+        Label11.Visible = Not is_file_style
+        comsave.Enabled = is_file_style
 
-        If valid Then
+        If is_file_style Then
             filename = Mid(stylesheetname, 7)
             If InStr(filename, "\") = 0 Then
                 filename = opt.defdir.value & "\" & filename
