@@ -444,13 +444,11 @@ SumEnd:
         ' Returns the contents of a collection column in one collection.
         Dim dr As Xceed.Grid.DataRow
         Dim sql As Collection
-        Dim s As String
         sql = New Collection
         For Each dr In GetRows()
             ' colno is a column collection index, not a displayable index. Errors are not caught
             ' here.
-            s = Convert.ToString(dr.Cells(colno).Value)
-            sql.Add(s.Trim)
+            sql.Add(Convert.ToString(dr.Cells(colno).Value).Trim)
         Next dr
         GetSelectedItems = sql
     End Function
