@@ -748,17 +748,17 @@ Friend Class dbasumm
 
             ' The chart is titled from the first table found when the generated SQL is parsed.
             Dim tabname As String = query_info.tab1
-            Dim pb As Boolean = False
+            Dim needs_new_chart As Boolean = False
 
             ' Reuses the open chart window and creates a new one only when none exists or the
             ' previous one has been closed.
             If ch Is Nothing Then
-                pb = True
+                needs_new_chart = True
             ElseIf ch.IsDisposed Then
-                pb = True
+                needs_new_chart = True
             End If
 
-            If pb Then
+            If needs_new_chart Then
                 ch = New dbachart
                 ch.db = db
                 ch.xg = Nothing
