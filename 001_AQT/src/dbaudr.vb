@@ -375,15 +375,12 @@ err_handler:
 	
 	Private Sub comedit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comedit.Click
         On Error GoTo err_handler
-        Dim editrow As Integer
 
 
         If Me.xgJoins.DataRows.Count = 0 Then Exit Sub
         If Me.xgJoins.CurrentRow Is Nothing Then Exit Sub
 
-        editrow = Me.xgJoins.DataRows.IndexOf(Me.xgJoins.CurrentRow)
-
-        get_joins(editrow)
+        get_joins(Me.xgJoins.DataRows.IndexOf(Me.xgJoins.CurrentRow))
         comok.Enabled = True
         Exit Sub
 err_handler:
