@@ -65,7 +65,7 @@ Friend Class admquery
 			show_this = str_query
 		End If
 		
-		' Compare mode 1 is a text comparison, so "s5" and "S5" both select system query 5.
+		' A text comparison, so "s5" and "S5" both select system query 5.
 		If StrComp(Left(show_this, 1), "S", CompareMethod.Text) = 0 Then
 			'system query
 			res1 = Val(Mid(show_this, 2))

@@ -319,7 +319,6 @@ err_:
 			Exit Function
 		End If
 		
-		' CheckState 1 is Checked.
 		pivot_options.buckets_inc_null = chknull.CheckState = CheckState.Checked
 		pivot_options.buckets_inc_last = chklast.CheckState = CheckState.Checked
 		pivot_options.no_anal_col = chkanal.CheckState = CheckState.Checked

@@ -52,8 +52,7 @@
         place = "GetODBCTraceInfo"
         fname = Space(100)
         ' Connection handle 0 addresses the driver manager, where the trace attributes live,
-        ' rather than one connection. Return codes 0 and 1 are SQL_SUCCESS and
-        ' SQL_SUCCESS_WITH_INFO.
+        ' rather than one connection.
         rc = aqtdbinterface.SQLGetConnectAttr(0, SQL_OPT_TRACEFILE, fname, Len(fname), fname_len)
         If rc <> SQL_SUCCESS And rc <> SQL_SUCCESS_WITH_INFO Then
             GetErrorMsg(place & "1")
