@@ -124,7 +124,7 @@ doregv:
 
         cmdline = "db2cmd -w -i"
         If batmode Then cmdline = cmdline & " -c"
-        cmdline = cmdline & " db2 -tvf " & scriptfile & " -z " & outfile
+        cmdline = cmdline & " db2 -tvf """ & scriptfile & """ -z """ & outfile & """"
 
         step_ = 3
         inum = Shell(cmdline, AppWinStyle.NormalFocus)
@@ -138,7 +138,7 @@ doregv:
         If syncmode Then
             If Not fileexists(outfile, True) Then
                 MsgBox("Error running DB2 Command - no output to display")
-                Exit Sub
+                GoTo cleanup
             End If
 
             cmdline = Get_EditFile_Command(outfile)
@@ -150,6 +150,8 @@ doregv:
         errmsg = read_file(outfile, 0, False, True, False, True, True, "")
 cleanup:
         step_ = 5
+        ' Without syncmode the DB2 process may not have read the script yet; the next run deletes it.
+        If Not syncmode Then Exit Sub
         FileOpen(i, scriptfile, OpenMode.Output, OpenAccess.Default)
         PrintLine(i, "")
         FileClose(i)
