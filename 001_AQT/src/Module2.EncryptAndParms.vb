@@ -307,7 +307,7 @@ Finish:
         Exit Function
 L1: 
         emsg = "ErrEncrypt " & Err.Description
-        Resume
+        Resume Finish
         Exit Function
 
     End Function

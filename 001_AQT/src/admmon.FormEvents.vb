@@ -114,8 +114,8 @@ err_handler:
 
                 parmstr = "<" & parmno & ">"
                 sqlp = Replace(sqlp, parmstr, parmc.Value)
-                'Then replace them in the SQL command
-                sql = Replace(sql, parmstr, parmc.Value)
+                'Then replace them in the SQL command, quotes doubled as in a string literal
+                sql = Replace(sql, parmstr, Replace(parmc.Value, "'", "''"))
             End If
         Next
 

@@ -364,10 +364,10 @@ bye:
             Dim has_ft_name As Boolean = (My.Computer.Registry.ClassesRoot.OpenSubKey(ft_name & "\shell\open") IsNot Nothing)
 
             My.Computer.Registry.ClassesRoot.CreateSubKey(ft_name & "\shell\AQT").SetValue("", "Open with AQT")
-            ' The registry command becomes the executable path, the flag, then the quoted file,
-            ' e.g. `...\aqt.exe -e "%1" `. With an empty flag there are two spaces before the
-            ' quote.
-            My.Computer.Registry.ClassesRoot.CreateSubKey(ft_name & "\shell\AQT\command").SetValue("", Application.ExecutablePath & " " & flag & " ""%1"" ", Microsoft.Win32.RegistryValueKind.String)
+            ' The registry command becomes the quoted executable path, the flag, then the quoted
+            ' file, e.g. `"...\aqt.exe" -e "%1" `. With an empty flag there are two spaces before
+            ' the quote.
+            My.Computer.Registry.ClassesRoot.CreateSubKey(ft_name & "\shell\AQT\command").SetValue("", """" & Application.ExecutablePath & """ " & flag & " ""%1"" ", Microsoft.Win32.RegistryValueKind.String)
 
         Catch ex As Exception
             err_msg_simple("dbaoptions > set_file_association: ", ex.Message, "")
