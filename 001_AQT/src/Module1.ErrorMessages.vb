@@ -348,13 +348,11 @@ err_handler:
         For Each colptr In tabinfo(slotno).cols
             numcols = numcols + 1
             i = a(numcols)
-            j(numcols) = colptr
+            j(numcols) = tabinfo(slotno).cols.Item(i)
         Next
-        numcols = 0
-        For Each colptr In tabinfo(slotno).cols
-            numcols = numcols + 1
-            colptr = j(numcols)
-
+        tabinfo(slotno).cols.Clear()
+        For numcols = 1 To numrows
+            tabinfo(slotno).cols.Add(j(numcols))
         Next
 
     End Sub
