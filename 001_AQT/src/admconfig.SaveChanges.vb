@@ -55,14 +55,10 @@ Partial Friend Class admconfig
             End If
         Next
         Dim multiple As Boolean
-        Dim hasmain As Boolean = False
         Dim rsect As Xceed.Grid.DataRow
         For Each rsect In xgsect.DataRows
             ' A row is skipped only when both name and type are blank.
             If Trim(rsect.Cells(0).Value) = "" And Trim(rsect.Cells(1).Value) = "" Then Continue For
-            If rsect.Cells(0).Value = "main" And rsect.Cells(1).Value = "simple" Then
-                hasmain = True
-            End If
             parmstr = "section=(" & rsect.Cells(0).Value
             ' Cell 2 is appended unless its trimmed value is "yyyy", for example
             ' "section=(a,b,c)".
@@ -72,11 +68,9 @@ Partial Friend Class admconfig
                 If multiple Then parmstr = parmstr & "," & rsect.Cells(2).Value
             End If
             parmstr = parmstr & ")"
-            ' Once a row with "main" and "simple" has been seen, that row and every later row are
-            ' left out.
-            If Not hasmain Then
-                admact.ActionParms.Add(parmstr)
-            End If
+            ' Every row is written, a main/simple one too: parameters name their section by its
+            ' position in this list.
+            admact.ActionParms.Add(parmstr)
         Next
 
         Dim rsub As Xceed.Grid.DataRow
