@@ -440,6 +440,7 @@ Class dbafind
     Private Function GenSearchSQL(ByVal creator As String, ByVal tname As String, ByVal fullName As String, ByVal fopt As datafindoptions, ByRef numcolssearched As Short, ByRef casewarning As String, ByRef cols_searched As Collection) As String
         Try
             numcolssearched = 0
+            cols_searched = New Collection
             Dim findstuff As String
             Dim expectcol As Boolean
             Dim type_matches As Boolean
@@ -449,8 +450,8 @@ Class dbafind
             'Get the column info
             tableno = get_colinfo(db, "", creator, tname, "", "", "", Nothing, Nothing, False, False, False, "", Nothing, False, "T", True, "")
             ' A zero table number means no column info was found. Returning Nothing leaves
-            ' numcolssearched at 0, and SearchTable then reports that there are no searchable
-            ' columns.
+            ' numcolssearched at 0 and cols_searched empty, and SearchTable then reports that there
+            ' are no searchable columns.
             If tableno = 0 Then
                 GenSearchSQL = Nothing
                 Exit Function
@@ -466,7 +467,6 @@ Class dbafind
             expectcol = IsNumeric(fopt.SearchString)
             numcolssearched = 0
             casewarning = ""
-            cols_searched = New Collection
             Dim csc As AQTDBGroup.datafind_columns_searched
             Dim c As column_type
             Dim va_match As AQTDBGroup.datafind_column_type
