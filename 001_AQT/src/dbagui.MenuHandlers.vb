@@ -320,7 +320,7 @@ err_handler:
 		' There are three ways to pick a file: the DL interface, the standard file dialog when
 		' opt.dialog is on, or the built-in dbasave form.
 		If opt.DLEnableInterface.value Then
-			dbasave_fname = DLShowSaveDialog(filt, 1, False, errmsg)
+			dbasave_fname = DLShowOpenDialog(filt, 1, False, errmsg)
 			If errmsg <> "" Then
 				MsgBox(errmsg)
 			End If
@@ -382,7 +382,7 @@ err_handler:
 		filt = "SQL Files (*.sql)|*.sql|Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
 		
 		If opt.DLEnableInterface.value Then
-			dbasave_fname = DLShowOpenDialog(filt, 1, False, errmsg)
+			dbasave_fname = DLShowSaveDialog(filt, 1, False, "")
 			If errmsg <> "" Then
 				MsgBox(errmsg)
 			End If
