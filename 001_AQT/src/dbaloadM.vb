@@ -566,7 +566,7 @@ Err_Lvopen:
                            8, "", Nothing)
         LoadOptionGridOne(xgopts, "When stop - Commit or Rollback?", base_loadopt.dup_commit, _
                            9, "c", Nothing)
-        LoadOptionGridOne(xgopts, "Write Error rows to", base_loadopt.dupfile, 10, "", Nothing)
+        LoadOptionGridOne(xgopts, "Write Error rows to", base_loadopt.errorfile, 10, "", Nothing)
         LoadOptionGridOne(xgopts, "Continue after errors?", base_loadopt.err_continue, 11, "", Nothing)
         LoadOptionGridOne(xgopts, "Number of errors before stopping", base_loadopt.err_stopafter, 12, "", Nothing)
         LoadOptionGridOne(xgopts, "When stop - Commit or Rollback?", base_loadopt.err_commit, 13, "c", Nothing)
@@ -660,7 +660,7 @@ Err_Lvopen:
             Case 9
                 base_loadopt.dup_commit = is_yes(s)
             Case 10
-                base_loadopt.dupfile = s
+                base_loadopt.errorfile = s
             Case 11
                 base_loadopt.err_continue = is_yes(s)
             Case 12
