@@ -576,7 +576,7 @@ line100:
                     m = findstring(strp, 1, outlen, e1v, False, "", False, "", False, True)
                     ' The second keyword must come after the first, otherwise the result is empty.
                     If m > 0 And (m > n) Then
-                        n = n + 4
+                        n = n + Len(p_outstr(1)) + 2
                         adm_format_value_obj = Trim(Mid(dataval, n, m - n))
                     End If
                 End If
@@ -585,7 +585,7 @@ line100:
                     valnum_double = CDbl(dataval)
                     ' The number is split into a quotient and a remainder by 256: 513 gives
                     ' "[2,1]".
-                    valnum_int = Val(valnum_double) / 256
+                    valnum_int = Int(Val(valnum_double) / 256)
                     'this puts ints together
                     adm_format_value_obj = "[" & valnum_int & ","
                     valnum_int = valnum_double Mod 256
