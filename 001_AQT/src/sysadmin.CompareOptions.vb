@@ -197,7 +197,7 @@ ContinueRelObjects:
     ''' and parts 3 onward are "parm=value". Part 2 is not read. Returns "" on success, otherwise a
     ''' message.
     ''' </summary>
-    Public Function adm_load_compoptions(ByVal inoptions As String, ByVal adm As admobj, ByVal compare_objects_list As Collection, ByVal entrydelim As String, ByVal parmdelim As String, ByVal hasoptionline As Boolean, ByVal compoptions As String) As String
+    Public Function adm_load_compoptions(ByVal inoptions As String, ByVal adm As admobj, ByVal compare_objects_list As Collection, ByVal entrydelim As String, ByVal parmdelim As String, ByVal hasoptionline As Boolean, ByRef compoptions As String) As String
         Dim sourceoptionname As String = "", targetoptionname As String = ""
         Dim co As compare_obj_type, foundone As compare_obj_type
         Dim entries As Collection
