@@ -183,7 +183,7 @@ L1:
 		End Select
 		disp_colinfo_array_new(db, q, Nothing, Nothing, True, "", "", "", Nothing, Nothing, -1, "")
 		'N.B. Use Query_results(1,1) so that can fudge it for the DB2Err COUSER as query_results shows col order in query
-		If query_results_rows > 0 And query_results(1, 1) <> query_results(2, 1) Then
+		If query_results_rows > 0 And query_results(1, 1) <> query_results(1, 2) Then
 			get_schema = query_results(1, 1)
 		End If
 	End Function
