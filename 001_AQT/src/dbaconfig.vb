@@ -351,7 +351,7 @@ ErrorHandler:
             ' coltype order to share a line. A * after the coltype marks exactmatch.
             If sysfunc.coltype <> otype Then
 
-                If i > 1 Then
+                If newcollist <> "" Then
                     PrintLine(x, newcollist)
                 End If
 
@@ -374,7 +374,7 @@ ErrorHandler:
         For Each sysconst In dbgroup.consts
 
             If sysconst.coltype <> otype Then
-                If i > 1 Then
+                If newcollist <> "" Then
                     PrintLine(x, newcollist)
                 End If
 
