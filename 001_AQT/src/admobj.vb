@@ -1197,7 +1197,7 @@ Friend Class admobj
 488:
                 value = removebrak(value)
 490:
-                Call splitup_line_simple(value, ",", 10, words, True, True, False, True, "", True, False, False)
+                words_count = splitup_line_simple(value, ",", 10, words, True, True, False, True, "", True, False, False)
 492:
                 If words_count > 0 Then
                     dd_ara.obj_name = LCase(words(1))
