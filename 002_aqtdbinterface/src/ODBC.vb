@@ -150,7 +150,7 @@ Module ODBC
     ''' process. SQLBindParameterP passes 4-byte values instead.
     ''' </summary>
     Public Declare Function SQLBindParameterP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByVal rgbValue As IntPtr, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
-    Public Declare Function SQLBindParameterIP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByRef rgbValue As Short, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
+    Public Declare Function SQLBindParameterIP64 Lib "odbc32.dll" Alias "SQLBindParameter" (ByVal hstmt As IntPtr, ByVal ipar As Short, ByVal fParamType As Short, ByVal fCType As Short, ByVal fSqlType As Short, ByVal cbColDef As Int64, ByVal ibScale As Short, ByVal rgbValuePtr As IntPtr, ByVal cbValueMax As Int64, ByVal pcbValue As IntPtr) As Short
     ''' <summary>
     ''' szCSOut must be allocated to cbCSMax before the call. The completed connection string comes
     ''' back there, with its length in cbCSOut. SQL_DRIVER_NOPROMPT never shows a dialog; the
@@ -316,7 +316,7 @@ Module ODBC
     ''' </summary>
     Public Declare Function SQLGetDiagRec Lib "odbc32.dll" (ByVal htype As Short, ByVal handle As IntPtr, ByVal recno As Short, ByVal szSqlState As String, ByRef pfNativeError As Integer, ByVal szErrorMsg As String, ByVal cbErrorMsgMax As Short, ByRef pcbErrorMsg As Short) As Short
     Public Declare Function SQLSetDescField Lib "odbc32.dll" (ByVal hstmt As IntPtr, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal Value As IntPtr, ByVal BufferLength As Integer) As Short
-    Public Declare Function SQLSetDescFieldP Lib "odbc32.dll" Alias "SQLSetDescField" (ByVal hstmt As IntPtr, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal ValuePtr As IntPtr, ByRef BufferLength As Integer) As Short
+    Public Declare Function SQLSetDescFieldP Lib "odbc32.dll" Alias "SQLSetDescField" (ByVal hstmt As IntPtr, ByVal RecNumber As Short, ByVal FieldId As Short, ByVal ValuePtr As IntPtr, ByVal BufferLength As Integer) As Short
     ''' <summary>
     ''' As a length argument, this tells the driver the string is null-terminated and it should find
     ''' the length itself.
