@@ -34,6 +34,23 @@ Public Class GridRoutineTests
         Next
     End Sub
 
+    ' Load all Tables in Schema reads its error-rows file and its duplicate-rows file back each
+    ' from its own option row.
+    <Fact>
+    Public Sub Schema_load_window_reads_back_the_error_and_duplicate_files_apart()
+        ProgramDb.StartProgram()
+        If load_options_mult Is Nothing Then load_options_mult = New AQTLoadOptionsMult
+        Dim w As New dbaloadM
+        Invoke(w, "LoadOptions", "")
+        Dim xg As Xceed.Grid.GridControl = Member(w, "xgopts")
+        For Each v In {New Object() {10S, "err.txt"}, New Object() {6S, "dup.txt"}}
+            xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(x) CShort(x.Tag) = CShort(v(0))).Cells(1).Value = v(1)
+        Next
+        Invoke(w, "SaveOptions")
+        Assert.Equal("err.txt", Member(Member(w, "base_loadopt"), "errorfile"))
+        Assert.Equal("dup.txt", Member(Member(w, "base_loadopt"), "dupfile"))
+    End Sub
+
     ' An object list reloaded from the explorer's history buffer (saved and read back as dbatab does)
     ' keeps each row's object type.
     <Fact>
