@@ -130,6 +130,43 @@ Public Class RowLoadFindTests
         Assert.Equal({"todo"}, GridGetSelected(xg, True).Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
     End Sub
 
+    ' Find Text in Table over a selected name with no table behind it, then a table holding the
+    ' value: the first has no searchable columns and the search goes on to find the row in the second.
+    <Fact>
+    Public Sub Find_text_goes_on_past_a_table_that_does_not_exist()
+        Dim db = ProgramDb.Open("AQT_TEST_PG", True)
+        Dim t = "jrf_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec(db, "create table " & t & " (id integer, name varchar(20))")
+        Try
+            Exec(db, "insert into " & t & " values (1, 'Ada')")
+            ProgramDb.DataWindow().Close()
+            Dim tab As New dbatab
+            grid_setcols_xg(tab.getxgtab, "Name", "", False, "s")
+            For Each v In {t & "_gone", t}
+                Dim r = tab.getxgtab.DataRows.AddNew()
+                r.Cells(0).Value = v
+                r.Tag = "T"
+                r.EndEdit()
+            Next
+            Dim w As New dbafind
+            w.setvars(tab, db, False, "public", "")
+            w.Show()
+            Dim fl = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            Dim xg = CType(w.GetType().GetProperty("xgtables", fl).GetValue(w), Xceed.Grid.GridControl)
+            For Each r As Xceed.Grid.DataRow In xg.DataRows
+                r.Cells(0).Value = True
+            Next
+            w.txtsearch.Text = "Ada"
+            w.GetType().GetMethod("SearchTables", fl).Invoke(w, {False})
+            Assert.Equal("Table has no searchable columns|Search found 1 row", Values(xg, 5))
+            w.Close()
+            tab.Close()
+        Finally
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
     ' Generate Text, Entire Text, with a template longer than twice the first buffer: each table
     ' of the object list gets the whole template.
     <Fact>
