@@ -339,4 +339,61 @@ Public Class CfgTests
         End Try
     End Sub
 
+    ' An adm file's value formats: between takes the text between two keywords of any length, and
+    ' sqlmxuser writes a number as its whole quotient and remainder by 256.
+    <Fact>
+    Public Sub Admin_value_formats_between_and_sqlmxuser()
+        ProgramDb.StartProgram()
+        Assert.Equal("abc", adm_format_value_obj(Nothing, "x begin abc end y", "between(begin,end)"))
+        Assert.Equal("[1,128]", adm_format_value_obj(Nothing, "384", "sqlmxuser"))
+    End Sub
+
+    ' A Compare window's saved spec read back: after the object's title, the second line is
+    ' handed back to the caller as the option line.
+    <Fact>
+    Public Sub Compare_spec_hands_back_its_option_line()
+        ProgramDb.StartProgram()
+        Dim adm As New admobj With {.title = "Table"}, opts = ""
+        Assert.Equal("", adm_load_compoptions("Table" & vbCrLf & "y;n;y;", adm, New Collection, vbCrLf, ";", True, opts))
+        Assert.Equal("y;n;y;", opts)
+    End Sub
+
+    ' A user adm file's action whose related-object line follows a parameter with an empty value
+    ' list: the related object keeps its name.
+    <Fact>
+    Public Sub Admin_action_related_object_after_an_empty_value_list_keeps_its_name()
+        Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
+        Dim cfg = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_adm.cfg")
+        IO.File.WriteAllText(cfg, "action;obj;Rel Test;sing;;;;" & vbLf & vbTab & "objname=Rel Test" & vbLf & vbTab & "(n=Kind,id=kind,v=())" & vbLf &
+            vbTab & "relobj=(part,0,(Name))" & vbLf & "action;obj;part;sing;;;;" & vbLf & vbTab & "(n=Name,id=name,s=<$1>)" & vbLf & vbTab & "sql=<name>" & vbLf)
+        Try
+            load_admin_info(db.db_group, cfg, db, True)
+            Dim adm As New admobj
+            Assert.True(adm.get_parms(db.db_group, db, db.db_group.actions.admactions.Cast(Of admactionobj).First(Function(a) a.title = "Rel Test").actionno))
+            Assert.Equal("part", CType(adm.RelObjects(1), admrelobj).obj_name)
+        Finally
+            IO.File.Delete(cfg)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
+    ' The Administration Configuration window saves every section row, a main/simple one and
+    ' those after it too.
+    <Fact>
+    Public Sub Admin_config_saves_every_section_row()
+        ProgramDb.StartProgram()
+        Dim w As New admconfig, fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(admconfig).GetMethod("init_grids", fl).Invoke(w, Nothing)
+        Dim xg = CType(GetType(admconfig).GetProperty("xgsect", fl).GetValue(w), Xceed.Grid.GridControl)
+        For Each s In {"main,simple", "other,grid"}
+            Dim r = xg.DataRows.AddNew()
+            r.Cells(0).Value = s.Split(","c)(0) : r.Cells(1).Value = s.Split(","c)(1) : r.Cells(2).Value = "yyyy"
+            r.EndEdit()
+        Next
+        Dim act As New admactionobj
+        GetType(admconfig).GetMethod("save_changes_parms", fl).Invoke(w, {act})
+        Assert.Equal({"section=(main,simple)", "section=(other,grid)"}, act.ActionParms.Cast(Of String).Where(Function(p) p.StartsWith("section")))
+        w.Dispose()
+    End Sub
+
 End Class
