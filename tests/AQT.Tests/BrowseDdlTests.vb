@@ -95,6 +95,22 @@ Public Class BrowseDdlTests
         End Try
     End Sub
 
+    ' The SQL window's sort-columns-by-name mode: get_colinfo with sort_columns gives the table's
+    ' columns in name order.
+    <Fact>
+    Public Sub Colinfo_sorted_by_name_lists_the_columns_in_name_order()
+        Dim db = OpenDb("AQT_TEST_PG")
+        Dim t = "jta" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Exec(db, "create table " & t & " (zeta int, alpha int, mid int)")
+        Try
+            Dim slot = get_colinfo(db, "", "public", t, alwaysget:=True, sort_columns:=True)
+            Assert.Equal({"alpha", "mid", "zeta"}, tabinfo(slot).cols.Cast(Of column_type)().Select(Function(c) c.Name))
+        Finally
+            Exec(db, "drop table " & t)
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
     ' SQL window Create > Generate query table DDL: a repeated name gets a number, a name with a
     ' space is quoted, and the statement creates the table.
     <Theory>

@@ -40,4 +40,43 @@ Public Class SqlTests
         End Try
     End Sub
 
+    ' System Monitor > Sessions, a command button whose SQL takes the selected row's User value as
+    ' a string literal: a value with a quote in it runs and is set as typed (the "Do you really
+    ' want to" question is answered Yes).
+    <Fact>
+    Public Sub A_monitor_command_runs_with_a_quote_in_the_row_value()
+        Dim db = ProgramDb.Open("AQT_TEST_PG", True)
+        load_admin_info(db.db_group, db.adm_inifile, db, False)
+        Dim m = AQT.My.MyProject.Forms.dbamdi
+        RemoveHandler m.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), m, "dbamdi_Load"), EventHandler)
+        Dim w As New admmon With {.db = db, .dbg = db.db_group}
+        Try
+            w.setvars()
+            w.Show()
+            Dim xg = CType(w.Controls.Find("xgMon", True)(0), Xceed.Grid.GridControl)
+            xg.CurrentRow = xg.DataRows(0)
+            xg.DataRows(0).Cells(1).Value = "O'Brien"
+            w.combutt(0).Tag = New admmonobj With {.montype = "butt", .Query = "set application_name = '<2>'"}
+            w.combutt(0).Text = "Check"
+            w.combutt(0).Visible = True
+            w.pnlbutt.Visible = True
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                       Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                                       If yes Is Nothing Then f.Close() Else yes.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            w.combutt(0).PerformClick()
+            t.Dispose()
+            Assert.StartsWith("SQL executed OK", w.ToolStripStatusLabel1.Text)
+            disp_colinfo_array_new(db, "show application_name")
+            Assert.Equal("O'Brien", query_results(1, 1))
+        Finally
+            w.Close()
+            db.dbobj.Disconnect()
+        End Try
+    End Sub
+
 End Class
