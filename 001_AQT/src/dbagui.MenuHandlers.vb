@@ -382,6 +382,7 @@ err_handler:
 		filt = "SQL Files (*.sql)|*.sql|Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
 		
 		If opt.DLEnableInterface.value Then
+			errmsg = ""
 			dbasave_fname = DLShowSaveDialog(filt, 1, False, "")
 			If errmsg <> "" Then
 				MsgBox(errmsg)
