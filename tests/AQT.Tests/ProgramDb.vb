@@ -31,6 +31,23 @@ Friend Module ProgramDb
         started = True
     End Sub
 
+    ' Runs act; each modal window it opens is handed to look and then closed, as a user would.
+    Sub WithModals(act As Action, look As Action(Of Form))
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   look(f)
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
     ' A data window (dbadata) in the main window, whose start (the licence and trial dialogs) is
     ' not run.
     Function DataWindow() As dbadata

@@ -11,23 +11,6 @@ Public Class RowLoadFindTests
         Assert.Equal("", SQLExecD(db, sql, False, "", True, False))
     End Sub
 
-    ' Runs act; each modal window it opens is handed to look and then closed, as a user would.
-    Private Shared Sub WithModals(act As Action, look As Action(Of Form))
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                   look(f)
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            act()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
     Private Shared Function Values(xg As Xceed.Grid.GridControl, Optional col As Integer = -1) As String
         Return String.Join("|", xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(
             Function(r) If(col < 0, String.Join(",", r.Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) CStr(c.Value))), CStr(r.Cells(col).Value))))
@@ -92,7 +75,7 @@ Public Class RowLoadFindTests
         Exec(db, "create table " & t & " (id integer, name varchar(20))")
         Try
             Dim shown = "", errs = global_errors
-            WithModals(Sub()
+            ProgramDb.WithModals(Sub()
                            Dim w As New dbaload
                            w.setvars(db, "", t)
                            w.Show()
@@ -186,7 +169,7 @@ Public Class RowLoadFindTests
         w.txtsource.Text = "$2" & New String("x"c, 2500)
         Dim fname = Path.GetTempFileName()
         Try
-            WithModals(Sub() w.generate(fname), Sub(f)
+            ProgramDb.WithModals(Sub() w.generate(fname), Sub(f)
                                                  End Sub)
             Dim text = File.ReadAllText(fname)
             Assert.StartsWith("t1" & New String("x"c, 2500), text)
@@ -205,7 +188,7 @@ Public Class RowLoadFindTests
         ProgramDb.StartProgram()
         Dim xg As New Xceed.Grid.GridControl
         Dim seen As dbaxgprint = Nothing
-        WithModals(Sub() Grid_Print(xg), Sub(f) If TypeOf f Is dbaxgprint Then seen = CType(f, dbaxgprint))
+        ProgramDb.WithModals(Sub() Grid_Print(xg), Sub(f) If TypeOf f Is dbaxgprint Then seen = CType(f, dbaxgprint))
         Assert.NotNull(seen)
         Assert.Same(xg, seen.xg)
     End Sub

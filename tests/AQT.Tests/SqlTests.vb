@@ -47,8 +47,7 @@ Public Class SqlTests
     Public Sub A_monitor_command_runs_with_a_quote_in_the_row_value()
         Dim db = ProgramDb.Open("AQT_TEST_PG", True)
         load_admin_info(db.db_group, db.adm_inifile, db, False)
-        Dim m = AQT.My.MyProject.Forms.dbamdi
-        RemoveHandler m.Load, CType([Delegate].CreateDelegate(GetType(EventHandler), m, "dbamdi_Load"), EventHandler)
+        ProgramDb.DataWindow().Close()
         Dim w As New admmon With {.db = db, .dbg = db.db_group}
         Try
             w.setvars()
@@ -60,16 +59,8 @@ Public Class SqlTests
             w.combutt(0).Text = "Check"
             w.combutt(0).Visible = True
             w.pnlbutt.Visible = True
-            Dim t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
-                                       If yes Is Nothing Then f.Close() Else yes.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            w.combutt(0).PerformClick()
-            t.Dispose()
+            ProgramDb.WithModals(Sub() w.combutt(0).PerformClick(),
+                                 Sub(f) f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")?.PerformClick())
             Assert.StartsWith("SQL executed OK", w.ToolStripStatusLabel1.Text)
             disp_colinfo_array_new(db, "show application_name")
             Assert.Equal("O'Brien", query_results(1, 1))
