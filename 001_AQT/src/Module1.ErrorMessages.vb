@@ -344,11 +344,8 @@ err_handler:
 
         Next
         do_sort(numrows, sort_array, a)
-        numcols = 0
-        For Each colptr In tabinfo(slotno).cols
-            numcols = numcols + 1
-            i = a(numcols)
-            j(numcols) = tabinfo(slotno).cols.Item(i)
+        For numcols = 1 To numrows
+            j(numcols) = tabinfo(slotno).cols.Item(a(numcols))
         Next
         tabinfo(slotno).cols.Clear()
         For numcols = 1 To numrows
