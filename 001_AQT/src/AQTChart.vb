@@ -1649,8 +1649,8 @@ skiprow:
             'split up the line first
             For Each argument In splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False)
                 split_two(argument, "=", ln, svalues, True)
-                ' Every double quote is removed from the value, including the ones ToScript
-                ' wrapped around header, footer, sql, other and caption.
+                ' The double quotes that ToScript wrapped around header, footer, sql, other and
+                ' caption are removed; quotes inside the value stay.
                 svalues = removechar(svalues, """", False)
 
                 Select Case ln.ToLower

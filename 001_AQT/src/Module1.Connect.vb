@@ -3,8 +3,8 @@ Partial Module Module1
     ''' <summary>
     ''' Signs onto an ODBC data source and registers it as an open database. Returns an empty string
     ''' on success, "100" when the connect reported 100 (cancelled or insufficient information),
-    ''' otherwise an error text. It also returns an empty string after an exception has been
-    ''' reported. conn and drivername are ByRef and come back changed: conn holds the built
+    ''' otherwise an error text. After an exception, which it reports, it returns the exception's
+    ''' message. conn and drivername are ByRef and come back changed: conn holds the built
     ''' connection string and drivername holds the driver name the connection reported.
     ''' </summary>
     Public Function do_connect(ByRef conn As String, ByRef dbs As String, ByRef uid As String, ByRef pwd As String, ByRef database As String, ByRef prompt_type As Integer, ByVal calling_form As Form, Optional ByRef sb As ToolStripStatusLabel = Nothing, Optional ByRef save_connection As Boolean = False, Optional ByVal save_pwd As Boolean = False, Optional ByRef Oracle_User_type As String = "", Optional ByRef do_not_save_prompt_type As Boolean = False, Optional ByRef db_desc As String = "", Optional ByRef newpwd As String = "", Optional ByRef drivername As String = "", Optional ByVal signon_window As Form = Nothing, Optional ByVal entrytype As String = "", Optional ByVal sb2 As ToolStripStatusLabel = Nothing) As String
@@ -1030,7 +1030,7 @@ skip1:
         Catch ex As Exception
             ' step1 tells how far the sign-on got before the exception was raised.
             err_msg_simple("do_connect", ex, step1.ToString())
-            do_connect = ""
+            do_connect = ex.Message
         End Try
     End Function
 
