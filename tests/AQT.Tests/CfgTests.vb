@@ -104,6 +104,14 @@ Public Class CfgTests
         Return db
     End Function
 
+    ' A user adm file holding text, loaded into db's group as the program loads one, then deleted.
+    Private Shared Sub LoadUserAdm(db As AQTDatabase, text As String)
+        Dim cfg = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_adm.cfg")
+        IO.File.WriteAllText(cfg, text)
+        load_admin_info(db.db_group, cfg, db, True)
+        IO.File.Delete(cfg)
+    End Sub
+
     Private Shared Function Columns(db As AQTDatabase, t As String) As List(Of String)
         Return Column1(db, "select column_name from information_schema.columns where table_name = '" & t & "' order by ordinal_position")
     End Function
@@ -302,19 +310,18 @@ Public Class CfgTests
     Public Sub Genddl_splits_an_odd_column_count_into_rows()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
         Dim t = "s" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql"), cfg = IO.Path.Combine(IO.Path.GetTempPath(), t & "_adm.cfg")
-        IO.File.WriteAllText(cfg, "query;91;select 'a', 'b', 'c'" & vbLf & "action;obj;Split Test;sing;;;;" & vbLf & vbTab & "objname=Split Test" & vbLf & vbTab & "listq=1" & vbLf &
+        Dim f = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        LoadUserAdm(db, "query;91;select 'a', 'b', 'c'" & vbLf & "action;obj;Split Test;sing;;;;" & vbLf & vbTab & "objname=Split Test" & vbLf & vbTab & "listq=1" & vbLf &
             vbTab & "(n=Schema,id=schema,stype=s,s=<$1>,def=<$1>)" & vbLf & vbTab & "(n=Table,id=name,stype=n,s=<$2>,def=<$2>)" & vbLf &
             vbTab & "subobj=(parts,(<schema>,<name>),,,y)" & vbLf & vbTab & "sql=parts {parts}" & vbLf &
             "action;obj;parts;sing;;;;" & vbLf & vbTab & "Q1=91() flag(split2)" & vbLf & vbTab & "(n=A,id=x,s=<Q1.1>)" & vbLf & vbTab & "(n=B,id=y,s=<Q1.2>)" & vbLf & vbTab & "sql=<x>-<y>" & vbLf)
-        load_admin_info(db.db_group, cfg, db, True)
         Exec(db, "create table " & t & " (id int)")
         Try
             Assert.Equal("", interpret_aqtcomm_ddlgen("--aqt genddl,db=" & db.Name & ",schema=" & sch & ",objname=Split Test,filter=" & t & ",output=file,fname=" & f, Nothing, Nothing, "", Nothing))
             Assert.Contains("parts a-b, c-;", IO.File.ReadAllText(f))
         Finally
             SQLExecD(db, "drop table " & t, False, "")
-            IO.File.Delete(f) : IO.File.Delete(cfg)
+            IO.File.Delete(f)
             db.dbobj.Disconnect()
         End Try
     End Sub
@@ -324,17 +331,14 @@ Public Class CfgTests
     <Fact>
     Public Sub Admin_actions_show_only_when_every_condition_holds()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
-        Dim cfg = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_adm.cfg")
-        IO.File.WriteAllText(cfg, "action;T;Shown;sing;action;v:ge:0,v:lt:10000;;" & vbLf & "action;T;Hidden;sing;action;v:ge:0,v:lt:0;;" & vbLf)
+        LoadUserAdm(db, "action;T;Shown;sing;action;v:ge:0,v:lt:10000;;" & vbLf & "action;T;Hidden;sing;action;v:ge:0,v:lt:0;;" & vbLf)
         Try
-            load_admin_info(db.db_group, cfg, db, True)
             Dim acts As New Collection
             get_actions_for_obj(db, "T", acts)
             Dim titles = acts.Cast(Of admactionobj).Select(Function(a) a.title).ToList()
             Assert.Contains("Shown", titles)
             Assert.DoesNotContain("Hidden", titles)
         Finally
-            IO.File.Delete(cfg)
             db.dbobj.Disconnect()
         End Try
     End Sub
@@ -363,16 +367,13 @@ Public Class CfgTests
     <Fact>
     Public Sub Admin_action_related_object_after_an_empty_value_list_keeps_its_name()
         Dim sch = "", db = OpenAdmin("AQT_TEST_PG", sch)
-        Dim cfg = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "_adm.cfg")
-        IO.File.WriteAllText(cfg, "action;obj;Rel Test;sing;;;;" & vbLf & vbTab & "objname=Rel Test" & vbLf & vbTab & "(n=Kind,id=kind,v=())" & vbLf &
+        LoadUserAdm(db, "action;obj;Rel Test;sing;;;;" & vbLf & vbTab & "objname=Rel Test" & vbLf & vbTab & "(n=Kind,id=kind,v=())" & vbLf &
             vbTab & "relobj=(part,0,(Name))" & vbLf & "action;obj;part;sing;;;;" & vbLf & vbTab & "(n=Name,id=name,s=<$1>)" & vbLf & vbTab & "sql=<name>" & vbLf)
         Try
-            load_admin_info(db.db_group, cfg, db, True)
             Dim adm As New admobj
             Assert.True(adm.get_parms(db.db_group, db, db.db_group.actions.admactions.Cast(Of admactionobj).First(Function(a) a.title = "Rel Test").actionno))
             Assert.Equal("part", CType(adm.RelObjects(1), admrelobj).obj_name)
         Finally
-            IO.File.Delete(cfg)
             db.dbobj.Disconnect()
         End Try
     End Sub

@@ -16,6 +16,19 @@ Public Class RowLoadFindTests
             Function(r) If(col < 0, String.Join(",", r.Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) CStr(c.Value))), CStr(r.Cells(col).Value))))
     End Function
 
+    ' A DB Explorer whose object list holds these names, each row tagged with its object type.
+    Private Shared Function ObjectList(tag As String, ParamArray names() As String) As dbatab
+        Dim tab As New dbatab
+        grid_setcols_xg(tab.getxgtab, "Name", "", False, "s")
+        For Each v In names
+            Dim r = tab.getxgtab.DataRows.AddNew()
+            r.Cells(0).Value = v
+            r.Tag = tag
+            r.EndEdit()
+        Next
+        Return tab
+    End Function
+
     ' Row > Show Row Detail on a data window's grid (open_dbarow), then the row window's Next.
     <Theory>
     <MemberData(NameOf(ProgramDb.Dbs), MemberType:=GetType(ProgramDb))>
@@ -123,14 +136,7 @@ Public Class RowLoadFindTests
         Try
             Exec(db, "insert into " & t & " values (1, 'Ada')")
             ProgramDb.DataWindow().Close()
-            Dim tab As New dbatab
-            grid_setcols_xg(tab.getxgtab, "Name", "", False, "s")
-            For Each v In {t & "_gone", t}
-                Dim r = tab.getxgtab.DataRows.AddNew()
-                r.Cells(0).Value = v
-                r.Tag = "T"
-                r.EndEdit()
-            Next
+            Dim tab = ObjectList("T", t & "_gone", t)
             Dim w As New dbafind
             w.setvars(tab, db, False, "public", "")
             w.Show()
@@ -156,13 +162,7 @@ Public Class RowLoadFindTests
     Public Sub Generate_text_repeats_a_long_template_for_each_table()
         Dim db = ProgramDb.Open("AQT_TEST_PG")
         ProgramDb.DataWindow().Close()
-        Dim tab As New dbatab
-        grid_setcols_xg(tab.getxgtab, "Name", "", False, "s")
-        For Each v In {"t1", "t2"}
-            Dim r = tab.getxgtab.DataRows.AddNew()
-            r.Cells(0).Value = v
-            r.EndEdit()
-        Next
+        Dim tab = ObjectList(Nothing, "t1", "t2")
         Dim w As New dbasource With {.f = tab, .db = db}
         w.Show()
         w.optrepeat(1).Checked = True
